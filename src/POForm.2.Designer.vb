@@ -1,0 +1,59 @@
+Partial Class POForm
+    Inherits MyBaseFormClass
+
+    Friend WithEvents JobCardBut As Button
+    Friend WithEvents OKBut As Button
+    Friend WithEvents CancelBut As Button
+    Friend WithEvents PrintBut As Button
+    Friend WithEvents PaymentBut As Button
+    Friend WithEvents EmailBut As Button
+    Friend WithEvents NavBut As Button
+    Friend WithEvents PrevBut As Button
+    Friend WithEvents NextBut As Button
+    Friend WithEvents GFrame As GroupBox
+    Friend WithEvents DFrame As GroupBox
+    Friend WithEvents TypeOption2 As RadioButton
+    Friend WithEvents TypeOption1 As RadioButton
+    Friend WithEvents TypeOption0 As RadioButton
+    Friend WithEvents POID As TextBox
+    Friend WithEvents SupplierLabel As Label
+    Friend WithEvents SelectTaxBut As Button
+    Friend WithEvents FullSupplier As TextBox
+    Friend WithEvents LinkPOID As TextBox
+    Friend WithEvents POType As TextBox
+    Friend WithEvents CentreID As TextBox
+    Friend WithEvents AuthoriseID As TextBox
+    Friend WithEvents SupplierID As TextBox
+    Friend WithEvents ChangeDateBut As Button
+    Friend WithEvents DateLabel As Label
+    Friend WithEvents PODate As TextBox
+    Friend WithEvents RefLabel As Label
+    Friend WithEvents PORef As TextBox
+    Friend WithEvents Comments As TextBox
+    Friend WithEvents POTerms As ComboBox
+    Friend WithEvents POTermsLabel As Label
+    Friend WithEvents ChangeDueBut As Button
+    Friend WithEvents DueLabel As Label
+    Friend WithEvents DueDate As TextBox
+    Friend WithEvents Terms As Label
+    Friend WithEvents Label1 As Label
+    Friend WithEvents RepeatCheck As CheckBox
+    Friend WithEvents Email As Label
+    Friend WithEvents Repeat As TextBox
+    Friend WithEvents ChangeRepeatDateBut As Button
+    Friend WithEvents RepeatDateLabel As Label
+    Friend WithEvents RepeatDate As TextBox
+    Friend WithEvents RepeatCombo As ComboBox
+    Friend WithEvents POGrid As TenTec.Windows.iGridLib.iGrid
+    Friend WithEvents POTaxAmt As TextBox
+    Friend WithEvents POTotalEx As TextBox
+    Friend WithEvents POTotalInc As TextBox
+    Friend WithEvents RIT As CheckBox
+    Friend WithEvents IsHidden As CheckBox
+    Friend WithEvents Sent As CheckBox
+    Friend WithEvents AuthLabel As Label
+    Friend WithEvents ChangeAuthBut As Button
+    Friend WithEvents Authorise As TextBox
+    Friend WithEvents CentreLabel As Label
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class ReportOptionsForm
+    Inherits MyBaseFormClass
+
+End Class
