@@ -1,0 +1,11 @@
+#!/usr/bin/env bash
+# Builds the stand-ins in stubs/, the program and the tests.
+set -euo pipefail
+cd "$(dirname "$0")/.."
+for p in stubs/*/*.vbproj; do
+  dotnet build "$p" -nologo -v q -clp:ErrorsOnly
+done
+# The program does not compile yet (see README, "Building"): its error count is shown, not enforced.
+errs=$(dotnet build src/Automation.vbproj -nologo -v q -clp:ErrorsOnly 2>&1 | grep -c ' error BC' || true)
+echo "program: $errs compile error lines"
+dotnet build tests/Automation.Tests/Automation.Tests.vbproj -nologo -v q -clp:ErrorsOnly

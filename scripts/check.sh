@@ -1,0 +1,7 @@
+#!/usr/bin/env bash
+# One command on a clean machine: set up, build, run the tests.
+set -euo pipefail
+cd "$(dirname "$0")/.."
+bash scripts/setup.sh
+bash scripts/build.sh
+bash scripts/test.sh

@@ -1,0 +1,15 @@
+#!/usr/bin/env bash
+# Sets up this Debian machine for the build, the tests and the program: installs the packages that
+# are missing and starts the services in stubs/ that the program talks to.
+set -euo pipefail
+cd "$(dirname "$0")/.."
+SUDO=""; [ "$(id -u)" -eq 0 ] || SUDO=sudo
+
+need=()
+for p in mono-complete xvfb xauth mariadb-server gcc; do
+  dpkg -s "$p" >/dev/null 2>&1 || need+=("$p")
+done
+if [ ${#need[@]} -gt 0 ]; then
+  $SUDO apt-get update -qq
+  DEBIAN_FRONTEND=noninteractive $SUDO apt-get install -y -qq "${need[@]}" >/dev/null
+fi

@@ -1,0 +1,15 @@
+#!/usr/bin/env bash
+# Runs the tests under Mono on a virtual screen; prints last one line "N passed, N failed".
+set -uo pipefail
+cd "$(dirname "$0")/.."
+export MONO_IOMAP=all
+runner=~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe
+out=$(xvfb-run -a mono "$runner" tests/Automation.Tests/bin/Debug/net48/Automation.Tests.dll 2>&1)
+rc=$?
+echo "$out"
+line=$(echo "$out" | grep -E 'Total: [0-9]+' | tail -1)
+if [ -z "$line" ]; then echo "0 passed, 1 failed"; exit 1; fi
+num() { echo "$line" | grep -oE "$1: [0-9]+" | grep -oE '[0-9]+' || echo 0; }
+total=$(num Total); failed=$(num Failed); errors=$(num Errors); skipped=$(num Skipped)
+echo "$((total - failed - errors - skipped)) passed, $((failed + errors)) failed"
+[ "$rc" -eq 0 ] && [ "$((failed + errors))" -eq 0 ]

@@ -1,0 +1,3 @@
+' Stand-in for the DAO (Access database) COM library.
+Namespace DAO
+End Namespace

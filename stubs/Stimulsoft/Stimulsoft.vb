@@ -1,0 +1,3 @@
+' Stand-in for the Stimulsoft report engine.
+Namespace Stimulsoft.Report
+End Namespace

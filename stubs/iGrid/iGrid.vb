@@ -1,0 +1,3 @@
+' Stand-in for the iGrid grid control.
+Namespace TenTec.Windows.iGridLib
+End Namespace
