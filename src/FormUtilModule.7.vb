@@ -870,13 +870,6 @@ Partial Module FormUtilModule
 
     End Function
 
-    Private Class OtherTableType
-        Public Tablename As String
-        Public IDValue As Integer
-        Public Wanted As Boolean
-        Public DT As DataTable
-    End Class
-
     Public Class TempBuyinType
         Public POType As String
         Public POItemID As Integer

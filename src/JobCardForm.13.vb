@@ -86,7 +86,7 @@ Partial Public Class JobCardForm
 
             Me.Control = control
         End Sub
-        Public Property Control() As Control
+        Public Property Control() As Control Implements ISpellCheckerAdvEditorTools.Control
             Get
                 Return Me.textBox
             End Get

@@ -73,6 +73,9 @@ Partial Public Class POForm
     ''' </summary>
     Private NUL As New List(Of NewUnitType)
 
+    Private Class NewUnitType
+    End Class
+
     ''' <summary>
     ''' Every WithEvents control field stays Nothing until InitializeComponent has run, so any code
     ''' added here must come after that call.

@@ -45,7 +45,7 @@ Module SpellModule
             textBox.[Select](selectionStart, selectionLength)
         End Sub
 
-        Public Property ControlToCheck As Control
+        Public Property ControlToCheck As Control Implements ISpellCheckerAdvEditorTools.ControlToCheck
             Get
                 Return textBox
             End Get

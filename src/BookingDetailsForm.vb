@@ -1,0 +1,4 @@
+Public Class BookingDetailsForm
+    Inherits MyBaseFormClass
+
+End Class

@@ -1,0 +1,4 @@
+Public Class PicklistForm
+    Inherits MyBaseFormClass
+
+End Class
