@@ -190,6 +190,10 @@ Public Module PicklistModule
 
                 NewPL.Prepping = False
 
+                ' With DependencyID -1, InitialSearch is the StepForm's caption (below); otherwise it
+                ' narrows the list through the search box.
+                If NewPL.DependencyID <> -1 Then NewPL.SearchText.Text = InitialSearch
+
                 ' The layout is loaded only once every column exists, including the selection
                 ' column. Saved widths are applied only when the saved count equals the grid's
                 ' column count.
@@ -2108,7 +2112,7 @@ DeleteEnd:
     ''' Grid_ColSizes then hides the first column and any heading starting with "_", and warns about
     ''' headings it does not know.
     ''' </summary>
-    Public Sub SetupGridFromArray(Grid As iGrid, headings As String())
+    Public Sub SetupGridFromArray(Grid As iGrid, ParamArray headings As String())
 
         Grid.Rows.Clear()
         Grid.Cols.Clear()
