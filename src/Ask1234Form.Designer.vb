@@ -49,7 +49,7 @@ Partial Class Ask1234Form
         'RemoveBut
         '
         Me.RemoveBut.Anchor = System.Windows.Forms.AnchorStyles.Bottom
-        Me.RemoveBut.DialogResult = System.Windows.Forms.DialogResult.Continue
+        Me.RemoveBut.DialogResult = System.Windows.Forms.DialogResult.Yes
         Me.RemoveBut.Image = CType(resources.GetObject("RemoveBut.Image"), System.Drawing.Image)
         Me.RemoveBut.Location = New System.Drawing.Point(139, 232)
         Me.RemoveBut.Margin = New System.Windows.Forms.Padding(4, 3, 4, 3)

@@ -75,7 +75,7 @@ Partial Class Ask123Form
         'ConvertBut
         '
         Me.ConvertBut.Anchor = System.Windows.Forms.AnchorStyles.Bottom
-        Me.ConvertBut.DialogResult = System.Windows.Forms.DialogResult.Continue
+        Me.ConvertBut.DialogResult = System.Windows.Forms.DialogResult.Yes
         Me.ConvertBut.Image = CType(resources.GetObject("ConvertBut.Image"), System.Drawing.Image)
         Me.ConvertBut.Location = New System.Drawing.Point(203, 231)
         Me.ConvertBut.Margin = New System.Windows.Forms.Padding(4, 3, 4, 3)
@@ -105,7 +105,7 @@ Partial Class Ask123Form
         'BillBut
         '
         Me.BillBut.Anchor = System.Windows.Forms.AnchorStyles.Bottom
-        Me.BillBut.DialogResult = System.Windows.Forms.DialogResult.Continue
+        Me.BillBut.DialogResult = System.Windows.Forms.DialogResult.Yes
         Me.BillBut.Image = CType(resources.GetObject("BillBut.Image"), System.Drawing.Image)
         Me.BillBut.Location = New System.Drawing.Point(203, 231)
         Me.BillBut.Margin = New System.Windows.Forms.Padding(4, 3, 4, 3)

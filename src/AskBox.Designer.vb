@@ -50,7 +50,7 @@ Partial Class Ask123FormB
         'AppendBut
         '
         Me.AppendBut.Anchor = System.Windows.Forms.AnchorStyles.Bottom
-        Me.AppendBut.DialogResult = System.Windows.Forms.DialogResult.Continue
+        Me.AppendBut.DialogResult = System.Windows.Forms.DialogResult.Yes
         Me.AppendBut.Image = CType(resources.GetObject("AppendBut.Image"), System.Drawing.Image)
         Me.AppendBut.Location = New System.Drawing.Point(203, 231)
         Me.AppendBut.Margin = New System.Windows.Forms.Padding(4, 3, 4, 3)
@@ -80,7 +80,7 @@ Partial Class Ask123FormB
         'ConvertBut
         '
         Me.ConvertBut.Anchor = System.Windows.Forms.AnchorStyles.Bottom
-        Me.ConvertBut.DialogResult = System.Windows.Forms.DialogResult.Continue
+        Me.ConvertBut.DialogResult = System.Windows.Forms.DialogResult.Yes
         Me.ConvertBut.Image = CType(resources.GetObject("ConvertBut.Image"), System.Drawing.Image)
         Me.ConvertBut.Location = New System.Drawing.Point(203, 231)
         Me.ConvertBut.Margin = New System.Windows.Forms.Padding(4, 3, 4, 3)
@@ -218,7 +218,7 @@ Partial Class Ask123FormC
         'ChecklistBut
         '
         Me.ChecklistBut.Anchor = System.Windows.Forms.AnchorStyles.Bottom
-        Me.ChecklistBut.DialogResult = System.Windows.Forms.DialogResult.Continue
+        Me.ChecklistBut.DialogResult = System.Windows.Forms.DialogResult.Yes
         Me.ChecklistBut.Image = CType(resources.GetObject("ChecklistBut.Image"), System.Drawing.Image)
         Me.ChecklistBut.Location = New System.Drawing.Point(203, 231)
         Me.ChecklistBut.Margin = New System.Windows.Forms.Padding(4, 3, 4, 3)
@@ -248,7 +248,7 @@ Partial Class Ask123FormC
         'ConvertBut
         '
         Me.ConvertBut.Anchor = System.Windows.Forms.AnchorStyles.Bottom
-        Me.ConvertBut.DialogResult = System.Windows.Forms.DialogResult.Continue
+        Me.ConvertBut.DialogResult = System.Windows.Forms.DialogResult.Yes
         Me.ConvertBut.Image = CType(resources.GetObject("ConvertBut.Image"), System.Drawing.Image)
         Me.ConvertBut.Location = New System.Drawing.Point(203, 231)
         Me.ConvertBut.Margin = New System.Windows.Forms.Padding(4, 3, 4, 3)

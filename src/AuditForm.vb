@@ -24,11 +24,11 @@ Public Class AuditForm
     Public Sub RefreshAuditGrid()
         Dim dt As DataTable = Nothing
         AuditGrid.BeginUpdate()
-        SetupGridFromArray(AuditGrid,
+        SetupGridFromArray(AuditGrid, {
                                "_Number",
                                "Requirement",
                                "Confirmed",
-                               "Notes")
+                               "Notes"})
         AuditGrid.Cols(0).CellStyle.ReadOnly = iGBool.True
         AuditGrid.Cols(1).CellStyle.ReadOnly = iGBool.True
         ' The Confirmed column is read-only, so ticks change through the CellClick handler.

@@ -47,7 +47,7 @@ Partial Class ConvertEstimateForm
         'BookingBut
         '
         Me.BookingBut.Anchor = System.Windows.Forms.AnchorStyles.Bottom
-        Me.BookingBut.DialogResult = System.Windows.Forms.DialogResult.Continue
+        Me.BookingBut.DialogResult = System.Windows.Forms.DialogResult.Yes
         Me.BookingBut.Image = CType(resources.GetObject("BookingBut.Image"), System.Drawing.Image)
         Me.BookingBut.Location = New System.Drawing.Point(154, 89)
         Me.BookingBut.Margin = New System.Windows.Forms.Padding(4, 3, 4, 3)

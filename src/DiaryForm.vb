@@ -40,6 +40,7 @@ Partial Public Class DiaryForm
     Private CurrentTech As Integer = 0
     Private IsLogging As Boolean = False
     Private DiaryIsRefreshing As Boolean = False
+    Private de As Boolean 'Re-entrancy guard
     Private PopGridName As String = ""
     Private PopX As Integer = 0
     Private PopY As Integer = 0

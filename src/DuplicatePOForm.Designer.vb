@@ -70,7 +70,7 @@ Partial Class DuplicatePOForm
         '
         'NewBut
         '
-        Me.NewBut.DialogResult = System.Windows.Forms.DialogResult.Continue
+        Me.NewBut.DialogResult = System.Windows.Forms.DialogResult.Yes
         Me.NewBut.Image = CType(resources.GetObject("NewBut.Image"), System.Drawing.Image)
         Me.NewBut.Location = New System.Drawing.Point(315, 87)
         Me.NewBut.Margin = New System.Windows.Forms.Padding(4, 3, 4, 3)

@@ -1,3 +1,4 @@
+Imports TenTec.Windows.iGridLib
 Public Class FleetManagementForm
     Dim ChosenVID As Integer = 0
     Dim WhereClause As String = ""

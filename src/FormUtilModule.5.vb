@@ -395,6 +395,9 @@ Partial Module FormUtilModule
         Form.PrepMe()
         MyShowForm(Form)
     End Sub
+    Public Enum jcFuncType
+        NewCash = 0 ' a new job (id 0) of the JobType given
+    End Enum
     Public Function DoJobCard(ByVal id As Integer, Optional ByVal JobType As String = "", Optional ByVal CID As Integer = 0, Optional ByVal VID As Integer = 0, Optional SkipCatCheck As Boolean = False) As Integer
         ' IMPORTANT: We do not want to use the no record found message here if there is no job loaded, as it can produce an infinite loop
         ' (ie - if the message box is trapped in a dialogue loop by a loop in a timer event calling doform with PM_jobs for the current job.

@@ -171,6 +171,18 @@ Partial Module FormUtilModule
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Senders that are no form: as OrigID, 0 tells every open form.
+    ''' </summary>
+    Public Enum MyFormMessages
+        Update = 0
+    End Enum
+
+    Public Enum MessageCode
+        M_GuiHasChanged = 0
+        M_JobChanged = PickMode.PM_Jobs ' the Changes mode of a job, for RecordChange
+    End Enum
+
     Public Sub FormMessage(OrigID As Integer, what As String, id As Object, Optional DepID As Integer = 0)
         ' ToList takes a copy, because handlers may open or close forms while the message is being
         ' delivered.

@@ -1,4 +1,5 @@
 Friend Module GraphicsExtensions
+  <System.Runtime.CompilerServices.Extension>
   Public Sub AddRoundedRectangle(ByVal path As Drawing2D.GraphicsPath, ByVal r As Rectangle, ByVal d As Integer)
     Dim x As Integer = r.X
     Dim y As Integer = r.Y

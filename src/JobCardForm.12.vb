@@ -59,10 +59,10 @@ Partial Public Class JobCardForm
                         AddToBatchSQL("SET @TIID = 0", sql)
                         ' The first non-empty line becomes the title, cut to 50 characters, and is
                         ' also stored as the first item.
-                        AddToBatchSQL("INSERT INTO TextItems (Title,Class,JobID,Active) VALUES (" & CreateMySQLQueryString(Left(SplitLine, 50)) & ",'AA'," & JobID & ",1)", sql)
+                        AddToBatchSQL("INSERT INTO TextItems (Title,Class,JobID,Active) VALUES (" & CreateMySQLQueryString(Strings.Left(SplitLine, 50)) & ",'AA'," & JobID & ",1)", sql)
                         AddToBatchSQL("SET @TIID = LAST_INSERT_ID()", sql)
                     End If
-                    AddToBatchSQL("INSERT INTO AAItems (TextItemID,Heading,Item) VALUES (@TIID," & LineHeading & "," & CreateMySQLQueryString(Left(SplitLine, 250)) & ")", sql)
+                    AddToBatchSQL("INSERT INTO AAItems (TextItemID,Heading,Item) VALUES (@TIID," & LineHeading & "," & CreateMySQLQueryString(Strings.Left(SplitLine, 250)) & ")", sql)
                 End If
             Next
         End If

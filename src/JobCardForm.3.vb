@@ -38,12 +38,12 @@ Partial Public Class JobCardForm
         ' Strips at most one non-digit from each end, and only for values longer than 2
         ' characters. For example, "A12345B" becomes "12345". An empty value stays empty.
         If Len(DCMemNum) > 2 Then
-            If Not IsNumeric(Left(DCMemNum, 1)) Then
-                DCMemNum = Right(DCMemNum, Len(DCMemNum) - 1)
+            If Not IsNumeric(Strings.Left(DCMemNum, 1)) Then
+                DCMemNum = Strings.Right(DCMemNum, Len(DCMemNum) - 1)
             End If
 
-            If Not IsNumeric(Right(DCMemNum, 1)) Then
-                DCMemNum = Left(DCMemNum, Len(DCMemNum) - 1)
+            If Not IsNumeric(Strings.Right(DCMemNum, 1)) Then
+                DCMemNum = Strings.Left(DCMemNum, Len(DCMemNum) - 1)
             End If
         End If
 
@@ -526,9 +526,9 @@ Partial Public Class JobCardForm
             Dim Frm As New ConvertEstimateForm
 
             Select Case Frm.ShowDialog()
-                ' Continue converts to a Booking and Ignore to an Invoice. Any other result
+                ' Continue (Yes) converts to a Booking and Ignore to an Invoice. Any other result
                 ' cancels the conversion.
-                Case DialogResult.Continue
+                Case DialogResult.Yes
                     SumOrBook = 0
                 Case DialogResult.Ignore
                     SumOrBook = 1
@@ -857,7 +857,7 @@ Partial Public Class JobCardForm
 
             ' Lines whose number starts with "LAB" are not looked up as parts. Their quantity
             ' becomes the labour service quantity, and the last such line wins.
-            If Left(ImportData(K).PartNumber, 3) = "LAB" Then
+            If Strings.Left(ImportData(K).PartNumber, 3) = "LAB" Then
                 QtyMult = ImportData(K).Quantity
             Else
                 If MySQLQuickQuery("Select PartID from Parts WHERE PartNumber = " & CreateMySQLQueryString(ImportData(K).PartNumber), DT, False) Then

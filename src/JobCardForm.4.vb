@@ -430,7 +430,7 @@ Partial Public Class JobCardForm
                 " FROM JobItems LIMIT 0", Res) Then
 
             SetupGridFromStructure(JobGrid, Res)
-            Grid_SetColTypes(, Res, JobGrid)
+            Grid_SetColTypes(PickMode.PM_Nothing, Res, JobGrid)
 
             For I = 0 To JobGrid.Cols.Count - 1
                 CName = JobGrid.Cols(I).Text
@@ -555,7 +555,7 @@ Partial Public Class JobCardForm
         TT = Tidy(T)
         JobGrid.CellValues(r, "_JobItemText") = TT
         ' The "..." column marks whether the row has item text, after tidying.
-        ShowNote(JobGrid, r, "...", TT <> "")
+        ShowNote(JobGrid, r, "...", TT <> "", 0)
     End Sub
 
     Private Sub OrderBut_Click(sender As Object, e As EventArgs) Handles OrderBut.Click

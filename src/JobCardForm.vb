@@ -69,6 +69,10 @@ Partial Public Class JobCardForm : Inherits MyBaseFormClass
     Private InspectionUpdated As Boolean
     Private CheckingOdo As Boolean 'Used to make sure odo is checked only once for flag even though text could change without going to leave.
     Private JustCheckedOdo As Boolean 'Used to combat user moving back from Next Page so the odo working reports is asked every time
+    Private ff, fg, fh, fi, fj, fk, fl, fm, fn, gl As Boolean 'Re-entrancy guards of the handlers
+    Private JustDoingJCLabour, JustDoingJCMyAC, JustDoingJCNote, JustDoingJCFiles, JustDoingJCSave, JustDoingDoSaveJob, JustDoingJCOK,
+        JustDoingJCClient, JustDoingJCPaste, JustDoingJCPrint, JustDoingJCPrint2, JustDoingJCReopen, JustDoingJCRept, JustDoingJCSMS,
+        JustDoingJCVehicle, JustDoingJCOrder, JustDoingJCRemove, JustDoneJobPics As Boolean
     ''' <summary>
     ''' CurrentSID starts at 0, not SidPidNotFound, because Integer fields default to zero. A test
     ''' against the constant only catches values that were explicitly assigned it.

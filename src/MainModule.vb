@@ -823,7 +823,7 @@ Module MainModule
                     Dim Reopen As Integer = 0
                     Dim ReClose As Integer = 0
 
-                    L2 = DoJobCard(DR("JobID"), ForceRedo:=True)
+                    L2 = DoJobCard(DR("JobID"), SkipCatCheck:=True)
                     F = GetFormRefFromID(L2)
                     If TypeOf F Is JobCardForm Then
                         Dim JCF As JobCardForm = CType(F, JobCardForm)
@@ -899,7 +899,7 @@ Module MainModule
 
                     L2 = 0
 
-                    If DR("POType") = "B" Then L2 = DoBill(DR("POID"), ForceRedo:=True)
+                    If DR("POType") = "B" Then L2 = DoBill(DR("POID"), SkipCheck:=True)
                     If DR("POType") = "C" Then L2 = DoCredit(DR("POID"), , , , , True)
 
                     Dim F As Form = GetFormRefFromID(L2)
@@ -1021,7 +1021,7 @@ Module MainModule
                         Case "Invoice", "Credit Memo"
                             Dim Clock As Integer = 0
                             Dim JC As Integer = 0
-                            Dim JobFormID As Integer = DoJobCard(LinkID, ForceRedo:=True)
+                            Dim JobFormID As Integer = DoJobCard(LinkID, SkipCatCheck:=True)
                             F = GetFormRefFromID(JobFormID)
                             If TypeOf F Is JobCardForm Then
                                 Dim JCF As JobCardForm = CType(F, JobCardForm)

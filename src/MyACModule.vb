@@ -30,6 +30,9 @@ Module MyACModule
 		MCT_AppQuery = 21
 		MCT_AppBookingRequest = 22
 		MCT_AppRSACalled = 23
+		' The merge types of a plain SMS and of a booking SMS.
+		MyAC_Standard = MCT_Message
+		MyAC_Booking = MCT_BookingConfirmation
 	End Enum
 	''' <summary>
 	''' One template per comm type, loaded from myac_templates by MyAC_GetSettings.
@@ -547,7 +550,7 @@ Module MyACModule
 		Dim SF As StatusForm = Nothing
 		Dim Before As Double
 
-		Before = Timer
+		Before = DateAndTime.Timer
 
 		If BigCheck Then
 			SF = CreateStatus("Checking MyAC communications...")
@@ -771,6 +774,15 @@ Module MyACModule
 		Public Done As Boolean
 	End Class
 
+	' A random index from 0 to n - 1, from the cryptographic generator.
+	Private Function RandomIndex(n As Integer) As Integer
+		Dim B(3) As Byte
+		Using RNG = System.Security.Cryptography.RandomNumberGenerator.Create()
+			RNG.GetBytes(B)
+		End Using
+		Return CInt(BitConverter.ToUInt32(B, 0) Mod CUInt(n))
+	End Function
+
 	Public Function CreateRandomNumberCode(LN As Integer) As String
 		Dim S01 As String
 		Dim I02 As Integer
@@ -778,9 +790,9 @@ Module MyACModule
 		S01 = "0123456789"
 		S03 = ""
 		For I02 = 1 To LN
-			' GetInt32(10) returns 0 to 9, and the +1 is needed because Mid is 1-based. LN of 0 or
+			' RandomIndex(10) returns 0 to 9, and the +1 is needed because Mid is 1-based. LN of 0 or
 			' less returns "".
-			S03 = S03 & Mid(S01, System.Security.Cryptography.RandomNumberGenerator.GetInt32(Len(S01)) + 1, 1)
+			S03 = S03 & Mid(S01, RandomIndex(Len(S01)) + 1, 1)
 		Next
 		CreateRandomNumberCode = S03
 	End Function
@@ -793,7 +805,7 @@ Module MyACModule
 		S03 = ""
 		For I02 = 1 To LN
 			' This uses the same indexing as the number code over 26 letters.
-			S03 = S03 & Mid(S01, System.Security.Cryptography.RandomNumberGenerator.GetInt32(Len(S01)) + 1, 1)
+			S03 = S03 & Mid(S01, RandomIndex(Len(S01)) + 1, 1)
 		Next
 		CreateRandomLetterCode = S03
 	End Function

@@ -41,7 +41,7 @@
         ' 
         ' MessageBut
         ' 
-        MessageBut.DialogResult = DialogResult.Continue
+        MessageBut.DialogResult = DialogResult.Yes
         MessageBut.Location = New Point(12, 57)
         MessageBut.Name = "MessageBut"
         MessageBut.Size = New Size(180, 30)

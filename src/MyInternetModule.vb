@@ -296,7 +296,7 @@ Module MyInternetModule
         Dim TotalModified As Long
         Dim RecordCount As Long
         Dim result As String
-        Dim LastStatus As Single = Timer
+        Dim LastStatus As Single = DateAndTime.Timer
 
         If IsArray(OU) Then
             For X = LBound(OU) To UBound(OU)
@@ -355,9 +355,9 @@ Module MyInternetModule
                             If RecordsModified > 0 Then TotalModified += RecordsModified
                     End Select
                 End If
-                If Timer - LastStatus >= 0.5 Then
+                If DateAndTime.Timer - LastStatus >= 0.5 Then
                     OpStatusProgressUpdate(X, UBound(OU), "records")
-                    LastStatus = Timer
+                    LastStatus = DateAndTime.Timer
                 End If
             Next
         End If

@@ -22,7 +22,7 @@ Public Class MyRSClass
         Return Fields.ContainsKey(Fieldname)
     End Function
 
-    Default Public Property R(fld As String)
+    Default Public Property Item(fld As String)
         Get
             Dim result As Object = Nothing
             ' Keys are lower-cased on both read and write, so field names ignore case; an unset
@@ -39,6 +39,10 @@ Public Class MyRSClass
         End Set
 
     End Property
+
+    Public Sub SetField(fld As String, Value As Object)
+        Item(fld) = Value
+    End Sub
 
     Public Function Edit() As Boolean
         If Tablename = "" Then

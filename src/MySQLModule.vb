@@ -67,7 +67,7 @@ Module MySQLModule
                         MyMsgBox(sql, "Automation", False, "")
                     End If
 
-                    Dim starttime As Single = CSng(Timer)
+                    Dim starttime As Single = CSng(DateAndTime.Timer)
 
                     status = " [MySqlCommand]"
                     Dim MyCommand As MySql.Data.MySqlClient.MySqlCommand = New MySql.Data.MySqlClient.MySqlCommand(sql, MyConnection)
@@ -118,8 +118,8 @@ Module MySQLModule
     End Function
 
     Public Sub CheckElapsed(ByRef start As Single, Status As String, sql As String)
-        Dim elapsed As Single = CSng(Timer - start)
-        start = CSng(Timer)
+        Dim elapsed As Single = CSng(DateAndTime.Timer - start)
+        start = CSng(DateAndTime.Timer)
     End Sub
 
     Public Function MySQLCheckQuery(sql As String, Optional quiet As Boolean = False) As Boolean

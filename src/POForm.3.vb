@@ -226,7 +226,7 @@ Partial Public Class POForm
         JT = New List(Of JidListType)
         For Each tjid In JIDList
             Dim I As New JidListType
-            I.jid = tjid
+            I.JobID = tjid
             I.IsJobClosed = JobClosed(tjid)
             JT.Add(I)
         Next tjid
@@ -235,7 +235,7 @@ Partial Public Class POForm
             Closed = False
             If ValidID(jid) Then
                 For Each J As JidListType In JT
-                    If J.jid = jid Then
+                    If J.JobID = jid Then
                         Closed = J.IsJobClosed
                         Exit For
                     End If

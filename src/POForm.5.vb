@@ -74,6 +74,11 @@ Partial Public Class POForm
         Return True
     End Function
 
+    Private Class ThisSearchClass
+        Public Row, PID, TCID, UTCID As Integer
+        Public PartType, PartDesc, UTaxCode As String
+    End Class
+
     ''' <summary>
     ''' Only "Other" lines with a valid part are compared with the tax code on the part's account.
     ''' The user may still accept the mismatches and carry on.
@@ -327,13 +332,13 @@ Partial Public Class POForm
                 RS("POID") = POID
                 RS("POItemID") = itid
                 RS("POItemText") = ittxt
-                RS.Update(bSQL:=bsql)
+                RS.Update(ApplySQL:=bsql)
                 RS = Nothing
             End If
         Next
 
         If bsql <> "" Then
-            MySQLExecute(bsql, errmsg:="Save item text for PO " & POID)
+            MySQLExecute(bsql, batchname:="Save item text for PO " & POID)
         End If
 
     End Sub

@@ -72,13 +72,13 @@ Partial Public Class PayrollForm
             ' valid ID, so it is never saved.
             If ValidID(TID) And (GetCurrency(PayGrid.Cells(I, 6).Value) <> 0 Or TID = PR_RDO) Then  'Allow RDO to have 0 value
                 MyP.AddNew()
-                MyP.Fields("PaymentID").Value = GetInteger(PaymentID.Text)
-                MyP.Fields("PayTypeID").Value = TID
-                MyP.Fields("IsTax").Value = PayGrid.Cells(I, 2).Value
-                MyP.Fields("IsSuper").Value = PayGrid.Cells(I, 3).Value
-                MyP.Fields("Quantity").Value = GetDouble(PayGrid.Cells(I, 4).Value)
-                MyP.Fields("Rate").Value = GetCurrency(PayGrid.Cells(I, 5).Value)
-                MyP.Fields("Total").Value = GetCurrency(PayGrid.Cells(I, 6).Value)
+                MyP("PaymentID") = GetInteger(PaymentID.Text)
+                MyP("PayTypeID") = TID
+                MyP("IsTax") = PayGrid.Cells(I, 2).Value
+                MyP("IsSuper") = PayGrid.Cells(I, 3).Value
+                MyP("Quantity") = GetDouble(PayGrid.Cells(I, 4).Value)
+                MyP("Rate") = GetCurrency(PayGrid.Cells(I, 5).Value)
+                MyP("Total") = GetCurrency(PayGrid.Cells(I, 6).Value)
                 MyP.Update(False, Tmp)
             End If
         Next
@@ -93,12 +93,12 @@ Partial Public Class PayrollForm
             ' rows with a zero total, and the blank entry row (no valid ID), are dropped.
             If (ValidID(TID) AndAlso (GetCurrency(DeductGrid.Cells(I, 6).Value) OrElse (I <= 1))) Then
                 MyP.AddNew()
-                MyP.Fields("PaymentID").Value = GetInteger(PaymentID.Text)
-                MyP.Fields("PayTypeID").Value = TID
-                MyP.Fields("AccountID").Value = GetInteger(DeductGrid.Cells(I, 2).Value)
-                MyP.Fields("Quantity").Value = GetDouble(DeductGrid.Cells(I, 4).Value)
-                MyP.Fields("Rate").Value = GetCurrency(DeductGrid.Cells(I, 5).Value)
-                MyP.Fields("Total").Value = GetCurrency(DeductGrid.Cells(I, 6).Value)
+                MyP("PaymentID") = GetInteger(PaymentID.Text)
+                MyP("PayTypeID") = TID
+                MyP("AccountID") = GetInteger(DeductGrid.Cells(I, 2).Value)
+                MyP("Quantity") = GetDouble(DeductGrid.Cells(I, 4).Value)
+                MyP("Rate") = GetCurrency(DeductGrid.Cells(I, 5).Value)
+                MyP("Total") = GetCurrency(DeductGrid.Cells(I, 6).Value)
                 MyP.Update(False, Tmp)
             End If
         Next

@@ -556,6 +556,11 @@ Public Class PayrollListForm
         Grid_CheckClick(PayrollGrid, e.RowIndex, e.ColIndex)
     End Sub
 
+    Private Class STPRowDataType
+        Public PayrollID As Integer
+        Public R As Integer ' the grid row
+    End Class
+
     Private InSTPSendBut As Boolean
     Private Sub STPSendBut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles STPSendBut.Click
         If Not InSTPSendBut Then

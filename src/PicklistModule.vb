@@ -7,6 +7,13 @@ Imports TenTec.Windows.iGridLib
 ''' </summary>
 Public Module PicklistModule
     ''' <summary>
+    ''' Part-type bits of PrefPIBR (1 Catalog, 2 Inventory, 4 Buy-In, 8 Rebuild).
+    ''' </summary>
+    Public Enum PartsType
+        PT_BuyIn = 4
+    End Enum
+
+    ''' <summary>
     ''' Opens or re-activates a pick-list window for one mode. OriginatorID becomes DependencyID: 0
     ''' opens a plain list titled with the plural, and any other value gives a "Select ..." title.
     ''' </summary>
@@ -313,6 +320,7 @@ Public Module PicklistModule
     ''' a member breaks change tracking, and renaming one orphans its saved layout.
     ''' </summary>
     Public Enum PickMode
+        PM_NotSet = -1
         PM_Nothing = 0
         PM_Clients = 10
         PM_Services = 11
@@ -398,6 +406,8 @@ Public Module PicklistModule
         PM_EmployeeComments = 91
         PM_Drivers = 92
         PM_Received = 93
+        PM_VehicleFleet = 94
+        PM_DisplayCat = 95 ' one past the last mode: the bound of loops over every mode
     End Enum
 
     ''' <summary>

@@ -589,7 +589,7 @@ Module ProgramModule
             ' example "A;;B;" gives A and B.
             RemoteGroups.Clear()
 
-            For Each x In Split(DBGroup, ";")
+            For Each x As String In Split(DBGroup, ";")
                 If x <> "" Then RemoteGroups.Add(x)
             Next
 

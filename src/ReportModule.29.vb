@@ -209,7 +209,7 @@ Partial Module ReportModule
 
         If InitReport({"92_ItemDetail"}, False, True, "", "") Then
             Dim ReportDT As DataTable = GetReportDataTable("92_ItemDetail")
-            Dim StartTime As Single = Timer
+            Dim StartTime As Single = DateAndTime.Timer
 
             If MySQLQuickQuery("Select * from (Parts LEFT JOIN Categories " &
                                "ON Parts.CategoryID = Categories.CategoryID) " &
@@ -255,9 +255,9 @@ Partial Module ReportModule
 
                     ' Progress is reported at most about twice a second, counting all rows read,
                     ' not just selected ones.
-                    If Timer - StartTime > 0.5 Then
+                    If DateAndTime.Timer - StartTime > 0.5 Then
                         StatusProgressUpdate(CurrentReportStatus, I%, Dt.Rows.Count, "records", False)
-                        StartTime = Timer
+                        StartTime = DateAndTime.Timer
                     End If
                 Next
             End If

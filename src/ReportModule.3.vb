@@ -3,6 +3,18 @@ Partial Module ReportModule
 #Region "Public Functions"
 
     ''' <summary>
+    ''' Report phases: 1 asks for the criteria (the report viewer follows), 2 builds and shows the
+    ''' report.
+    ''' </summary>
+    Public Enum OutputMode
+        STI_Viewer = 1
+    End Enum
+
+    Public Enum RptMode
+        Preview = 2
+    End Enum
+
+    ''' <summary>
     ''' Runs the report whose title matches, in lowercase with the surrounding spaces trimmed. Phase
     ''' is passed on to most handlers. The title is read only when Phase is 1, so later phases
     ''' ignore ReportTitle and reuse CurrentReportTitle.

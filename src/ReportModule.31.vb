@@ -110,7 +110,7 @@ Partial Module ReportModule
             ' are summed per account, so each result row is one account's net amount.
             Dim Acc As String = "Select Accounts.AccountID,Accounts.SubOfID,Accounts.Account,Accounts.FullAccount,Accounts.AccountNo,Accounts.AccountTypeID,Accounts.CostClass,Sum(TransAmount) AS `Amt` FROM Transactions INNER JOIN Accounts ON Transactions.TransAccID = Accounts.AccountID WHERE IsAccrual = True AND TransDate >= " & ReportSD & " AND TransDate <= " & ReportED & " AND AccountTypeID >= 8 AND AccountTypeID <= 12 GROUP BY Accounts.AccountID,Accounts.SubOfID,Accounts.Account,Accounts.FullAccount,Accounts.AccountNo,Accounts.AccountTypeID,Accounts.CostClass"
 
-            Dim StartTime As Double = Timer
+            Dim StartTime As Double = DateAndTime.Timer
 
             StatusUpdate(CurrentReportStatus, "Querying accounts...", False)
 
@@ -246,7 +246,7 @@ Partial Module ReportModule
                     End If
 
                     ' Progress is only reported once half a second has passed since StartTime.
-                    If Timer - StartTime >= 0.5 Then
+                    If DateAndTime.Timer - StartTime >= 0.5 Then
                         StatusProgressUpdate(CurrentReportStatus, I, dt.Rows.Count, "records", False)
                     End If
 
@@ -354,9 +354,9 @@ Partial Module ReportModule
                     ' Every employee row returned is counted, whatever their cost class.
                     FullTimeEmployees += 1
 
-                    If Timer - StartTime >= 0.5 Then
+                    If DateAndTime.Timer - StartTime >= 0.5 Then
                         StatusProgressUpdate(CurrentReportStatus, I, dt.Rows.Count, "records", False)
-                        StartTime = Timer
+                        StartTime = DateAndTime.Timer
                     End If
 
                 Next

@@ -49,6 +49,7 @@ Partial Module ReportModule
         'This gives some info about the Jids being looked at for Quotes
         Public JobID As Integer
         Public JDate As Date
+        Public IsJobClosed As Boolean
     End Class
 
     Private Class ChecklistItemType

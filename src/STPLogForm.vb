@@ -108,7 +108,7 @@ Public Class STPLogForm
 
         ' A successful reply starts with "*"; anything else is shown whole as the error, and the
         ' grid keeps its previous rows.
-        If Left(Response, 1) <> "*" Then
+        If Strings.Left(Response, 1) <> "*" Then
             MyMsgBox("Unable to obtain log details: " & Response, "Automation", False, "")
             Exit Sub
         End If

@@ -769,7 +769,7 @@ Module StepModule
         CleanupMyRS(MyRS)
 
         'refresh all open diaries 
-        For Each D As DiaryForm In My.Application.OpenForms.OfType(Of DiaryForm)()
+        For Each D As DiaryForm In Application.OpenForms.OfType(Of DiaryForm)()
             D.DiaryRefresh()
         Next
 

@@ -567,7 +567,7 @@ Module TaskModule
             If canDel Then
                 If YesNo("Are you sure you want to delete this " & itn & "?", "Delete " & itn & "?") Then
                     MySQLExecute("DELETE FROM Tasks WHERE TaskID = " & tid)
-                    FormMessage(MessageCode.M_GuiHasChanged, itn & " Update")
+                    FormMessage(MessageCode.M_GuiHasChanged, itn & " Update", tid)
                     DidDelete = True
                 End If
             Else
@@ -1205,13 +1205,13 @@ Module TaskModule
                                             R.DoWhatLabel2.Text = "Keep the existing " & LongWhat & ". Ignore the new data."
                                             HoldWait()
                                             R.TopMost = True
-                                            ' Cancel means replace, Continue means create a new
+                                            ' Cancel means replace, Continue (Yes) means create a new
                                             ' reference, and Ignore means keep the existing PO and
                                             ' skip the new data.
                                             Select Case R.ShowDialog()
                                                 Case DialogResult.Cancel
                                                     AnsWhat = "Replace"
-                                                Case DialogResult.Continue
+                                                Case DialogResult.Yes
                                                     AnsWhat = "New"
                                                 Case DialogResult.Ignore
                                                     AnsWhat = "Keep"
@@ -1391,7 +1391,7 @@ Module TaskModule
                                             If rboRRP > 0 Then
                                                 ' The RRP in field 14 is treated as tax-inclusive
                                                 ' and has the tax removed for parts stored ex-tax.
-                                                If Not GetBoolean(MyRSP.DT.Rows(0)("TaxIncluded")) Then rboRRP = rboRRP - CalcTaxAmt(rboRRP)
+                                                If Not GetBoolean(MyRSP.DT.Rows(0)("TaxIncluded")) Then rboRRP = rboRRP - CalcTaxAmt(rboRRP, 0.1)
                                                 ' A positive RRP always replaces Price4, but fills
                                                 ' Price1 only when Price1 is still 0.
                                                 MyRSP("Price4") = rboRRP
@@ -1424,7 +1424,7 @@ Module TaskModule
                                             End If
                                             MyRSP("Cost") = rboCost
                                             If rboRRP > 0 Then
-                                                If Not DefaultTaxInc Then rboRRP = rboRRP - CalcTaxAmt(rboRRP)
+                                                If Not DefaultTaxInc Then rboRRP = rboRRP - CalcTaxAmt(rboRRP, 0.1)
                                                 MyRSP("Price4") = rboRRP
                                                 MyRSP("Price1") = rboRRP
                                             End If
@@ -1807,7 +1807,7 @@ Module TaskModule
                                 If ValidID(JobID) Then
                                     ' Open diaries are refreshed so the closed job shows at once.
                                     MySQLExecute("UPDATE Jobs SET SpecialFlag = 1 WHERE JobID = " & JobID)
-                                    RecordChange(MessageCode.M_JobChanged, JobID)
+                                    RecordChange(MessageCode.M_JobChanged, JobID, 0)
                                     For Each DF In Application.OpenForms.OfType(Of DiaryForm).ToList()
                                         DF.DiaryRefresh()
                                     Next

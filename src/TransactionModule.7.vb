@@ -16,6 +16,13 @@ Partial Module TransactionModule
         TT_ClientCredit = 10
         TT_StockTake = 11
         TT_InvAdjust = 12
+        ' Older names still used by some queries. A job posts as an invoice and a pay run as payroll;
+        ' the other three are types that no current code writes, so their rows are never found.
+        TT_Job = TT_Invoice
+        TT_Payment = TT_Payroll
+        TT_JobShortage = 13
+        TT_POPayment = 14
+        TT_NETT_PAY = 15
     End Enum
 
     Public Class EntryDataType

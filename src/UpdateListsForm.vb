@@ -54,7 +54,7 @@ Public Class UpdateListsForm
         If ClientsTable.Checked Then
 
             If Not InitOp("Checking for unused clients...", False, False, False) Then Exit Sub
-            ProgressTimer = Timer
+            ProgressTimer = DateAndTime.Timer
             UnusedCount = 0
             ' Only rows not already hidden are scanned, so a rerun counts just newly hidden
             ' records.
@@ -77,9 +77,9 @@ Public Class UpdateListsForm
 
                     ' Throttles status updates to at most about two a second, however many rows
                     ' there are.
-                    If Timer - ProgressTimer > 0.5 Then
+                    If DateAndTime.Timer - ProgressTimer > 0.5 Then
                         OpStatusProgressUpdate(i, UnusedDT.Rows.Count, "records")
-                        ProgressTimer = Timer
+                        ProgressTimer = DateAndTime.Timer
                     End If
 
                 Next
@@ -101,7 +101,7 @@ Public Class UpdateListsForm
         If SuppliersTable.Checked Then
 
             If Not InitOp("Checking for unused suppliers...", False, False, False) Then Exit Sub
-            ProgressTimer = Timer
+            ProgressTimer = DateAndTime.Timer
             UnusedCount = 0
             If MySQLQuickQuery("Select SupplierID FROM Suppliers WHERE Hidden = False", UnusedDT, False) Then
                 Dim SupplierID As Integer
@@ -125,9 +125,9 @@ Public Class UpdateListsForm
                         UnusedCount += 1
                     End If
 
-                    If Timer - ProgressTimer > 0.5 Then
+                    If DateAndTime.Timer - ProgressTimer > 0.5 Then
                         OpStatusProgressUpdate(i, UnusedDT.Rows.Count, "records")
-                        ProgressTimer = Timer
+                        ProgressTimer = DateAndTime.Timer
                     End If
 
                 Next
@@ -153,7 +153,7 @@ Public Class UpdateListsForm
             'Used on a pbo or quote or in a sale/purchase transaction that happened on or after the selected date remains active.
 
             If Not InitOp("Checking for unused parts...", False, False, False) Then Exit Sub
-            ProgressTimer = Timer
+            ProgressTimer = DateAndTime.Timer
             UnusedCount = 0
             ' Parts with stock on hand are never considered, whatever their history.
             If MySQLQuickQuery("Select PartID FROM parts WHERE Hidden = False AND Quantity = 0", UnusedDT, False) Then
@@ -172,9 +172,9 @@ Public Class UpdateListsForm
                         UnusedCount += 1
                     End If
 
-                    If Timer - ProgressTimer > 0.5 Then
+                    If DateAndTime.Timer - ProgressTimer > 0.5 Then
                         OpStatusProgressUpdate(i, UnusedDT.Rows.Count, "records")
-                        ProgressTimer = Timer
+                        ProgressTimer = DateAndTime.Timer
                     End If
 
                 Next
@@ -196,7 +196,7 @@ Public Class UpdateListsForm
 
             ' Unlike the other tables, a failed InitOp here just skips vehicles.
             If InitOp("Checking for unused vehicles...", False, False, False) Then
-                ProgressTimer = Timer
+                ProgressTimer = DateAndTime.Timer
                 UnusedCount = 0
                 If MySQLQuickQuery("Select VehicleID FROM Vehicles WHERE Hidden = False", UnusedDT, False) Then
                     Dim VehicleID As Integer
@@ -212,9 +212,9 @@ Public Class UpdateListsForm
                             UnusedCount += 1
                         End If
 
-                        If Timer - ProgressTimer > 0.5 Then
+                        If DateAndTime.Timer - ProgressTimer > 0.5 Then
                             OpStatusProgressUpdate(i, UnusedDT.Rows.Count, "records")
-                            ProgressTimer = Timer
+                            ProgressTimer = DateAndTime.Timer
                         End If
 
                     Next

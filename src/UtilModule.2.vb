@@ -475,7 +475,7 @@ Partial Module UtilModule
     Public Function GetMyDateFromDate(ByVal d As System.DateTime) As Integer
 
         ' For example, 5 March 2024 gives 20240305.
-        Return (Year(d) * 10000) + (Month(d) * 100) + Day(d)
+        Return (Year(d) * 10000) + (Month(d) * 100) + DateAndTime.Day(d)
 
     End Function
 

@@ -327,7 +327,7 @@ Exit_Sub:
         If Not IsRTF(rtfText) Then Return rtfText
 
         Try
-            Return RtfPipe.Rtf.ToHtml(rtfText, Nothing)
+            Return RtfPipe.Rtf.ToHtml(rtfText)
         Catch ex As Exception
             Return ""
         End Try

@@ -26,6 +26,15 @@ Partial Module UtilModule
         End Select
     End Function
 
+    ''' <summary>
+    ''' The values FindPaymentStatus returns.
+    ''' </summary>
+    Public Enum PaymentStatusEnum
+        PS_None = 0
+        PS_Alloc = 1
+        PS_Part = 2
+    End Enum
+
     Public Function FindPaymentStatus(what As String, id As Integer) As Integer
         ' Find the payment status of the given ID (CLi,PO,SCi,Jobs)
         ' 0=No payments 1=Unreconciled payment 2=Reconciled payment

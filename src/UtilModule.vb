@@ -52,6 +52,14 @@ Partial Module UtilModule
 
     Private ChecklistCopyID As Integer = 0
 
+    ' Dictionary.TryAdd of newer frameworks: adds the pair unless the key is already there.
+    <System.Runtime.CompilerServices.Extension>
+    Public Function TryAdd(Of TKey, TValue)(D As Dictionary(Of TKey, TValue), Key As TKey, Value As TValue) As Boolean
+        If D.ContainsKey(Key) Then Return False
+        D.Add(Key, Value)
+        Return True
+    End Function
+
 #Region "MD5"
 
     Public Function MyMD5(inp As String) As String
@@ -70,7 +78,7 @@ Partial Module UtilModule
     Function GetHash(ByVal theInput As String) As String
         Dim hashBytes As Byte()
 
-        hashBytes = MD5.HashData(System.Text.Encoding.UTF8.GetBytes(theInput))
+        hashBytes = MD5.Create().ComputeHash(System.Text.Encoding.UTF8.GetBytes(theInput))
 
         Dim sb As New System.Text.StringBuilder()
 
@@ -403,12 +411,12 @@ Partial Module UtilModule
             MF.Dispose()
             Call HoldWait(True)
 
-            ' Continue maps to 1 and Ignore to 2. Any other result, including closing the form,
+            ' Continue (Yes) maps to 1 and Ignore to 2. Any other result, including closing the form,
             ' maps to 0, the same value returned when an exception occurs.
             Select Case ans
                 Case = DialogResult.Ignore
                     Return 2
-                Case = DialogResult.Continue
+                Case = DialogResult.Yes
                     Return 1
             End Select
 
@@ -436,7 +444,7 @@ Partial Module UtilModule
             Select Case ans
                 Case = DialogResult.Ignore
                     Return 2
-                Case = DialogResult.Continue
+                Case = DialogResult.Yes
                     Return 1
             End Select
 
@@ -464,7 +472,7 @@ Partial Module UtilModule
             Select Case ans
                 Case = DialogResult.Ignore
                     Return 2
-                Case = DialogResult.Continue
+                Case = DialogResult.Yes
                     Return 1
             End Select
 
@@ -495,7 +503,7 @@ Partial Module UtilModule
                 ' Retry adds a third choice, 3.
                 Case = DialogResult.Retry
                     Return 3
-                Case = DialogResult.Continue
+                Case = DialogResult.Yes
                     Return 1
             End Select
 
@@ -635,6 +643,48 @@ Partial Module UtilModule
 #Region "Security Handler"
 
     '' User Permissions
+
+    ' Names for the PermissionID numbers that UserDetailsForm lists and CheckAccess checks.
+    Public Enum AccessFunctions
+        AF_Receivables = 4 ' Client credits
+        AF_Payments = 5 ' Bill payments
+        AF_Inventory = 7 ' Inventory adjustments
+        AF_StockTake = 8
+        AF_Ledger = 9
+        AF_Accounts = 13 ' Chart of accounts
+        AF_Reconcile = 14 ' Bank functions
+        AF_Incident = 16
+        AF_ViewSales = 20 ' Sales information
+        AF_Budget = 21
+        AF_Till = 25
+        AF_Purchasing = 29
+        AF_Receipts = 30
+        AF_Employees = 31
+    End Enum
+
+    Public Enum eForm
+        Adjustments = 3 ' Job deletion/re-opening
+        BillPayments = 5
+        Deposit = 6
+        StockTake = 8
+        Entries = 15 ' Journals and transfers
+        Receipts = 30
+    End Enum
+
+    Public Enum AccessLevel
+        AL_ReopenJobs = 3 ' Job deletion/re-opening
+        AL_Reports = 10 ' Job card financials
+    End Enum
+
+    Public Enum UserAccess
+        Clocks = 19 ' Adjust clock on/off times
+    End Enum
+
+    Public Class Access
+        Public Enum Classes
+            Admin = 2 ' Settings (admin)
+        End Enum
+    End Class
 
     Public Function CheckAccess(w As Integer, Optional UserID As Integer = -1, Optional Msg As String = "Access denied." & vbCrLf & vbCrLf & "The current user does not have permission to use this function.") As Boolean
 
