@@ -624,6 +624,26 @@ Module JobModule
         CleanupDT(DT)
     End Sub
 
+    ''' <summary>
+    ''' Customer satisfaction survey on job close (setting CSSCheck): after asking, the job's client
+    ''' is emailed a request to rate the work. A client without a valid email gets nothing.
+    ''' </summary>
+    Public Sub HandleCSS(JobID As Integer)
+        Dim DT As DataTable = Nothing
+        If Not MySQLQuickQuery("Select Clients.* FROM Jobs INNER JOIN Clients ON Jobs.ClientID = Clients.ClientID WHERE Jobs.JobID = @JobID", DT, False, New Dictionary(Of String, Object) From {{"@JobID", JobID}}) Then Exit Sub
+        Dim ToName As String = GetClientName(DT.Rows(0))
+        Dim ToEmail As String = CStr(DT.Rows(0)("Email"))
+        CleanupDT(DT)
+        If Not ValidEmail(ToEmail) Then Exit Sub
+        If Not YesNo("Send a customer satisfaction survey to " & ToName & "?", "Customer satisfaction survey") Then Exit Sub
+
+        Dim Body As String = "Thank you for choosing " & Sitename & "." & vbNewLine & vbNewLine &
+            "Please reply to this email to tell us how satisfied you are with the work on job " & JobID &
+            ", from 1 (not at all) to 5 (very), and anything we could do better." & vbNewLine & vbNewLine & Sitename & " " & SitePhone
+        Dim Res As String = MySendEmail(ToName, ToEmail, "Customer satisfaction survey from " & Sitename, Body)
+        If Res = "" Then MyMsgBox("Survey sent to " & ToEmail & ".", "Automation", False, "")
+    End Sub
+
     Public Sub POSInterface(JobID As Integer)
         Dim Folder As String
         Dim DT As DataTable = Nothing

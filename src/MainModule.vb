@@ -364,9 +364,12 @@ Module MainModule
 
     End Sub
 
+    Public ReadOnly PROGRAM_TITLE As String = Application.ProductName
+    Public ReadOnly PROGRAM_TITLE_VERSION As String = PROGRAM_TITLE & " (Version " & Application.ProductVersion & ")"
+
     Public Sub SetMainCaption(F As MainForm)
         'Used in producing a dynamic caption based on the database name, server, and logged on user
-        Dim S As String = Application.ProductName & " (Version " & Application.ProductVersion & ")"
+        Dim S As String = PROGRAM_TITLE_VERSION
 
         AddToString(MySQLGetCurrentServer() & ": " & Flatten(MySQLGetCurrentDatabaseTitle()), S, " - ")
         AddToString(CurrentUsername, S, " - ")
@@ -517,6 +520,69 @@ Module MainModule
 
             End If
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Records in use. A form that DoForm opened on a saved record is registered with its mode and
+    ''' ID, and the NetworkAccess table holds a row for each record open on each workstation (MID is
+    ''' the machine name, as in Changes). ShowFormUsers shows in the form list which of this
+    ''' workstation's records someone else also has open.
+    ''' </summary>
+    Private Class FormUserType
+        Public FormID As Integer
+        Public Mode As PickMode
+        Public ID As Integer
+    End Class
+
+    Dim TheFormUsers As New List(Of FormUserType)
+    Dim FormUsersTip As New ToolTip
+
+    Public Sub RegisterForm(FormID As Integer, mode As PickMode, ID As Integer)
+        If ValidID(ID) Then TheFormUsers.Add(New FormUserType With {.FormID = FormID, .Mode = mode, .ID = ID})
+    End Sub
+
+    Public Sub DeRegisterForm(FormID As Integer)
+        TheFormUsers.RemoveAll(Function(U) U.FormID = FormID)
+    End Sub
+
+    ''' <summary>
+    ''' Accessing adds this workstation's row for the record. Otherwise (a form of the mode has
+    ''' closed) this workstation's rows of the mode are rewritten from the forms still registered.
+    ''' </summary>
+    Public Sub NetworkAccess(mode As PickMode, ID As Integer, Accessing As Boolean)
+        Dim P As New Dictionary(Of String, Object) From {{"@Mode", CInt(mode)}, {"@ID", ID}, {"@MID", GetAutomationClientName()}, {"@User", CurrentUsername}}
+        If Accessing Then
+            If ValidID(ID) Then MySQLExecute("INSERT INTO NetworkAccess (Mode,ID,MID,User) VALUES (@Mode,@ID,@MID,@User)", True, "", False, P)
+        Else
+            MySQLExecute("DELETE FROM NetworkAccess WHERE Mode = @Mode AND MID = @MID", True, "", False, P)
+            For Each U As FormUserType In TheFormUsers.Where(Function(F) F.Mode = mode).ToList
+                NetworkAccess(mode, U.ID, True)
+            Next
+        End If
+    End Sub
+
+    ' Clears this workstation's rows, at start-up and when the database closes.
+    Public Sub NoNetworkAccess()
+        MySQLExecute("DELETE FROM NetworkAccess WHERE MID = @MID", True, "", False, New Dictionary(Of String, Object) From {{"@MID", GetAutomationClientName()}})
+    End Sub
+
+    Public Sub ShowFormUsers()
+        For Each I As FormListType In TheFormList
+            Dim Others As String = ""
+            Dim U As FormUserType = TheFormUsers.Find(Function(F) F.FormID = I.FormID)
+            If U IsNot Nothing Then
+                Dim DT As DataTable = Nothing
+                If MySQLQuickQuery("Select DISTINCT User,MID FROM NetworkAccess WHERE Mode = @Mode AND ID = @ID AND MID <> @MID", DT, True,
+                                   New Dictionary(Of String, Object) From {{"@Mode", CInt(U.Mode)}, {"@ID", U.ID}, {"@MID", GetAutomationClientName()}}) Then
+                    For Each R As DataRow In DT.Rows
+                        AddToString(R("User") & " on " & R("MID"), Others)
+                    Next
+                End If
+                CleanupDT(DT)
+            End If
+            I.TheLabel.ForeColor = If(Others = "", SystemColors.ControlText, Color.Red)
+            FormUsersTip.SetToolTip(I.TheLabel, If(Others = "", "", "Also open by:" & vbCrLf & Others))
+        Next
     End Sub
 
     Public Sub LoadTaxCodeInfo()

@@ -551,4 +551,12 @@ L2:
         CleanupDT(MTemp)
     End Sub
 
+    ' True when the rebuild grid already holds the part (column 1 is the PartID).
+    Private Function FindPid(pid As Integer) As Boolean
+        For n As Integer = 0 To RebuildGrid.Rows.Count - 1
+            If GetInteger(RebuildGrid.Cells(n, 1).Value) = pid Then Return True
+        Next
+        Return False
+    End Function
+
 End Class

@@ -718,4 +718,11 @@ Module ProgramModule
         CleanupDT(DT)
     End Sub
 
+    ' The site's online account ID (sent with the vendor's online services), kept beside DBID.
+    Private Sub GetMBOID()
+        Dim DT = MySQLGetDataTable("Select MBOID FROM Info", False)
+        If DTHasResults(DT, False) Then MBOID = GetInteger(DT.Rows(0)("MBOID"))
+        CleanupDT(DT)
+    End Sub
+
 End Module

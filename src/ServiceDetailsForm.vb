@@ -122,7 +122,7 @@ Public Class ServiceDetailsForm
                 FullCategory.Text = GetCategory(GetInteger(id), False)
             Case "Service"
                 FollowOnServiceID.Text = id.ToString
-                FollowOn.Text = GetService(GetInteger(id))
+                FollowOn.Text = UtilModule.GetService(GetInteger(id))
             Case "Checklists"
                 For ctr = 0 To id.count - 1
                     AddItemToList(AttachmentsList, id(ctr), GetAttachmentTitle(id(ctr)))

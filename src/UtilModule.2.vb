@@ -479,6 +479,25 @@ Partial Module UtilModule
 
     End Function
 
+    ''' <summary>
+    ''' The financial year (1 July to 30 June) holding a yyyymmdd date is named by its first day:
+    ''' 20200315 gives 20190701.
+    ''' </summary>
+    Public Function GetFinancialYear(ByVal mydate As Integer) As Integer
+        Dim y As Integer = mydate \ 10000
+        If (mydate \ 100) Mod 100 < 7 Then y -= 1
+        Return y * 10000 + 701
+    End Function
+
+    Public Function GetSOFinancialYear(ByVal mydate As Integer) As Integer
+        Return GetFinancialYear(mydate)
+    End Function
+
+    Public Function GetEOFinancialYear(ByVal mydate As Integer) As Integer
+        ' 30 June of the next calendar year, e.g. 20190701 gives 20200630.
+        Return GetFinancialYear(mydate) + 10000 - 71
+    End Function
+
     Public Function GetLastDayOfMonthFromMyDate(ByVal mydate As Integer) As Date
         ' Goes to the 1st of the month, adds a month and steps back a day. For example, 20240215
         ' gives 29 Feb 2024.

@@ -745,6 +745,47 @@ Partial Module UtilModule
 
     End Function
 
+    Public Function NumbersOnly(s As String) As String
+        Return New String(If(s, "").Where(Function(c) c >= "0"c AndAlso c <= "9"c).ToArray)
+    End Function
+
+    ''' <summary>
+    ''' A tax file number has 9 digits (or 8 for an old one), spaces allowed, whose sum weighted by
+    ''' 1,4,3,7,5,8,6,9,10 (old: 10,7,8,4,6,3,5,1) is a multiple of 11.
+    ''' </summary>
+    Public Function ValidTFN(s As String) As Boolean
+        Dim d As String = Replace(If(s, ""), " ", "")
+        Dim W() As Integer = If(Len(d) = 8, {10, 7, 8, 4, 6, 3, 5, 1}, {1, 4, 3, 7, 5, 8, 6, 9, 10})
+        If d <> NumbersOnly(d) OrElse d.Length <> W.Length Then Return False
+        Dim sum As Integer = 0
+        For i As Integer = 0 To W.Length - 1
+            sum += (AscW(d(i)) - 48) * W(i)
+        Next
+        Return sum Mod 11 = 0
+    End Function
+
+    ''' <summary>
+    ''' An ABN has 11 digits, spaces allowed: less 1 on the first digit, their sum weighted by
+    ''' 10,1,3,5,...,19 is a multiple of 89.
+    ''' </summary>
+    Public Function ValidABN(s As String) As Boolean
+        Dim d As String = Replace(If(s, ""), " ", "")
+        If d <> NumbersOnly(d) OrElse d.Length <> 11 Then Return False
+        Dim W() As Integer = {10, 1, 3, 5, 7, 9, 11, 13, 15, 17, 19}
+        Dim sum As Integer = -W(0)
+        For i As Integer = 0 To 10
+            sum += (AscW(d(i)) - 48) * W(i)
+        Next
+        Return sum Mod 89 = 0
+    End Function
+
+    ''' <summary>
+    ''' One of the state codes that the address boxes offer.
+    ''' </summary>
+    Public Function ValidState(s As String) As Boolean
+        Return {"ACT", "NSW", "NT", "QLD", "SA", "TAS", "VIC", "WA"}.Contains(UCase(Trim(s)))
+    End Function
+
 #End Region
 
 #Region "Control Handlers"
