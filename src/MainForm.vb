@@ -62,12 +62,6 @@ Partial Public Class MainForm
     ''' Private, only code inside the parts of MainForm can change it.
     ''' </summary>
     Private EstimateClient As Integer
-    ''' <summary>
-    ''' Declared but never created here, so the list is Nothing until code assigns a new List;
-    ''' calling Add, Count or For Each on it before then throws a NullReferenceException. Assigning
-    ''' a new list later drops every check already held, because the field then refers only to the
-    ''' new list.
-    ''' </summary>
-    Private MyChecks As List(Of MyCheckClass)
+    Private MyChecks As New List(Of MyCheckClass)
 
 End Class

@@ -484,6 +484,84 @@ Partial Module ReportModule
     End Sub
 
     ''' <summary>
+    ''' Writes the EMPDUPE file, the tax office's payment summary annual report: records of 628
+    ''' characters (supplier 1 to 3, payer identity, software, one individual non-business record
+    ''' per selected employee with activity in the date range, file total). Figures are those of the
+    ''' PAYG payment summaries, in whole dollars. Phase 1 asks for the date range and employees.
+    ''' </summary>
+    Public Sub DoEMPDUPE(ByVal Phase As Integer)
+        If Phase = 1 Then
+            GetReportCriteria(New List(Of String) From {"DateRange", "Employees"})
+            Exit Sub
+        End If
+
+        Dim FName As String = FileDLG("Save EMPDUPE file...", "EMPDUPE", AppDotPath(), 2, 3, 2, GetMainFormRef())
+        If FName = "" Then Exit Sub
+
+        ' Alphanumeric fields are upper case, left aligned and blank filled; numeric ones right
+        ' aligned and zero filled; dates DDMMCCYY.
+        Dim A = Function(V As Object, L As Integer) Pad(UCase(Flatten(If(IsDBNull(V), "", CStr(V)))), L)
+        Dim N = Function(V As Object, L As Integer) Pad(CStr(Math.Max(0D, Fix(GetCurrency(V)))), L, "0"c, True)
+        Dim D = Function(V As Object) If(GetInteger(V) > 0, GetDateFromMyDate(GetInteger(V)).ToString("ddMMyyyy"), "00000000")
+        Dim Addr = Function(Street As Object, Suburb As Object, State As Object, PostCode As Object) A(Street, 38) & A("", 38) & A(Suburb, 27) & A(State, 3) & N(PostCode, 4) & A("", 20)
+
+        Dim ABN As String = N(NumbersOnly(SiteABN), 11)
+        Dim SiteAddr As String = Addr(SiteAddress, SiteSuburb, SiteState, SitePostCode)
+        Dim Recs As New List(Of String) From {
+            "628IDENTREGISTER1" & ABN & "P" & D(ReportED) & "EEM" & "FEMPA013.0" & Space(578),
+            "628IDENTREGISTER2" & A(Sitename, 200) & A(SiteContact, 38) & A(SitePhone, 15) & A(SiteFax, 15) & A("", 16) & Space(327),
+            "628IDENTREGISTER3" & SiteAddr & SiteAddr & A(SiteEmail, 76) & Space(275),
+            "628IDENTITY" & ABN & N(Math.Max(1, GetInteger(SiteABNBranch)), 3) & N(GetEOFinancialYear(ReportED) \ 10000, 4) & A(Sitename, 200) & A(Sitename, 200) &
+                SiteAddr & A(SiteContact, 38) & A(SitePhone, 15) & A(SiteFax, 15) & Space(1),
+            "628SOFTWARE" & A(PROGRAM_TITLE_VERSION, 80) & Space(537)}
+
+        Dim DT As DataTable = Nothing, DT2 As DataTable = Nothing
+        Dim sq As String = ""
+        If Not HaveReportCriteria("EmployeesHidden") Then sq = " WHERE Employees.Hidden = False"
+        If MySQLQuickQuery("Select * from Employees" & sq, DT2) Then
+            For Each re As DataRow In DT2.Rows
+                If Not HaveSelectedEmployee(re("EmployeeID")) Then Continue For
+                Dim P As New Dictionary(Of String, Object) From {{"@EmployeeID", re("EmployeeID")}, {"@SD", ReportSD}, {"@ED", ReportED}}
+                Dim Gross, Tax, Allow, RESC As Decimal
+                If MySQLQuickQuery("Select Sum(Gross) AS `SGross`, Sum(Tax) AS `STax` from Payments WHERE EmployeeID = @EmployeeID AND PaymentDate >= @SD AND PaymentDate <= @ED", DT, False, P) Then
+                    Gross = GetCurrency(DT.Rows(0)("SGross"))
+                    Tax = GetCurrency(DT.Rows(0)("STax"))
+                End If
+                CleanupDT(DT)
+                ' Allowances and salary-sacrificed super, taken out of gross as the payment
+                ' summaries take them out.
+                If MySQLQuickQuery("Select PayTypeID,Sum(Total) AS `Allow` FROM Payments INNER JOIN PayrollItems ON Payments.PaymentID = PayrollItems.PaymentID WHERE PayTypeID IN (12,13,14,24,30,42) AND EmployeeID = @EmployeeID AND PaymentDate >= @SD AND PaymentDate <= @ED GROUP BY PayTypeID", DT, False, P) Then
+                    For Each row As DataRow In DT.Rows
+                        Dim Amt As Decimal = GetCurrency(row("Allow"))
+                        Dim T As Integer = GetInteger(row("PayTypeID"))
+                        If T = 24 Then
+                            If ShowEmployeeSuper AndAlso GetBoolean(re("SalarySacrifice")) Then RESC += Amt : Gross -= Amt
+                        Else
+                            Allow += Amt
+                            If Not ((T = 12 And GrossInc12) Or (T = 13 And GrossInc13) Or (T = 14 And GrossInc14) Or (T = 30 And GrossInc30) Or (T = 42 And GrossInc42)) Then Gross -= Amt
+                        End If
+                    Next
+                End If
+                CleanupDT(DT)
+                If Gross = 0 And Tax = 0 And Allow = 0 And RESC = 0 Then Continue For
+
+                ' The period is the date range, narrowed to the days employed.
+                Dim PS As Integer = Math.Max(ReportSD, GetInteger(re("JoinedDate")))
+                Dim PE As Integer = If(GetInteger(re("LeftDate")) > 0, Math.Min(ReportED, GetInteger(re("LeftDate"))), ReportED)
+                Recs.Add("628DINB" & N(NumbersOnly(re("TFN").ToString), 9) & D(re("DOB")) & A(re("ELastName"), 30) & A(re("EFirstName"), 15) & A(re("MiddleInitial"), 15) &
+                         Addr(re("Address"), re("Suburb"), re("State"), re("PostCode")) & D(PS) & D(PE) & N(Tax, 11) & N(Gross, 11) & N(Allow, 11) &
+                         N(0, 11) & N(0, 11) & N(0, 11) & N(0, 11) & N(0, 11) & Space(11) & N(0, 11) & N(0, 11) & "O" & N(RESC, 11) & " " & N(0, 11) & N(0, 11) & "N" & N(0, 11) & Space(230))
+            Next
+        End If
+        CleanupDT(DT2)
+
+        Recs.Add("628FILE-TOTAL" & N(Recs.Count + 1, 10) & Space(605))
+        If MyWriteFile(FName, String.Join(vbCrLf, Recs) & vbCrLf) Then
+            MyMsgBox("EMPDUPE file for " & Recs.Count - 6 & " employees written to: " & FName, "Automation", False, "")
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Spells out a whole number with "and" before its last two digits. For example, 12345 gives
     ''' "twelve thousand three hundred and forty five" and 1005 gives "one thousand and five".
     ''' </summary>
