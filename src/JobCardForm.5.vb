@@ -137,7 +137,7 @@ Cancel:    Don't do anything.
             Return False
         End If
 
-        FormMessage(0, "Job update", NewJobID)
+        FormMessage(0, "Job Update", NewJobID)
         Return True
 
     End Function

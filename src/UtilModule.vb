@@ -754,7 +754,7 @@ Partial Module UtilModule
     ''' 1,4,3,7,5,8,6,9,10 (old: 10,7,8,4,6,3,5,1) is a multiple of 11.
     ''' </summary>
     Public Function ValidTFN(s As String) As Boolean
-        Dim d As String = Replace(If(s, ""), " ", "")
+        Dim d As String = If(s, "").Replace(" ", "")
         Dim W() As Integer = If(Len(d) = 8, {10, 7, 8, 4, 6, 3, 5, 1}, {1, 4, 3, 7, 5, 8, 6, 9, 10})
         If d <> NumbersOnly(d) OrElse d.Length <> W.Length Then Return False
         Dim sum As Integer = 0
@@ -769,7 +769,7 @@ Partial Module UtilModule
     ''' 10,1,3,5,...,19 is a multiple of 89.
     ''' </summary>
     Public Function ValidABN(s As String) As Boolean
-        Dim d As String = Replace(If(s, ""), " ", "")
+        Dim d As String = If(s, "").Replace(" ", "")
         If d <> NumbersOnly(d) OrElse d.Length <> 11 Then Return False
         Dim W() As Integer = {10, 1, 3, 5, 7, 9, 11, 13, 15, 17, 19}
         Dim sum As Integer = -W(0)
