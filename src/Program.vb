@@ -589,7 +589,7 @@ Module ProgramModule
             ' example "A;;B;" gives A and B.
             RemoteGroups.Clear()
 
-            For Each x In Split(DBGroup, ";")
+            For Each x As String In Split(DBGroup, ";")
                 If x <> "" Then RemoteGroups.Add(x)
             Next
 
@@ -715,6 +715,13 @@ Module ProgramModule
             ' If Info has no rows, DBID keeps its previous value.
             DBID = DT.Rows(0)("DBID")
         End If
+        CleanupDT(DT)
+    End Sub
+
+    ' The site's online account ID (sent with the vendor's online services), kept beside DBID.
+    Private Sub GetMBOID()
+        Dim DT = MySQLGetDataTable("Select MBOID FROM Info", False)
+        If DTHasResults(DT, False) Then MBOID = GetInteger(DT.Rows(0)("MBOID"))
         CleanupDT(DT)
     End Sub
 
