@@ -446,6 +446,8 @@ Partial Module UtilModule
         ' These are the buffer sizes passed to GetASQPart along with the strings.
         pnsize = 21
         pdsize = 126
+        PN = Space(pnsize)
+        PD = Space(pdsize)
         rr = GetASQPart(i, PN, pnsize, PD, pdsize, P, Q, T)
 
         ' Ignore any trailing NULs
