@@ -1757,7 +1757,7 @@ Module MainModule
     End Function
 
     Public Function AppDotPath() As String
-        Return Application.StartupPath()
+        Return Application.StartupPath() & IO.Path.DirectorySeparatorChar
     End Function
 
     Public Function ConvertToSingleInteger(version As String) As Integer
