@@ -36,18 +36,19 @@ Module MySQLModule
         Return DTHasResults(DT, True)
     End Function
 
-    Public Function MySQLQuickQuery(sql As String, ByRef DT As DataTable, Optional quiet As Boolean = False) As Boolean
-        DT = MySQLGetDataTable(sql, quiet)
+    Public Function MySQLQuickQuery(sql As String, ByRef DT As DataTable, Optional quiet As Boolean = False, Optional Params As Dictionary(Of String, Object) = Nothing) As Boolean
+        DT = MySQLGetDataTable(sql, quiet, Params)
         Return DTHasResults(DT)
     End Function
 
-    Public Function MySQLGetDataTable(sql As String, Optional quiet As Boolean = False) As DataTable
+    ' Params gives the values of the @names in sql.
+    Public Function MySQLGetDataTable(sql As String, Optional quiet As Boolean = False, Optional Params As Dictionary(Of String, Object) = Nothing) As DataTable
         WaitOn()
-        MySQLGetDataTable = MySQLGetDataTable_(sql, quiet)
+        MySQLGetDataTable = MySQLGetDataTable_(sql, quiet, Params)
         WaitOff()
     End Function
 
-    Private Function MySQLGetDataTable_(sql As String, Optional quiet As Boolean = False) As DataTable
+    Private Function MySQLGetDataTable_(sql As String, Optional quiet As Boolean = False, Optional Params As Dictionary(Of String, Object) = Nothing) As DataTable
         MySQLGetDataTable_ = Nothing
 
         If sql = "" Then
@@ -71,6 +72,7 @@ Module MySQLModule
 
                     status = " [MySqlCommand]"
                     Dim MyCommand As MySql.Data.MySqlClient.MySqlCommand = New MySql.Data.MySqlClient.MySqlCommand(sql, MyConnection)
+                    For Each P In If(Params, New Dictionary(Of String, Object)) : MyCommand.Parameters.AddWithValue(P.Key, P.Value) : Next
                     CheckElapsed(starttime, status, sql)
 
                     status = " [MySqlDataAdapter]"
