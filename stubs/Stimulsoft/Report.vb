@@ -236,14 +236,20 @@ Namespace Stimulsoft.Report
                 AddHandler doc.PrintPage,
                     Sub(sender As Object, e As PrintPageEventArgs)
                         Dim lines As List(Of String) = Pages(p - 1)
+                        ' Drawn in points; the margins are in hundredths of an inch.
+                        e.Graphics.PageUnit = GraphicsUnit.Point
                         Dim widest As Integer = Math.Max(1, lines.Select(Function(l) l.Length).DefaultIfEmpty(1).Max())
-                        Dim size As Single = CSng(Math.Min(10, Math.Min(e.MarginBounds.Width / (0.6 * widest), e.MarginBounds.Height / (LinesPerPage * 1.2)) * 0.72))
+                        Dim width10 As Single
+                        Using probe As New Font(FontFamily.GenericMonospace, 10)
+                            width10 = e.Graphics.MeasureString(New String("M"c, widest), probe).Width
+                        End Using
+                        Dim size As Single = CSng(Math.Min(10, Math.Min(10 * e.MarginBounds.Width * 0.72 / width10, e.MarginBounds.Height * 0.72 / (LinesPerPage * 1.2))))
                         size = Math.Max(4, size)
                         Using f As New Font(FontFamily.GenericMonospace, size)
-                            Dim y As Single = e.MarginBounds.Top
+                            Dim y As Single = e.MarginBounds.Top * 0.72F
                             For Each l As String In lines
-                                e.Graphics.DrawString(l, f, Brushes.Black, e.MarginBounds.Left, y)
-                                y += size * 1.2F / 0.72F
+                                e.Graphics.DrawString(l, f, Brushes.Black, e.MarginBounds.Left * 0.72F, y)
+                                y += size * 1.2F
                             Next
                         End Using
                         p += 1
