@@ -221,6 +221,7 @@ Namespace Stimulsoft.Report
         Public Sub Print(Optional showPrintDialog As Boolean = True, Optional printerSettings As PrinterSettings = Nothing)
             If Pages Is Nothing Then Render()
             Dim ps As PrinterSettings = If(printerSettings, New PrinterSettings)
+            Me.PrinterSettings = ps
             If showPrintDialog Then
                 ps.MinimumPage = 1
                 ps.MaximumPage = Pages.Count
@@ -228,7 +229,6 @@ Namespace Stimulsoft.Report
                     If dlg.ShowDialog() <> DialogResult.OK Then Return
                 End Using
             End If
-            Me.PrinterSettings = ps
             Dim first As Integer = Math.Max(1, ps.FromPage)
             Dim last As Integer = If(ps.ToPage >= first, Math.Min(ps.ToPage, Pages.Count), Pages.Count)
             Dim p As Integer = first
