@@ -141,7 +141,7 @@ Partial Module FormUtilModule
         F.Close()
         If Msg = "" Then
             If ValidID(IDValue) Then
-                FormMessage(oldID, display & " Update", IDValue, depID)
+                FormMessage(oldID, sTitle & " Update", IDValue, depID)
                 MPLMessage(mode, IDValue, "Update")
             End If
         Else

@@ -170,8 +170,6 @@ Public Class PayrollAutoForm
             End If
         Next
 
-        FormMessage(FormID, "Payroll Update", 0)
-
         Dim Msg As String = Made & " pay" & If(Made = 1, "", "s") & " created."
         If Open > 0 Then Msg &= vbCrLf & vbCrLf & Open & " pay" & If(Open = 1, " was", "s were") & " not saved and " & If(Open = 1, "is", "are") & " left open to finish."
         MyMsgBox(Msg, "Automation", False, "")
