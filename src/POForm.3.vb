@@ -98,7 +98,7 @@ Partial Public Class POForm
         End Select
     End Sub
 
-    Private Sub POGrid_SelChange()
+    Private Sub POGrid_SelChange() Handles POGrid.Click
         'Check the link is still valid
         CheckCurrentJobLink()
     End Sub

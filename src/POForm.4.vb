@@ -456,7 +456,7 @@ Partial Public Class POForm
 
     End Function
 
-    Private Sub ShowNavPro()
+    Private Sub ShowNavPro() Handles Me.Activated
 
         ' With neither feature enabled the button is hidden and its image and text are left as
         ' they were.

@@ -74,6 +74,8 @@ Partial Public Class POForm
     Private NUL As New List(Of NewUnitType)
 
     Private Class NewUnitType
+        Public PartID, Row As Integer
+        Public NewUnits As Double
     End Class
 
     ''' <summary>
