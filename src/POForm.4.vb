@@ -518,7 +518,7 @@ Partial Public Class POForm
             ' Convert keeps POID, so the next save updates the same record under the new type.
             Case 1
 
-                If FromWhatS = "Purchase Order" And PORef.Text <> "" Then
+                If FromWhatS = "Purchase order" And PORef.Text <> "" Then
                     If Comments.Text <> "" Then Comments.Text &= vbCrLf
                     Comments.Text &= "Converted from Purchase Order " & PORef.Text
                 End If
@@ -533,7 +533,7 @@ Partial Public Class POForm
             ' Copy clears POID below, so the next save creates a new record.
             Case 2
 
-                If FromWhatS = "Purchase Order" Then
+                If FromWhatS = "Purchase order" Then
                     If PORef.Text <> "" Then
                         If Comments.Text <> "" Then Comments.Text &= vbCrLf
                         Comments.Text &= "Copied from Purchase Order " & PORef.Text
