@@ -17,15 +17,23 @@ Partial Public Class ClientDetailsForm
         End If
     End Sub
 
-    Private Sub PPTypeBut_Click()
-        CheckAccess(24, -1, "Access denied." & vbCrLf & vbCrLf & "The current user does not have permission to use this function.")
+    Private Sub PPTypeBut_Click() Handles PrefPayBut.Click
+        ' The preferred payment is written straight to the saved client row, so a new client is
+        ' saved first.
+        If CheckAccess(24, -1, "Access denied." & vbCrLf & vbCrLf & "The current user does not have permission to use this function.") AndAlso (ValidID(ClientID.Text) OrElse SaveClient()) Then
+            Dim F As New ClientPPForm With {.DependencyID = FormID}
+            F.ClientID.Text = ClientID.Text
+            F.ClientBox.Text = ClientCompany.Text
+            F.PrepMe()
+            MyShowForm(F)
+        End If
     End Sub
 
-    Private Sub FilterBox_Click()
+    Private Sub FilterBox_Click() Handles EmailsOnlyCheck.CheckedChanged, ShowBox.SelectedIndexChanged
         ShowData()
     End Sub
 
-    Private Sub NewVehicleBut_Click()
+    Private Sub NewVehicleBut_Click() Handles VehiclesBut.Click
         ' The order matters. ClientOK sets IsNew and the flag fields, UpdateForm saves them, and
         ' the two updates then work on the saved row and its ClientID.
         If ClientOK() = True AndAlso UpdateForm(Me, False, False) Then
@@ -202,7 +210,7 @@ Partial Public Class ClientDetailsForm
     ''' <summary>
     ''' Sets the available buttons for each tab. Only tabs with grids reload data.
     ''' </summary>
-    Sub TabChanged()
+    Sub TabChanged() Handles ClientTab.SelectedIndexChanged
         Select Case ClientTab.SelectedTab.Name
             Case ContactTab.Name
                 DeleteBut.Enabled = False
