@@ -142,8 +142,8 @@ Public Class CapForm
                         ' allocation row is selected at most once.
                         If GetInteger(.AllocGrid.CellValues(i, 0)) = POID Then
                             ' Select this bill
-                            Call BillPaymentForm.PayBill(i, True)
-                            Call BillPaymentForm.UpdateAllocStats()
+                            Call .PayBill(i, True)
+                            Call .UpdateAllocStats()
                             Exit For
                         End If
                     Next
