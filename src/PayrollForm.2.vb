@@ -5,7 +5,7 @@ Imports Automation.Glob
 Partial Public Class PayrollForm
     Inherits MyBaseFormClass
 
-    Private Sub PayrollForm_Load(sender As Object, e As EventArgs)
+    Private Sub PayrollForm_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' Each pair of frames shares one position. PrepMe makes only one frame of each pair
         ' visible, depending on IsUpdate.
         DateFrame.Location = New Point(13, 119)
