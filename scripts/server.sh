@@ -3,7 +3,8 @@
 # missing or out of date: a local CA and a server certificate naming every host name (made here, never
 # committed), trusted by the system and by Mono (cert-sync) and registered for Mono's HttpListener on 443
 # (httpcfg); an /etc/hosts block mapping the host names to 127.0.0.1; a MariaDB account for the database
-# list. Then starts or stops the stand-in in the background. Builds nothing (scripts/build.sh builds it).
+# list. Then starts or stops the stand-in in the background (HTTPS on 443, HTTP on 80, SMTP on 587).
+# Builds nothing (scripts/build.sh builds it).
 #
 #   scripts/server.sh [setup|start|stop|restart|status]   (no argument: setup, then start once it is built)
 #
@@ -19,13 +20,27 @@ EXE=stubs/Server/bin/Debug/net48/StubServer.exe
 PIDFILE=$DATA/server.pid
 LOG=$DATA/server.log
 MARK="automation stand-in servers (server.sh)"
-# Host names of issue 20 that the code names without .example.
-EXTRA_HOSTS="api.addressify.com.au au.vehiclevisuals.com"
+# Host names that the code names without .example, and the EzyParts server that INI [EzyParts] EzyServer
+# may name (http://ezyparts.example; localhost serves it too).
+EXTRA_HOSTS="api.addressify.com.au au.vehiclevisuals.com ezyparts.example"
+# The program whose version the update check names as released.
+PROGRAM=$PWD/src/bin/Debug/net48/Automation.exe
 
-# Every host name the code names under .example (URLs, the MySQL host, the mail relay), and EXTRA_HOSTS.
+# role=host for the services whose host a routine names in its own code (taken from there):
+# the remote-support download of DoQuickSupport and the parts updates of InvUtilForm.DownloadClick.
+role_hosts() {
+  local h
+  h=$(grep -rhoE '"https://[^/"]+/client/" & qsFileZip' --include='*.vb' src | sed -E 's#"https://([^/"]+)/.*#\1#' | head -1)
+  [ -z "$h" ] || echo "quick-support=$h"
+  h=$(grep -rhoE '"https://[^/"]+/client/partsupdates\.php"' --include='*.vb' src | sed -E 's#"https://([^/"]+)/.*#\1#' | head -1)
+  [ -z "$h" ] || echo "parts-updates=$h"
+}
+
+# Every host name the code names under .example (URLs, the MySQL host, the mail relay), EXTRA_HOSTS and
+# the role hosts.
 hosts() {
-  { grep -rhoiE '[a-z0-9-]+(\.[a-z0-9-]+)*\.example\b' --include='*.vb' src; printf '%s\n' $EXTRA_HOSTS; } |
-    tr 'A-Z' 'a-z' | sort -u
+  { grep -rhoiE '[a-z0-9-]+(\.[a-z0-9-]+)*\.example\b' --include='*.vb' src; printf '%s\n' $EXTRA_HOSTS
+    role_hosts | cut -d= -f2; } | tr 'A-Z' 'a-z' | sort -u
 }
 
 setup_certs() {
@@ -114,10 +129,13 @@ start() {
     echo "server.sh: $EXE is not built yet; after scripts/build.sh run: bash scripts/server.sh start"
     return 1
   fi
-  nohup mono "$EXE" --data "$DATA" --pfx "$CERTS/server.pfx" >>"$LOG" 2>&1 &
+  local args=()
+  for r in $(role_hosts); do args+=(--host "$r"); done
+  nohup mono "$EXE" --data "$DATA" --pfx "$CERTS/server.pfx" --program "$PROGRAM" "${args[@]}" >>"$LOG" 2>&1 &
   echo $! > "$PIDFILE"
   for _ in $(seq 100); do
-    if (exec 3<>/dev/tcp/127.0.0.1/443) 2>/dev/null && (exec 3<>/dev/tcp/127.0.0.1/587) 2>/dev/null; then
+    if (exec 3<>/dev/tcp/127.0.0.1/443) 2>/dev/null && (exec 3<>/dev/tcp/127.0.0.1/587) 2>/dev/null &&
+       (exec 3<>/dev/tcp/127.0.0.1/80) 2>/dev/null; then
       echo "server.sh: stand-in server started (pid $(cat "$PIDFILE")), data in $DATA"; return
     fi
     running || break

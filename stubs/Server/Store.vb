@@ -84,6 +84,70 @@ Namespace StubServer
         End Sub
 
         ''' <summary>
+        ''' Writes a record read by ReadRecord (after changing its fields) back to its file.
+        ''' </summary>
+        Public Sub SaveRecord(FileName As String, R As StubRecord)
+            WriteRecord(Path.GetDirectoryName(FileName), Path.GetFileNameWithoutExtension(FileName), R.Fields, R.Body)
+        End Sub
+
+        ''' <summary>
+        ''' The next number for a new {n}.txt in a folder: one more than the highest there (from 1).
+        ''' </summary>
+        Public Function NextNumber(FolderPath As String) As Integer
+            SyncLock SeqLock
+                Dim N As Integer = 0
+                For Each F In Directory.GetFiles(FolderPath, "*.txt")
+                    Dim V As Integer
+                    If Integer.TryParse(Path.GetFileNameWithoutExtension(F), V) Then N = Math.Max(N, V)
+                Next
+                Dim Id As Integer = N + 1
+                File.WriteAllText(Path.Combine(FolderPath, Id & ".txt"), "")   ' taken at once, filled by the caller
+                Return Id
+            End SyncLock
+        End Function
+
+        ''' <summary>
+        ''' The rows of a tab-separated list that a test or a user keeps: blank lines and lines
+        ''' starting with "#" are skipped; none when there is no such file.
+        ''' </summary>
+        Public Function ReadTable(FileName As String) As List(Of String())
+            If Not File.Exists(FileName) Then Return New List(Of String())
+            Return File.ReadAllLines(FileName, Encoding.UTF8).Where(Function(L) L.Trim <> "" And Not L.StartsWith("#")).
+                Select(Function(L) L.Split(CChar(vbTab)).Select(Function(C) C.Trim).ToArray).ToList
+        End Function
+
+        ''' <summary>
+        ''' The file Name in FolderPath as it is (Nothing, a 404, when there is none or the name is not a plain file name).
+        ''' </summary>
+        Public Function DownloadFrom(FolderPath As String, Name As String) As Object
+            If SafeName(Name) = "" Then Return Nothing
+            Return StubAnswer.FromFile(Path.Combine(FolderPath, Name))
+        End Function
+
+        ''' <summary>
+        ''' True for a number of digits only (an ID the program sends).
+        ''' </summary>
+        Public Function IsID(Text As String) As Boolean
+            Return Text <> "" AndAlso Text.All(Function(C) C >= "0"c And C <= "9"c)
+        End Function
+
+        ''' <summary>
+        ''' A name fit to be one file or folder name (no path, no "..", no control codes); "" when not.
+        ''' </summary>
+        Public Function SafeName(Name As String) As String
+            If Name Is Nothing OrElse Name.Trim = "" OrElse Name = "." OrElse Name = ".." Then Return ""
+            If Name.IndexOfAny(Path.GetInvalidFileNameChars.Concat({"/"c, "\"c, ":"c}).ToArray) >= 0 Then Return ""
+            Return Name
+        End Function
+
+        ''' <summary>
+        ''' The folder name for a site of an organisation: "{OrgID}-{SiteID}" from the request's fields.
+        ''' </summary>
+        Public Function SiteKey(R As StubRequest) As String
+            Return SafeName(R.Field("OrgID") & "-" & R.Field("SiteID"))
+        End Function
+
+        ''' <summary>
         ''' The name/value pairs of the given fields of a request, in that order.
         ''' </summary>
         Public Function Pairs(R As StubRequest, ParamArray Names As String()) As List(Of KeyValuePair(Of String, String))
