@@ -137,7 +137,7 @@ Namespace StubServer
                 ElseIf R.ContentType.StartsWith("multipart/form-data", StringComparison.OrdinalIgnoreCase) Then
                     Multipart.Read(R)
                 End If
-                What = R.Method & " " & R.Host & R.Path
+                What = R.Method & " " & Ctx.Request.Url.Scheme & "://" & R.Host & R.Path
                 Dim Handler = Find(R)
                 If Handler IsNot Nothing Then Reply = Handler(R)
                 If Reply Is Nothing Then
@@ -160,9 +160,9 @@ Namespace StubServer
                 Ctx.Response.OutputStream.Write(Bytes, 0, Bytes.Length)
                 Ctx.Response.Close()
             Catch ex As Exception
-                Log("https " & What & " answer not sent: " & ex.Message)
+                Log(What & " answer not sent: " & ex.Message)
             End Try
-            Log("https " & Status & " " & What)
+            Log(Status & " " & What)
         End Sub
     End Module
 

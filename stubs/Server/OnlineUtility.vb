@@ -5,9 +5,10 @@ Imports System.Text
 Namespace StubServer
 
     ''' <summary>
-    ''' Folder utility/: {code}.txt (a script: lines of SQL between START and FINISH, as DoOnlineUtility
-    ''' applies them; served with CR LF line ends), private/codes.txt (the security codes issued for SECURITYRESET / TRANSACTIONRESET, one
-    ''' per line; each is used up when accepted) and private/checks.tsv (one line per code checked).
+    ''' Folder utility/: {code}.txt (a script: lines of SQL between START and FINISH, as
+    ''' DoOnlineUtility applies them; served with CR LF line ends), private/codes.txt (the security
+    ''' codes issued for SECURITYRESET / TRANSACTIONRESET, one per line; each is used up when
+    ''' accepted) and private/checks.tsv (one line per code checked).
     ''' </summary>
     Module OnlineUtility
         Private ReadOnly CodesLock As New Object

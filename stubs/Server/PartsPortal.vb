@@ -12,8 +12,6 @@ Namespace StubServer
     ''' Model, Series, EngineType; the faults as body).
     ''' </summary>
     Module PartsPortal
-        Private Const MidSep As String = "<<==::MID::==>>"
-        Private Const EndSep As String = "<<==::END::==>>"
         Private Const F As String = "NEW_ITEM-CUST_FIELD"
         ' The item fields of a quote, for SKU, group, brand, part number, barcode, description,
         ' quantity, unit, quote price, RRP and cost ("UNIT" is NEW_ITEM_UNIT, the rest NEW_ITEM-{name}).

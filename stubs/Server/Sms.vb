@@ -12,8 +12,6 @@ Namespace StubServer
     ''' (a requested tag awaiting approval) and alphatags/{SiteID}.tag (the approved tag, first line).
     ''' </summary>
     Module Sms
-        Private Const MidSep As String = "<<==::MID::==>>"
-        Private Const EndSep As String = "<<==::END::==>>"
         Private ReadOnly HandOutLock As New Object
 
         Sub Register()

@@ -18,6 +18,9 @@ Namespace StubServer
     End Class
 
     Module Store
+        ' The field and record separators of the answers that the program splits into records.
+        Public Const MidSep As String = "<<==::MID::==>>"
+        Public Const EndSep As String = "<<==::END::==>>"
         Private Seq As Integer
         Private ReadOnly SeqLock As New Object
 

@@ -12,8 +12,6 @@ Namespace StubServer
     ''' Taken invoices move to invoices/{GLN}/got/ with the taker and time added.
     ''' </summary>
     Module SupplierInvoices
-        Private ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
-
         Sub Register()
             HttpHost.Add("www.vendor.example", "/premium/utility/rid_get2.asp", AddressOf List)
             HttpHost.Add("www.vendor.example", "/premium/utility/rid_got.asp", AddressOf Got)
@@ -65,10 +63,6 @@ Namespace StubServer
             SaveRecord(Path.Combine(Folder("invoices", R.Field("GLN"), "got"), R.Field("InvNo") & ".txt"), Rec)
             File.Delete(F)
             Return "0"
-        End Function
-
-        Private Function Money(V As Decimal) As String
-            Return V.ToString("0.00", Inv)
         End Function
     End Module
 

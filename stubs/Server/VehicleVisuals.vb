@@ -11,8 +11,6 @@ Namespace StubServer
     ''' </summary>
     Module VehicleVisuals
         Private Const Site As String = "https://au.vehiclevisuals.com"
-        Private Const MidSep As String = "<<==::MID::==>>"
-        Private Const EndSep As String = "<<==::END::==>>"
 
         Sub Register()
             HttpHost.Add("cloud.vendor.example", "/vv/catalog.php", AddressOf Catalog)
