@@ -1,0 +1,1516 @@
+-- Database schema of the program: every table and column that its SQL, its MyRSClass fields and
+-- its detail forms (control names, through UpdateForm and DoForm) read or write, plus the rows it
+-- cannot start without. scripts/db.sh loads it into a new database adb_<name>.
+--
+-- Types follow what the code expects of each column's .NET type (GetColType, Grid_SetColTypes,
+-- SaveJobItem, NullifyDB): INT for IDs, numbers and dates (MyDate yyyymmdd, times as quarter
+-- hours), SMALLINT for flags (Int16), DECIMAL for money (Decimal), DOUBLE for quantities and
+-- hours, VARCHAR/TEXT for text, DATETIME for the ...DT, clock and time columns.
+-- Columns may be NULL and default to 0 or '' (NullifyDB), so rows inserted with only some
+-- columns read back as values. JobItems and POItems keep the column order that the job card
+-- and purchase order grids map by position.
+-- Table names are written as the code writes them; the code mixes their case, so the server runs
+-- with lower_case_table_names = 1 (scripts/db.sh).
+
+CREATE TABLE `AAItems` (
+  `AAItemID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `Heading` SMALLINT DEFAULT 0,
+  `Item` VARCHAR(255) DEFAULT '',
+  `TextItemID` INT DEFAULT 0
+);
+
+CREATE TABLE `AAValues` (
+  `AAItemID` INT DEFAULT 0,
+  `ItemValue` VARCHAR(255) DEFAULT '',
+  `JobID` INT DEFAULT 0,
+  `TextItemID` INT DEFAULT 0
+);
+
+CREATE TABLE `Accounts` (
+  `AccountID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `Account` VARCHAR(255) DEFAULT '',
+  `AccountNo` VARCHAR(255) DEFAULT '',
+  `AccountTypeID` INT DEFAULT 0,
+  `CostClass` INT DEFAULT 0,
+  `CRef` VARCHAR(255) DEFAULT '',
+  `CurrentBalance` DECIMAL(15,2) DEFAULT 0,
+  `CurrentCashBalance` DECIMAL(15,2) DEFAULT 0,
+  `FullAccount` VARCHAR(255) DEFAULT '',
+  `Hidden` SMALLINT DEFAULT 0,
+  `SubOfID` INT DEFAULT 0,
+  `System` SMALLINT DEFAULT 0,
+  `UTaxCodeID` INT DEFAULT 0
+);
+
+CREATE TABLE `AccountTypes` (
+  `AccountTypeID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `AccountType` VARCHAR(255) DEFAULT '',
+  `DBCR` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `Adjustments` (
+  `AdjustmentID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `AdjType` VARCHAR(255) DEFAULT '',
+  `JobID` INT DEFAULT 0,
+  `PartID` INT DEFAULT 0,
+  `Qty` DOUBLE DEFAULT 0,
+  `TheDate` INT DEFAULT 0,
+  `TransID1` INT DEFAULT 0,
+  `TransID2` INT DEFAULT 0,
+  `Value` DECIMAL(15,2) DEFAULT 0,
+  `Who` VARCHAR(255) DEFAULT '',
+  `Why` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `ARC` (
+  `COD` INT DEFAULT 0
+);
+
+CREATE TABLE `AuditItems` (
+  `AuditID` INT DEFAULT 0,
+  `AuditItem` VARCHAR(255) DEFAULT '',
+  `AuditItemDone` SMALLINT DEFAULT 0,
+  `AuditItemNo` INT DEFAULT 0
+);
+
+CREATE TABLE `Audits` (
+  `AuditID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `AuditDate` INT DEFAULT 0,
+  `Audited` VARCHAR(255) DEFAULT '',
+  `Auditor` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `BBF` (
+  `BBF` DECIMAL(15,2) DEFAULT 0,
+  `ClientID` INT DEFAULT 0,
+  `SupplierID` INT DEFAULT 0
+);
+
+CREATE TABLE `Budget` (
+  `AccountID` INT DEFAULT 0,
+  `Budget` DECIMAL(15,2) DEFAULT 0,
+  `Month` INT DEFAULT 0
+);
+
+CREATE TABLE `BuyIns` (
+  `BuyInID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY
+);
+
+CREATE TABLE `CardTypes` (
+  `CardTypeID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `CardType` VARCHAR(255) DEFAULT '',
+  `Hidden` SMALLINT DEFAULT 0,
+  `Surcharge` DOUBLE DEFAULT 0,
+  `System` SMALLINT DEFAULT 0
+);
+
+CREATE TABLE `Categories` (
+  `CategoryID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `AppliesTo` VARCHAR(255) DEFAULT '',
+  `Category` VARCHAR(255) DEFAULT '',
+  `FullCategory` VARCHAR(255) DEFAULT '',
+  `Hidden` SMALLINT DEFAULT 0,
+  `MarkupAmt` DOUBLE DEFAULT 0,
+  `MarkupDP` INT DEFAULT 0,
+  `MarkupLM` INT DEFAULT 0,
+  `MarkupTW` INT DEFAULT 0,
+  `SubOfID` INT DEFAULT 0,
+  `System` SMALLINT DEFAULT 0,
+  `UID` INT DEFAULT 0
+);
+
+CREATE TABLE `Centres` (
+  `CentreID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `Centre` VARCHAR(255) DEFAULT '',
+  `CentreNo` VARCHAR(255) DEFAULT '',
+  `Hidden` SMALLINT DEFAULT 0
+);
+
+CREATE TABLE `Changes` (
+  `ChangeID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `Action` INT DEFAULT 0,
+  `ID` INT DEFAULT 0,
+  `MID` VARCHAR(255) DEFAULT '',
+  `Mode` INT DEFAULT 0,
+  `User` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `ChecklistItems` (
+  `ChecklistItemID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `ChecklistID` INT DEFAULT 0,
+  `Item` VARCHAR(255) DEFAULT '',
+  `Sequence` INT DEFAULT 0,
+  `UID` INT DEFAULT 0
+);
+
+CREATE TABLE `Checklists` (
+  `ChecklistID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `Checklist` VARCHAR(255) DEFAULT '',
+  `Hidden` SMALLINT DEFAULT 0,
+  `System` SMALLINT DEFAULT 0
+);
+
+CREATE TABLE `ClientCats` (
+  `ClientCatID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `Category` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `Clients` (
+  `ClientID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `ABN` VARCHAR(255) DEFAULT '',
+  `AccountNumber` VARCHAR(255) DEFAULT '',
+  `Address` VARCHAR(255) DEFAULT '',
+  `AKF` SMALLINT DEFAULT 0,
+  `BillingAddress` VARCHAR(255) DEFAULT '',
+  `BillingPostCode` VARCHAR(255) DEFAULT '',
+  `BillingState` VARCHAR(255) DEFAULT '',
+  `BillingSuburb` VARCHAR(255) DEFAULT '',
+  `Blocked` SMALLINT DEFAULT 0,
+  `Business` SMALLINT DEFAULT 0,
+  `ChargeAccount` INT DEFAULT 0,
+  `ChequeOK` SMALLINT DEFAULT 0,
+  `ClientCatID` INT DEFAULT 0,
+  `ClientCompany` VARCHAR(255) DEFAULT '',
+  `ClientDiscount` DOUBLE DEFAULT 0,
+  `ClientDiscountLabour` DOUBLE DEFAULT 0,
+  `ClientDiscountLabourNote` VARCHAR(255) DEFAULT '',
+  `ClientDiscountNote` VARCHAR(255) DEFAULT '',
+  `ClientDiscountParts` DOUBLE DEFAULT 0,
+  `ClientDiscountPartsNote` VARCHAR(255) DEFAULT '',
+  `Comments` TEXT DEFAULT '',
+  `CompanyContact` VARCHAR(255) DEFAULT '',
+  `CPC` VARCHAR(255) DEFAULT '',
+  `Created` INT DEFAULT 0,
+  `CreditLimit` DECIMAL(15,2) DEFAULT 0,
+  `CurrentBalance` DECIMAL(15,2) DEFAULT 0,
+  `CurrentCashBalance` DECIMAL(15,2) DEFAULT 0,
+  `DCHolder` SMALLINT DEFAULT 0,
+  `Email` VARCHAR(255) DEFAULT '',
+  `EmployeeName` VARCHAR(255) DEFAULT '',
+  `Export` SMALLINT DEFAULT 0,
+  `Fax` VARCHAR(255) DEFAULT '',
+  `FirstName` VARCHAR(255) DEFAULT '',
+  `FullClientCompany` VARCHAR(255) DEFAULT '',
+  `Gender` VARCHAR(255) DEFAULT '',
+  `GKA` SMALLINT DEFAULT 0,
+  `HaveComments` INT DEFAULT 0,
+  `Hidden` SMALLINT DEFAULT 0,
+  `HomePhone` VARCHAR(255) DEFAULT '',
+  `LetterSalutation` VARCHAR(255) DEFAULT '',
+  `LocalOptOut` SMALLINT DEFAULT 0,
+  `LoyaltyPoints` INT DEFAULT 0,
+  `LoyaltyStarted` INT DEFAULT 0,
+  `MediaDirect` SMALLINT DEFAULT 0,
+  `MediaFacebook` SMALLINT DEFAULT 0,
+  `MediaGoogle` SMALLINT DEFAULT 0,
+  `MediaInternet` SMALLINT DEFAULT 0,
+  `MediaNewspaper` SMALLINT DEFAULT 0,
+  `MediaOther` VARCHAR(255) DEFAULT '',
+  `MediaPassing` SMALLINT DEFAULT 0,
+  `MediaRadio` SMALLINT DEFAULT 0,
+  `MediaRec` SMALLINT DEFAULT 0,
+  `MediaTV` SMALLINT DEFAULT 0,
+  `MediaTwitter` SMALLINT DEFAULT 0,
+  `MediaYellow` SMALLINT DEFAULT 0,
+  `Mobile` VARCHAR(255) DEFAULT '',
+  `OptOut` SMALLINT DEFAULT 0,
+  `PaymentTerms` VARCHAR(255) DEFAULT '',
+  `PersonID` INT DEFAULT 0,
+  `PostCode` VARCHAR(255) DEFAULT '',
+  `PPCCExpiry` VARCHAR(255) DEFAULT '',
+  `PPCCNumber` VARCHAR(255) DEFAULT '',
+  `PPCCT` INT DEFAULT 0,
+  `PPFP` INT DEFAULT 0,
+  `PPLabour` INT DEFAULT 0,
+  `PPMech` INT DEFAULT 0,
+  `PPMediaTypeID` INT DEFAULT 0,
+  `PPParts` INT DEFAULT 0,
+  `Private` SMALLINT DEFAULT 0,
+  `PromptOrder` SMALLINT DEFAULT 0,
+  `ReferBalance` DECIMAL(15,2) DEFAULT 0,
+  `SMSPref` SMALLINT DEFAULT 0,
+  `State` VARCHAR(255) DEFAULT '',
+  `SubOfID` INT DEFAULT 0,
+  `Suburb` VARCHAR(255) DEFAULT '',
+  `System` SMALLINT DEFAULT 0,
+  `UseAddress` SMALLINT DEFAULT 0,
+  `UseParent` SMALLINT DEFAULT 0,
+  `WorkPhone` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `Clocks` (
+  `ClockID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `CalcTime` INT DEFAULT 0,
+  `ClockOff` DATETIME DEFAULT NULL,
+  `ClockOn` DATETIME DEFAULT NULL,
+  `EmployeeID` INT DEFAULT 0,
+  `JobID` INT DEFAULT 0
+);
+
+CREATE TABLE `Comments` (
+  `CommentID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `Comment` TEXT DEFAULT '',
+  `CommentDate` INT DEFAULT 0,
+  `LinkID` INT DEFAULT 0,
+  `LinkType` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `Contacts` (
+  `ContactID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY
+);
+
+CREATE TABLE `Control` (
+  `ControlID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `ABN` VARCHAR(255) DEFAULT '',
+  `ABNBranch` VARCHAR(255) DEFAULT '',
+  `AccountName` VARCHAR(255) DEFAULT '',
+  `AccountNumber` VARCHAR(255) DEFAULT '',
+  `Address` VARCHAR(255) DEFAULT '',
+  `AlternativePriceDisplay` SMALLINT DEFAULT 0,
+  `AuthoriseID` INT DEFAULT 0,
+  `Bank` VARCHAR(255) DEFAULT '',
+  `BCode` VARCHAR(255) DEFAULT '',
+  `BCSMS` SMALLINT DEFAULT 0,
+  `BlinkAccID` INT DEFAULT 0,
+  `BookingEndTime` INT DEFAULT 0,
+  `BookingHours` DOUBLE DEFAULT 0,
+  `BookingStartTime` INT DEFAULT 0,
+  `BookingTimeOpt` INT DEFAULT 0,
+  `Branch` VARCHAR(255) DEFAULT '',
+  `BSMSID` INT DEFAULT 0,
+  `BUID` VARCHAR(255) DEFAULT '',
+  `BuyInsMustHaveJobs` SMALLINT DEFAULT 0,
+  `CapSupplierID` INT DEFAULT 0,
+  `CCSC1` DOUBLE DEFAULT 0,
+  `CCSC2` DOUBLE DEFAULT 0,
+  `CCSC3` DOUBLE DEFAULT 0,
+  `CCSC4` DOUBLE DEFAULT 0,
+  `CentreID` INT DEFAULT 0,
+  `CheckUN` SMALLINT DEFAULT 0,
+  `CLN` VARCHAR(255) DEFAULT '',
+  `COVSupplierID` INT DEFAULT 0,
+  `CRBTI` SMALLINT DEFAULT 0,
+  `DBCID` SMALLINT DEFAULT 0,
+  `DBEnhancedEmails` SMALLINT DEFAULT 0,
+  `DBRID` SMALLINT DEFAULT 0,
+  `DBSiteMessages` SMALLINT DEFAULT 0,
+  `DefaultAKF` DECIMAL(15,2) DEFAULT 0,
+  `DefPartsCOGSAccID` INT DEFAULT 0,
+  `DefPartsIncomeAccID` INT DEFAULT 0,
+  `DefPartType` VARCHAR(255) DEFAULT '',
+  `DefServicesIncomeAccID` INT DEFAULT 0,
+  `DoCapitalise` SMALLINT DEFAULT 0,
+  `DoCapitaliseWord` SMALLINT DEFAULT 0,
+  `DSMSID` INT DEFAULT 0,
+  `Email` VARCHAR(255) DEFAULT '',
+  `EntitleCalc` INT DEFAULT 0,
+  `EstRemind` SMALLINT DEFAULT 0,
+  `Fax` VARCHAR(255) DEFAULT '',
+  `FutureDateWarn` SMALLINT DEFAULT 0,
+  `GLN` VARCHAR(255) DEFAULT '',
+  `HiddenPartWarn` SMALLINT DEFAULT 0,
+  `HideServiceHours` SMALLINT DEFAULT 0,
+  `HideTech` SMALLINT DEFAULT 0,
+  `IAG` INT DEFAULT 0,
+  `IAL` INT DEFAULT 0,
+  `InvAutoAlloc` SMALLINT DEFAULT 0,
+  `JCSMS` SMALLINT DEFAULT 0,
+  `JobCloseAuto` SMALLINT DEFAULT 0,
+  `LastOrgUpdate` INT DEFAULT 0,
+  `LoanCarText` TEXT DEFAULT '',
+  `LoanPrompt` SMALLINT DEFAULT 0,
+  `LockDate` INT DEFAULT 0,
+  `LPO` INT DEFAULT 0,
+  `Organisation` VARCHAR(255) DEFAULT '',
+  `PAYGInst` DOUBLE DEFAULT 0,
+  `Phone` VARCHAR(255) DEFAULT '',
+  `PostCode` VARCHAR(255) DEFAULT '',
+  `PPAccountID` INT DEFAULT 0,
+  `PPMediaTypeID` INT DEFAULT 0,
+  `ProfitCheck` SMALLINT DEFAULT 0,
+  `ProfitCheckOpt` INT DEFAULT 0,
+  `PUConfirm` SMALLINT DEFAULT 0,
+  `PUDownload` SMALLINT DEFAULT 0,
+  `PUManual` SMALLINT DEFAULT 0,
+  `ReceiptText` TEXT DEFAULT '',
+  `RemoteGroup` VARCHAR(255) DEFAULT '',
+  `RepcoSupplierID` INT DEFAULT 0,
+  `RetainPromotions` SMALLINT DEFAULT 0,
+  `RSAContact` VARCHAR(255) DEFAULT '',
+  `RTA` VARCHAR(255) DEFAULT '',
+  `Security` VARCHAR(255) DEFAULT '',
+  `ServiceText` SMALLINT DEFAULT 0,
+  `ShowClientComments` SMALLINT DEFAULT 0,
+  `ShowEmployeeSuper` SMALLINT DEFAULT 0,
+  `ShowEmployerSuper` SMALLINT DEFAULT 0,
+  `ShowVehicleComments` SMALLINT DEFAULT 0,
+  `SignoffText` TEXT DEFAULT '',
+  `SiteContact` VARCHAR(255) DEFAULT '',
+  `SiteID` VARCHAR(255) DEFAULT '',
+  `SMS` SMALLINT DEFAULT 0,
+  `SMSAlpha` SMALLINT DEFAULT 0,
+  `SMSPass` VARCHAR(255) DEFAULT '',
+  `SMSUser` VARCHAR(255) DEFAULT '',
+  `SpecialMessage` TEXT DEFAULT '',
+  `SpecialMessage2` TEXT DEFAULT '',
+  `State` VARCHAR(255) DEFAULT '',
+  `StepByStep` SMALLINT DEFAULT 0,
+  `Suburb` VARCHAR(255) DEFAULT '',
+  `SuperPayDate` INT DEFAULT 0,
+  `SuperPayFreq` VARCHAR(255) DEFAULT '',
+  `TaxCodeID` INT DEFAULT 0,
+  `TaxInc` SMALLINT DEFAULT 0,
+  `TrackCentre` SMALLINT DEFAULT 0,
+  `TrackLoyalty` SMALLINT DEFAULT 0,
+  `TrackRSA` SMALLINT DEFAULT 0,
+  `TradingName` VARCHAR(255) DEFAULT '',
+  `UseCostPerHour` SMALLINT DEFAULT 0,
+  `UseEstimatedHours` SMALLINT DEFAULT 0,
+  `UseLearning` SMALLINT DEFAULT 0,
+  `UseRounding` SMALLINT DEFAULT 0,
+  `VVKey` VARCHAR(255) DEFAULT '',
+  `Web` VARCHAR(255) DEFAULT '',
+  `YearDays` INT DEFAULT 0
+);
+
+CREATE TABLE `DayNotes` (
+  `Blocked` SMALLINT DEFAULT 0,
+  `DayDate` INT DEFAULT 0,
+  `DayNote` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `Deposits` (
+  `DepositID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `AccountID` INT DEFAULT 0,
+  `Adjustment` DECIMAL(15,2) DEFAULT 0,
+  `DepositAmount` DECIMAL(15,2) DEFAULT 0,
+  `DepositDate` INT DEFAULT 0,
+  `DepositMemo` TEXT DEFAULT '',
+  `FromAccountID` INT DEFAULT 0,
+  `TransID1` INT DEFAULT 0,
+  `TransID2` INT DEFAULT 0,
+  `TransID3` INT DEFAULT 0
+);
+
+CREATE TABLE `Drivers` (
+  `DriverID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `BirthDate` INT DEFAULT 0,
+  `ClientID` INT DEFAULT 0,
+  `DriverName` VARCHAR(255) DEFAULT '',
+  `ExpiryDate` INT DEFAULT 0,
+  `LicenseNumber` VARCHAR(255) DEFAULT '',
+  `LicenseState` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `DRs` (
+  `DRID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `DRAmount` DECIMAL(15,2) DEFAULT 0,
+  `JobID` INT DEFAULT 0
+);
+
+CREATE TABLE `EAL` (
+  `EALID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `EALDate` INT DEFAULT 0,
+  `EmployeeID` INT DEFAULT 0,
+  `HolAdj` DOUBLE DEFAULT 0,
+  `HolDays` DOUBLE DEFAULT 0,
+  `LSLAdj` DOUBLE DEFAULT 0,
+  `LSLDays` DOUBLE DEFAULT 0,
+  `RDOAdj` DOUBLE DEFAULT 0,
+  `RDODays` DOUBLE DEFAULT 0,
+  `SickAdj` DOUBLE DEFAULT 0,
+  `SickDays` DOUBLE DEFAULT 0,
+  `WhoID` INT DEFAULT 0
+);
+
+CREATE TABLE `EEs` (
+  `EEID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `ClientID` INT DEFAULT 0,
+  `ResponseDate` INT DEFAULT 0,
+  `SentDate` INT DEFAULT 0,
+  `ServiceID` INT DEFAULT 0,
+  `VehicleID` INT DEFAULT 0
+);
+
+CREATE TABLE `Emails` (
+  `EmailID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `Message` TEXT DEFAULT '',
+  `Title` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `Employees` (
+  `EmployeeID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `AccountName` VARCHAR(255) DEFAULT '',
+  `AccountNumber` VARCHAR(255) DEFAULT '',
+  `Address` VARCHAR(255) DEFAULT '',
+  `Bank` VARCHAR(255) DEFAULT '',
+  `Branch` VARCHAR(255) DEFAULT '',
+  `ConABN` VARCHAR(255) DEFAULT '',
+  `Contact` VARCHAR(255) DEFAULT '',
+  `CostPerHour` DECIMAL(15,2) DEFAULT 0,
+  `CountryCode` VARCHAR(255) DEFAULT '',
+  `DH` VARCHAR(255) DEFAULT '',
+  `DL` VARCHAR(255) DEFAULT '',
+  `DLEDate` INT DEFAULT 0,
+  `DOB` INT DEFAULT 0,
+  `EClass` VARCHAR(255) DEFAULT '',
+  `EFirstName` VARCHAR(255) DEFAULT '',
+  `EGender` VARCHAR(255) DEFAULT '',
+  `EGross` DECIMAL(15,2) DEFAULT 0,
+  `EHourlyRate` DECIMAL(15,2) DEFAULT 0,
+  `ELastName` VARCHAR(255) DEFAULT '',
+  `Email` VARCHAR(255) DEFAULT '',
+  `EmployeeFundID` INT DEFAULT 0,
+  `EmployeeNumber` VARCHAR(255) DEFAULT '',
+  `EmployerFundID` INT DEFAULT 0,
+  `ENet` DECIMAL(15,2) DEFAULT 0,
+  `EOther` DECIMAL(15,2) DEFAULT 0,
+  `ESuper` DECIMAL(15,2) DEFAULT 0,
+  `ETax` DECIMAL(15,2) DEFAULT 0,
+  `EType` VARCHAR(255) DEFAULT '',
+  `Friday` SMALLINT DEFAULT 0,
+  `HaveComments` INT DEFAULT 0,
+  `Hidden` SMALLINT DEFAULT 0,
+  `HolAdj` DOUBLE DEFAULT 0,
+  `HolDays` DOUBLE DEFAULT 0,
+  `HolDPY` INT DEFAULT 0,
+  `IncomeStream` VARCHAR(255) DEFAULT '',
+  `IsTech` SMALLINT DEFAULT 0,
+  `JoinedDate` INT DEFAULT 0,
+  `LeftDate` INT DEFAULT 0,
+  `LeftReason` VARCHAR(255) DEFAULT '',
+  `LSLAdj` DOUBLE DEFAULT 0,
+  `LSLDays` DOUBLE DEFAULT 0,
+  `LSLDPY` INT DEFAULT 0,
+  `MiddleInitial` VARCHAR(255) DEFAULT '',
+  `Mobile` VARCHAR(255) DEFAULT '',
+  `Monday` SMALLINT DEFAULT 0,
+  `NAEndDate` INT DEFAULT 0,
+  `NAStartDate` INT DEFAULT 0,
+  `Notes` TEXT DEFAULT '',
+  `PayFreq` VARCHAR(255) DEFAULT '',
+  `Phone` VARCHAR(255) DEFAULT '',
+  `PostCode` VARCHAR(255) DEFAULT '',
+  `RDOAdj` DOUBLE DEFAULT 0,
+  `RDODays` DOUBLE DEFAULT 0,
+  `RDODPY` INT DEFAULT 0,
+  `SalarySacrifice` SMALLINT DEFAULT 0,
+  `Saturday` SMALLINT DEFAULT 0,
+  `SickAdj` DOUBLE DEFAULT 0,
+  `SickDays` DOUBLE DEFAULT 0,
+  `SickDPY` INT DEFAULT 0,
+  `State` VARCHAR(255) DEFAULT '',
+  `Suburb` VARCHAR(255) DEFAULT '',
+  `Sunday` SMALLINT DEFAULT 0,
+  `SuperAccountID` INT DEFAULT 0,
+  `SuperPercent` DOUBLE DEFAULT 0,
+  `System` SMALLINT DEFAULT 0,
+  `TechHours` DOUBLE DEFAULT 0,
+  `TFN` VARCHAR(255) DEFAULT '',
+  `Thursday` SMALLINT DEFAULT 0,
+  `TTC` VARCHAR(255) DEFAULT '',
+  `Tuesday` SMALLINT DEFAULT 0,
+  `WagesAccountID` INT DEFAULT 0,
+  `Wednesday` SMALLINT DEFAULT 0
+);
+
+CREATE TABLE `EMS` (
+  `CC` SMALLINT DEFAULT 0,
+  `emnum` INT DEFAULT 0,
+  `EMTitle` VARCHAR(255) DEFAULT '',
+  `emtype` VARCHAR(255) DEFAULT '',
+  `emvalue` VARCHAR(255) DEFAULT '',
+  `LinkID` INT DEFAULT 0,
+  `LinkType` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `Entries` (
+  `EntryID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `EntryDate` INT DEFAULT 0,
+  `EntryMemo` TEXT DEFAULT '',
+  `Repeat` INT DEFAULT 0,
+  `RepeatDate` INT DEFAULT 0,
+  `TransactionID` INT DEFAULT 0
+);
+
+CREATE TABLE `Equipment` (
+  `EquipmentID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `Equipment` VARCHAR(255) DEFAULT '',
+  `Frequency` INT DEFAULT 0,
+  `Hidden` SMALLINT DEFAULT 0,
+  `LastServiceDate` INT DEFAULT 0,
+  `MainType` VARCHAR(255) DEFAULT '',
+  `NextServiceDate` INT DEFAULT 0,
+  `Notes` TEXT DEFAULT '',
+  `SerialNo` VARCHAR(255) DEFAULT '',
+  `SupplierID` INT DEFAULT 0,
+  `System` SMALLINT DEFAULT 0
+);
+
+CREATE TABLE `Funds` (
+  `FundID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `ABN` VARCHAR(255) DEFAULT '',
+  `AccountName` VARCHAR(255) DEFAULT '',
+  `AccountNumber` VARCHAR(255) DEFAULT '',
+  `BPAYBiller` VARCHAR(255) DEFAULT '',
+  `BSB` VARCHAR(255) DEFAULT '',
+  `EmployeeID` INT DEFAULT 0,
+  `Fund` VARCHAR(255) DEFAULT '',
+  `JoinedDate` INT DEFAULT 0,
+  `MemberNo` VARCHAR(255) DEFAULT '',
+  `Method` VARCHAR(255) DEFAULT '',
+  `USI` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `Incidents` (
+  `IncidentID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `Choices` VARCHAR(255) DEFAULT '',
+  `ClosedBy` INT DEFAULT 0,
+  `ClosedDate` INT DEFAULT 0,
+  `Days` VARCHAR(255) DEFAULT '',
+  `Details` TEXT DEFAULT '',
+  `FirstAider` VARCHAR(255) DEFAULT '',
+  `GivenName` VARCHAR(255) DEFAULT '',
+  `IncidentDateTime` VARCHAR(255) DEFAULT '',
+  `IncidentNo` VARCHAR(255) DEFAULT '',
+  `IncidentTitle` VARCHAR(255) DEFAULT '',
+  `IncidentType` VARCHAR(255) DEFAULT '',
+  `OpenedBy` INT DEFAULT 0,
+  `OpenedDate` INT DEFAULT 0,
+  `Other1` VARCHAR(255) DEFAULT '',
+  `Other2` VARCHAR(255) DEFAULT '',
+  `Other3` VARCHAR(255) DEFAULT '',
+  `PositionTitle` VARCHAR(255) DEFAULT '',
+  `Sex` VARCHAR(255) DEFAULT '',
+  `Surname` VARCHAR(255) DEFAULT '',
+  `WitnessName` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `Info` (
+  `DBID` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `Inspections` (
+  `InspectionID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `FurtherNotes` TEXT DEFAULT '',
+  `InspectionName` VARCHAR(255) DEFAULT '',
+  `NavInspectionID` INT DEFAULT 0,
+  `ReportURL` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `IntMsgItems` (
+  `IMID` INT DEFAULT 0,
+  `ItemName` VARCHAR(255) DEFAULT '',
+  `ItemValue` TEXT DEFAULT ''
+);
+
+CREATE TABLE `IntMsgs` (
+  `IMID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `From` VARCHAR(255) DEFAULT '',
+  `ReplyToID` INT DEFAULT 0,
+  `Status` INT DEFAULT 0,
+  `Subject` VARCHAR(255) DEFAULT '',
+  `To` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `JEs` (
+  `JEID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `Amt` DECIMAL(15,2) DEFAULT 0,
+  `Paid` DECIMAL(15,2) DEFAULT 0,
+  `TransactionID` INT DEFAULT 0
+);
+
+CREATE TABLE `JobItems` (
+  `JobItemID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `JobID` INT DEFAULT 0,
+  `ServiceID` INT DEFAULT 0,
+  `PartID` INT DEFAULT 0,
+  `TV` DECIMAL(15,2) DEFAULT 0,
+  `Qty` DOUBLE DEFAULT 0,
+  `UnitPrice` DECIMAL(15,2) DEFAULT 0,
+  `TotalEx` DECIMAL(15,2) DEFAULT 0,
+  `TaxCodeID` INT DEFAULT 0,
+  `TaxRate` DECIMAL(15,2) DEFAULT 0,
+  `TaxAmt` DECIMAL(15,2) DEFAULT 0,
+  `TotalInc` DECIMAL(15,2) DEFAULT 0,
+  `ServiceAmt` DECIMAL(15,2) DEFAULT 0,
+  `ServiceTax` DECIMAL(15,2) DEFAULT 0,
+  `PriceType` INT DEFAULT 0,
+  `FPInc` SMALLINT DEFAULT 0,
+  `onorder` SMALLINT DEFAULT 0,
+  `POID` INT DEFAULT 0,
+  `insufficient` SMALLINT DEFAULT 0,
+  `useloyalty` SMALLINT DEFAULT 0,
+  `Points` INT DEFAULT 0,
+  `HideHours` SMALLINT DEFAULT 0,
+  `TransID1` INT DEFAULT 0,
+  `TransID2` INT DEFAULT 0,
+  `TransID3` INT DEFAULT 0,
+  `TransID4` INT DEFAULT 0,
+  `Main` SMALLINT DEFAULT 0,
+  `UpSell` SMALLINT DEFAULT 0,
+  `Sequence` INT DEFAULT 0,
+  `Est` DOUBLE DEFAULT 0
+);
+
+CREATE TABLE `JobItemText` (
+  `JitID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `JobID` INT DEFAULT 0,
+  `JobItemID` INT DEFAULT 0,
+  `JobItemText` TEXT DEFAULT ''
+);
+
+CREATE TABLE `JobPics` (
+  `Complaints` VARCHAR(255) DEFAULT '',
+  `EmployeeID` INT DEFAULT 0,
+  `Flagged` SMALLINT DEFAULT 0,
+  `Folder` VARCHAR(255) DEFAULT '',
+  `JobID` INT DEFAULT 0,
+  `Memo` TEXT DEFAULT '',
+  `RVE` INT DEFAULT 0,
+  `Test1Date` INT DEFAULT 0,
+  `Test1Status` INT DEFAULT 0,
+  `Test2Date` INT DEFAULT 0,
+  `Test2Status` INT DEFAULT 0
+);
+
+CREATE TABLE `Jobs` (
+  `JobID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `Choices` VARCHAR(255) DEFAULT '',
+  `ClientID` INT DEFAULT 0,
+  `ClosedDate` INT DEFAULT 0,
+  `ClosedTime` DATETIME DEFAULT NULL,
+  `Collected` SMALLINT DEFAULT 0,
+  `CollectedDT` DATETIME DEFAULT NULL,
+  `Comments` TEXT DEFAULT '',
+  `Converted` INT DEFAULT 0,
+  `dseq` INT DEFAULT 0,
+  `Dumped` SMALLINT DEFAULT 0,
+  `EmailFlag` SMALLINT DEFAULT 0,
+  `EndDate` INT DEFAULT 0,
+  `EndTime` INT DEFAULT 0,
+  `Faults` TEXT DEFAULT '',
+  `FaultsFixed` SMALLINT DEFAULT 0,
+  `FleetFlag` SMALLINT DEFAULT 0,
+  `HaveComments` INT DEFAULT 0,
+  `HaveDiag` SMALLINT DEFAULT 0,
+  `InspectionID` INT DEFAULT 0,
+  `JCPrinted` SMALLINT DEFAULT 0,
+  `JobRounding` SMALLINT DEFAULT 0,
+  `JobTaxAmt` DECIMAL(15,2) DEFAULT 0,
+  `JobTotalEx` DECIMAL(15,2) DEFAULT 0,
+  `JobTotalInc` DECIMAL(15,2) DEFAULT 0,
+  `JobType` VARCHAR(255) DEFAULT '',
+  `JobValue` DECIMAL(15,2) DEFAULT 0,
+  `KeyTag` VARCHAR(255) DEFAULT '',
+  `LastRemind` INT DEFAULT 0,
+  `OpenedDate` INT DEFAULT 0,
+  `OrderNumber` VARCHAR(255) DEFAULT '',
+  `OrigClientID` INT DEFAULT 0,
+  `Other1` VARCHAR(255) DEFAULT '',
+  `Other2` VARCHAR(255) DEFAULT '',
+  `Other3` VARCHAR(255) DEFAULT '',
+  `Paid` DECIMAL(15,2) DEFAULT 0,
+  `Points` INT DEFAULT 0,
+  `PrevClosedDate` INT DEFAULT 0,
+  `PromotionID` INT DEFAULT 0,
+  `ReferClientID` INT DEFAULT 0,
+  `Rounding` DECIMAL(15,2) DEFAULT 0,
+  `RSA` SMALLINT DEFAULT 0,
+  `RSAMonths` INT DEFAULT 0,
+  `SalesPerson` VARCHAR(255) DEFAULT '',
+  `SourceID` INT DEFAULT 0,
+  `SpecialFlag` INT DEFAULT 0,
+  `StartDate` INT DEFAULT 0,
+  `StartTime` INT DEFAULT 0,
+  `TransactionID` INT DEFAULT 0,
+  `TransID1` INT DEFAULT 0,
+  `TransID2` INT DEFAULT 0,
+  `TransID3` INT DEFAULT 0,
+  `UserID` INT DEFAULT 0,
+  `VehicleEH` INT DEFAULT 0,
+  `VehicleID` INT DEFAULT 0,
+  `VehicleOdo` INT DEFAULT 0,
+  `WorkDone` TEXT DEFAULT '',
+  `WorkDoneFixed` SMALLINT DEFAULT 0
+);
+
+CREATE TABLE `JRV` (
+  `JobID` INT DEFAULT 0,
+  `JobValue` DECIMAL(15,2) DEFAULT 0,
+  `ViewDT` DATETIME DEFAULT NULL,
+  `WhoID` INT DEFAULT 0
+);
+
+CREATE TABLE `LabourAllocations` (
+  `LabourAllocationID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `Actual` DOUBLE DEFAULT 0,
+  `Charged` DOUBLE DEFAULT 0,
+  `EmployeeID` INT DEFAULT 0,
+  `JobID` INT DEFAULT 0,
+  `Worth` DOUBLE DEFAULT 0
+);
+
+CREATE TABLE `Loans` (
+  `LoanID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `ClientID` INT DEFAULT 0,
+  `Comments` TEXT DEFAULT '',
+  `DriverID` INT DEFAULT 0,
+  `dseq` INT DEFAULT 0,
+  `EndDate` INT DEFAULT 0,
+  `EndFuel` VARCHAR(255) DEFAULT '',
+  `EndOdo` INT DEFAULT 0,
+  `EndTime` INT DEFAULT 0,
+  `HaveComments` INT DEFAULT 0,
+  `Returned` SMALLINT DEFAULT 0,
+  `StartDate` INT DEFAULT 0,
+  `StartFuel` VARCHAR(255) DEFAULT '',
+  `StartOdo` INT DEFAULT 0,
+  `StartTime` INT DEFAULT 0,
+  `VehicleID` INT DEFAULT 0
+);
+
+CREATE TABLE `Locations` (
+  `LocationID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `Hidden` SMALLINT DEFAULT 0,
+  `Location` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `Log` (
+  `LogID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `LogDate` INT DEFAULT 0,
+  `LogDetails` TEXT DEFAULT '',
+  `LogType` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `MakeModel` (
+  `MakeModelID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `EngineType` VARCHAR(255) DEFAULT '',
+  `Hidden` SMALLINT DEFAULT 0,
+  `Make` VARCHAR(255) DEFAULT '',
+  `Model` VARCHAR(255) DEFAULT '',
+  `Series` VARCHAR(255) DEFAULT '',
+  `SeriesFromDate` INT DEFAULT 0,
+  `SeriesToDate` INT DEFAULT 0,
+  `System` SMALLINT DEFAULT 0
+);
+
+CREATE TABLE `MakeModelParts` (
+  `MakeModelID` INT DEFAULT 0,
+  `PartID` INT DEFAULT 0,
+  `Quantity` DOUBLE DEFAULT 0,
+  `ServiceID` INT DEFAULT 0
+);
+
+CREATE TABLE `MediaTypes` (
+  `MediaTypeID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `BillPayment` SMALLINT DEFAULT 0,
+  `DAccID` INT DEFAULT 0,
+  `DAccID2` INT DEFAULT 0,
+  `MediaType` VARCHAR(255) DEFAULT '',
+  `Payroll` SMALLINT DEFAULT 0,
+  `Receipt` SMALLINT DEFAULT 0,
+  `System` SMALLINT DEFAULT 0
+);
+
+CREATE TABLE `myac_commitems` (
+  `commid` INT DEFAULT 0,
+  `itemname` VARCHAR(255) DEFAULT '',
+  `itemvalue` TEXT DEFAULT ''
+);
+
+CREATE TABLE `myac_comms` (
+  `commid` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `commtype` INT DEFAULT 0,
+  `fromid` INT DEFAULT 0,
+  `groupid` INT DEFAULT 0,
+  `jobid` INT DEFAULT 0,
+  `notified` SMALLINT DEFAULT 0,
+  `read` SMALLINT DEFAULT 0,
+  `received` DATETIME DEFAULT NULL,
+  `replytoid` INT DEFAULT 0,
+  `sent` DATETIME DEFAULT NULL,
+  `srid` INT DEFAULT 0,
+  `toid` INT DEFAULT 0,
+  `vehicleid` INT DEFAULT 0
+);
+
+CREATE TABLE `myac_persons` (
+  `clientid` INT DEFAULT 0,
+  `personid` INT DEFAULT 0
+);
+
+CREATE TABLE `myac_templates` (
+  `TemplateID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `active` SMALLINT DEFAULT 0,
+  `Body` TEXT DEFAULT '',
+  `commtype` INT DEFAULT 0,
+  `days` INT DEFAULT 0,
+  `Title` VARCHAR(255) DEFAULT '',
+  `url` VARCHAR(255) DEFAULT '',
+  `urltitle` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `NCs` (
+  `NCID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `Hidden` SMALLINT DEFAULT 0,
+  `NC` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `NodeSettings` (
+  `SettingName` VARCHAR(255) DEFAULT '',
+  `SettingValue` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `OPs` (
+  `OPID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY
+);
+
+CREATE TABLE `Parts` (
+  `PartID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `AccountID` INT DEFAULT 0,
+  `Allocated` DOUBLE DEFAULT 0,
+  `AltPartID` INT DEFAULT 0,
+  `AltPartID2` INT DEFAULT 0,
+  `AltPartID3` INT DEFAULT 0,
+  `AltPartID4` INT DEFAULT 0,
+  `AltPartID5` INT DEFAULT 0,
+  `AltPartID6` INT DEFAULT 0,
+  `Barcode` VARCHAR(255) DEFAULT '',
+  `CategoryID` INT DEFAULT 0,
+  `Class` VARCHAR(255) DEFAULT '',
+  `COGSAccountID` INT DEFAULT 0,
+  `Comments` TEXT DEFAULT '',
+  `Consignment` SMALLINT DEFAULT 0,
+  `Cost` DECIMAL(15,2) DEFAULT 0,
+  `HaveAlt` INT DEFAULT 0,
+  `HaveComments` INT DEFAULT 0,
+  `Hidden` SMALLINT DEFAULT 0,
+  `LocationID` INT DEFAULT 0,
+  `MaximumStock` DOUBLE DEFAULT 0,
+  `MinimumStock` DOUBLE DEFAULT 0,
+  `Needed` DOUBLE DEFAULT 0,
+  `OnOrder` DOUBLE DEFAULT 0,
+  `Part` VARCHAR(255) DEFAULT '',
+  `PartNumber` VARCHAR(255) DEFAULT '',
+  `PartType` VARCHAR(255) DEFAULT '',
+  `PrefSupplierID` INT DEFAULT 0,
+  `Price1` DECIMAL(15,2) DEFAULT 0,
+  `Price2` DECIMAL(15,2) DEFAULT 0,
+  `Price3` DECIMAL(15,2) DEFAULT 0,
+  `Price4` DECIMAL(15,2) DEFAULT 0,
+  `PurchaseUnits` DOUBLE DEFAULT 0,
+  `QBP` SMALLINT DEFAULT 0,
+  `Quantity` DOUBLE DEFAULT 0,
+  `RebuildJobID` INT DEFAULT 0,
+  `SKU` VARCHAR(255) DEFAULT '',
+  `SubContract` SMALLINT DEFAULT 0,
+  `System` SMALLINT DEFAULT 0,
+  `TaxCodeID` INT DEFAULT 0,
+  `TaxIncluded` SMALLINT DEFAULT 0,
+  `TotalValue` DECIMAL(15,2) DEFAULT 0,
+  `Units` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `PayAlloc` (
+  `AccountID` INT DEFAULT 0,
+  `Amount` DECIMAL(15,2) DEFAULT 0,
+  `JEID` INT DEFAULT 0,
+  `JobID` INT DEFAULT 0,
+  `PaymentID` INT DEFAULT 0,
+  `POID` INT DEFAULT 0
+);
+
+CREATE TABLE `Payments` (
+  `PaymentID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `ABAD` SMALLINT DEFAULT 0,
+  `AccountID` INT DEFAULT 0,
+  `CCT` INT DEFAULT 0,
+  `ClientID` INT DEFAULT 0,
+  `Comments` TEXT DEFAULT '',
+  `CustHol` SMALLINT DEFAULT 0,
+  `CustLSL` SMALLINT DEFAULT 0,
+  `CustRDO` SMALLINT DEFAULT 0,
+  `CustSick` SMALLINT DEFAULT 0,
+  `DepositID` INT DEFAULT 0,
+  `EmployeeFundID` INT DEFAULT 0,
+  `EmployeeID` INT DEFAULT 0,
+  `EmployerFundID` INT DEFAULT 0,
+  `ExcludeDays` SMALLINT DEFAULT 0,
+  `ExtraCodes` VARCHAR(255) DEFAULT '',
+  `FromAccountID` INT DEFAULT 0,
+  `Gross` DECIMAL(15,2) DEFAULT 0,
+  `HolAcc` DOUBLE DEFAULT 0,
+  `HolPaid` DOUBLE DEFAULT 0,
+  `IsFinal` SMALLINT DEFAULT 0,
+  `IsUpdate` INT DEFAULT 0,
+  `JobID` INT DEFAULT 0,
+  `LSLAcc` DOUBLE DEFAULT 0,
+  `LSLPaid` DOUBLE DEFAULT 0,
+  `MediaTypeID` INT DEFAULT 0,
+  `OnHold` SMALLINT DEFAULT 0,
+  `Other` DECIMAL(15,2) DEFAULT 0,
+  `PaymentAmount` DECIMAL(15,2) DEFAULT 0,
+  `PaymentDate` INT DEFAULT 0,
+  `PaymentSurcharge` DECIMAL(15,2) DEFAULT 0,
+  `PFromDate` INT DEFAULT 0,
+  `PHDPY` INT DEFAULT 0,
+  `PLDPY` INT DEFAULT 0,
+  `POID` INT DEFAULT 0,
+  `PRDPY` INT DEFAULT 0,
+  `PSDPY` INT DEFAULT 0,
+  `PSP` DOUBLE DEFAULT 0,
+  `PToDate` INT DEFAULT 0,
+  `RDOAcc` DOUBLE DEFAULT 0,
+  `RDOPaid` DOUBLE DEFAULT 0,
+  `Record` VARCHAR(255) DEFAULT '',
+  `Remainder` DECIMAL(15,2) DEFAULT 0,
+  `SentDate` INT DEFAULT 0,
+  `SickAcc` DOUBLE DEFAULT 0,
+  `SickPaid` DOUBLE DEFAULT 0,
+  `STPStatus` INT DEFAULT 0,
+  `Super` DECIMAL(15,2) DEFAULT 0,
+  `SupplierID` INT DEFAULT 0,
+  `Tax` DECIMAL(15,2) DEFAULT 0,
+  `TransID1` INT DEFAULT 0,
+  `TransID2` INT DEFAULT 0,
+  `TransID3` INT DEFAULT 0,
+  `TransID4` INT DEFAULT 0
+);
+
+CREATE TABLE `PayrollItems` (
+  `PayrollItemID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `AccountID` INT DEFAULT 0,
+  `IsSuper` SMALLINT DEFAULT 0,
+  `IsTax` SMALLINT DEFAULT 0,
+  `PaymentID` INT DEFAULT 0,
+  `PayTypeID` INT DEFAULT 0,
+  `Quantity` DOUBLE DEFAULT 0,
+  `Rate` DECIMAL(15,2) DEFAULT 0,
+  `Total` DECIMAL(15,2) DEFAULT 0
+);
+
+CREATE TABLE `PayTypes` (
+  `PayTypeID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `Deduction` SMALLINT DEFAULT 0,
+  `gross` SMALLINT DEFAULT 0,
+  `PayType` VARCHAR(255) DEFAULT '',
+  `Sequence` INT DEFAULT 0,
+  `System` SMALLINT DEFAULT 0
+);
+
+CREATE TABLE `Permissions` (
+  `Access` VARCHAR(255) DEFAULT '',
+  `PermissionID` INT DEFAULT 0,
+  `UserID` INT DEFAULT 0
+);
+
+CREATE TABLE `POItems` (
+  `POItemID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `POID` INT DEFAULT 0,
+  `PartID` INT DEFAULT 0,
+  `TV` DECIMAL(15,2) DEFAULT 0,
+  `Qty` DOUBLE DEFAULT 0,
+  `UnitPrice` DECIMAL(15,2) DEFAULT 0,
+  `TotalEx` DECIMAL(15,2) DEFAULT 0,
+  `TaxCodeID` INT DEFAULT 0,
+  `TaxRate` DECIMAL(15,2) DEFAULT 0,
+  `TaxAmt` DECIMAL(15,2) DEFAULT 0,
+  `TotalInc` DECIMAL(15,2) DEFAULT 0,
+  `IsSub` SMALLINT DEFAULT 0,
+  `TransID1` INT DEFAULT 0,
+  `TransID2` INT DEFAULT 0,
+  `JobID` INT DEFAULT 0,
+  `ServiceID` INT DEFAULT 0,
+  `Received` DOUBLE DEFAULT 0
+);
+
+CREATE TABLE `POItemText` (
+  `PotID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `POID` INT DEFAULT 0,
+  `POItemID` INT DEFAULT 0,
+  `POItemText` TEXT DEFAULT ''
+);
+
+CREATE TABLE `POs` (
+  `POID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `AuthoriseID` INT DEFAULT 0,
+  `CentreID` INT DEFAULT 0,
+  `Comments` TEXT DEFAULT '',
+  `DeliveryDate` INT DEFAULT 0,
+  `DueDate` INT DEFAULT 0,
+  `Hidden` SMALLINT DEFAULT 0,
+  `LinkJobID` INT DEFAULT 0,
+  `LinkPOID` INT DEFAULT 0,
+  `LinkServiceID` INT DEFAULT 0,
+  `NavSentDate` INT DEFAULT 0,
+  `OrderDate` INT DEFAULT 0,
+  `Paid` DECIMAL(15,2) DEFAULT 0,
+  `PODate` INT DEFAULT 0,
+  `PORef` VARCHAR(255) DEFAULT '',
+  `POTaxAmt` DECIMAL(15,2) DEFAULT 0,
+  `POTerms` VARCHAR(255) DEFAULT '',
+  `POTotalEx` DECIMAL(15,2) DEFAULT 0,
+  `POTotalInc` DECIMAL(15,2) DEFAULT 0,
+  `POType` VARCHAR(255) DEFAULT '',
+  `Repeat` INT DEFAULT 0,
+  `RepeatDate` INT DEFAULT 0,
+  `RIT` SMALLINT DEFAULT 0,
+  `Sent` SMALLINT DEFAULT 0,
+  `SentDate` INT DEFAULT 0,
+  `SupplierID` INT DEFAULT 0,
+  `TransactionID` INT DEFAULT 0
+);
+
+CREATE TABLE `Promotions` (
+  `PromotionID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `Code` VARCHAR(255) DEFAULT '',
+  `EndDate` INT DEFAULT 0,
+  `Hidden` SMALLINT DEFAULT 0,
+  `Promotion` VARCHAR(255) DEFAULT '',
+  `StartDate` INT DEFAULT 0,
+  `System` SMALLINT DEFAULT 0
+);
+
+CREATE TABLE `ReconcileItems` (
+  `ReconcileID` INT DEFAULT 0,
+  `TransactionID` INT DEFAULT 0
+);
+
+CREATE TABLE `Reconciles` (
+  `ReconcileID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `AccountID` INT DEFAULT 0,
+  `AdjustEntryID` INT DEFAULT 0,
+  `CBal` DECIMAL(15,2) DEFAULT 0,
+  `ChargesEntryID` INT DEFAULT 0,
+  `EarningsEntryID` INT DEFAULT 0,
+  `OBal` DECIMAL(15,2) DEFAULT 0,
+  `OnHold` SMALLINT DEFAULT 0,
+  `ReconcileDate` INT DEFAULT 0,
+  `StatementNo` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `Refers` (
+  `ReferID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `ClientID` INT DEFAULT 0,
+  `JobID` INT DEFAULT 0,
+  `ReferAmount` DECIMAL(15,2) DEFAULT 0,
+  `ReferDate` INT DEFAULT 0,
+  `ReferType` VARCHAR(255) DEFAULT '',
+  `RewardID` INT DEFAULT 0
+);
+
+CREATE TABLE `Rewards` (
+  `RewardID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `RewardAmount` DECIMAL(15,2) DEFAULT 0,
+  `RewardCom` VARCHAR(255) DEFAULT '',
+  `RewardDate` INT DEFAULT 0,
+  `RewardText` TEXT DEFAULT '',
+  `RewardTitle` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `ServiceItems` (
+  `ItemID` INT DEFAULT 0,
+  `ItemType` VARCHAR(255) DEFAULT '',
+  `ServiceID` INT DEFAULT 0
+);
+
+CREATE TABLE `ServiceParts` (
+  `PartID` INT DEFAULT 0,
+  `Quantity` DOUBLE DEFAULT 0,
+  `ServiceID` INT DEFAULT 0
+);
+
+CREATE TABLE `ServiceReminders` (
+  `ServiceReminderID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `ClientID` INT DEFAULT 0,
+  `Converted` SMALLINT DEFAULT 0,
+  `DateOn` INT DEFAULT 0,
+  `Ks` INT DEFAULT 0,
+  `Months` INT DEFAULT 0,
+  `OdoOn` INT DEFAULT 0,
+  `ServiceID` INT DEFAULT 0,
+  `VehicleID` INT DEFAULT 0
+);
+
+CREATE TABLE `Services` (
+  `ServiceID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `AccountID` INT DEFAULT 0,
+  `CategoryID` INT DEFAULT 0,
+  `Code` VARCHAR(255) DEFAULT '',
+  `Comments` TEXT DEFAULT '',
+  `EstHours` DOUBLE DEFAULT 0,
+  `FixedPrice` SMALLINT DEFAULT 0,
+  `FollowOnKs` INT DEFAULT 0,
+  `FollowOnMonths` INT DEFAULT 0,
+  `FollowOnServiceID` INT DEFAULT 0,
+  `HaveComments` INT DEFAULT 0,
+  `Hidden` SMALLINT DEFAULT 0,
+  `HideHoursDefault` SMALLINT DEFAULT 0,
+  `LoyaltyTrigger` SMALLINT DEFAULT 0,
+  `LRSID` INT DEFAULT 0,
+  `MyAC` SMALLINT DEFAULT 0,
+  `PointCost` INT DEFAULT 0,
+  `PointsPerDollar` INT DEFAULT 0,
+  `Price1` DECIMAL(15,2) DEFAULT 0,
+  `Price2` DECIMAL(15,2) DEFAULT 0,
+  `Price3` DECIMAL(15,2) DEFAULT 0,
+  `RSAIssueMonths` INT DEFAULT 0,
+  `RSATrigger` SMALLINT DEFAULT 0,
+  `Service` VARCHAR(255) DEFAULT '',
+  `System` SMALLINT DEFAULT 0,
+  `TaxCodeID` INT DEFAULT 0,
+  `TaxIncluded` SMALLINT DEFAULT 0
+);
+
+CREATE TABLE `ServiceSchedules` (
+  `ServiceScheduleID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `JobID` INT DEFAULT 0,
+  `ServiceID` INT DEFAULT 0,
+  `ServiceOdo` INT DEFAULT 0,
+  `VehicleID` INT DEFAULT 0
+);
+
+CREATE TABLE `SMs` (
+  `SMID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `Hidden` SMALLINT DEFAULT 0,
+  `SM` VARCHAR(255) DEFAULT '',
+  `SMDate` INT DEFAULT 0
+);
+
+CREATE TABLE `SMSLog` (
+  `SMSLogID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `ClientID` INT DEFAULT 0,
+  `IsReply` SMALLINT DEFAULT 0,
+  `Message` TEXT DEFAULT '',
+  `Messages` INT DEFAULT 0,
+  `Mobile` VARCHAR(255) DEFAULT '',
+  `SentDate` INT DEFAULT 0,
+  `SupplierID` INT DEFAULT 0,
+  `VehicleID` INT DEFAULT 0
+);
+
+CREATE TABLE `SMSs` (
+  `SMSID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `Message` TEXT DEFAULT '',
+  `Title` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `Sources` (
+  `SourceID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `Source` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `SReps` (
+  `LinkID` INT DEFAULT 0,
+  `RepType` VARCHAR(255) DEFAULT '',
+  `RepValue` VARCHAR(255) DEFAULT '',
+  `SRepDT` DATETIME DEFAULT NULL
+);
+
+CREATE TABLE `STInventory` (
+  `Counted` DOUBLE DEFAULT 0,
+  `PartID` INT DEFAULT 0,
+  `QDiff` DOUBLE DEFAULT 0,
+  `STAllocated` DOUBLE DEFAULT 0,
+  `STCost` DECIMAL(15,2) DEFAULT 0,
+  `StockTakeID` INT DEFAULT 0,
+  `STQuantity` DOUBLE DEFAULT 0,
+  `VDiff` DECIMAL(15,2) DEFAULT 0
+);
+
+CREATE TABLE `StockTakes` (
+  `StockTakeID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `Description` TEXT DEFAULT '',
+  `EndDate` INT DEFAULT 0,
+  `StartDate` INT DEFAULT 0,
+  `TransID1` INT DEFAULT 0,
+  `TransID2` INT DEFAULT 0,
+  `Variation` DECIMAL(15,2) DEFAULT 0
+);
+
+CREATE TABLE `Suppliers` (
+  `SupplierID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `ABN` VARCHAR(255) DEFAULT '',
+  `AccountNumber` VARCHAR(255) DEFAULT '',
+  `Address` VARCHAR(255) DEFAULT '',
+  `BankAccountName` VARCHAR(255) DEFAULT '',
+  `BankAccountNumber` VARCHAR(255) DEFAULT '',
+  `BankBSB` VARCHAR(255) DEFAULT '',
+  `BankName` VARCHAR(255) DEFAULT '',
+  `BillingAddress` VARCHAR(255) DEFAULT '',
+  `BillingPostCode` VARCHAR(255) DEFAULT '',
+  `BillingState` VARCHAR(255) DEFAULT '',
+  `BillingSuburb` VARCHAR(255) DEFAULT '',
+  `CapNo` VARCHAR(255) DEFAULT '',
+  `CategoryID` INT DEFAULT 0,
+  `Code` VARCHAR(255) DEFAULT '',
+  `Comments` TEXT DEFAULT '',
+  `Contact` VARCHAR(255) DEFAULT '',
+  `CType` VARCHAR(255) DEFAULT '',
+  `CurrentBalance` DECIMAL(15,2) DEFAULT 0,
+  `CurrentCashBalance` DECIMAL(15,2) DEFAULT 0,
+  `Email` VARCHAR(255) DEFAULT '',
+  `Fax` VARCHAR(255) DEFAULT '',
+  `FullSupplier` VARCHAR(255) DEFAULT '',
+  `HaveComments` INT DEFAULT 0,
+  `Hidden` SMALLINT DEFAULT 0,
+  `OrderPhone` VARCHAR(255) DEFAULT '',
+  `Phone` VARCHAR(255) DEFAULT '',
+  `PostCode` VARCHAR(255) DEFAULT '',
+  `State` VARCHAR(255) DEFAULT '',
+  `SubOfID` INT DEFAULT 0,
+  `Suburb` VARCHAR(255) DEFAULT '',
+  `Supplier` VARCHAR(255) DEFAULT '',
+  `System` SMALLINT DEFAULT 0,
+  `Terms` VARCHAR(255) DEFAULT '',
+  `UseAddress` SMALLINT DEFAULT 0,
+  `UseParent` SMALLINT DEFAULT 0,
+  `Web` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `Tasks` (
+  `TaskID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `CheckListID` INT DEFAULT 0,
+  `CompletionNotes` TEXT DEFAULT '',
+  `CreatorID` INT DEFAULT 0,
+  `DoneID` INT DEFAULT 0,
+  `Email` VARCHAR(255) DEFAULT '',
+  `EndDT` DATETIME DEFAULT NULL,
+  `ExWeekend` SMALLINT DEFAULT 0,
+  `FileLink` VARCHAR(255) DEFAULT '',
+  `ForID` INT DEFAULT 0,
+  `ItemType` INT DEFAULT 0,
+  `LinkID` INT DEFAULT 0,
+  `Method` VARCHAR(255) DEFAULT '',
+  `Mobile` VARCHAR(255) DEFAULT '',
+  `Remind` INT DEFAULT 0,
+  `RemindDT` DATETIME DEFAULT NULL,
+  `Repeat` INT DEFAULT 0,
+  `RepeatID` INT DEFAULT 0,
+  `Sent` SMALLINT DEFAULT 0,
+  `Snooze` SMALLINT DEFAULT 0,
+  `SnoozeDT` DATETIME DEFAULT NULL,
+  `StartDT` DATETIME DEFAULT NULL,
+  `Status` INT DEFAULT 0,
+  `System` SMALLINT DEFAULT 0,
+  `TaskNotes` TEXT DEFAULT '',
+  `TaskTitle` VARCHAR(255) DEFAULT '',
+  `TaskType` INT DEFAULT 0,
+  `UID` INT DEFAULT 0
+);
+
+CREATE TABLE `TaxCodes` (
+  `TaxCodeID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `AccountID` INT DEFAULT 0,
+  `Description` TEXT DEFAULT '',
+  `Hidden` SMALLINT DEFAULT 0,
+  `Rate` DECIMAL(15,2) DEFAULT 0,
+  `System` SMALLINT DEFAULT 0,
+  `TaxCode` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `TCL` (
+  `ChecklistItemID` INT DEFAULT 0,
+  `TaskID` INT DEFAULT 0
+);
+
+CREATE TABLE `TechCost` (
+  `TechCostID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `AccountID` INT DEFAULT 0
+);
+
+CREATE TABLE `TechTime` (
+  `TechTimeID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY
+);
+
+CREATE TABLE `TechTime2` (
+  `EmployeeID` INT DEFAULT 0,
+  `JobID` INT DEFAULT 0,
+  `TheDate` INT DEFAULT 0,
+  `TheTime` INT DEFAULT 0
+);
+
+CREATE TABLE `TechTime3` (
+  `EmployeeID` INT DEFAULT 0,
+  `Hours` DOUBLE DEFAULT 0,
+  `TheDate` INT DEFAULT 0
+);
+
+CREATE TABLE `TextItems` (
+  `TextItemID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `Active` SMALLINT DEFAULT 0,
+  `Class` VARCHAR(255) DEFAULT '',
+  `Description` TEXT DEFAULT '',
+  `Hidden` SMALLINT DEFAULT 0,
+  `JobID` INT DEFAULT 0,
+  `System` SMALLINT DEFAULT 0,
+  `Title` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `Times` (
+  `TimeID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `CalcTime` INT DEFAULT 0,
+  `EmployeeID` INT DEFAULT 0,
+  `TimeOff` DATETIME DEFAULT NULL,
+  `TimeOn` DATETIME DEFAULT NULL
+);
+
+CREATE TABLE `Transactions` (
+  `TransactionID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `BaseID` INT DEFAULT 0,
+  `IsAccrual` SMALLINT DEFAULT 0,
+  `IsCash` SMALLINT DEFAULT 0,
+  `MimicID` INT DEFAULT 0,
+  `OtherID` INT DEFAULT 0,
+  `OtherType` VARCHAR(255) DEFAULT '',
+  `ParentID` INT DEFAULT 0,
+  `PaymentID` INT DEFAULT 0,
+  `Proportion` DOUBLE DEFAULT 0,
+  `ReconcileID` INT DEFAULT 0,
+  `TransAccID` INT DEFAULT 0,
+  `TransAmount` DECIMAL(15,2) DEFAULT 0,
+  `TransDate` INT DEFAULT 0,
+  `TransLinkID` INT DEFAULT 0,
+  `TransRef` VARCHAR(255) DEFAULT '',
+  `TransType` INT DEFAULT 0
+);
+
+CREATE TABLE `Users` (
+  `UserID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `Hidden` SMALLINT DEFAULT 0,
+  `Password` VARCHAR(255) DEFAULT '',
+  `Username` VARCHAR(255) DEFAULT '',
+  `Usertype` VARCHAR(255) DEFAULT ''
+);
+
+CREATE TABLE `Vehicles` (
+  `VehicleID` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `Aircon` SMALLINT DEFAULT 0,
+  `Auto` SMALLINT DEFAULT 0,
+  `AutoType` VARCHAR(255) DEFAULT '',
+  `BuildDate` INT DEFAULT 0,
+  `ClientID` INT DEFAULT 0,
+  `Colour` VARCHAR(255) DEFAULT '',
+  `Comments` TEXT DEFAULT '',
+  `Cylinders` VARCHAR(255) DEFAULT '',
+  `DeliveryDate` INT DEFAULT 0,
+  `Doors` VARCHAR(255) DEFAULT '',
+  `Driver` VARCHAR(255) DEFAULT '',
+  `DriverContact` VARCHAR(255) DEFAULT '',
+  `DSG` SMALLINT DEFAULT 0,
+  `DueMonths` VARCHAR(255) DEFAULT '',
+  `EFI` SMALLINT DEFAULT 0,
+  `EFIType` VARCHAR(255) DEFAULT '',
+  `EngineCap` VARCHAR(255) DEFAULT '',
+  `EngineHours` INT DEFAULT 0,
+  `EngineNumber` VARCHAR(255) DEFAULT '',
+  `EngineType` VARCHAR(255) DEFAULT '',
+  `EV` SMALLINT DEFAULT 0,
+  `EVType` VARCHAR(255) DEFAULT '',
+  `FirstDate` INT DEFAULT 0,
+  `Fleet` SMALLINT DEFAULT 0,
+  `FleetNo` VARCHAR(255) DEFAULT '',
+  `FleetStartOdo` INT DEFAULT 0,
+  `FuelType` VARCHAR(255) DEFAULT '',
+  `GMV` VARCHAR(255) DEFAULT '',
+  `HaveComments` INT DEFAULT 0,
+  `Hidden` SMALLINT DEFAULT 0,
+  `IgnitionKey` VARCHAR(255) DEFAULT '',
+  `LastOdoEditDate` INT DEFAULT 0,
+  `LastServiceDate` INT DEFAULT 0,
+  `LastServiceOdo` INT DEFAULT 0,
+  `LastServiceType` VARCHAR(255) DEFAULT '',
+  `Loan` SMALLINT DEFAULT 0,
+  `Make` VARCHAR(255) DEFAULT '',
+  `MakeModelID` INT DEFAULT 0,
+  `Model` VARCHAR(255) DEFAULT '',
+  `ModelCode` VARCHAR(255) DEFAULT '',
+  `Month` VARCHAR(255) DEFAULT '',
+  `NavVehicleID` INT DEFAULT 0,
+  `NextServiceDate` INT DEFAULT 0,
+  `NextServiceOdo` INT DEFAULT 0,
+  `NextServiceType` VARCHAR(255) DEFAULT '',
+  `NextWarrantDate` INT DEFAULT 0,
+  `Odometer` INT DEFAULT 0,
+  `Power` SMALLINT DEFAULT 0,
+  `RadioPIN` VARCHAR(255) DEFAULT '',
+  `Registration` VARCHAR(255) DEFAULT '',
+  `RegoCheckDate` INT DEFAULT 0,
+  `RegState` VARCHAR(255) DEFAULT '',
+  `RSAFirstDate` INT DEFAULT 0,
+  `RSAFromDate` INT DEFAULT 0,
+  `RSANumber` VARCHAR(255) DEFAULT '',
+  `RSAToDate` INT DEFAULT 0,
+  `SeatingCap` VARCHAR(255) DEFAULT '',
+  `SecCode` VARCHAR(255) DEFAULT '',
+  `Series` VARCHAR(255) DEFAULT '',
+  `System` SMALLINT DEFAULT 0,
+  `Trans` VARCHAR(255) DEFAULT '',
+  `Type` VARCHAR(255) DEFAULT '',
+  `TyreSizes` VARCHAR(255) DEFAULT '',
+  `TyreSizesRear` VARCHAR(255) DEFAULT '',
+  `VABS` SMALLINT DEFAULT 0,
+  `VINNumber` VARCHAR(255) DEFAULT '',
+  `Year` VARCHAR(255) DEFAULT ''
+);
+
+-- ---------------------------------------------------------------------------------------------
+-- Rows the program reads at start and never writes itself.
+-- ---------------------------------------------------------------------------------------------
+
+-- Info: DBID names this database (GetDBID). MyMD5 salts every password and permission hash with
+-- its first and last five characters, so each database gets its own.
+INSERT INTO `Info` (`DBID`) VALUES (UPPER(REPLACE(UUID(), '-', '')));
+
+-- Control: the one settings row (GetControlVariables_ reads row 0; every column keeps its
+-- default). TaxCodeID 1 is the default tax code below. Security holds MyMD5("Disabled"), which the
+-- program reads as security off: a new database has no users, and users are made in the program
+-- (Lists, Users). Any other value turns the login on (LocalLogin, LocalLoginForm).
+INSERT INTO `Control` (`ControlID`, `TaxCodeID`, `Security`)
+SELECT 1, 1, UPPER(MD5(CONCAT(LEFT(`DBID`, 5), 'Disabled', RIGHT(`DBID`, 5)))) FROM `Info`;
+
+-- AccountTypes: InitAccounts looks the names up (a missing name throws); the reports use the IDs
+-- (1 Bank, 2 Credit Card, 3 Other Current Asset, 4 Fixed Asset, 5 Accounts Payable, 6 Other
+-- Current Liability, 8 to 12 profit and loss, 13 Accounts Receivable). DB accounts hold their
+-- balance negated (AccountDetailsForm, BankingForm).
+INSERT INTO `AccountTypes` (`AccountTypeID`, `AccountType`, `DBCR`) VALUES
+ (1, 'Bank', 'DB'),
+ (2, 'Credit Card', 'CR'),
+ (3, 'Other Current Asset', 'DB'),
+ (4, 'Fixed Asset', 'DB'),
+ (5, 'Accounts Payable', 'CR'),
+ (6, 'Other Current Liability', 'CR'),
+ (7, 'Equity', 'CR'),
+ (8, 'Income', 'CR'),
+ (9, 'Cost Of Goods Sold', 'DB'),
+ (10, 'Expense', 'DB'),
+ (11, 'Other Income', 'CR'),
+ (12, 'Other Expense', 'DB'),
+ (13, 'Accounts Receivable', 'DB'),
+ (14, 'Long Term Liability', 'CR');
+
+-- Accounts: InitAccounts makes the system accounts, but stops with an error while the table is
+-- empty. These two are system accounts it looks for by name; InvUtilForm files its part
+-- accounts under parents 9 (Parts, Income) and 12 (Cost Of Goods Sold).
+INSERT INTO `Accounts` (`AccountID`, `Account`, `FullAccount`, `AccountTypeID`, `SubOfID`, `System`) VALUES
+ (9, 'Parts', 'Parts', 8, 0, 1),
+ (12, 'Cost Of Goods Sold', 'Cost Of Goods Sold', 9, 0, 1);
+
+-- TaxCodes: the Setup routines give their services and parts tax code 1; InitAccounts looks up
+-- the system code CAP.
+INSERT INTO `TaxCodes` (`TaxCodeID`, `TaxCode`, `Description`, `Rate`, `System`) VALUES
+ (1, 'GST', 'Goods and services tax', 10, 1),
+ (2, 'CAP', 'Capital acquisitions', 10, 1);
+
+-- PayTypes: InitPayroll and SetupPayrollSpecial stop with an error while the table is empty;
+-- InitPayroll looks these names up. The super reports read employer super as pay type 23 and
+-- employee super as 24.
+INSERT INTO `PayTypes` (`PayTypeID`, `PayType`, `Deduction`, `System`, `Sequence`) VALUES
+ (1, 'Sick pay', 0, 1, 1),
+ (2, 'Holiday pay', 0, 1, 2),
+ (3, 'Rostered Days Off', 0, 1, 3),
+ (4, 'Long Service Leave', 0, 1, 4),
+ (5, 'Income tax', 1, 1, 5),
+ (23, 'Employer super contribution', 1, 1, 6),
+ (24, 'Employee super contribution', 1, 1, 7);
