@@ -14,5 +14,8 @@ if [ ${#need[@]} -gt 0 ]; then
   DEBIAN_FRONTEND=noninteractive $SUDO apt-get install -y -qq "${need[@]}" >/dev/null
 fi
 
+# The program's local database (MariaDB).
+bash scripts/db.sh
+
 # The stand-in servers (certificate, host names, database account); started here once built.
 bash scripts/server.sh
