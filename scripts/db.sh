@@ -100,3 +100,9 @@ if [ "$write_ini" = 1 ]; then
   mv "$INI.new" "$INI"
   echo "db.sh: credentials for $DB written to $INI"
 fi
+
+# The site's mail settings point at the SMTP stand-in of scripts/server.sh when none are set.
+if [ -f "$INI" ] && ! grep -q '^\[Config\]' "$INI"; then
+  printf '[Config]\nMailServer=relay.example\nSMTPPort=587\nSMTPUser=%s\nSMTPPass=%s\n' "$NAME" "$NAME" >> "$INI"
+  echo "db.sh: mail settings for the SMTP stand-in written to $INI"
+fi
