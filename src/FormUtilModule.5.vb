@@ -328,7 +328,7 @@ Partial Module FormUtilModule
                           Optional MediaTypeID As Integer = 0)
         If CheckAccess(eForm.Entries) Then
             If id = 0 Then
-                DoForm(PickMode.PM_Transfers, 0, {"FromAccountID", FromAID, "AcountID", ToAID, "PaymentAmount", PaymentAmount, "MediaTypeID", MediaTypeID})
+                DoForm(PickMode.PM_Transfers, 0, {"FromAccountID", FromAID, "AccountID", ToAID, "PaymentAmount", PaymentAmount, "MediaTypeID", MediaTypeID})
             Else
                 DoForm(PickMode.PM_Transfers, id)
             End If
