@@ -50,6 +50,7 @@ Public Class JournalEntryForm
             RepeatCheck.Checked = True
             FindComboNumberValue(RepeatCombo, GetInteger(Repeat.Text))
         End If
+        ShowRepeat()
 
         If EntryDate.Text = "" Then EntryDate.Text = Date.Now.ToString("dd/MM/yy")
 
@@ -226,6 +227,10 @@ Public Class JournalEntryForm
     End Sub
 
     Private Sub RepeatCheck_CheckedChanged(sender As Object, e As EventArgs) Handles RepeatCheck.CheckedChanged
+        ShowRepeat()
+    End Sub
+
+    Private Sub ShowRepeat()
         RepeatCombo.Enabled = RepeatCheck.Checked
         RepeatDate.Enabled = RepeatCheck.Checked
         ChangeRepeatDateBut.Enabled = RepeatCheck.Checked
