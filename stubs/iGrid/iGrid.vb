@@ -159,7 +159,7 @@ Namespace TenTec.Windows.iGridLib
             End Get
             Set(value As Boolean)
                 _readOnly = value
-                If value Then CancelEdit()
+                If value Then EndEdit()
             End Set
         End Property
 
@@ -394,7 +394,7 @@ Namespace TenTec.Windows.iGridLib
         End Function
 
         Private Sub Detach(r As iGRow)
-            If _editRow Is r Then CancelEdit()
+            If _editRow Is r Then EndEdit()
             r.Grid = Nothing
             r.IndexValue = -1
             r.VisPos = -1
@@ -413,7 +413,7 @@ Namespace TenTec.Windows.iGridLib
         End Sub
 
         Friend Sub ClearRows()
-            CancelEdit()
+            EndEdit()
             For Each r As iGRow In RowList.ToArray()
                 Detach(r)
             Next
@@ -442,7 +442,7 @@ Namespace TenTec.Windows.iGridLib
         End Function
 
         Private Sub ForgetCol(c As iGCol)
-            If _editCol Is c Then CancelEdit()
+            If _editCol Is c Then EndEdit()
             If _curCol Is c Then _curCol = Nothing
             If _treeCol Is c Then _treeCol = Nothing
             _merged.Remove(c)
@@ -1305,9 +1305,9 @@ Namespace TenTec.Windows.iGridLib
                 Dim a As New iGColHdrClickEventArgs With {.RowIndex = h.HdrRow, .ColIndex = h.Col.Index}
                 RaiseEvent ColHdrClick(Me, a)
                 If a.DoDefault AndAlso e.Button = MouseButtons.Left AndAlso h.Col.Grid Is Me AndAlso h.Col.SortType <> iGSortType.None Then SortByHeader(h.Col)
-            ElseIf h.Area = HitArea.Cell AndAlso _down.Area = HitArea.Cell AndAlso h.Row Is _down.Row AndAlso h.Col Is _down.Col Then
+            ElseIf h.Area = HitArea.Cell AndAlso _down.Area = HitArea.Cell AndAlso h.Row Is _down.Row AndAlso h.Col Is _down.Col AndAlso e.Button = MouseButtons.Left Then
                 RaiseEvent CellClick(Me, New iGCellClickEventArgs With {.RowIndex = h.Row.Index, .ColIndex = h.Col.Index})
-                If SingleClickEdit AndAlso e.Button = MouseButtons.Left AndAlso Not _dragRaised AndAlso h.Row.Grid Is Me AndAlso h.Col.Grid Is Me Then StartEdit(h.Row, h.Col)
+                If SingleClickEdit AndAlso Not _dragRaised AndAlso h.Row.Grid Is Me AndAlso h.Col.Grid Is Me Then StartEdit(h.Row, h.Col)
             End If
         End Sub
 
@@ -1317,9 +1317,9 @@ Namespace TenTec.Windows.iGridLib
             Dim h As HitInfo = HitTest(e.X, e.Y)
             If h.Area = HitArea.Header Then
                 RaiseEvent ColHdrDoubleClick(Me, New iGColHdrDoubleClickEventArgs With {.ColIndex = h.Col.Index})
-            ElseIf h.Area = HitArea.Cell Then
+            ElseIf h.Area = HitArea.Cell AndAlso e.Button = MouseButtons.Left Then
                 RaiseEvent CellDoubleClick(Me, New iGCellDoubleClickEventArgs With {.RowIndex = h.Row.Index, .ColIndex = h.Col.Index})
-                If Not SingleClickEdit AndAlso e.Button = MouseButtons.Left AndAlso h.Row.Grid Is Me AndAlso h.Col.Grid Is Me Then StartEdit(h.Row, h.Col)
+                If Not SingleClickEdit AndAlso h.Row.Grid Is Me AndAlso h.Col.Grid Is Me Then StartEdit(h.Row, h.Col)
             End If
         End Sub
 
@@ -1564,10 +1564,6 @@ Namespace TenTec.Windows.iGridLib
             End Try
         End Function
 
-        Private Sub CancelEdit()
-            EndEdit()
-        End Sub
-
         Private Sub EndEdit()
             Dim ed As Control = _editor
             If ed Is Nothing Then Return
@@ -1592,7 +1588,7 @@ Namespace TenTec.Windows.iGridLib
             ElseIf e.KeyCode = Keys.Escape Then
                 e.Handled = True
                 e.SuppressKeyPress = True
-                CancelEdit()
+                EndEdit()
             End If
         End Sub
 
