@@ -35,9 +35,7 @@ Namespace TenTec.Windows.iGridLib
 
         Friend ReadOnly RowList As New List(Of iGRow)
         Friend ReadOnly ColList As New List(Of iGCol)
-        Private _treeCol As iGCol
         Private _readOnly As Boolean
-        Private _rowMode As Boolean
         Private _autoResize As Boolean
 
         ' layout
@@ -118,7 +116,6 @@ Namespace TenTec.Windows.iGridLib
         Public ReadOnly Property HScrollBar As New iGScrollBar
         Public ReadOnly Property TreeLines As New iGTreeLines
         Public ReadOnly Property SortObject As New iGSortObject
-
         Public Property ImageList As ImageList
         Public Property FocusRect As Boolean
         Public Property HighlightSelCells As Boolean
@@ -131,27 +128,11 @@ Namespace TenTec.Windows.iGridLib
         Public Property RowResizeMode As iGRowResizeMode
         Public Property SelectionMode As iGSelectionMode
         Public Property AutoHeightRowMode As iGAutoHeightRowMode
-
-        Public ReadOnly Property SelCellsBackColor As Color
-            Get
-                Return SystemColors.Highlight
-            End Get
-        End Property
-        Public ReadOnly Property SelCellsForeColor As Color
-            Get
-                Return SystemColors.HighlightText
-            End Get
-        End Property
-
+        Public ReadOnly Property SelCellsBackColor As Color = SystemColors.Highlight
+        Public ReadOnly Property SelCellsForeColor As Color = SystemColors.HighlightText
         Public Property TreeCol As iGCol
-            Get
-                Return _treeCol
-            End Get
-            Set(value As iGCol)
-                _treeCol = value
-                InvalidateCells()
-            End Set
-        End Property
+        ''' <summary>True selects whole rows; False selects the current cell only.</summary>
+        Public Property RowMode As Boolean
 
         Public Property [ReadOnly] As Boolean
             Get
@@ -160,17 +141,6 @@ Namespace TenTec.Windows.iGridLib
             Set(value As Boolean)
                 _readOnly = value
                 If value Then EndEdit()
-            End Set
-        End Property
-
-        ''' <summary>True selects whole rows; False selects the current cell only.</summary>
-        Public Property RowMode As Boolean
-            Get
-                Return _rowMode
-            End Get
-            Set(value As Boolean)
-                _rowMode = value
-                InvalidateCells()
             End Set
         End Property
 
@@ -444,7 +414,7 @@ Namespace TenTec.Windows.iGridLib
         Private Sub ForgetCol(c As iGCol)
             If _editCol Is c Then EndEdit()
             If _curCol Is c Then _curCol = Nothing
-            If _treeCol Is c Then _treeCol = Nothing
+            If TreeCol Is c Then TreeCol = Nothing
             _merged.Remove(c)
             SortObject.Keys.RemoveAll(Function(k) k.Key Is c)
             c.Grid = Nothing
@@ -899,7 +869,7 @@ Namespace TenTec.Windows.iGridLib
         End Function
 
         Private Function TreeButtonHit(h As HitInfo, x As Integer) As Boolean
-            If h.Col IsNot _treeCol OrElse h.Row.TreeButton = iGTreeButtonState.Hidden OrElse TreeOffset(h.Row) < TreeIndent Then Return False
+            If h.Col IsNot TreeCol OrElse h.Row.TreeButton = iGTreeButtonState.Hidden OrElse TreeOffset(h.Row) < TreeIndent Then Return False
             Dim right As Integer = h.Rect.Left + 2 + TreeOffset(h.Row)
             Return x >= right - TreeIndent AndAlso x < right
         End Function
@@ -912,7 +882,7 @@ Namespace TenTec.Windows.iGridLib
                 Return
             End If
             If ShownButton(_editRow, _editCol) = 2 Then rc.Width -= ButtonRect(rc).Width + 1
-            If _editCol Is _treeCol Then
+            If _editCol Is TreeCol Then
                 rc.X += TreeOffset(_editRow)
                 rc.Width -= TreeOffset(_editRow)
             End If
@@ -1001,7 +971,7 @@ Namespace TenTec.Windows.iGridLib
 
         Private Sub DrawCell(g As Graphics, r As iGRow, c As iGCol, rect As Rectangle)
             Dim current As Boolean = r Is _curRow AndAlso c Is _curCol
-            Dim sel As Boolean = r.IsSelected AndAlso (_rowMode OrElse current) AndAlso HighlightSelCells
+            Dim sel As Boolean = r.IsSelected AndAlso (RowMode OrElse current) AndAlso HighlightSelCells
             Dim back As Color = If(sel, SelCellsBackColor, ResolveColor(r, c, "BackColor", BackColor))
             Dim fore As Color = If(sel, SelCellsForeColor, ResolveColor(r, c, "ForeColor", ForeColor))
             Using b As New SolidBrush(back)
@@ -1009,7 +979,7 @@ Namespace TenTec.Windows.iGridLib
             End Using
             RaiseEvent CellDynamicStringFormat(Me, New iGCellDynamicStringFormatEventArgs)
             Dim inner As Rectangle = Rectangle.Inflate(rect, -2, 0)
-            If c Is _treeCol Then
+            If c Is TreeCol Then
                 Dim off As Integer = TreeOffset(r)
                 If r.TreeButton <> iGTreeButtonState.Hidden AndAlso off >= TreeIndent Then
                     Dim box As New Rectangle(inner.Left + off - TreeIndent + 3, rect.Top + (rect.Height - 9) \ 2, 9, 9)
@@ -1158,7 +1128,7 @@ Namespace TenTec.Windows.iGridLib
         Private Sub SetCurrent(r As iGRow, c As iGCol, Optional mods As Keys = Keys.None)
             If _editor IsNot Nothing AndAlso (r IsNot _editRow OrElse c IsNot _editCol) AndAlso Not CommitEdit() Then Return
             Dim changed As Boolean = r IsNot _curRow OrElse c IsNot _curCol
-            Dim multi As Boolean = _rowMode AndAlso SelectionMode <> iGSelectionMode.One
+            Dim multi As Boolean = RowMode AndAlso SelectionMode <> iGSelectionMode.One
             If r Is Nothing Then
                 changed = ClearSelection() OrElse changed
                 _anchor = Nothing
@@ -1203,7 +1173,7 @@ Namespace TenTec.Windows.iGridLib
             _searchTime = Date.Now
             _searchText &= ch
             EnsureLayout()
-            Dim col As iGCol = If(_curCol, If(_treeCol, FirstVisibleCol()))
+            Dim col As iGCol = If(_curCol, If(TreeCol, FirstVisibleCol()))
             Dim n As Integer = _visRows.Count
             If n = 0 OrElse col Is Nothing Then Return
             Dim start As Integer = If(SearchAsType.StartFromCurRow AndAlso _curRow IsNot Nothing, Math.Max(0, _curRow.VisPos), 0)

@@ -41,11 +41,8 @@ Namespace TenTec.Windows.iGridLib
         Public Property MinWidth As Integer
         Public Property SortType As iGSortType
         Public Property Tag As Object
-
         Public ReadOnly Property CellStyle As New iGCellStyle
-
         Public ReadOnly Property ColHdrStyle As New iGColHdrStyle
-
         Public ReadOnly Property Index As Integer
             Get
                 Return IndexValue
@@ -113,9 +110,7 @@ Namespace TenTec.Windows.iGridLib
         Public Property Tag As Object
         Public Property TreeButton As iGTreeButtonState
         Public Property Sortable As Boolean
-
         Public ReadOnly Property CellStyle As New iGCellStyle
-
         Public ReadOnly Property Cells As iGRowCellCollection
 
         Friend Function GetData(col As iGCol, create As Boolean) As iGCellData
@@ -542,7 +537,6 @@ Namespace TenTec.Windows.iGridLib
 
         Public Property Height As Integer
         Public Property NormalCellHeight As Integer
-
         Public Property CellStyle As iGCellStyle
             Get
                 Return _cellStyle
@@ -573,7 +567,6 @@ Namespace TenTec.Windows.iGridLib
         Public Property AllowMoving As Boolean
         Public Property AllowSizing As Boolean
         Public Property SortType As iGSortType
-
         Public Property CellStyle As iGCellStyle
             Get
                 Return _cellStyle
@@ -754,9 +747,7 @@ Namespace TenTec.Windows.iGridLib
         Public Property AutoHeightEvents As iGAutoHeightEvents
         Public Property BackColor As Color
         Public Property ForeColor As Color
-
         Public ReadOnly Property Cells As iGColHdrCellCollection
-
         Public ReadOnly Property Rows As iGHeaderRowCollection
 
         ''' <summary>The height of all header rows together; setting it shares it among the rows.</summary>
@@ -880,9 +871,7 @@ Namespace TenTec.Windows.iGridLib
         End Function
 
         Public ReadOnly Property Cells As iGFooterCellCollection
-
         Public ReadOnly Property Rows As iGFooterRowCollection
-
         Public Property Visible As Boolean
             Get
                 Return _visible
