@@ -8,7 +8,5 @@ gcc -Wall -O2 -shared -fPIC -o stubs/native/bin/libwinstandin.so stubs/native/wi
 for p in stubs/*/*.vbproj; do
   dotnet build "$p" -nologo -v q -clp:ErrorsOnly
 done
-# The program does not compile yet (see README, "Building"): its error count is shown, not enforced.
-errs=$(dotnet build src/Automation.vbproj -nologo -v q -clp:ErrorsOnly 2>&1 | grep -c ' error BC' || true)
-echo "program: $errs compile error lines"
+dotnet build src/Automation.vbproj -nologo -v q -clp:ErrorsOnly
 dotnet build tests/Automation.Tests/Automation.Tests.vbproj -nologo -v q -clp:ErrorsOnly

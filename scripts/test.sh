@@ -3,8 +3,13 @@
 set -uo pipefail
 cd "$(dirname "$0")/.."
 export MONO_IOMAP=all
-runner=~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe
-out=$(xvfb-run -a mono "$runner" tests/Automation.Tests/bin/Debug/net48/Automation.Tests.dll 2>&1)
+# A fresh database for each run; the tests run from their own folder, where the program and its
+# files are, with the runner copied beside them (Application.StartupPath is the runner's folder).
+bash scripts/db.sh --fresh
+bin=tests/Automation.Tests/bin/Debug/net48
+cp src/bin/Debug/net48/Automation.ini "$bin/"
+cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.* "$bin/"
+out=$(cd "$bin" && xvfb-run -a mono xunit.console.exe Automation.Tests.dll -noshadow -noappdomain 2>&1)
 rc=$?
 echo "$out"
 line=$(echo "$out" | grep -E 'Total: [0-9]+' | tail -1)

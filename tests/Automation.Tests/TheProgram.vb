@@ -1,0 +1,142 @@
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>Every test class is in this collection, whose end stops the program's UI thread.</summary>
+<CollectionDefinition("Program")>
+Public Class ProgramCollection
+    Implements ICollectionFixture(Of ProgramEnd)
+End Class
+
+Public Class ProgramEnd
+    Implements IDisposable
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Invoker IsNot Nothing Then Invoker.Invoke(Sub() Application.ExitThread())
+        UiThread?.Join(10000)
+    End Sub
+End Class
+
+''' <summary>
+''' The program as the tests drive it: one UI thread with a message loop, started once as Sub Main
+''' starts it (saved credentials, connect, DoSetup, MainForm), and the modal windows that the code
+''' opens on the way answered as a user would answer them.
+''' </summary>
+Friend Module TheProgram
+    Friend Invoker As Control
+    Friend UiThread As Thread
+    Private ReadOnly Answers As New List(Of Func(Of Form, Boolean))
+
+    ''' <summary>The text of each modal window that the tests closed, oldest first.</summary>
+    Public ReadOnly Seen As New List(Of String)
+
+    Private Sub Start()
+        If Invoker IsNot Nothing Then Exit Sub
+        Dim Ready As New ManualResetEventSlim()
+        Dim T As New Thread(Sub()
+                                Invoker = New Control()
+                                Invoker.CreateControl()
+                                Dim Tick As New System.Windows.Forms.Timer With {.Interval = 50}
+                                AddHandler Tick.Tick, AddressOf AnswerModals
+                                Tick.Start()
+                                Ready.Set()
+                                Application.Run()
+                            End Sub)
+        UiThread = T
+        T.SetApartmentState(ApartmentState.STA)
+        T.IsBackground = True
+        T.Start()
+        Ready.Wait()
+        Ui(Sub()
+               If Not MySQLLoadCredentials() OrElse Not MySQLConnect(False) Then Throw New Exception("No database: run scripts/db.sh")
+               DoSetup()
+               Dim M As New MainForm
+               M.Show()
+           End Sub)
+    End Sub
+
+    ''' <summary>Runs the code on the program's UI thread and waits for it.</summary>
+    Public Function Ui(Of T)(F As Func(Of T)) As T
+        Start()
+        Return CType(Invoker.Invoke(F), T)
+    End Function
+
+    Public Sub Ui(A As Action)
+        Ui(Function()
+               A()
+               Return True
+           End Function)
+    End Sub
+
+    ''' <summary>
+    ''' The next modal windows are answered by these, in turn: each gets the window and returns True
+    ''' once it has closed it. A window that no answer takes is closed by its accept button.
+    ''' </summary>
+    Public Sub Answer(ParamArray A() As Func(Of Form, Boolean))
+        SyncLock Answers
+            Answers.AddRange(A)
+        End SyncLock
+    End Sub
+
+    ''' <summary>An answer that clicks the button with this text.</summary>
+    Public Function Click(Text As String) As Func(Of Form, Boolean)
+        Return Function(F)
+                   Dim B = AllControls(F).OfType(Of Button).FirstOrDefault(Function(x) x.Visible AndAlso x.Text.Replace("&", "") = Text)
+                   If B Is Nothing Then Return False
+                   B.PerformClick()
+                   Return True
+               End Function
+    End Function
+
+    Private Sub AnswerModals(sender As Object, e As EventArgs)
+        For Each F As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not F.Modal OrElse Not F.Visible Then Continue For
+            Seen.Add(String.Join(" | ", AllControls(F).OfType(Of Control).Where(Function(c) (TypeOf c Is Label OrElse TypeOf c Is TextBoxBase) AndAlso c.Visible AndAlso c.Text <> "").Select(Function(c) c.Text)))
+            Dim Handled As Boolean = False
+            Dim Next_ As Func(Of Form, Boolean) = Nothing
+            SyncLock Answers
+                If Answers.Count > 0 Then Next_ = Answers(0) : Answers.RemoveAt(0)
+            End SyncLock
+            If Next_ IsNot Nothing Then Handled = Next_(F)
+            If Not Handled Then
+                If F.AcceptButton IsNot Nothing Then F.AcceptButton.PerformClick() Else F.DialogResult = DialogResult.OK
+            End If
+        Next
+    End Sub
+
+    Public Function AllControls(C As Control) As IEnumerable(Of Control)
+        Return C.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+    ''' <summary>The last open window of this type, or Nothing.</summary>
+    Public Function Opened(Of T As Form)() As T
+        Return Ui(Function() Application.OpenForms.OfType(Of T).LastOrDefault())
+    End Function
+
+    ''' <summary>Lets the UI thread run its timers and messages for a while.</summary>
+    Public Sub Pump(Optional ms As Integer = 300)
+        Start()
+        Thread.Sleep(ms)
+        Ui(Sub() Application.DoEvents())
+    End Sub
+
+    ''' <summary>One value from the database (parameters as @p0, @p1, ...).</summary>
+    Public Function Scalar(SQL As String, ParamArray P() As Object) As Object
+        Return Ui(Function()
+                      Dim DT = MySQLGetDataTable(SQL, False, Params(P))
+                      If DT Is Nothing OrElse DT.Rows.Count = 0 Then Return Nothing
+                      Return DT.Rows(0)(0)
+                  End Function)
+    End Function
+
+    Public Sub Execute(SQL As String, ParamArray P() As Object)
+        Ui(Sub() MySQLExecute(SQL, True, "", False, Params(P)))
+    End Sub
+
+    Private Function Params(P() As Object) As Dictionary(Of String, Object)
+        Dim D As New Dictionary(Of String, Object)
+        For i = 0 To P.Length - 1
+            D.Add("@p" & i, P(i))
+        Next
+        Return D
+    End Function
+End Module
