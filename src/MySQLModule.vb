@@ -135,53 +135,23 @@ Module MySQLModule
     End Function
 
     ''' <summary>
-    ''' As MySQLQuickQuery, with the values passed as parameters: @p0, @p1, ... in the SQL stand for
-    ''' Values(0), Values(1), ... The query runs in the pending transaction, if there is one.
+    ''' As MySQLQuickQuery and MySQLExecute, with the values passed as parameters: @p0, @p1, ... in
+    ''' the SQL stand for Values(0), Values(1), ...
     ''' </summary>
     Public Function MySQLParamQuery(sql As String, ByRef DT As DataTable, ParamArray Values() As Object) As Boolean
-        DT = Nothing
-        If Not MySQLConnect(True) Then Return False
-        WaitOn()
-        Try
-            Dim MyCommand As New MySql.Data.MySqlClient.MySqlCommand(sql, MyConnection)
-            If CurrentTID <> "" And TypeOf (MyTransaction) Is MySql.Data.MySqlClient.MySqlTransaction Then MyCommand.Transaction = MyTransaction
-            For i As Integer = 0 To UBound(Values)
-                MyCommand.Parameters.AddWithValue("@p" & i, Values(i))
-            Next
-            DT = New DataTable
-            Dim MyAdapter As New MySql.Data.MySqlClient.MySqlDataAdapter(MyCommand)
-            MyAdapter.Fill(DT)
-        Catch ex As Exception
-            SetLastMySQLError(ex.Message)
-            DisplayException(ex, "while getting data table", sql, "MySQLParamQuery")
-            CleanupDT(DT)
-        End Try
-        WaitOff()
-        Return DTHasResults(DT)
+        Return MySQLQuickQuery(sql, DT, False, NumberedParams(Values))
     End Function
 
-    ''' <summary>
-    ''' As MySQLExecute, with the values passed as parameters (@p0, @p1, ...). Returns the number of
-    ''' rows affected, or -1 on failure.
-    ''' </summary>
     Public Function MySQLParamExecute(sql As String, ParamArray Values() As Object) As Integer
-        If Not MySQLConnect(True) Then Return -1
-        WaitOn()
-        Dim rowcount As Integer = -1
-        Try
-            Dim mc As New MySql.Data.MySqlClient.MySqlCommand(sql, MyConnection)
-            If CurrentTID <> "" And TypeOf (MyTransaction) Is MySql.Data.MySqlClient.MySqlTransaction Then mc.Transaction = MyTransaction
-            For i As Integer = 0 To UBound(Values)
-                mc.Parameters.AddWithValue("@p" & i, Values(i))
-            Next
-            rowcount = mc.ExecuteNonQuery
-        Catch ex As Exception
-            SetLastMySQLError(ex.Message)
-            DisplayException(ex, "while executing statement", sql, "MySQLParamExecute")
-            rowcount = -1
-        End Try
-        WaitOff()
-        Return rowcount
+        Return MySQLExecute(sql, False, "", False, NumberedParams(Values))
+    End Function
+
+    Private Function NumberedParams(Values() As Object) As Dictionary(Of String, Object)
+        Dim P As New Dictionary(Of String, Object)
+        For i As Integer = 0 To UBound(Values)
+            P.Add("@p" & i, Values(i))
+        Next
+        Return P
     End Function
 
     'Doesn't actually close the connection, since it may run pooled.

@@ -122,21 +122,13 @@ Friend Module TheProgram
     ''' <summary>One value from the database (parameters as @p0, @p1, ...).</summary>
     Public Function Scalar(SQL As String, ParamArray P() As Object) As Object
         Return Ui(Function()
-                      Dim DT = MySQLGetDataTable(SQL, False, Params(P))
-                      If DT Is Nothing OrElse DT.Rows.Count = 0 Then Return Nothing
+                      Dim DT As DataTable = Nothing
+                      If Not MySQLParamQuery(SQL, DT, P) Then Return Nothing
                       Return DT.Rows(0)(0)
                   End Function)
     End Function
 
     Public Sub Execute(SQL As String, ParamArray P() As Object)
-        Ui(Sub() MySQLExecute(SQL, True, "", False, Params(P)))
+        Ui(Sub() MySQLParamExecute(SQL, P))
     End Sub
-
-    Private Function Params(P() As Object) As Dictionary(Of String, Object)
-        Dim D As New Dictionary(Of String, Object)
-        For i = 0 To P.Length - 1
-            D.Add("@p" & i, P(i))
-        Next
-        Return D
-    End Function
 End Module
