@@ -9,7 +9,7 @@ set -euo pipefail
 cd "$(dirname "$0")/.."
 SUDO=""; [ "$(id -u)" -eq 0 ] || SUDO=sudo
 
-NAME=workshop
+NAME=${DB_NAME:-workshop}   # DB_NAME gives another database (e.g. one per checkout)
 DB=adb_$NAME
 TITLE=Workshop
 SCHEMA=src/Database/schema.sql
