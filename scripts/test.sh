@@ -1,5 +1,6 @@
 #!/usr/bin/env bash
 # Runs the tests under Mono on a virtual screen; prints last one line "N passed, N failed".
+# Arguments go to the xunit runner (e.g. -class Automation.Tests.ClientTests).
 set -uo pipefail
 cd "$(dirname "$0")/.."
 export MONO_IOMAP=all
@@ -9,7 +10,7 @@ bash scripts/db.sh --fresh
 bin=tests/Automation.Tests/bin/Debug/net48
 cp src/bin/Debug/net48/Automation.ini "$bin/"
 cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.* "$bin/"
-out=$(cd "$bin" && xvfb-run -a mono xunit.console.exe Automation.Tests.dll -noshadow -noappdomain 2>&1)
+out=$(cd "$bin" && xvfb-run -a mono xunit.console.exe Automation.Tests.dll -noshadow -noappdomain "$@" 2>&1)
 rc=$?
 echo "$out"
 line=$(echo "$out" | grep -E 'Total: [0-9]+' | tail -1)
