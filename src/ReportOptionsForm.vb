@@ -107,7 +107,7 @@ Partial Public Class ReportOptionsForm
         End Select
     End Sub
 
-    Private Sub ReportOptionsForm_Load(sender As Object, e As EventArgs)
+    Private Sub ReportOptionsForm_Load(sender As Object, e As EventArgs) Handles Me.Load
         MyDateComboLoad(Me, False, "")
         MyDateComboLoad(Me, True, "Rec")
         DateBoxActivate(Me, "TheDate", "ChangeTheDateBut")
