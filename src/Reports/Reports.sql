@@ -3,7 +3,7 @@
 -- each has a numbering key for the command builder (RowKey where the code keeps its own ID).
 CREATE TABLE [01_OpenInvoices] (ID INTEGER PRIMARY KEY, [Client], [TheDate], [InvNo], [OrderNo], [Rego], [Terms], [Age], [Balance]);
 CREATE TABLE [02_AgingSummary] (ID INTEGER PRIMARY KEY, [ClientID], [Client], [Current], [>30], [>60], [>90], [Balance]);
-CREATE TABLE [03_InvoiceSummary] (ID INTEGER PRIMARY KEY, [Grouping], [InvNo], [TheDate], [Client], [Rego]);
+CREATE TABLE [03_InvoiceSummary] (ID INTEGER PRIMARY KEY, [Grouping], [InvNo], [TheDate], [Client], [Rego], [Parts], [Labour], [Tax], [COGS], [Other]);
 CREATE TABLE [03_InvoiceSummaryMain] (ID INTEGER PRIMARY KEY, [ReportDays], [ProjectedDays], [Detail]);
 CREATE TABLE [04_Receipts] (ID INTEGER PRIMARY KEY, [Client], [InvNo], [DateValue], [TheDate], [Media], [Amount], [Record]);
 CREATE TABLE [05_SalesSummary] (ID INTEGER PRIMARY KEY, [Service], [ServiceID], [Type], [Count], [Parts], [Labour], [COGS], [Other], [Tax]);
