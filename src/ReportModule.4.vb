@@ -44,7 +44,7 @@ Partial Module ReportModule
                             If n = 1 Then
                                 reprow("TheDate") = GetDateStringFromMyDate(CInt(row("ClosedDate")))
                                 reprow("InvNo") = row("JobID")
-                                reprow("OrderNo") = "BLAH!" & row("OrderNumber")
+                                reprow("OrderNo") = row("OrderNumber")
                                 If IsDBNull(row("Registration")) Then
                                     reprow("Rego") = "n/a"
                                 Else
