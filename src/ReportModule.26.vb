@@ -638,7 +638,7 @@ Partial Module ReportModule
 
                 ' Rows merge by job number and up-sell flag, so a job holding both up-sell and
                 ' ordinary items shows as two report lines.
-                Dim DR As DataRow = FindDataRow(RS, "InvNo", R("JobID"), "UpSell", R("UpSell"))
+                Dim DR As DataRow = FindDataRow(RS, "InvNo", R("JobID"), "UpSell", GetBoolean(R("UpSell")))
 
                 If DR Is Nothing Then
                     DR = RS.NewRow

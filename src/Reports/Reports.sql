@@ -137,7 +137,7 @@ CREATE TABLE [78_Diagnostic] (ID INTEGER PRIMARY KEY, [Choices], [Other1], [Othe
 CREATE TABLE [79_Promotion] (ID INTEGER PRIMARY KEY, [Promotion], [Code], [TheDate], [Client], [Rego], [MakeModel], [JobNo], [JobValue], [Jobs]);
 CREATE TABLE [79_PromotionSummary] (ID INTEGER PRIMARY KEY, [Promotion], [Code], [TheDate], [Client], [Rego], [MakeModel], [JobNo], [JobValue], [Jobs]);
 CREATE TABLE [80_SupRepByItemCat] (ID INTEGER PRIMARY KEY, [Supplier], [Category], [Phone], [Fax], [LastDate], [TotalSpend]);
-CREATE TABLE [81_UpSell] (ID INTEGER PRIMARY KEY, [Client], [UpSell], [InvNo], [TheDate], [Rego]);
+CREATE TABLE [81_UpSell] (ID INTEGER PRIMARY KEY, [Client], [UpSell], [InvNo], [TheDate], [Rego], [Parts], [Labour], [Tax], [COGS], [Other]);
 CREATE TABLE [82_Intro] (ID INTEGER PRIMARY KEY, [Grp], [Code], [Cnt], [Desc]);
 CREATE TABLE [83_Exception] (RowKey INTEGER PRIMARY KEY, [Parts], [Labour], [Other], [Tax], [COGS], [ValueEx], [Group], [ID], [TheDate], [JobNo], [Client], [RegoPart], [MakeModelDesc], [Exception]);
 CREATE TABLE [84_IncidentItems] (ID INTEGER PRIMARY KEY, [DateTime], [Type], [DoneBy], [Item]);
