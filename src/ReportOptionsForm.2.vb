@@ -740,7 +740,7 @@ Partial Public Class ReportOptionsForm
             Call InitSelectedTransTypes()
             ' for each type
             For Each ctrl As Control In TransTypes.Controls
-                If TypeOf ctrl Is CheckBox Then
+                If TypeOf ctrl Is CheckBox AndAlso CType(ctrl, CheckBox).Checked Then
                     Call SetSelectedTransType(GetInteger(ctrl.Tag))
                 End If
             Next
