@@ -132,3 +132,87 @@ Friend Module TheProgram
         Ui(Sub() MySQLParamExecute(SQL, P))
     End Sub
 End Module
+
+''' <summary>
+''' Reports as their user runs them: the Reports menu item, the criteria in ReportOptionsForm, the
+''' viewer; then the rows staged in Reports\Reports.sqlite and the same report written to a PDF and
+''' read back with pdftotext (poppler-utils).
+''' </summary>
+Friend Module ReportRuns
+    ''' <summary>
+    ''' Clicks the Reports menu item with this title; if the report asks for criteria, Fill sets
+    ''' them in ReportOptionsForm and its OK is clicked. Returns the text of the viewer the report
+    ''' opened (then closed), or Nothing when it opened none.
+    ''' </summary>
+    Public Function RunReport(Title As String, Optional Fill As Action(Of ReportOptionsForm) = Nothing) As String
+        Do While ViewerText() IsNot Nothing
+        Loop
+        Ui(Sub()
+               Dim Item = MenuItems(GetMainFormRef().MainMenuStrip.Items).First(Function(i) i.Text.Replace("&&", "&") = Title)
+               Item.PerformClick()
+           End Sub)
+        Dim RO = Opened(Of ReportOptionsForm)()
+        If RO IsNot Nothing AndAlso Ui(Function() RO.Visible) Then
+            Ui(Sub()
+                   If Fill IsNot Nothing Then Fill(RO)
+                   RO.OKBut.PerformClick()
+               End Sub)
+        End If
+        Return ViewerText()
+    End Function
+
+    Private Function MenuItems(Items As ToolStripItemCollection) As IEnumerable(Of ToolStripMenuItem)
+        Return Items.OfType(Of ToolStripMenuItem).SelectMany(Function(i) {i}.Concat(MenuItems(i.DropDownItems)))
+    End Function
+
+    ''' <summary>The text of the open report viewer (closed after), or Nothing.</summary>
+    Public Function ViewerText() As String
+        Return Ui(Function()
+                      Dim F = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) AllControls(x).OfType(Of Stimulsoft.Report.Viewer.StiViewerControl).Any())
+                      If F Is Nothing Then Return Nothing
+                      Dim T = AllControls(F).OfType(Of Stimulsoft.Report.Viewer.StiViewerControl).First().Controls.OfType(Of TextBox).First().Text
+                      F.Close()
+                      Return T
+                  End Function)
+    End Function
+
+    ''' <summary>The rows staged for a report in Reports\Reports.sqlite.</summary>
+    Public Function Staged(Table As String) As DataTable
+        Dim DT As New DataTable
+        Using C As New System.Data.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Reports", "Reports.sqlite") & ";Version=3;")
+            C.Open()
+            Using A As New System.Data.SQLite.SQLiteDataAdapter("SELECT * FROM [" & Table & "]", C)
+                A.Fill(DT)
+            End Using
+        End Using
+        Return DT
+    End Function
+
+    ''' <summary>
+    ''' Runs the report (see RunReport) and checks that it gave no error, staged a row of Table with a
+    ''' value containing Expect, shows it in the viewer and in the PDF. Returns the staged rows.
+    ''' </summary>
+    Public Function ReportShows(Title As String, Table As String, Expect As String, Optional Fill As Action(Of ReportOptionsForm) = Nothing) As DataTable
+        Dim N = Seen.Count
+        Dim V = RunReport(Title, Fill)
+        Dim Said = String.Join(vbLf, Seen.Skip(N))
+        Assert.False(Said.Contains("An error has occurred"), Title & ": " & Said)
+        Assert.True(V IsNot Nothing, Title & ": no viewer. " & Said)
+        Dim DT = Staged(Table)
+        Assert.True(DT.Rows.Cast(Of DataRow).Any(Function(r) r.ItemArray.Any(Function(x) Convert.ToString(x).Contains(Expect))), Title & ": no staged row with " & Expect & ". " & Said)
+        Assert.Contains(Expect, V)
+        Assert.Contains(Expect, ReportPdf())
+        Return DT
+    End Function
+
+    ''' <summary>The last report run, written again by the program to a PDF file, as pdftotext reads it.</summary>
+    Public Function ReportPdf() As String
+        Dim F = IO.Path.Combine(IO.Path.GetTempPath(), "report-" & Guid.NewGuid().ToString("N") & ".pdf")
+        Assert.True(Ui(Function() ShowReport(New ReportOptionsType With {.PDFFile = F}, True)), "ShowReport to PDF failed: " & String.Join(vbLf, Seen))
+        Dim P = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("pdftotext", "-layout """ & F & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim T = P.StandardOutput.ReadToEnd()
+        P.WaitForExit()
+        IO.File.Delete(F)
+        Return T
+    End Function
+End Module
