@@ -96,6 +96,28 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub ReportDateRangesThatCannotBeReadAreRefused()
+        Data()
+        Dim N = Seen.Count
+        Assert.Null(RunReport("Receipts report", Sub(RO)
+                                                     RO.StartDate.Text = "01/03/25"
+                                                     RO.EndDate.Text = "31/13/25"
+                                                 End Sub))
+        Assert.Contains("Invalid start and/or end date.", String.Join(vbLf, Seen.Skip(N)))
+        Ui(Sub() Opened(Of ReportOptionsForm)().Close())
+        ' A range that ends before it starts is taken as it is (the code has no message for it):
+        ' the report covers no day, so the receipt of 10 March is not in it.
+        N = Seen.Count
+        Dim V = RunReport("Receipts report", Sub(RO)
+                                                 RO.StartDate.Text = "31/03/25"
+                                                 RO.EndDate.Text = "01/03/25"
+                                             End Sub)
+        Assert.Contains("For the period 31/03/25 to 01/03/25.", V)
+        Assert.DoesNotContain("Rcpt33", V)
+        Assert.Empty(Seen.Skip(N))
+    End Sub
+
+    <Fact>
     Public Sub ClientActivityReportWithoutAClientSaysSo()
         Dim N = Seen.Count
         Assert.Null(RunReport("Client activity report"))
@@ -360,6 +382,13 @@ Public Class ReportTests
         Data()
         Dim R = ReportShows("Reorder report", "14_Reorder", "Filter33").Rows.Cast(Of DataRow).First(Function(x) CStr(x("Description")) = "Filter33")
         Assert.Equal("Sup33", CStr(R("Supplier")))
+        ' "Stock required" from the purchasing list's button is the same report.
+        Ui(Sub() MainOption("Purchasing"))
+        Dim PL = Opened(Of POListForm)()
+        Ui(Sub() PL.StockBut.PerformClick())
+        Ui(Sub() Opened(Of ReportOptionsForm)().OKBut.PerformClick())
+        Assert.Contains("Filter33", ViewerText())
+        Ui(Sub() PL.Close())
     End Sub
 
     <Fact>
