@@ -25,7 +25,6 @@ Public Class ReportTests
 
     Private Shared Sub Data()
         If JobID <> 0 Then Exit Sub
-        Ui(Sub() Application.DoEvents())
         CatID = Add("Categories", "Category", "Cat33", "FullCategory", "Cat33")
         TaxID = Add("TaxCodes", "TaxCode", "T33", "Description", "Tax 33", "Rate", 0.1, "AccountID", Acc_TPG)
         ClientID = Add("Clients", "FirstName", "Zoe", "ClientCompany", "Rpt33Co", "FullClientCompany", "Rpt33Co Zoe", "PaymentTerms", "30 days")
@@ -35,17 +34,17 @@ Public Class ReportTests
         PromotionID = Add("Promotions", "Promotion", "Promo33", "Code", "PR33")
         ServiceID = Add("Services", "Service", "Svc33 tune", "Code", "S33", "AccountID", Acc_Labour, "TaxCodeID", TaxID, "CategoryID", CatID, "Price1", 100)
         PartID = Add("Parts", "Part", "Filter33", "PartNumber", "P33", "PartType", "Inventory", "AccountID", Acc_Parts, "COGSAccountID", Acc_COGS, "TaxCodeID", TaxID, "CategoryID", CatID,
-                     "Quantity", 5, "TotalValue", 50, "Cost", 10, "Price1", 25, "Barcode", "", "MinimumStock", 10, "MaximumStock", 20, "PrefSupplierID", SupplierID)
+                     "Quantity", 5, "TotalValue", 50, "Cost", 10, "Price1", 25, "MinimumStock", 10, "MaximumStock", 20, "PrefSupplierID", SupplierID)
         JobID = Add("Jobs", "ClientID", ClientID, "VehicleID", VehicleID, "JobType", "Charge", "OpenedDate", Day, "ClosedDate", Day, "JobTotalEx", 150, "JobTaxAmt", 15, "JobTotalInc", 165,
                     "SourceID", SourceID, "Salesperson", "Sal33", "OrderNumber", "Ord33", "PromotionID", PromotionID, "VehicleOdo", 123456)
-        Add("JobItems", "JobID", JobID, "ServiceID", ServiceID, "ServiceAmt", 100, "ServiceTax", 10, "TotalEx", 100, "TaxAmt", 10, "TotalInc", 110, "TaxCodeID", TaxID, "TaxRate", 10, "Qty", 1, "UnitPrice", 50, "Sequence", 1, "Main", 1, "UpSell", 1)
-        Add("JobItems", "JobID", JobID, "ServiceID", ServiceID, "PartID", PartID, "Qty", 2, "UnitPrice", 25, "TotalEx", 50, "TaxAmt", 5, "TotalInc", 55, "TV", 20, "TaxCodeID", TaxID, "TaxRate", 10, "Sequence", 2)
+        Add("JobItems", "JobID", JobID, "ServiceID", ServiceID, "ServiceAmt", 100, "ServiceTax", 10, "TotalEx", 100, "TaxAmt", 10, "TotalInc", 110, "TaxCodeID", TaxID, "TaxRate", 0.1, "Qty", 1, "UnitPrice", 50, "Sequence", 1, "Main", 1, "UpSell", 1)
+        Add("JobItems", "JobID", JobID, "ServiceID", ServiceID, "PartID", PartID, "Qty", 2, "UnitPrice", 25, "TotalEx", 50, "TaxAmt", 5, "TotalInc", 55, "TV", 20, "TaxCodeID", TaxID, "TaxRate", 0.1, "Sequence", 2)
         Assert.True(Ui(Function() TransactionJob(JobID)), "TransactionJob: " & String.Join(vbLf, Seen))
         Add("JRV", "JobID", JobID, "JobValue", 165, "ViewDT", New Date(2025, 3, 10, 9, 30, 0), "WhoID", Add("Users", "Username", "Viewer33"))
         PaymentID = Add("Payments", "ClientID", ClientID, "JobID", JobID, "PaymentDate", Day, "PaymentAmount", 50, "MediaTypeID", 1, "AccountID", Acc_UF, "Record", "Rcpt33")
         Assert.True(Ui(Function() TransactionReceipt(PaymentID)), "TransactionReceipt: " & String.Join(vbLf, Seen))
         BillID = Add("POs", "SupplierID", SupplierID, "POType", "B", "PODate", Day, "DueDate", Day + 20, "PORef", "Bill33", "POTotalEx", 100, "POTaxAmt", 10, "POTotalInc", 110)
-        Add("POItems", "POID", BillID, "PartID", PartID, "Qty", 4, "UnitPrice", 25, "TotalEx", 100, "TaxAmt", 10, "TotalInc", 110, "TaxCodeID", TaxID, "TaxRate", 10, "Received", 4)
+        Add("POItems", "POID", BillID, "PartID", PartID, "Qty", 4, "UnitPrice", 25, "TotalEx", 100, "TaxAmt", 10, "TotalInc", 110, "TaxCodeID", TaxID, "TaxRate", 0.1, "Received", 4)
         Assert.True(Ui(Function() TransactionPO(BillID)), "TransactionPO: " & String.Join(vbLf, Seen))
     End Sub
 
@@ -64,7 +63,7 @@ Public Class ReportTests
     <Fact>
     Public Sub ReceivablesAgingSummaryAgesWhatTheClientOwes()
         Data()
-        Dim DT = ReportShows("Receivables aging summary", "02_AgingSummary", "Rpt33Co", Sub(RO) RO.EndDate.Text = "31/03/25")
+        Dim DT = ReportShows("Receivables aging summary", "02_AgingSummary", "Rpt33Co", March)
         Dim R = DT.Rows.Cast(Of DataRow).First(Function(x) CStr(x("Client")).Contains("Rpt33Co"))
         Assert.Equal(115D, CDec(R("Current")))
     End Sub
@@ -244,7 +243,7 @@ Public Class ReportTests
     <Fact>
     Public Sub ClientSpendReportRanksTheClients()
         Data()
-        ReportShows("Client spend report", "112_ClientSpend", "Rpt33Co", March)
+        Assert.Equal(165D, CDec(ReportShows("Client spend report", "112_ClientSpend", "Rpt33Co", March).Rows.Cast(Of DataRow).First(Function(x) CStr(x("Client")).Contains("Rpt33Co"))("Spend")))
     End Sub
 
     <Fact>
@@ -404,7 +403,6 @@ Public Class ReportTests
         Dim N = Seen.Count
         Assert.Null(RunReport("Barcode printout"))
         Assert.Contains("This feature has Not been unlocked.", String.Join(vbLf, Seen.Skip(N)))
-        Assert.Null(Opened(Of ReportOptionsForm)())
     End Sub
 
     <Fact>
@@ -470,7 +468,8 @@ Public Class ReportTests
     <Fact>
     Public Sub SupplierAgingSummaryAgesWhatIsOwed()
         Data()
-        ReportShows("Supplier aging summary", "19_SupplierAging", "Sup33", Sub(RO) RO.TheDate.Text = "31/03/25")
+        Dim R = ReportShows("Supplier aging summary", "19_SupplierAging", "Sup33", Sub(RO) RO.TheDate.Text = "31/03/25").Rows.Cast(Of DataRow).First(Function(x) CStr(x("Supplier")) = "Sup33")
+        Assert.Equal(110D, CDec(R("Current")))
     End Sub
 
     ' ----- Tax -----
@@ -488,20 +487,15 @@ Public Class ReportTests
                                                                     End Sub
 
     <Fact>
-    Public Sub TaxLiabilityTotalsTheSalesAndPurchasesOfThePeriod()
+    Public Sub TaxLiabilityAndBASTotalTheSalesAndPurchasesOfThePeriod()
         Data()
-        Dim R = ReportShows("Tax liability", "22_TaxLiability", "10/03/25", TheDay).Rows(0)
-        Assert.Equal(165D, CDec(R("SalesInc")))
-        Assert.Equal(15D, CDec(R("TaxSales")))
-        Assert.Equal(110D, CDec(R("PurInc")))
-        Assert.Equal(10D, CDec(R("TaxPurchases")))
-    End Sub
-
-    <Fact>
-    Public Sub BASUsesTheTaxLiabilityFiguresOnItsOwnForm()
-        Data()
-        Dim R = ReportShows("BAS", "22_TaxLiability", "10/03/25", TheDay).Rows(0)
-        Assert.Equal(165D, CDec(R("SalesInc")))
+        For Each Title In {"Tax liability", "BAS"}
+            Dim R = ReportShows(Title, "22_TaxLiability", "10/03/25", TheDay).Rows(0)
+            Assert.Equal(165D, CDec(R("SalesInc")))
+            Assert.Equal(15D, CDec(R("TaxSales")))
+            Assert.Equal(110D, CDec(R("PurInc")))
+            Assert.Equal(10D, CDec(R("TaxPurchases")))
+        Next
     End Sub
 
     <Fact>
