@@ -1313,7 +1313,7 @@ CREATE TABLE `TaxCodes` (
   `AccountID` INT DEFAULT 0,
   `Description` TEXT DEFAULT '',
   `Hidden` SMALLINT DEFAULT 0,
-  `Rate` DECIMAL(15,2) DEFAULT 0,
+  `Rate` DECIMAL(15,4) DEFAULT 0,
   `System` SMALLINT DEFAULT 0,
   `TaxCode` VARCHAR(255) DEFAULT ''
 );
