@@ -79,10 +79,11 @@ Public Class SendSMSForm
             MyMsgBox("Please enter the content of this SMS.", "Automation", False, "")
             Exit Sub
         End If
-        ' A failed send has shown its reason and the form stays open.
+        ' A failed send has shown its reason and the form stays open. The windows that list the
+        ' SMS log (the vehicle's driver tab) hear "SMS Update".
         If SendSingleSMS(ClientID, VehicleID, JobID, 0, Mobile, Message.Text, Title.Text, "", "", False, False, IsBooking, True) Then
             If NeedConfirm Then MyMsgBox("SMS sent.", "Automation", False, "")
-            Me.Close()
+            FinishForm(Me, "SMS Update", VehicleID)
         End If
     End Sub
 
