@@ -75,6 +75,19 @@ Public Class ClientTests
         Return PL
     End Function
 
+    ''' <summary>Opens the client from the clients list as its user does: search, choose, Edit.</summary>
+    Private Function OpenClient(ID As Integer, Name As String) As ClientDetailsForm
+        Dim PL = ClientsList(Name)
+        Ui(Sub()
+               PL.HighlightRecord(ID, False)
+               PL.EditBut.PerformClick()
+               PL.Close()
+           End Sub)
+        Dim F = Opened(Of ClientDetailsForm)()
+        Assert.Equal(ID.ToString, Ui(Function() F.ClientID.Text))
+        Return F
+    End Function
+
     ''' <summary>A click then a double click with the left button in the middle of the cell, as the mouse gives them.</summary>
     Friend Shared Sub DoubleClickCell(G As TenTec.Windows.iGridLib.iGrid, Row As Integer, Col As Integer)
         Ui(Sub()
@@ -127,6 +140,25 @@ Public Class ClientTests
     End Sub
 
     <Fact>
+    Public Sub ATaskAddedFromTheClientWindowShowsInItsTasks()
+        Dim ID = NewClient("Tasker22")
+        Dim F = OpenClient(ID, "Tasker22")
+        Ui(Sub()
+               F.ClientTab.SelectedTab = F.TasksTab
+               F.TaskBut.PerformClick()
+           End Sub)
+        Dim T = Opened(Of TaskForm)()
+        Ui(Sub()
+               T.TaskTitle.Text = "Chase Tasker22"
+               T.DueTime.Text = "9:00AM"
+               T.OKBut.PerformClick()
+           End Sub)
+        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM Tasks WHERE TaskType = 2 AND LinkID = @p0 AND TaskTitle = 'Chase Tasker22'", ID)))
+        Assert.Contains(GridTexts(F.TaskGrid), Function(x) x.EndsWith("Chase Tasker22"))
+        Ui(Sub() F.Close())
+    End Sub
+
+    <Fact>
     Public Sub AClientChosenInTheListIsEditedAndDeleted()
         Dim ID = NewClient("Editha22")
         Dim PL = ClientsList("Editha22")
@@ -153,8 +185,7 @@ Public Class ClientTests
     <Fact>
     Public Sub PreferredPaymentAndDiscountAreSetFromTheClientWindow()
         Dim ID = NewClient("Payne22")
-        Ui(Sub() DoClientDetails(ID))
-        Dim F = Opened(Of ClientDetailsForm)()
+        Dim F = OpenClient(ID, "Payne22")
         Ui(Sub()
                F.ClientTab.SelectedTab = F.ProfileTab
                F.PrefPayBut.PerformClick()
@@ -183,8 +214,7 @@ Public Class ClientTests
     <Fact>
     Public Sub SetEmailKeepsTheClientsAddressesInEMS()
         Dim ID = NewClient("Emsley22")
-        Ui(Sub() DoClientDetails(ID))
-        Dim F = Opened(Of ClientDetailsForm)()
+        Dim F = OpenClient(ID, "Emsley22")
         Ui(Sub() F.SetEmailBut.PerformClick())
         Dim E = Opened(Of EMSDetailsForm)()
         Ui(Sub()
@@ -203,8 +233,7 @@ Public Class ClientTests
     <Fact>
     Public Sub ADriverAddedFromTheClientWindowShowsInItsDriversTab()
         Dim ID = NewClient("Drivell22")
-        Ui(Sub() DoClientDetails(ID))
-        Dim F = Opened(Of ClientDetailsForm)()
+        Dim F = OpenClient(ID, "Drivell22")
         Ui(Sub()
                F.ClientTab.SelectedTab = F.DriversTab
                F.AddDriverBut.PerformClick()
@@ -227,8 +256,7 @@ Public Class ClientTests
         Dim Line = "22 Jobstwentytwo St, LOOKUPVILLE NSW 2922"
         If Not IO.File.Exists(Dir & "/addresses.txt") OrElse Not IO.File.ReadAllLines(Dir & "/addresses.txt").Contains(Line) Then IO.File.AppendAllText(Dir & "/addresses.txt", Line & vbLf)
         Dim ID = NewClient("Lookup22")
-        Ui(Sub() DoClientDetails(ID))
-        Dim F = Opened(Of ClientDetailsForm)()
+        Dim F = OpenClient(ID, "Lookup22")
         Ui(Sub()
                F.Address.Text = "22 Jobstwentytwo"
                F.Suburb.Text = ""
@@ -249,8 +277,7 @@ Public Class ClientTests
     <Fact>
     Public Sub GoogleMapsHandsTheAddressURLToTheBrowserLauncher()
         Dim ID = NewClient("Mapper22")
-        Ui(Sub() DoClientDetails(ID))
-        Dim F = Opened(Of ClientDetailsForm)()
+        Dim F = OpenClient(ID, "Mapper22")
         Dim Details As String = ""
         ' No browser here: the launcher's failure is shown with the URL that the code handed to it.
         Answer(Function(M)

@@ -263,8 +263,14 @@ Public Class VehicleTests
         Ui(Sub() MainOption("Fleet management"))
         Assert.Contains("Fleet Management Module has not been unlocked.", Seen.Last())
         Assert.Null(Opened(Of FleetManagementForm)())
-        Dim F = OpenVehicle(NewVehicle("JOB22L", ""))
-        Assert.False(Ui(Function() F.Fleet.Enabled))
+        Dim VID = NewVehicle("JOB22L", "")
+        Dim F = OpenVehicle(VID)
+        Assert.False(Ui(Function() F.Fleet.Enabled Or F.ServiceScheduleBut.Enabled))
+        ' The engine hours go to the vehicle only through the service schedule (the module's button),
+        ' so the guarded update is called itself.
+        Ui(Sub() VehicleEHUpdated(VID, 750))
+        Assert.Equal(750, CInt(Scalar("SELECT EngineHours FROM Vehicles WHERE VehicleID = @p0", VID)))
+        Assert.Equal("750", Ui(Function() F.EngineHours.Text))
         Ui(Sub() F.Close())
     End Sub
 End Class
