@@ -132,3 +132,17 @@ Friend Module TheProgram
         Ui(Sub() MySQLParamExecute(SQL, P))
     End Sub
 End Module
+
+''' <summary>Mouse actions on a grid of the program, as a user makes them.</summary>
+Friend Module GridMouse
+    ''' <summary>Double-clicks the cell (it must be in view), raising the grid's own mouse events.</summary>
+    Public Sub DoubleClickCell(G As TenTec.Windows.iGridLib.iGrid, Row As Integer, Col As Integer)
+        Ui(Sub()
+               Dim B = G.Cells(Row, Col).GetBounds()
+               Dim E As New MouseEventArgs(MouseButtons.Left, 2, B.X + B.Width \ 2, B.Y + B.Height \ 2, 0)
+               For Each M In {"OnMouseDown", "OnMouseUp", "OnMouseDoubleClick"}
+                   GetType(Control).GetMethod(M, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(G, {E})
+               Next
+           End Sub)
+    End Sub
+End Module
