@@ -17,11 +17,11 @@ Partial Class DiaryForm
     Friend WithEvents NowBut As Button
     Friend WithEvents PrevBut As Button
     Friend WithEvents PrevWeekBut As Button
-    Friend WithEvents WeekView As RadioButton
-    Friend WithEvents DayView As RadioButton
-    Friend WithEvents TaskView As RadioButton
-    Friend WithEvents TechView As RadioButton
-    Friend WithEvents JobView As RadioButton
+    Friend WithEvents WeekView As DiaryViewButton
+    Friend WithEvents DayView As DiaryViewButton
+    Friend WithEvents TaskView As DiaryViewButton
+    Friend WithEvents TechView As DiaryViewButton
+    Friend WithEvents JobView As DiaryViewButton
     Friend WithEvents SelectDiaryDayBut As Button
     Friend WithEvents DiaryDayBox As TextBox
     Friend WithEvents JobGrid As TenTec.Windows.iGridLib.iGrid
