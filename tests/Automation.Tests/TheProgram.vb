@@ -133,14 +133,23 @@ Friend Module TheProgram
     End Sub
 End Module
 
-''' <summary>Mouse actions on a grid of the program, as a user makes them.</summary>
+''' <summary>Mouse actions on a grid of the program, as a user makes them (the cells must be in view).</summary>
 Friend Module GridMouse
-    ''' <summary>Double-clicks the cell (it must be in view), raising the grid's own mouse events.</summary>
     Public Sub DoubleClickCell(G As TenTec.Windows.iGridLib.iGrid, Row As Integer, Col As Integer)
+        Mouse(G, Row, Col, "OnMouseDown", "OnMouseUp", "OnMouseDoubleClick")
+    End Sub
+
+    ''' <summary>Drags a cell with the left button to the same column of another row.</summary>
+    Public Sub DragCell(G As TenTec.Windows.iGridLib.iGrid, FromRow As Integer, ToRow As Integer, Col As Integer)
+        Mouse(G, FromRow, Col, "OnMouseDown")
+        Mouse(G, ToRow, Col, "OnMouseMove", "OnMouseMove", "OnMouseUp")
+    End Sub
+
+    Private Sub Mouse(G As TenTec.Windows.iGridLib.iGrid, Row As Integer, Col As Integer, ParamArray Events() As String)
         Ui(Sub()
                Dim B = G.Cells(Row, Col).GetBounds()
-               Dim E As New MouseEventArgs(MouseButtons.Left, 2, B.X + B.Width \ 2, B.Y + B.Height \ 2, 0)
-               For Each M In {"OnMouseDown", "OnMouseUp", "OnMouseDoubleClick"}
+               Dim E As New MouseEventArgs(MouseButtons.Left, 1, B.X + B.Width \ 2, B.Y + B.Height \ 2, 0)
+               For Each M In Events
                    GetType(Control).GetMethod(M, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(G, {E})
                Next
            End Sub)
