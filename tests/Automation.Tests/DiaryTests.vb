@@ -75,12 +75,12 @@ Public Class DiaryTests
         Execute("INSERT INTO Tasks (ItemType, TaskType, TaskTitle, ForID, StartDT) VALUES (3, 1, 'Diary view task', 0, NOW())")
         Dim D = Diary()
         Ui(Sub() MainOption("Jobs"))
-        Assert.True(GridIDs(D.JobGrid).Contains(jid), Ui(Function() D.DiaryDate & " " & D.JobView.Checked & D.DayView.Checked & D.WeekView.Checked & " " & Scalar("SELECT CONCAT(StartDate,'/',EndDate) FROM Jobs WHERE JobID=@p0", jid)) & SeenText())
+        Assert.Contains(jid, GridIDs(D.JobGrid))
         Ui(Sub() D.WeekView.PerformClick())
-        Assert.True(GridIDs(D.JobWeekGrid0).Contains(jid), "week " & Ui(Function() D.WeekView.Checked & D.WeekView.CanSelect & D.JobWeekGrid0.Header.Cells(1, 1).Value & D.JobWeekGrid0.Rows.Count) & String.Join(",", GridIDs(D.JobWeekGrid0)) & "|" & String.Join(",", GridIDs(D.JobWeekGrid1)))
+        Assert.Contains(jid, GridIDs(D.JobWeekGrid0))
         Ui(Sub() D.DayView.PerformClick())
         Ui(Sub() D.TechView.PerformClick())
-        Assert.True(GridIDs(D.TechGrid).Contains(jid), "tech " & String.Join(",", GridIDs(D.TechGrid)))
+        Assert.Contains(jid, GridIDs(D.TechGrid))
         Ui(Sub() MainOption("Local tasks"))
         Assert.True(Ui(Function() D.TaskView.Checked))
         Dim Titles = Ui(Function() Enumerable.Range(0, D.TaskGrid.Rows.Count).Select(Function(r) CStr(D.TaskGrid.CellValues(r, 2))).ToList())
@@ -100,5 +100,136 @@ Public Class DiaryTests
         Ui(Sub() D.DiaryRefresh())
         Ids = GridIDs(D.JobGrid)
         Assert.True(Ids.IndexOf(Second) < Ids.IndexOf(First), String.Join(",", Ids) & vbLf & SeenText())
+    End Sub
+
+    <Fact>
+    Public Sub BookingWithoutClientOrVehicleIsRefused()
+        Dim vid As Integer
+        Dim cid = NewClientVehicle("Refusable", "RF23", vid)
+        Dim D = Diary()
+        Ui(Sub() D.BookingBut.PerformClick())
+        Dim B = Opened(Of BookingDetailsForm)()
+        Seen.Clear()
+        Ui(Sub() B.OKBut.PerformClick())
+        Pump()
+        Assert.Contains(Seen, Function(t) t.Contains("Please select a client."))
+        Pick(B.ChooseClientBut, cid)
+        Seen.Clear()
+        Ui(Sub() B.OKBut.PerformClick())
+        Pump()
+        Assert.Contains(Seen, Function(t) t.Contains("Please select a vehicle."))
+        Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM Jobs WHERE ClientID = @p0", cid)))
+        Ui(Sub() B.Close())
+    End Sub
+
+    <Fact>
+    Public Sub MovingABookingToTomorrowThenDeletingItFromTheDiary()
+        Dim jid = NewBooking("Movable", "MV23", 36)
+        Dim D = Diary()
+        DoubleClickCell(D.JobGrid, GridIDs(D.JobGrid).IndexOf(jid), JobGridCol_Service)
+        Dim B = Opened(Of BookingDetailsForm)()
+        Dim Tomorrow = Now.AddDays(1).ToString("dd/MM/yy")
+        Ui(Sub()
+               B.StartDate.Text = Tomorrow
+               B.EndDate.Text = Tomorrow
+               B.OKBut.PerformClick()
+           End Sub)
+        Assert.Equal(GetMyDateFromDate(Now.AddDays(1)), CInt(Scalar("SELECT StartDate FROM Jobs WHERE JobID = @p0", jid)))
+        Assert.DoesNotContain(jid, GridIDs(D.JobGrid))
+        Ui(Sub() D.NextBut.PerformClick())
+        Dim r = GridIDs(D.JobGrid).IndexOf(jid)
+        Assert.True(r >= 0)
+        Ui(Sub() D.JobGrid.SetCurRow(r))
+        Answer(Click("Yes"))
+        Ui(Sub() GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(D.JobGrid, {New KeyEventArgs(Keys.Delete)}))
+        Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM Jobs WHERE JobID = @p0", jid)))
+        Assert.Equal("Booking deletion", CStr(Scalar("SELECT AdjType FROM Adjustments WHERE JobID = @p0", jid)))
+        Assert.DoesNotContain(jid, GridIDs(D.JobGrid))
+    End Sub
+
+    <Fact>
+    Public Sub DayNoteShowsOnTheDiaryDay()
+        Dim D = Diary()
+        Ui(Sub() D.NextBut.PerformClick())
+        Ui(Sub() D.NextBut.PerformClick())
+        Ui(Sub() D.NoteBut.PerformClick())
+        Dim N = Opened(Of DayNoteForm)()
+        Ui(Sub()
+               N.DayNote.Text = "Public holiday jobs23"
+               N.OKBut.PerformClick()
+           End Sub)
+        Assert.Equal("Public holiday jobs23", CStr(Scalar("SELECT DayNote FROM DayNotes WHERE DayDate = @p0", GetMyDateFromDate(Now.AddDays(2)))))
+        Assert.Equal("Public holiday jobs23", Ui(Function() D.DayNoteLabel.Text))
+        Ui(Sub() D.NowBut.PerformClick())
+    End Sub
+
+    <Fact>
+    Public Sub BookingCommentsFromTheDiaryNoteCell()
+        Dim jid = NewBooking("Commentable", "CM23", 36)
+        Dim D = Diary()
+        Dim r = GridIDs(D.JobGrid).IndexOf(jid)
+        ClickCell(D.JobGrid, r, JobGridCol_Note)
+        Dim C = Opened(Of BookingCommentsForm)()
+        Assert.True(C IsNot Nothing, SeenText())
+        Ui(Sub()
+               C.Comments.Text = "Customer waits"
+               C.HoldCheck.Checked = True
+               C.OKBut.PerformClick()
+           End Sub)
+        Assert.Equal("Customer waits", CStr(Scalar("SELECT Comments FROM Jobs WHERE JobID = @p0", jid)))
+        Assert.Equal(2, CInt(Scalar("SELECT SpecialFlag FROM Jobs WHERE JobID = @p0", jid)))
+        Assert.Equal(1, CInt(Scalar("SELECT HaveComments FROM Jobs WHERE JobID = @p0", jid)))
+    End Sub
+
+    <Fact>
+    Public Sub LoanCarIsAllocatedFromTheDiaryAndItsCommentsKept()
+        Execute("INSERT INTO Vehicles (Registration, Make, Model, Loan, Odometer) VALUES ('LN23', 'Toyota', 'Yaris', 1, 5000)")
+        Dim car = CInt(Scalar("SELECT MAX(VehicleID) FROM Vehicles"))
+        Dim vid As Integer
+        Dim cid = NewClientVehicle("Loanee", "LE23", vid)
+        Dim D = Diary()
+        Ui(Sub() D.LoanCarBut.PerformClick())
+        Dim L = Opened(Of LoanCarForm)()
+        Assert.True(L IsNot Nothing, SeenText())
+        Pick(L.ChooseClientBut, cid)
+        Pick(L.ChooseVehicleBut, car)
+        Dim Today = Now.ToString("dd/MM/yy")
+        Ui(Sub()
+               L.StartDate.Text = Today
+               L.EndDate.Text = Today
+               L.StartTime.Text = "8:00AM"
+               L.EndTime.Text = "5:00PM"
+               L.OKBut.PerformClick()
+           End Sub)
+        Dim LoanID = CInt(Scalar("SELECT MAX(LoanID) FROM Loans WHERE VehicleID = @p0 AND ClientID = @p1", car, cid))
+        Assert.Equal(5000, CInt(Scalar("SELECT StartOdo FROM Loans WHERE LoanID = @p0", LoanID)))
+        Dim r = GridIDs(D.JobGrid).IndexOf(-LoanID)
+        Assert.True(r >= 0, String.Join(",", GridIDs(D.JobGrid)) & SeenText())
+        ClickCell(D.JobGrid, r, JobGridCol_Note)
+        Dim C = Opened(Of LoanCommentsForm)()
+        Assert.True(C IsNot Nothing, SeenText())
+        Ui(Sub()
+               C.Comments.Text = "Full tank"
+               C.OKBut.PerformClick()
+           End Sub)
+        Assert.Equal("Full tank", CStr(Scalar("SELECT Comments FROM Loans WHERE LoanID = @p0", LoanID)))
+    End Sub
+
+    <Fact>
+    Public Sub LoanCarListAddsALoanCar()
+        Ui(Sub() MainOption("Loan cars"))
+        Dim PL = Opened(Of PicklistForm)()
+        Ui(Sub() PL.NewBut.PerformClick())
+        Dim F = Opened(Of LoanCarDetailsForm)()
+        Ui(Sub()
+               F.Registration.Text = "LC23NEW"
+               F.Make.Text = "Kia"
+               F.OKBut.PerformClick()
+           End Sub)
+        Assert.Equal(1, CInt(Scalar("SELECT Loan FROM Vehicles WHERE Registration = 'LC23NEW'")))
+        Dim id = CInt(Scalar("SELECT VehicleID FROM Vehicles WHERE Registration = 'LC23NEW'"))
+        Pump()
+        Assert.Contains(id, GridIDs(PL.TheGrid))
+        Ui(Sub() PL.Close())
     End Sub
 End Class

@@ -135,8 +135,12 @@ End Module
 
 ''' <summary>Mouse actions on a grid of the program, as a user makes them (the cells must be in view).</summary>
 Friend Module GridMouse
+    Public Sub ClickCell(G As TenTec.Windows.iGridLib.iGrid, Row As Integer, Col As Integer)
+        Mouse(G, Row, Col, "OnMouseDown", "OnMouseUp")
+    End Sub
+
     Public Sub DoubleClickCell(G As TenTec.Windows.iGridLib.iGrid, Row As Integer, Col As Integer)
-        Mouse(G, Row, Col, "OnMouseDown", "OnMouseUp", "OnMouseDoubleClick")
+        Mouse(G, Row, Col, "OnMouseDown", "OnMouseUp", "OnMouseDown", "OnMouseDoubleClick", "OnMouseUp")
     End Sub
 
     ''' <summary>Drags a cell with the left button to the same column of another row.</summary>
@@ -148,6 +152,11 @@ Friend Module GridMouse
     Private Sub Mouse(G As TenTec.Windows.iGridLib.iGrid, Row As Integer, Col As Integer, ParamArray Events() As String)
         Ui(Sub()
                Dim B = G.Cells(Row, Col).GetBounds()
+               If Not G.ClientRectangle.Contains(B) Then
+                   ' Scrolled out of view: brought into view as a user would before using it.
+                   G.SetCurCell(Row, Col)
+                   B = G.Cells(Row, Col).GetBounds()
+               End If
                Dim E As New MouseEventArgs(MouseButtons.Left, 1, B.X + B.Width \ 2, B.Y + B.Height \ 2, 0)
                For Each M In Events
                    GetType(Control).GetMethod(M, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(G, {E})
