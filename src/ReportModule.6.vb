@@ -376,7 +376,7 @@ Partial Module ReportModule
                 If ReportOpt.Length >= 17 Then
                     If ReportOpt.Substring(0, 17) = "SingleDateString:" Then
                         Dim X As String = ReportOpt.Substring(17)
-                        If X <> "" Then .SingleDate.Text = X
+                        If X <> "" Then .TheDate.Text = X
                         TheList.Add(ReportOpt)
 
                     End If

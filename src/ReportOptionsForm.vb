@@ -107,15 +107,16 @@ Partial Public Class ReportOptionsForm
         End Select
     End Sub
 
-    Private Sub ReportOptionsForm_Load(sender As Object, e As EventArgs)
+    Private Sub ReportOptionsForm_Load(sender As Object, e As EventArgs) Handles Me.Load
         MyDateComboLoad(Me, False, "")
         MyDateComboLoad(Me, True, "Rec")
         DateBoxActivate(Me, "TheDate", "ChangeTheDateBut")
         DateBoxActivate(Me, "HistoricalDate", "ChangeHistoricalDateBut")
         SupplierInvoicesSortBy.Text = "Sort by date"
         ' The "/" in a custom format is the current culture's date separator, so the text is day,
-        ' month and two-digit year in that separator.
-        TheDate.Text = Date.Now.ToString("dd/MM/yy")
+        ' month and two-digit year in that separator. A date that GetReportCriteria gave (its
+        ' SingleDateString, set before the form is shown) is kept.
+        If TheDate.Text = "" Then TheDate.Text = Date.Now.ToString("dd/MM/yy")
     End Sub
 
     Private Sub CancelBut_Click(sender As Object, e As EventArgs) Handles CancelBut.Click
