@@ -40,6 +40,18 @@ Public Class DiaryTests
         Return Ui(Function() Enumerable.Range(0, G.Rows.Count).Select(Function(r) GetInteger(G.CellValues(r, 0))).ToList())
     End Function
 
+    ''' <summary>The text of the open report viewer with this title (closing it), or Nothing.</summary>
+    Private Function ReportText(Title As String) As String
+        Pump()
+        Return Ui(Function()
+                      Dim F = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Text = Title AndAlso x.Controls.OfType(Of Stimulsoft.Report.Viewer.StiViewerControl).Any())
+                      If F Is Nothing Then Return Nothing
+                      Dim T = AllControls(F).OfType(Of TextBox).First().Text
+                      F.Close()
+                      Return T
+                  End Function)
+    End Function
+
     Private Function SeenText() As String
         Return String.Join(vbLf, Seen)
     End Function
@@ -231,5 +243,36 @@ Public Class DiaryTests
         Pump()
         Assert.Contains(id, GridIDs(PL.TheGrid))
         Ui(Sub() PL.Close())
+    End Sub
+
+    <Fact>
+    Public Sub DiaryPrintsTheJobStatusReportTheTechWorksheetAndTheTaskAndAppointmentLogs()
+        Dim jid = NewBooking("Printable", "PR23", 36)
+        Execute("INSERT INTO Employees (EFirstName, ELastName) VALUES ('Tess', 'Tech23')")
+        Dim eid = CInt(Scalar("SELECT MAX(EmployeeID) FROM Employees"))
+        Execute("INSERT INTO TechTime2 (EmployeeID, JobID, TheDate, TheTime) VALUES (@p0, @p1, @p2, 40)", eid, jid, GetMyDateFromDate(Now.AddDays(1)))
+        Execute("INSERT INTO Tasks (ItemType, TaskType, TaskTitle, ForID, StartDT) VALUES (3, 1, 'Printed task 23', 0, NOW())")
+        Execute("INSERT INTO Tasks (ItemType, TaskTitle, ForID, StartDT, EndDT) VALUES (2, 'Printed appointment 23', 0, NOW(), NOW() + INTERVAL 1 HOUR)")
+        Dim D = Diary()
+        Ui(Sub() MainOption("Jobs"))
+        Ui(Sub() D.PrintBut.PerformClick())
+        Assert.Contains("PR23", ReportText("Job status report") & SeenText())
+        ' The tech worksheet is for the diary's day (tomorrow here), as its options window says.
+        Ui(Sub() D.NextBut.PerformClick())
+        Ui(Sub() D.TechView.PerformClick())
+        Ui(Sub() D.PrintBut.PerformClick())
+        Dim RO = Opened(Of ReportOptionsForm)()
+        Assert.Equal(Now.AddDays(1).ToString("dd/MM/yy"), Ui(Function() RO.TheDate.Text))
+        Ui(Sub() RO.OKBut.PerformClick())
+        Assert.Contains("PR23", ReportText("Technician worksheet") & SeenText())
+        Ui(Sub() D.NowBut.PerformClick())
+        Ui(Sub() MainOption("Local tasks"))
+        Ui(Sub() D.PrintBut.PerformClick())
+        Ui(Sub() Opened(Of DoubleChoiceForm)().Button1.PerformClick())
+        Assert.Contains("Printed task 23", ReportText("Task Log for " & GetUser(CurrentUserID, True)) & SeenText())
+        Ui(Sub() D.PrintBut.PerformClick())
+        Ui(Sub() Opened(Of DoubleChoiceForm)().Button2.PerformClick())
+        Assert.Contains("Printed appointment 23", ReportText("Appointment Log for " & GetUser(CurrentUserID, True)) & SeenText())
+        Ui(Sub() MainOption("Jobs"))
     End Sub
 End Class
