@@ -275,4 +275,70 @@ Public Class DiaryTests
         Assert.Contains("Printed appointment 23", ReportText("Appointment Log for " & GetUser(CurrentUserID, True)) & SeenText())
         Ui(Sub() MainOption("Jobs"))
     End Sub
+
+    <Fact>
+    Public Sub StepByStepBookingForAnExistingClientMakesTheBooking()
+        Dim vid As Integer
+        Dim cid = NewClientVehicle("Stepwise", "SB23", vid)
+        Execute("INSERT INTO Services (Service, EstHours) VALUES ('Step service 23', 2)")
+        Dim sid = CInt(Scalar("SELECT MAX(ServiceID) FROM Services"))
+        Execute("UPDATE Control SET StepByStep = 1")
+        Ui(Sub() GetControlVariables())
+        Try
+            Dim D = Diary()
+            Ui(Sub() D.BookingBut.PerformClick())
+            Ui(Sub() Opened(Of DoubleChoiceForm)().Button2.PerformClick())      ' existing client
+            Ui(Sub() Opened(Of PicklistForm)().CancelBut.PerformClick())        ' no promotion
+            Ui(Sub() Opened(Of DoubleChoiceForm)().Button1.PerformClick())      ' by client
+            Dim PL = Opened(Of PicklistForm)()
+            Ui(Sub()
+                   PL.HighlightRecord(cid, False)
+                   PL.OKBut.PerformClick()
+               End Sub)
+            PL = Opened(Of PicklistForm)()
+            Ui(Sub()
+                   PL.HighlightRecord(vid, False)
+                   PL.OKBut.PerformClick()
+               End Sub)
+            PL = Opened(Of PicklistForm)()
+            Ui(Sub()
+                   PL.HighlightRecord(sid, True)
+                   PL.OKBut.PerformClick()
+               End Sub)
+            Dim M = Opened(Of StepFormMaster)()
+            Ui(Sub()
+                   M.WorkDone.Text = "Noise from the front"
+                   M.OKBut.PerformClick()                                         ' work to be done
+               End Sub)
+            Assert.Equal(Now.ToString("dd/MM/yy"), Ui(Function() M.StartDate.Text))
+            Ui(Sub() M.OKBut.PerformClick())                                      ' availability
+            Dim jid = CInt(Scalar("SELECT MAX(JobID) FROM Jobs WHERE VehicleID = @p0 AND JobType = 'Booking'", vid))
+            Assert.Equal(sid, CInt(Scalar("SELECT ServiceID FROM JobItems WHERE JobID = @p0 AND Main = 1", jid)))
+            Assert.Contains(jid, GridIDs(D.JobGrid))
+            Ui(Sub() Opened(Of DoubleChoiceForm)().Button2.PerformClick())      ' no booking sheet print
+            Ui(Sub() Opened(Of DoubleChoiceForm)().Button2.PerformClick())      ' no job card yet: the booking opens
+            Dim B = Opened(Of BookingDetailsForm)()
+            Assert.Equal(jid, Ui(Function() GetInteger(B.JobID.Text)))
+            Ui(Sub() B.Close())
+        Finally
+            Execute("UPDATE Control SET StepByStep = 0")
+            Ui(Sub() GetControlVariables())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BookingSheetOfABookingIsShown()
+        Dim jid = NewBooking("Sheeted", "SH23", 36)
+        Dim D = Diary()
+        DoubleClickCell(D.JobGrid, GridIDs(D.JobGrid).IndexOf(jid), JobGridCol_Service)
+        Dim B = Opened(Of BookingDetailsForm)()
+        Ui(Sub() B.PrintBut.PerformClick())
+        Dim P = Opened(Of BookPrintForm)()
+        Ui(Sub()
+               P.PrintOption0.Checked = True
+               P.OKBut.PerformClick()
+           End Sub)
+        Assert.Contains("Booking " & jid, ReportText("Booking sheet") & SeenText())
+        Ui(Sub() B.Close())
+    End Sub
 End Class
