@@ -341,4 +341,84 @@ Public Class DiaryTests
         Assert.Contains("Booking " & jid, ReportText("Booking sheet") & SeenText())
         Ui(Sub() B.Close())
     End Sub
+
+    ''' <summary>A client with this email and mobile.</summary>
+    Private Function NewContact(Name As String, Email As String, Mobile As String) As Integer
+        Execute("INSERT INTO Clients (FirstName, ClientCompany, FullClientCompany, Email, Mobile) VALUES ('Di', @p0, @p0, @p1, @p2)", Name, Email, Mobile)
+        Return CInt(Scalar("SELECT MAX(ClientID) FROM Clients"))
+    End Function
+
+    ''' <summary>
+    ''' A new contact task from the diary's task view for this client, contacted by Method, then
+    ''' completed with these notes; returns the TaskID.
+    ''' </summary>
+    Private Function CompleteContactTask(D As DiaryForm, cid As Integer, Title As String, Method As String, Notes As String) As Integer
+        Ui(Sub() MainOption("Local tasks"))
+        DoubleClickCell(D.TaskGrid, Ui(Function() D.TaskGrid.Rows.Count - 1), 2)
+        Dim T = Opened(Of TaskForm)()
+        Assert.True(T IsNot Nothing, SeenText())
+        Pick(T.ChooseClientBut, cid)
+        Ui(Sub()
+               T.TaskTitle.Text = Title
+               T.DueTime.Text = "9:00AM"
+               T.Method.Text = Method
+               T.OKBut.PerformClick()
+           End Sub)
+        Dim tid = CInt(Scalar("SELECT TaskID FROM Tasks WHERE TaskTitle = @p0", Title))
+        Dim Row = Ui(Function() Enumerable.Range(0, D.TaskGrid.Rows.Count).First(Function(r) GetInteger(D.TaskGrid.CellValues(r, 0)) = tid))
+        DoubleClickCell(D.TaskGrid, Row, 2)
+        T = Opened(Of TaskForm)()
+        Ui(Sub() T.CompleteBut.PerformClick())
+        Ui(Sub()
+               T.CompletionNotes.Text = Notes
+               T.OKBut.PerformClick()
+           End Sub)
+        Pump()
+        Return tid
+    End Function
+
+    <Fact>
+    Public Sub TaskForAClientIsCompletedFromTheDiaryAndEmailsTheClient()
+        Dim Addr = "task." & Guid.NewGuid.ToString("N").Substring(0, 8) & ".jobs23@example.com"
+        Dim cid = NewContact("Emailed task client", Addr, "")
+        ' The site's own address, as set in the settings, sends the mail.
+        Execute("UPDATE Control SET Email = 'office.jobs23@example.com'")
+        Ui(Sub() GetControlVariables())
+        Try
+            Dim D = Diary()
+            Dim tid = CompleteContactTask(D, cid, "Call about the quote 23", "Email", "Your quote is ready")
+            Assert.Equal(2, CInt(Scalar("SELECT Status FROM Tasks WHERE TaskID = @p0", tid)))
+            Assert.True(1 = CInt(Scalar("SELECT Sent FROM Tasks WHERE TaskID = @p0", tid)), SeenText())
+            Assert.Contains(Seen, Function(t) t.Contains("Email sent."))
+            Dim Mail = IO.Directory.GetFiles("/var/lib/automation-stubs/mail", "*.eml").Select(Function(f) IO.File.ReadAllText(f)).FirstOrDefault(Function(t) t.Contains(Addr))
+            Assert.NotNull(Mail)
+            Assert.Contains("Your quote is ready", Mail)
+            Ui(Sub() MainOption("Jobs"))
+        Finally
+            Execute("UPDATE Control SET Email = ''")
+            Ui(Sub() GetControlVariables())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TaskForAClientIsCompletedBySMSThroughTheGateway()
+        Dim Mobile = "04" & (Now.Ticks Mod 100000000).ToString("00000000")
+        Dim cid = NewContact("SMS task client", "", Mobile)
+        Execute("UPDATE Control SET SMS = 1")
+        Ui(Sub() GetControlVariables())
+        Try
+            Dim D = Diary()
+            Dim Note = "Car ready jobs23 " & Guid.NewGuid.ToString("N")
+            Dim tid = CompleteContactTask(D, cid, "Text when ready 23", "SMS", Note)
+            Assert.Equal(1, CInt(Scalar("SELECT Sent FROM Tasks WHERE TaskID = @p0", tid)))
+            Assert.Equal(Mobile, CStr(Scalar("SELECT Mobile FROM SMSLog WHERE ClientID = @p0", cid)))
+            Dim Sms = IO.Directory.GetFiles("/var/lib/automation-stubs/sms/sent").Select(Function(f) IO.File.ReadAllText(f)).FirstOrDefault(Function(t) t.Contains(Note))
+            Assert.NotNull(Sms)
+            Assert.Contains(Mobile, Sms)
+            Ui(Sub() MainOption("Jobs"))
+        Finally
+            Execute("UPDATE Control SET SMS = 0")
+            Ui(Sub() GetControlVariables())
+        End Try
+    End Sub
 End Class
