@@ -99,6 +99,7 @@ Partial Class RemoteBookingForm
         Me.ClientCompany.ReadOnly = True
         Me.ClientCompany.Size = New System.Drawing.Size(256, 22)
         Me.ClientCompany.TabIndex = 0
+        Me.ClientCompany.Tag = "Param"
         '
         'Gender
         '
@@ -106,6 +107,7 @@ Partial Class RemoteBookingForm
         Me.Gender.Name = "Gender"
         Me.Gender.Size = New System.Drawing.Size(121, 22)
         Me.Gender.TabIndex = 1
+        Me.Gender.Tag = "Param"
         '
         'FirstName
         '
@@ -114,6 +116,7 @@ Partial Class RemoteBookingForm
         Me.FirstName.ReadOnly = True
         Me.FirstName.Size = New System.Drawing.Size(121, 22)
         Me.FirstName.TabIndex = 2
+        Me.FirstName.Tag = "Param"
         '
         'WorkPhone
         '
@@ -122,6 +125,7 @@ Partial Class RemoteBookingForm
         Me.WorkPhone.ReadOnly = True
         Me.WorkPhone.Size = New System.Drawing.Size(121, 22)
         Me.WorkPhone.TabIndex = 3
+        Me.WorkPhone.Tag = "Param"
         '
         'HomePhone
         '
@@ -130,6 +134,7 @@ Partial Class RemoteBookingForm
         Me.HomePhone.ReadOnly = True
         Me.HomePhone.Size = New System.Drawing.Size(121, 22)
         Me.HomePhone.TabIndex = 4
+        Me.HomePhone.Tag = "Param"
         '
         'Address
         '
@@ -139,6 +144,7 @@ Partial Class RemoteBookingForm
         Me.Address.ReadOnly = True
         Me.Address.Size = New System.Drawing.Size(347, 62)
         Me.Address.TabIndex = 5
+        Me.Address.Tag = "Param"
         '
         'Email
         '
@@ -147,6 +153,7 @@ Partial Class RemoteBookingForm
         Me.Email.ReadOnly = True
         Me.Email.Size = New System.Drawing.Size(256, 22)
         Me.Email.TabIndex = 6
+        Me.Email.Tag = "Param"
         '
         'Mobile
         '
@@ -155,6 +162,7 @@ Partial Class RemoteBookingForm
         Me.Mobile.ReadOnly = True
         Me.Mobile.Size = New System.Drawing.Size(121, 22)
         Me.Mobile.TabIndex = 7
+        Me.Mobile.Tag = "Param"
         '
         'Suburb
         '
@@ -163,6 +171,7 @@ Partial Class RemoteBookingForm
         Me.Suburb.ReadOnly = True
         Me.Suburb.Size = New System.Drawing.Size(121, 22)
         Me.Suburb.TabIndex = 8
+        Me.Suburb.Tag = "Param"
         '
         'State
         '
@@ -171,6 +180,7 @@ Partial Class RemoteBookingForm
         Me.State.ReadOnly = True
         Me.State.Size = New System.Drawing.Size(79, 22)
         Me.State.TabIndex = 9
+        Me.State.Tag = "Param"
         '
         'PostCode
         '
@@ -179,6 +189,7 @@ Partial Class RemoteBookingForm
         Me.PostCode.ReadOnly = True
         Me.PostCode.Size = New System.Drawing.Size(79, 22)
         Me.PostCode.TabIndex = 10
+        Me.PostCode.Tag = "Param"
         '
         'CCLabel
         '
@@ -305,6 +316,7 @@ Partial Class RemoteBookingForm
         Me.Registration.ReadOnly = True
         Me.Registration.Size = New System.Drawing.Size(79, 22)
         Me.Registration.TabIndex = 22
+        Me.Registration.Tag = "Param"
         '
         'Label13
         '
@@ -333,6 +345,7 @@ Partial Class RemoteBookingForm
         Me.Model.ReadOnly = True
         Me.Model.Size = New System.Drawing.Size(121, 22)
         Me.Model.TabIndex = 25
+        Me.Model.Tag = "Param"
         '
         'Make
         '
@@ -341,6 +354,7 @@ Partial Class RemoteBookingForm
         Me.Make.ReadOnly = True
         Me.Make.Size = New System.Drawing.Size(121, 22)
         Me.Make.TabIndex = 24
+        Me.Make.Tag = "Param"
         '
         'Label15
         '
@@ -369,6 +383,7 @@ Partial Class RemoteBookingForm
         Me.Type.ReadOnly = True
         Me.Type.Size = New System.Drawing.Size(79, 22)
         Me.Type.TabIndex = 29
+        Me.Type.Tag = "Param"
         '
         'Year
         '
@@ -377,6 +392,7 @@ Partial Class RemoteBookingForm
         Me.Year.ReadOnly = True
         Me.Year.Size = New System.Drawing.Size(79, 22)
         Me.Year.TabIndex = 28
+        Me.Year.Tag = "Param"
         '
         'Label17
         '
@@ -405,6 +421,7 @@ Partial Class RemoteBookingForm
         Me.WorkDone.ReadOnly = True
         Me.WorkDone.Size = New System.Drawing.Size(347, 74)
         Me.WorkDone.TabIndex = 33
+        Me.WorkDone.Tag = "Param"
         '
         'Service
         '
@@ -413,6 +430,7 @@ Partial Class RemoteBookingForm
         Me.Service.ReadOnly = True
         Me.Service.Size = New System.Drawing.Size(256, 22)
         Me.Service.TabIndex = 32
+        Me.Service.Tag = "Param"
         '
         'Label19
         '
@@ -517,6 +535,7 @@ Partial Class RemoteBookingForm
         Me.StartDate.ReadOnly = True
         Me.StartDate.Size = New System.Drawing.Size(79, 22)
         Me.StartDate.TabIndex = 44
+        Me.StartDate.Tag = "Param"
         '
         'StartTime
         '
@@ -525,6 +544,7 @@ Partial Class RemoteBookingForm
         Me.StartTime.ReadOnly = True
         Me.StartTime.Size = New System.Drawing.Size(79, 22)
         Me.StartTime.TabIndex = 45
+        Me.StartTime.Tag = "Param"
         '
         'EndDate
         '
@@ -533,6 +553,7 @@ Partial Class RemoteBookingForm
         Me.EndDate.ReadOnly = True
         Me.EndDate.Size = New System.Drawing.Size(79, 22)
         Me.EndDate.TabIndex = 46
+        Me.EndDate.Tag = "Param"
         '
         'EndTime
         '
@@ -541,6 +562,7 @@ Partial Class RemoteBookingForm
         Me.EndTime.ReadOnly = True
         Me.EndTime.Size = New System.Drawing.Size(79, 22)
         Me.EndTime.TabIndex = 47
+        Me.EndTime.Tag = "Param"
         '
         'Label24
         '
@@ -578,6 +600,7 @@ Partial Class RemoteBookingForm
         Me.IsPrivate.Name = "IsPrivate"
         Me.IsPrivate.Size = New System.Drawing.Size(63, 18)
         Me.IsPrivate.TabIndex = 51
+        Me.IsPrivate.Tag = "Param"
         Me.IsPrivate.Text = "Private"
         Me.IsPrivate.UseVisualStyleBackColor = True
         '
@@ -589,6 +612,7 @@ Partial Class RemoteBookingForm
         Me.IsBusiness.Name = "IsBusiness"
         Me.IsBusiness.Size = New System.Drawing.Size(71, 18)
         Me.IsBusiness.TabIndex = 52
+        Me.IsBusiness.Tag = "Param"
         Me.IsBusiness.Text = "Business"
         Me.IsBusiness.UseVisualStyleBackColor = True
         '
@@ -598,6 +622,7 @@ Partial Class RemoteBookingForm
         Me.BookingID.Name = "BookingID"
         Me.BookingID.Size = New System.Drawing.Size(79, 22)
         Me.BookingID.TabIndex = 53
+        Me.BookingID.Tag = "Param"
         Me.BookingID.Text = "BookingID"
         Me.BookingID.Visible = False
         '
@@ -608,6 +633,7 @@ Partial Class RemoteBookingForm
         Me.Estimate.Name = "Estimate"
         Me.Estimate.Size = New System.Drawing.Size(73, 18)
         Me.Estimate.TabIndex = 54
+        Me.Estimate.Tag = "Param"
         Me.Estimate.Text = "Estimate"
         Me.Estimate.UseVisualStyleBackColor = True
         Me.Estimate.Visible = False
@@ -701,6 +727,7 @@ Partial Class RemoteBookingForm
         Me.CompanyContact.ReadOnly = True
         Me.CompanyContact.Size = New System.Drawing.Size(121, 22)
         Me.CompanyContact.TabIndex = 63
+        Me.CompanyContact.Tag = "Param"
         '
         'TimePanel
         '

@@ -846,10 +846,10 @@ Module TaskModule
                             RBFL = RBF
                             RBFL.EEID.Text = ""
                             RBFL.CommID.Text = ""
-                            For Each c In RBFL.Controls
-                                ' Only controls tagged "Param" are filled, by matching the control
-                                ' Name to the header column name. Checkboxes are checked only by
-                                ' the exact text "True".
+                            For Each c In GetAllFormControls(RBFL)
+                                ' Only controls tagged "Param" are filled (the booking times too,
+                                ' inside TimePanel), by matching the control Name to the header
+                                ' column name. Checkboxes are checked only by the exact text "True".
                                 If c.Tag = "Param" Then
                                     For i = LBound(args) To UBound(args)
                                         If args(i) = c.Name Then
