@@ -25,8 +25,9 @@ Namespace StubServer
 
         ''' <summary>
         ''' Fields OrgID, SiteID. Answers the header line of Columns and one line per booking of the
-        ''' site, by number, values ";"-separated (CR LF between lines). Dates are shown as "5 March
-        ''' 2024" and times as "2:30PM", BookingSent as yyyy-MM-dd HH:mm.
+        ''' site, by number, values ";"-separated (CR LF between lines). Dates are shown as "05/03/24"
+        ''' (the d/m/y that the booking window takes them in) and times as "2:30PM", BookingSent as
+        ''' yyyy-MM-dd HH:mm.
         ''' </summary>
         Private Function Check(R As StubRequest) As Object
             Dim Lines As New List(Of String) From {String.Join(";", Columns)}
@@ -44,7 +45,7 @@ Namespace StubServer
                 Case "BookingID" : Return CStr(Id)
                 Case "Status" : Return If(Rec.Field("Status") = "", "Waiting", Rec.Field("Status"))
                 Case "BookingSent" : Return If(Rec.Field("BookingSent") = "", File.GetLastWriteTime(F).ToString("yyyy-MM-dd HH:mm"), Rec.Field("BookingSent"))
-                Case "StartDate", "EndDate" : Return If(Day(Rec.Field(Column))?.ToString("d MMMM yyyy", CultureInfo.InvariantCulture), "")
+                Case "StartDate", "EndDate" : Return If(Day(Rec.Field(Column))?.ToString("dd/MM/yy", CultureInfo.InvariantCulture), "")
                 Case "StartTime", "EndTime" : Return If(Time(Rec.Field(Column))?.ToString("h:mmtt", CultureInfo.InvariantCulture), "")
                 Case Else : Return Rec.Field(Column)
             End Select
