@@ -421,4 +421,60 @@ Public Class DiaryTests
             Ui(Sub() GetControlVariables())
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ReminderPopsUpAndIsSnoozedOrDismissed()
+        Execute("INSERT INTO Tasks (ItemType, TaskType, TaskTitle, ForID, StartDT, Remind, RemindDT) VALUES (3, 1, 'Remind me 23', @p0, NOW() + INTERVAL 1 HOUR, 15, NOW() - INTERVAL 1 MINUTE)", CurrentUserID)
+        Dim tid = CInt(Scalar("SELECT MAX(TaskID) FROM Tasks"))
+        Answer(Click("Snooze"))
+        CheckDue("Reminders")
+        Assert.True(PumpUntil(Function() CInt(Scalar("SELECT Snooze FROM Tasks WHERE TaskID = @p0", tid)) > 0), SeenText())
+        Assert.Contains(Seen, Function(t) t.Contains("Remind me 23"))
+        ' Snoozed to later: the next check leaves it be; once due again, Dismiss ends the reminder.
+        Execute("UPDATE Tasks SET SnoozeDT = NOW() - INTERVAL 1 MINUTE WHERE TaskID = @p0", tid)
+        Answer(Click("Dismiss"))
+        CheckDue("Reminders")
+        Assert.True(PumpUntil(Function() CInt(Scalar("SELECT Remind + Snooze FROM Tasks WHERE TaskID = @p0", tid)) = 0), SeenText())
+    End Sub
+
+    <Fact>
+    Public Sub RemoteBookingIsShownAcceptedAndBooked()
+        Dim Site = "jobs23-" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Dim Id = 2300000 + CInt(Now.Ticks Mod 99999)
+        Dim Folder = "/var/lib/automation-stubs/remotebookings"
+        Dim Day = Now.AddDays(3)
+        IO.Directory.CreateDirectory(Folder)
+        IO.File.WriteAllText(IO.Path.Combine(Folder, Id & ".txt"), String.Join(vbLf, {"OrgID: 0", "SiteID: " & Site, "IsPrivate: True", "ClientCompany: Remoteson",
+            "FirstName: Rita", "Mobile: 0411000023", "Registration: RB" & Id, "Make: Mazda", "Model: 3", "Service: Remote requested service",
+            "WorkDone: Brakes squeal", "StartDate: " & Day.ToString("yyyy-MM-dd"), "StartTime: 09:00", "EndDate: " & Day.ToString("yyyy-MM-dd"), "EndTime: 11:00"}) & vbLf)
+        Execute("UPDATE Control SET SiteID = @p0", Site)
+        Ui(Sub()
+               SetIniVal("Remote", "Bookings", "1")
+               GetControlVariables()
+           End Sub)
+        Try
+            CheckDue("Remote bookings")
+            Assert.True(PumpUntil(Function() Application.OpenForms.OfType(Of RemoteBookingForm).Any()), SeenText())
+            Dim R = Opened(Of RemoteBookingForm)()
+            Assert.Equal("Remoteson", Ui(Function() R.ClientCompany.Text))
+            Assert.Equal("RB" & Id, Ui(Function() R.Registration.Text))
+            Assert.Equal("9:00AM", Ui(Function() R.StartTime.Text))
+            Answer(Click("Yes"))
+            Ui(Sub() R.AcceptBut.PerformClick())
+            Dim B = Opened(Of BookingDetailsForm)()
+            Assert.True(B IsNot Nothing, SeenText())
+            Ui(Sub() B.OKBut.PerformClick())
+            Dim jid = CInt(Scalar("SELECT MAX(JobID) FROM Jobs JOIN Vehicles ON Jobs.VehicleID = Vehicles.VehicleID WHERE Registration = @p0", "RB" & Id))
+            Assert.Equal(GetMyDateFromDate(Day), CInt(Scalar("SELECT StartDate FROM Jobs WHERE JobID = @p0", jid)))
+            Assert.Equal("Remoteson", CStr(Scalar("SELECT ClientCompany FROM Clients JOIN Jobs ON Jobs.ClientID = Clients.ClientID WHERE JobID = @p0", jid)))
+            Assert.Contains("Status: Accepted", IO.File.ReadAllText(IO.Path.Combine(Folder, Id & ".txt")))
+        Finally
+            Ui(Sub()
+                   SetIniVal("Remote", "Bookings", "0")
+                   GetControlVariables()
+               End Sub)
+            Execute("UPDATE Control SET SiteID = ''")
+            IO.File.Delete(IO.Path.Combine(Folder, Id & ".txt"))
+        End Try
+    End Sub
 End Class

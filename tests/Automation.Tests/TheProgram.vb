@@ -164,3 +164,24 @@ Friend Module GridMouse
            End Sub)
     End Sub
 End Module
+
+''' <summary>MainForm's background checks, run by its own timer.</summary>
+Friend Module BackgroundChecks
+    ''' <summary>Makes the check of this name due, so the timer runs it on one of its next ticks.</summary>
+    Public Sub CheckDue(Name As String)
+        Ui(Sub()
+               Dim M = Application.OpenForms.OfType(Of MainForm).First()
+               Dim L = CType(GetType(MainForm).GetField("MyChecks", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M), List(Of MainForm.MyCheckClass))
+               L.First(Function(c) c.CheckName = Name).LastActivated = Date.MinValue
+           End Sub)
+    End Sub
+
+    ''' <summary>Lets the timers run until the condition holds (at most a few seconds).</summary>
+    Public Function PumpUntil(Condition As Func(Of Boolean)) As Boolean
+        For i = 1 To 20
+            Pump(250)
+            If Ui(Function() Condition()) Then Return True
+        Next
+        Return False
+    End Function
+End Module
