@@ -90,7 +90,7 @@ Public Class LoanCarForm
       ' FormReady is cleared while Returned is set here so that Returned_CheckedChanged does not
       ' prompt or clear EndOdo in response.
       FormReady = False
-      If GetInteger(EndOdo) > GetInteger(StartOdo) Then Returned.Checked = True Else Returned.Checked = False
+      If GetInteger(EndOdo.Text) > GetInteger(StartOdo.Text) Then Returned.Checked = True Else Returned.Checked = False
       FormReady = True
     End If
   End Sub

@@ -205,8 +205,8 @@ Public Class ServiceScheduleForm
             ' odometer 20,000 and start 18,000: due 15,000 gives Skipped, 20,000 gives Due, 25,000
             ' gives blank.
             If ValidID(jid) = False Then
-                If GetInteger(Odometer) >= NextServiceOdo Then
-                    If NextServiceOdo < GetInteger(FleetStartOdo) Then
+                If GetInteger(Odometer.Text) >= NextServiceOdo Then
+                    If NextServiceOdo < GetInteger(FleetStartOdo.Text) Then
                         status = "Skipped"
                     Else
                         status = "Due"
@@ -234,8 +234,8 @@ Public Class ServiceScheduleForm
             DueOdo = GetInteger(ScheduleGrid.CellValues(r, Col_Odo))
 
             If ValidID(jid) = False Then
-                If GetInteger(Odometer) >= DueOdo Then
-                    If DueOdo < GetInteger(FleetStartOdo) Then
+                If GetInteger(Odometer.Text) >= DueOdo Then
+                    If DueOdo < GetInteger(FleetStartOdo.Text) Then
                         status = "Skipped"
                     Else
                         status = "Due"
