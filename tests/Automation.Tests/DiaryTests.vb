@@ -477,4 +477,131 @@ Public Class DiaryTests
             IO.File.Delete(IO.Path.Combine(Folder, Id & ".txt"))
         End Try
     End Sub
+
+    <Fact>
+    Public Sub NoteFromTheClientIsKeptForTheClient()
+        Dim vid As Integer
+        Dim cid = NewClientVehicle("Noted", "NT23", vid)
+        Ui(Sub() MainOption("Clients"))
+        Dim PL = Opened(Of PicklistForm)()
+        Ui(Sub()
+               PL.HighlightRecord(cid, False)
+               PL.EditBut.PerformClick()
+           End Sub)
+        Dim C = Opened(Of ClientDetailsForm)()
+        Assert.True(C IsNot Nothing, SeenText())
+        Ui(Sub() C.NoteBut.PerformClick())
+        Dim N = Opened(Of NoteForm)()
+        Assert.True(N IsNot Nothing, SeenText())
+        Ui(Sub()
+               N.TaskTitle.Text = "Phoned about the service 23"
+               N.TaskNotes.Text = "Will come Tuesday"
+               N.Method.Text = "Phone"
+               N.OKBut.PerformClick()
+           End Sub)
+        Assert.Equal("1|2|Phone|Will come Tuesday", CStr(Scalar("SELECT CONCAT_WS('|', ItemType, TaskType, Method, TaskNotes) FROM Tasks WHERE LinkID = @p0 AND TaskTitle = 'Phoned about the service 23'", cid)))
+        Ui(Sub()
+               C.Close()
+               PL.Close()
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AppointmentMadeInTheDiaryShowsInItsTimeSlots()
+        Dim D = Diary()
+        Ui(Sub() MainOption("Local tasks"))
+        DoubleClickCell(D.AppGrid, 40 - 20, 3)                                    ' the 10am slot
+        Dim A = Opened(Of AppointmentForm)()
+        Assert.True(A IsNot Nothing, SeenText())
+        Assert.Equal(Now.ToString("dd/MM/yy"), Ui(Function() A.AppDate.Text))
+        Ui(Sub()
+               A.TaskTitle.Text = "Supplier rep 23"
+               A.EndTime.Text = "11:00AM"
+               A.OKBut.PerformClick()
+           End Sub)
+        Dim tid = CInt(Scalar("SELECT TaskID FROM Tasks WHERE ItemType = 2 AND TaskTitle = 'Supplier rep 23'"))
+        Assert.Equal(Now.ToString("yyyy-MM-dd") & " 10:00", CDate(Scalar("SELECT StartDT FROM Tasks WHERE TaskID = @p0", tid)).ToString("yyyy-MM-dd HH:mm"))
+        Assert.Equal({"Supplier rep 23", "Supplier rep 23", "Supplier rep 23", "Supplier rep 23"}, Ui(Function() Enumerable.Range(20, 4).Select(Function(r) CStr(D.AppGrid.CellValues(r, 3))).ToArray()))
+        Ui(Sub() MainOption("Jobs"))
+    End Sub
+
+    <Fact>
+    Public Sub ToDoListTemplateIsMadeAndATaskTakesItsItems()
+        Ui(Sub() MainOption("To-do lists"))
+        Dim PL = Opened(Of PicklistForm)()
+        Ui(Sub() PL.NewBut.PerformClick())
+        Dim T = Opened(Of TodolistForm)()
+        Assert.True(T IsNot Nothing, SeenText())
+        Ui(Sub()
+               T.Checklist.Text = "Pre-delivery 23"
+               T.AddBut.PerformClick()
+               T.ItemGrid.Cells(0, 2).Value = "Wash the car"
+               T.AddBut.PerformClick()
+               T.ItemGrid.Cells(1, 2).Value = "Check tyres"
+               T.OKBut.PerformClick()
+           End Sub)
+        Dim lid = CInt(Scalar("SELECT ChecklistID FROM Checklists WHERE Checklist = 'Pre-delivery 23'"))
+        Assert.Equal("1 Wash the car|2 Check tyres", CStr(Scalar("SELECT GROUP_CONCAT(CONCAT(Sequence, ' ', Item) ORDER BY Sequence SEPARATOR '|') FROM ChecklistItems WHERE ChecklistID = @p0", lid)))
+        Ui(Sub() PL.Close())
+        Dim D = Diary()
+        Ui(Sub() MainOption("Local tasks"))
+        DoubleClickCell(D.TaskGrid, Ui(Function() D.TaskGrid.Rows.Count - 1), 2)
+        Dim K = Opened(Of TaskForm)()
+        Pick(K.ChooseChecklistBut, lid)
+        Assert.Equal({"1 - Wash the car", "2 - Check tyres"}, Ui(Function() K.Checklist.Items.Cast(Of Object).Select(Function(i) i.ToString()).ToArray()))
+        Ui(Sub() K.Close())
+        Ui(Sub() MainOption("Jobs"))
+    End Sub
+
+    <Fact>
+    Public Sub ServiceScheduleIsBehindTheFleetModuleAndBooksItsDueService()
+        Dim vid As Integer
+        Dim cid = NewClientVehicle("Scheduled", "SS23", vid)
+        Execute("UPDATE Vehicles SET Fleet = 1, Odometer = 20000, FleetStartOdo = 10000 WHERE VehicleID = @p0", vid)
+        Execute("INSERT INTO Services (Service, EstHours) VALUES ('20,000 km service 23', 2)")
+        Dim sid = CInt(Scalar("SELECT MAX(ServiceID) FROM Services"))
+        ' The schedules sit behind the fleet module (HaveModule2), which is off: the fleet window
+        ' says so and the vehicle's schedule button stays disabled.
+        Seen.Clear()
+        Ui(Sub() MainOption("Fleet management"))
+        Pump()
+        Assert.Contains(Seen, Function(t) t.Contains("Fleet Management Module has not been unlocked."))
+        Ui(Sub() MainOption("Vehicles"))
+        Dim PL = Opened(Of PicklistForm)()
+        Ui(Sub()
+               PL.HighlightRecord(vid, False)
+               PL.EditBut.PerformClick()
+           End Sub)
+        Dim V = Opened(Of VehicleDetailsForm)()
+        Assert.False(Ui(Function() V.ServiceScheduleBut.Enabled))
+        ' Behind the gate: the schedule as its buttons open it.
+        Ui(Sub() DoServiceSchedule(V.FormID, vid))
+        Dim S = Opened(Of ServiceScheduleForm)()
+        Assert.True(S IsNot Nothing, SeenText())
+        Pick(S.NewBut, sid)
+        Dim SF = Opened(Of ScheduleForm)()
+        Ui(Sub()
+               SF.Odo.Text = "20000"
+               SF.OKBut.PerformClick()
+           End Sub)
+        Assert.Equal("Due", Ui(Function() CStr(S.ScheduleGrid.CellValues(0, 4))))
+        ClickCell(S.ScheduleGrid, 0, 7)
+        Ui(Sub() S.BookingBut.PerformClick())
+        Dim B = Opened(Of BookingDetailsForm)()
+        Assert.Equal(sid, Ui(Function() GetInteger(B.ServiceGrid.CellValues(0, 0))))
+        Dim Day = Now.AddDays(5).ToString("dd/MM/yy")
+        Ui(Sub()
+               B.StartDate.Text = Day
+               B.EndDate.Text = Day
+               B.OKBut.PerformClick()
+           End Sub)
+        Dim jid = CInt(Scalar("SELECT MAX(JobID) FROM Jobs WHERE VehicleID = @p0", vid))
+        Assert.Equal(jid, CInt(Scalar("SELECT JobID FROM ServiceSchedules WHERE VehicleID = @p0 AND ServiceID = @p1", vid, sid)))
+        Assert.Equal("Booked", Ui(Function() CStr(S.ScheduleGrid.CellValues(0, 4))))
+        Ui(Sub()
+               S.Close()
+               V.Close()
+               PL.Close()
+           End Sub)
+    End Sub
 End Class
