@@ -184,11 +184,11 @@ Partial Public Class DiaryForm
                                         With f.POGrid
                                             Dim r As Integer = .Rows.Count - 1
                                             .CellValues(r, 0) = (dt.Rows(i)("POID"))
-                                            .CellValues(r, 0) = (GetPOString(dt.Rows(i)("POType")))
-                                            .CellValues(r, 0) = (dt.Rows(i)("PODate"))
-                                            .CellValues(r, 0) = (dt.Rows(i)("PORef"))
-                                            .CellValues(r, 0) = (dt.Rows(i)("Supplier"))
-                                            .CellValues(r, 0) = (dt.Rows(i)("POTotalInc"))
+                                            .CellValues(r, 1) = (GetPOString(dt.Rows(i)("POType")))
+                                            .CellValues(r, 2) = (dt.Rows(i)("PODate"))
+                                            .CellValues(r, 3) = (dt.Rows(i)("PORef"))
+                                            .CellValues(r, 4) = (dt.Rows(i)("Supplier"))
+                                            .CellValues(r, 5) = (dt.Rows(i)("POTotalInc"))
                                         End With
                                     End With
                                 Next
