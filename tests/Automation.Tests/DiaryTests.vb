@@ -459,6 +459,11 @@ Public Class DiaryTests
             Assert.Equal("Remoteson", Ui(Function() R.ClientCompany.Text))
             Assert.Equal("RB" & Id, Ui(Function() R.Registration.Text))
             Assert.Equal("9:00AM", Ui(Function() R.StartTime.Text))
+            ' The outstanding remote bookings list has it too.
+            Ui(Sub() MainOption("Outstanding remote bookings"))
+            Dim O = Opened(Of OOBForm)()
+            Assert.Contains("RB" & Id, Ui(Function() Enumerable.Range(0, O.TheGrid.Rows.Count).Select(Function(x) CStr(O.TheGrid.CellValues(x, 5))).ToList()))
+            Ui(Sub() O.Close())
             Answer(Click("Yes"))
             Ui(Sub() R.AcceptBut.PerformClick())
             Dim B = Opened(Of BookingDetailsForm)()
@@ -603,5 +608,64 @@ Public Class DiaryTests
                V.Close()
                PL.Close()
            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LoanCarReturnedFromTheDiaryRaisesTheCarsOdometer()
+        Execute("INSERT INTO Vehicles (Registration, Make, Model, Loan, Odometer) VALUES ('LR23', 'Toyota', 'Corolla', 1, 7000)")
+        Dim car = CInt(Scalar("SELECT MAX(VehicleID) FROM Vehicles"))
+        Dim vid As Integer
+        Dim cid = NewClientVehicle("Returner", "RT23", vid)
+        Dim Today = GetMyDateFromDate(Now)
+        Execute("INSERT INTO Loans (ClientID, VehicleID, StartDate, EndDate, StartTime, EndTime, StartOdo) VALUES (@p0, @p1, @p2, @p2, 32, 68, 7000)", cid, car, Today)
+        Dim LoanID = CInt(Scalar("SELECT MAX(LoanID) FROM Loans"))
+        Dim D = Diary()
+        Dim r = GridIDs(D.JobGrid).IndexOf(-LoanID)
+        Seen.Clear()
+        ClickCell(D.JobGrid, r, JobGridCol_Col)                                   ' the car is back
+        Dim L = Opened(Of LoanCarForm)()
+        Assert.True(L IsNot Nothing, SeenText())
+        Pump()
+        Assert.Contains(Seen, Function(t) t.Contains("Please enter the current odometer reading for the loan car."))
+        Ui(Sub() L.EndOdo.Text = "7250")
+        Assert.True(Ui(Function() L.Returned.Checked))
+        Ui(Sub() L.OKBut.PerformClick())
+        Assert.Equal("1|7250", CStr(Scalar("SELECT CONCAT_WS('|', Returned, EndOdo) FROM Loans WHERE LoanID = @p0", LoanID)))
+        Assert.Equal(7250, CInt(Scalar("SELECT Odometer FROM Vehicles WHERE VehicleID = @p0", car)))
+    End Sub
+
+    <Fact>
+    Public Sub DeletingAJobIsRefusedAndABookingWithOrdersListsThemFirst()
+        Dim jid = NewBooking("Ordered", "OR23", 36)
+        Dim inv = NewBooking("Invoiced", "IV23", 36)
+        Execute("UPDATE Jobs SET JobType = 'Invoice' WHERE JobID = @p0", inv)
+        Execute("INSERT INTO Suppliers (Supplier) VALUES ('Parts 23')")
+        Dim sup = CInt(Scalar("SELECT MAX(SupplierID) FROM Suppliers"))
+        Execute("INSERT INTO POs (SupplierID, POType, PORef) VALUES (@p0, 1, 'PO23')", sup)
+        Dim po = CInt(Scalar("SELECT MAX(POID) FROM POs"))
+        Execute("INSERT INTO POItems (POID, JobID) VALUES (@p0, @p1)", po, jid)
+        Dim D = Diary()
+        Dim Press = Sub(id As Integer)
+                        Dim r = GridIDs(D.JobGrid).IndexOf(id)
+                        Ui(Sub()
+                               D.JobGrid.SetCurRow(r)
+                               GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(D.JobGrid, {New KeyEventArgs(Keys.Delete)})
+                           End Sub)
+                    End Sub
+        Seen.Clear()
+        Press(inv)
+        Pump()
+        Assert.Contains(Seen, Function(t) t.Contains("Cannot delete bookings that have jobs attached to them."))
+        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM Jobs WHERE JobID = @p0", inv)))
+        ' A booking with ordered parts lists its orders first; once they are reviewed it goes.
+        Press(jid)
+        Dim F = Opened(Of ListOfPOsForm)()
+        Assert.True(F IsNot Nothing, SeenText())
+        Assert.Equal(po & "|PO23|Parts 23", Ui(Function() String.Join("|", {F.POGrid.CellValues(0, 0), F.POGrid.CellValues(0, 3), F.POGrid.CellValues(0, 4)})))
+        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM Jobs WHERE JobID = @p0", jid)))
+        Answer(Click("Yes"))
+        Ui(Sub() F.OKBut.PerformClick())
+        Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM Jobs WHERE JobID = @p0", jid)))
+        Assert.Equal(0, CInt(Scalar("SELECT JobID FROM POItems WHERE POID = @p0", po)))
     End Sub
 End Class
