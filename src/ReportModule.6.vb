@@ -375,8 +375,8 @@ Partial Module ReportModule
 
                 If ReportOpt.Length >= 17 Then
                     If ReportOpt.Substring(0, 17) = "SingleDateString:" Then
-                        Dim X As String = ReportOpt.Substring(18)
-                        If X <> "" Then .SingleDate.Text = X
+                        Dim X As String = ReportOpt.Substring(17)
+                        If X <> "" Then .TheDate.Text = X
                         TheList.Add(ReportOpt)
 
                     End If

@@ -216,3 +216,56 @@ Friend Module ReportRuns
         Return T
     End Function
 End Module
+
+''' <summary>Mouse actions on a grid of the program, as a user makes them (the cells must be in view).</summary>
+Friend Module GridMouse
+    Public Sub ClickCell(G As TenTec.Windows.iGridLib.iGrid, Row As Integer, Col As Integer)
+        Mouse(G, Row, Col, "OnMouseDown", "OnMouseUp")
+    End Sub
+
+    Public Sub DoubleClickCell(G As TenTec.Windows.iGridLib.iGrid, Row As Integer, Col As Integer)
+        Mouse(G, Row, Col, "OnMouseDown", "OnMouseUp", "OnMouseDown", "OnMouseDoubleClick", "OnMouseUp")
+    End Sub
+
+    ''' <summary>Drags a cell with the left button to the same column of another row.</summary>
+    Public Sub DragCell(G As TenTec.Windows.iGridLib.iGrid, FromRow As Integer, ToRow As Integer, Col As Integer)
+        Mouse(G, FromRow, Col, "OnMouseDown")
+        Mouse(G, ToRow, Col, "OnMouseMove", "OnMouseMove", "OnMouseUp")
+    End Sub
+
+    Private Sub Mouse(G As TenTec.Windows.iGridLib.iGrid, Row As Integer, Col As Integer, ParamArray Events() As String)
+        Ui(Sub()
+               Dim B = G.Cells(Row, Col).GetBounds()
+               If Not G.ClientRectangle.Contains(B) Then
+                   ' Scrolled out of view: brought into view as a user would before using it.
+                   G.SetCurCell(Row, Col)
+                   B = G.Cells(Row, Col).GetBounds()
+               End If
+               Dim E As New MouseEventArgs(MouseButtons.Left, 1, B.X + B.Width \ 2, B.Y + B.Height \ 2, 0)
+               For Each M In Events
+                   GetType(Control).GetMethod(M, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(G, {E})
+               Next
+           End Sub)
+    End Sub
+End Module
+
+''' <summary>MainForm's background checks, run by its own timer.</summary>
+Friend Module BackgroundChecks
+    ''' <summary>Makes the check of this name due, so the timer runs it on one of its next ticks.</summary>
+    Public Sub CheckDue(Name As String)
+        Ui(Sub()
+               Dim M = Application.OpenForms.OfType(Of MainForm).First()
+               Dim L = CType(GetType(MainForm).GetField("MyChecks", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M), List(Of MainForm.MyCheckClass))
+               L.First(Function(c) c.CheckName = Name).LastActivated = Date.MinValue
+           End Sub)
+    End Sub
+
+    ''' <summary>Lets the timers run until the condition holds (at most a few seconds).</summary>
+    Public Function PumpUntil(Condition As Func(Of Boolean)) As Boolean
+        For i = 1 To 20
+            Pump(250)
+            If Ui(Function() Condition()) Then Return True
+        Next
+        Return False
+    End Function
+End Module
