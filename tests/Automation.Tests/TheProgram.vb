@@ -88,8 +88,11 @@ Friend Module TheProgram
     End Function
 
     Private Sub AnswerModals(sender As Object, e As EventArgs)
-        For Each F As Form In Application.OpenForms.Cast(Of Form).ToList()
+        Dim Open = Application.OpenForms.Cast(Of Form).ToList()
+        For Each F As Form In Open
             If Not F.Modal OrElse Not F.Visible Then Continue For
+            ' A window under a modal window opened after it waits until that one is answered.
+            If Open.Skip(Open.IndexOf(F) + 1).Any(Function(x) x.Modal AndAlso x.Visible) Then Continue For
             Seen.Add(String.Join(" | ", AllControls(F).OfType(Of Control).Where(Function(c) (TypeOf c Is Label OrElse TypeOf c Is TextBoxBase) AndAlso c.Visible AndAlso c.Text <> "").Select(Function(c) c.Text)))
             Dim Handled As Boolean = False
             Dim Next_ As Func(Of Form, Boolean) = Nothing
