@@ -19,10 +19,13 @@ Public Class ImportSettingsForm
     End Sub
 
     ''' <summary>
-    ''' Builds every source path from the fixed ACFolder and records which parts exist. Runs once on
+    ''' Builds every source path from ACFolder and records which parts exist. Runs once on
     ''' Load, so the result reflects the disk at the moment the dialog opened.
     ''' </summary>
     Private Sub CheckForAC()
+        ' A folder set in INI [Utils] "Automation Client" stands in for the default one, as OpenUtil
+        ' keeps the other programs' paths there.
+        If GetIniVal("Utils", "Automation Client") <> "" Then ACFolder = GetIniVal("Utils", "Automation Client")
         ACEXE_FP = System.IO.Path.Combine(ACFolder, ACEXE)
         INIFile_FP = System.IO.Path.Combine(ACFolder, INIFile)
         LettersFolder = System.IO.Path.Combine(ACFolder, "Letters")
