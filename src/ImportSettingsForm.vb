@@ -49,16 +49,16 @@ Public Class ImportSettingsForm
             ImportLogos.Enabled = LogosExist
             ImportPDFs.Enabled = PDFExist
         Else
-            ' With no client folder, every option is unticked as well as disabled, so OK has
-            ' nothing to import.
             ClientLocation.Text = "<not found>"
             SettingsBox.Enabled = False
-            For Each ctrl As Control In SettingsBox.Controls
-                If TypeOf ctrl Is CheckBox Then
-                    DirectCast(ctrl, CheckBox).Checked = False
-                End If
-            Next
         End If
+        ' An option that cannot be chosen (every one with no client folder) is unticked as well as
+        ' disabled, so OK imports only what was found.
+        For Each ctrl As Control In SettingsBox.Controls
+            If TypeOf ctrl Is CheckBox AndAlso Not ctrl.Enabled Then
+                DirectCast(ctrl, CheckBox).Checked = False
+            End If
+        Next
     End Sub
 
     Private Sub CancelBut_Click(sender As Object, e As EventArgs) Handles CancelBut.Click
