@@ -276,4 +276,275 @@ Public Class SettingsTests
             Ui(Sub() SetIniVal("Custom", "InvoiceEmail", "0"))
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Runs a routine that ends by restarting the program (ShutDown(True)) up to that point: its
+    ''' re-entry guard keeps the test process from restarting.
+    ''' </summary>
+    Private Shared Sub UpToTheRestart(A As Action)
+        Ui(Sub() GlobModule.ShuttingDown = True)
+        Try
+            Ui(A)
+        Finally
+            Ui(Sub() GlobModule.ShuttingDown = False)
+        End Try
+    End Sub
+
+    Private Shared Function NewClient(Name As String, Optional Terms As String = "") As Integer
+        Execute("INSERT INTO Clients (FirstName, ClientCompany, FullClientCompany, PaymentTerms) VALUES (@p0, @p0, @p0, @p1)", Name, Terms)
+        Return CInt(Scalar("SELECT MAX(ClientID) FROM Clients WHERE ClientCompany = @p0", Name))
+    End Function
+
+    <Fact>
+    Public Sub IntegrityCheckRecalculatesTheBalances()
+        Dim ID As Integer = NewClient("Jobs21 Integrity")
+        Execute("UPDATE Clients SET CurrentBalance = 99 WHERE ClientID = @p0", ID)
+        Execute("INSERT INTO BBF (ClientID, BBF) VALUES (@p0, 40)", ID)
+        UpToTheRestart(Sub() MainOption("Integrity check"))
+        Assert.Equal(40D, CDec(Scalar("SELECT CurrentBalance FROM Clients WHERE ClientID = @p0", ID)))
+    End Sub
+
+    <Fact>
+    Public Sub UpdateListsFlagsUnusedClientsAsInactive()
+        Dim Used As Integer = NewClient("Jobs21 Used")
+        Dim Unused As Integer = NewClient("Jobs21 Unused")
+        Execute("INSERT INTO Payments (ClientID, PaymentDate, PaymentAmount) VALUES (@p0, @p1, 5)", Used, CInt(Date.Today.ToString("yyyyMMdd")))
+        Dim WasHidden = CStr(Scalar("SELECT IFNULL(GROUP_CONCAT(ClientID), '0') FROM Clients WHERE Hidden <> 0"))
+        Try
+            Ui(Sub() MainOption("Update lists"))
+            Dim U = Opened(Of UpdateListsForm)()
+            Assert.NotNull(U)
+            Ui(Sub() U.ProcessBut.PerformClick())
+            Assert.Contains("You must select a date.", Seen.Last())
+            Ui(Sub()
+                   U.UnusedDate.Text = Date.Today.AddDays(-30).ToString("dd/MM/yy")
+                   U.ClientsTable.Checked = True
+                   U.ProcessBut.PerformClick()
+               End Sub)
+            Assert.Contains("unused client records flagged as inactive.", Seen.Last())
+            Assert.Equal(0, CInt(Scalar("SELECT Hidden FROM Clients WHERE ClientID = @p0", Used)))
+            Assert.NotEqual(0, CInt(Scalar("SELECT Hidden FROM Clients WHERE ClientID = @p0", Unused)))
+            Ui(Sub() U.Close())
+        Finally
+            ' The other tests' clients are shown again.
+            Execute("UPDATE Clients SET Hidden = 0 WHERE NOT FIND_IN_SET(ClientID, @p0)", WasHidden)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ResetClientAccountNumbersNumbersThemByTheirTerms()
+        Dim Cash As Integer = NewClient("Jobs21 Cash", "")
+        Dim Account As Integer = NewClient("Jobs21 Account", "30 days")
+        Answer(Click("Yes"))
+        Ui(Sub() MainOption("Reset client account numbers"))
+        Assert.Equal(Cash.ToString, Scalar("SELECT AccountNumber FROM Clients WHERE ClientID = @p0", Cash))
+        Assert.Equal("C" & Account, Scalar("SELECT AccountNumber FROM Clients WHERE ClientID = @p0", Account))
+        Assert.Contains("Client account numbers reset.", Seen.Last())
+    End Sub
+
+    <Fact>
+    Public Sub ImportV3SettingsCopiesTheOldClientsFiles()
+        Dim Here As String = Ui(Function() AppDotPath())
+        Dim Old As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "jobs21-v3-" & Guid.NewGuid.ToString("N"))).FullName
+        File.WriteAllText(Path.Combine(Old, "Workshop.ini"), "[Diary]" & vbLf & "Startup=Job view" & vbLf)
+        Directory.CreateDirectory(Path.Combine(Old, "Letters"))
+        File.WriteAllText(Path.Combine(Old, "Letters", "jobs21-letter.txt"), "Dear client")
+        Dim Ini As String = File.ReadAllText(Path.Combine(Here, "Automation.ini"))
+        Try
+            Ui(Sub() SetIniVal("Utils", "Automation Client", Old))
+            Ui(Sub() MainOption("Import V3 settings"))
+            Dim I = Opened(Of ImportSettingsForm)()
+            Assert.NotNull(I)
+            Assert.Equal(Old, Ui(Function() I.ClientLocation.Text))
+            Assert.False(Ui(Function() I.ImportLogos.Enabled))
+            Ui(Sub()
+                   I.ImportLocal.Checked = True
+                   I.ImportLetters.Checked = True
+               End Sub)
+            UpToTheRestart(Sub() I.OKBut.PerformClick())
+            Assert.Contains("Local settings imported." & vbCrLf & "Letters imported.", Seen.Last())
+            Assert.Equal("Job view", Ui(Function() GetIniVal("Diary", "Startup")))
+            Assert.Equal("Dear client", File.ReadAllText(Path.Combine(Here, "Letters", "jobs21-letter.txt")))
+            Ui(Sub() I.Close())
+        Finally
+            File.WriteAllText(Path.Combine(Here, "Automation.ini"), Ini)
+            File.Delete(Path.Combine(Here, "Letters", "jobs21-letter.txt"))
+            Directory.Delete(Old, True)
+        End Try
+    End Sub
+
+    ''' <summary>The stand-in server's folder of a service (scripts/server.sh's data folder).</summary>
+    Private Shared Function StubFolder(ParamArray Parts() As String) As String
+        Return Directory.CreateDirectory(Path.Combine({If(Environment.GetEnvironmentVariable("STUB_DATA"), "/var/lib/automation-stubs")}.Concat(Parts).ToArray)).FullName
+    End Function
+
+    Private Shared Sub RunUtility(Code As String)
+        Ui(Sub() MainOption("Online utility"))
+        Dim O = Opened(Of OnlineUtilityForm)()
+        Assert.NotNull(O)
+        Ui(Sub()
+               O.UtilityCode.Text = Code
+               O.UtilityBut.PerformClick()
+           End Sub)
+        Ui(Sub() O.Close())
+    End Sub
+
+    <Fact>
+    Public Sub OnlineUtilityRunsItsScript()
+        Dim ID As Integer = NewClient("Jobs21 Utility")
+        Dim Code As String = "jobs21-" & Guid.NewGuid.ToString("N")
+        Dim Script As String = Path.Combine(StubFolder("utility"), Code & ".txt")
+        File.WriteAllText(Script, "UPDATE Clients SET Comments = 'not run' WHERE ClientID = " & ID & vbLf & "START" & vbLf &
+                          "UPDATE Clients SET Comments = 'Jobs21 utility' WHERE ClientID = " & ID & vbLf & "FINISH" & vbLf)
+        Try
+            RunUtility("")
+            Assert.Contains("Please enter a utility code.", Seen.Last())
+            RunUtility(Code & "-none")
+            Assert.Contains("Unable to download utility.", Seen.Last())
+            RunUtility(Code)
+            Assert.True(Seen.Last().Contains("Records modified: 1"), Seen.Last())
+            Assert.Equal("Jobs21 utility", Scalar("SELECT Comments FROM Clients WHERE ClientID = @p0", ID))
+        Finally
+            File.Delete(Script)
+        End Try
+    End Sub
+
+    ''' <summary>An answer that types into the window's text box and clicks OK.</summary>
+    Private Shared Function Typed(Text As String) As Func(Of Form, Boolean)
+        Return Function(F)
+                   AllControls(F).OfType(Of TextBox).First(Function(t) t.Visible).Text = Text
+                   Return Click("OK")(F)
+               End Function
+    End Function
+
+    <Fact>
+    Public Sub TransactionResetIsReachedThroughTheOnlineUtility()
+        Dim Code As String = "jobs21-" & Guid.NewGuid.ToString("N")
+        Dim Script As String = Path.Combine(StubFolder("utility"), Code & ".txt")
+        Dim Secret As String = "jobs21-" & Guid.NewGuid.ToString("N")
+        File.WriteAllText(Script, "START" & vbLf & "TRANSACTIONRESET" & vbLf & "FINISH" & vbLf)
+        File.AppendAllText(Path.Combine(StubFolder("utility", "private"), "codes.txt"), Secret & vbLf)
+        Execute("INSERT INTO Payments (PaymentDate, PaymentAmount, Comments) VALUES (20240101, 21, @p0)", "Jobs21 reset")
+        Try
+            ' A wrong security code resets nothing.
+            Answer(Typed("not a code"))
+            RunUtility(Code)
+            Assert.Contains(Seen, Function(s) s.Contains("Invalid security code."))
+            Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM Payments WHERE Comments = @p0", "Jobs21 reset")))
+
+            Answer(Typed(Secret),
+                   Function(F)
+                       ' The reset window's OK asks first: the click runs once this answer has returned.
+                       Dim T = DirectCast(F, TransResetForm)
+                       T.BeginInvoke(Sub() T.OKBut.PerformClick())
+                       Return True
+                   End Function,
+                   Click("Yes"))
+            RunUtility(Code)
+            Assert.Contains(Seen, Function(s) s.Contains("Transactions reset."))
+            Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Payments WHERE Comments = @p0", "Jobs21 reset")))
+        Finally
+            File.Delete(Script)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TaxCodeIsAddedThroughItsList()
+        Ui(Sub() MainOption("Tax codes"))
+        Dim L = Opened(Of PicklistForm)()
+        Ui(Sub() L.NewBut.PerformClick())
+        Dim T = Opened(Of TaxDetailsForm)()
+        Assert.NotNull(T)
+        Ui(Sub() T.OKBut.PerformClick())
+        Assert.Contains("The tax code must have a code.", Seen.Last())
+        Ui(Sub()
+               T.TaxCode.Text = "J21"
+               T.Description.Text = "Jobs21 exempt"
+               T.Rate.Text = "0"
+               T.OKBut.PerformClick()
+           End Sub)
+        Dim ID As Integer = CInt(Scalar("SELECT TaxCodeID FROM TaxCodes WHERE TaxCode = @p0", "J21"))
+        ' The program's tax code list was loaded again.
+        Assert.Equal("J21", Ui(Function() GetTaxCode(ID, False)))
+        Ui(Sub() L.Close())
+    End Sub
+
+    ''' <summary>Adds a record through the last list's New button and the detail window's OK.</summary>
+    Private Shared Sub AddThroughList(Of T As Form)(Fill As Action(Of T))
+        Dim L = Opened(Of PicklistForm)()
+        Assert.NotNull(L)
+        Ui(Sub() L.NewBut.PerformClick())
+        Dim D = Opened(Of T)()
+        Assert.NotNull(D)
+        Ui(Sub()
+               Fill(D)
+               AllControls(D).OfType(Of Button).First(Function(b) b.Name = "OKBut").PerformClick()
+           End Sub)
+        Ui(Sub() L.Close())
+    End Sub
+
+    <Fact>
+    Public Sub CentresSourcesCardTypesAndClientCategoriesAreAddedThroughTheirLists()
+        Ui(Sub() MainOption("Cost centres"))
+        AddThroughList(Of CentreDetailsForm)(Sub(F) F.Centre.Text = "Jobs21 centre")
+        Ui(Sub() MainOption("Sources"))
+        AddThroughList(Of SourceDetailsForm)(Sub(F) F.Source.Text = "Jobs21 source")
+        Dim C = SiteSettings()
+        Press(C.CCSBut)
+        AddThroughList(Of CardTypeForm)(Sub(F)
+                                            F.CardType.Text = "Jobs21 card"
+                                            F.Surcharge.Text = "1.5"
+                                        End Sub)
+        Ui(Sub() C.Close())
+        Ui(Sub() MainOption("Clients"))
+        Dim Clients = Opened(Of PicklistForm)()
+        Ui(Sub() Clients.NewBut.PerformClick())
+        Dim CD = Opened(Of ClientDetailsForm)()
+        Assert.NotNull(CD)
+        Press(CD.SelectCatBut)
+        AddThroughList(Of ClientCatForm)(Sub(F) F.Category.Text = "Jobs21 category")
+        Ui(Sub()
+               CD.Close()
+               Clients.Close()
+           End Sub)
+
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM Centres WHERE Centre = @p0", "Jobs21 centre")))
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM Sources WHERE Source = @p0", "Jobs21 source")))
+        Assert.Equal(1.5, CDbl(Scalar("SELECT Surcharge FROM CardTypes WHERE CardType = @p0", "Jobs21 card")))
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM ClientCats WHERE Category = @p0", "Jobs21 category")))
+    End Sub
+
+    <Fact>
+    Public Sub ExternalUtilityIsOpenedFromItsPath()
+        Dim Marker As String = Path.Combine(Path.GetTempPath(), "jobs21-util-" & Guid.NewGuid.ToString("N"))
+        Dim Program As String = Marker & ".sh"
+        File.WriteAllText(Program, "#!/bin/sh" & vbLf & "touch '" & Marker & "'" & vbLf)
+        Process.Start("chmod", "+x " & Program).WaitForExit()
+        Try
+            ' A missing program gives the code's own message; declining leaves it unset.
+            Ui(Sub() SetIniVal("Utils", "Technical Specs List", Marker & ".missing"))
+            Answer(Click("No"))
+            Ui(Sub() MainOption("Technical specs"))
+            Assert.Contains("Unable to find " & Marker & ".missing (Technical Specs List)", Seen.Last())
+
+            Ui(Sub() SetIniVal("Utils", "Technical Specs List", Program))
+            Ui(Sub() MainOption("Technical specs"))
+            For i As Integer = 1 To 50
+                If File.Exists(Marker) Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+            Assert.True(File.Exists(Marker))
+        Finally
+            Ui(Sub() SetIniVal("Utils", "Technical Specs List", ""))
+            File.Delete(Program)
+            File.Delete(Marker)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsTheVersion()
+        Dim Before As Integer = Seen.Count
+        Ui(Sub() MainOption("About"))
+        Assert.Contains(Seen.Skip(Before), Function(s) s.Contains("Version " & Application.ProductVersion))
+    End Sub
 End Class
