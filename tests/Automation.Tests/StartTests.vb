@@ -121,7 +121,11 @@ Public Class StartTests
     <Fact>
     Public Sub TheStartupScreenIsTheOneSet()
         Dim M = Opened(Of MainForm)()
+        ' The marker left by an installation over the old version offers its settings, once.
+        Dim Marker As String = Path.Combine(Ui(Function() AppDotPath()), "fr.txt")
+        File.WriteAllText(Marker, "")
         Try
+            Answer(Click("No"))
             Ui(Sub()
                    SetIniVal("Diary", "Startup", "Sales screen")
                    M.FirstActivate()
@@ -129,6 +133,8 @@ Public Class StartTests
             Dim S = Opened(Of SalesForm)()
             Assert.NotNull(S)
             Ui(Sub() S.Close())
+            Assert.Contains("Would you like to import V3 settings now?", Seen.Last())
+            Assert.False(File.Exists(Marker))
         Finally
             Ui(Sub() SetIniVal("Diary", "Startup", ""))
         End Try
