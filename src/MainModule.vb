@@ -548,8 +548,12 @@ Module MainModule
     ''' <summary>
     ''' Accessing adds this workstation's row for the record. Otherwise (a form of the mode has
     ''' closed) this workstation's rows of the mode are rewritten from the forms still registered.
+    ''' Nothing is written while the program shuts down: CloseDatabase clears the rows, and the
+    ''' windows that close after it must not connect again (after "Change database" there are no
+    ''' credentials left to connect with).
     ''' </summary>
     Public Sub NetworkAccess(mode As PickMode, ID As Integer, Accessing As Boolean)
+        If ShuttingDown Then Exit Sub
         Dim P As New Dictionary(Of String, Object) From {{"@Mode", CInt(mode)}, {"@ID", ID}, {"@MID", GetAutomationClientName()}, {"@User", CurrentUsername}}
         If Accessing Then
             If ValidID(ID) Then MySQLExecute("INSERT INTO NetworkAccess (Mode,ID,MID,User) VALUES (@Mode,@ID,@MID,@User)", True, "", False, P)
