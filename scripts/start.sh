@@ -8,4 +8,10 @@ bash scripts/build.sh
 bash scripts/server.sh start
 cd src/bin/Debug/net48
 export MONO_IOMAP=all
-if [ -n "${DISPLAY:-}" ]; then exec mono Automation.exe; else exec xvfb-run -a mono Automation.exe; fi
+# On the virtual screen a window manager runs too (Mono raises a window's Activated event, on which
+# MainForm asks for the login and opens the start-up screen, only once a window manager marks it
+# active), and the screen stays while the program runs again after restarting itself (Logout, Change
+# database).
+if [ -n "${DISPLAY:-}" ]; then exec mono Automation.exe
+else exec xvfb-run -a sh -c 'matchbox-window-manager -use_titlebar no & mono Automation.exe
+  while pgrep -f "mono $PWD/Automation.exe" >/dev/null; do sleep 1; done'; fi
