@@ -19,10 +19,13 @@ Public Class ImportSettingsForm
     End Sub
 
     ''' <summary>
-    ''' Builds every source path from the fixed ACFolder and records which parts exist. Runs once on
+    ''' Builds every source path from ACFolder and records which parts exist. Runs once on
     ''' Load, so the result reflects the disk at the moment the dialog opened.
     ''' </summary>
     Private Sub CheckForAC()
+        ' A folder set in INI [Utils] "Automation Client" stands in for the default one, as OpenUtil
+        ' keeps the other programs' paths there.
+        If GetIniVal("Utils", "Automation Client") <> "" Then ACFolder = GetIniVal("Utils", "Automation Client")
         ACEXE_FP = System.IO.Path.Combine(ACFolder, ACEXE)
         INIFile_FP = System.IO.Path.Combine(ACFolder, INIFile)
         LettersFolder = System.IO.Path.Combine(ACFolder, "Letters")
@@ -46,16 +49,16 @@ Public Class ImportSettingsForm
             ImportLogos.Enabled = LogosExist
             ImportPDFs.Enabled = PDFExist
         Else
-            ' With no client folder, every option is unticked as well as disabled, so OK has
-            ' nothing to import.
             ClientLocation.Text = "<not found>"
             SettingsBox.Enabled = False
-            For Each ctrl As Control In SettingsBox.Controls
-                If TypeOf ctrl Is CheckBox Then
-                    DirectCast(ctrl, CheckBox).Checked = False
-                End If
-            Next
         End If
+        ' An option that cannot be chosen (every one with no client folder) is unticked as well as
+        ' disabled, so OK imports only what was found.
+        For Each ctrl As Control In SettingsBox.Controls
+            If TypeOf ctrl Is CheckBox AndAlso Not ctrl.Enabled Then
+                DirectCast(ctrl, CheckBox).Checked = False
+            End If
+        Next
     End Sub
 
     Private Sub CancelBut_Click(sender As Object, e As EventArgs) Handles CancelBut.Click
