@@ -1,0 +1,88 @@
+<Collection("Program")>
+Public Class PayrollTests
+
+    ''' <summary>An employee paid weekly with standard pay items (PaymentID = -EmployeeID): Hours at Rate, taxed and supered.</summary>
+    Friend Shared Function NewEmployee(LastName As String, Hours As Double, Rate As Decimal, Optional Email As String = "") As Integer
+        Dim PT = Scalar("SELECT PayTypeID FROM PayTypes WHERE PayType = @p0", "Ordinary hours")
+        If PT Is Nothing Then
+            Execute("INSERT INTO PayTypes (PayType, Deduction, System, Sequence) VALUES (@p0, 0, 0, 8)", "Ordinary hours")
+            PT = Scalar("SELECT PayTypeID FROM PayTypes WHERE PayType = @p0", "Ordinary hours")
+        End If
+        Execute("INSERT INTO Employees (ELastName, EFirstName, EType, PayFreq, SuperPercent, EHourlyRate, Email, DH, SuperAccountID, WagesAccountID, IsTech, SickDPY, HolDPY) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, 1, 10, 20)",
+                LastName, "Pat", "Full-time", "Weekly", 11.5, Rate, Email, "days", Ui(Function() Acc_Wages), Ui(Function() Acc_Wages))
+        Dim EID = CInt(Scalar("SELECT MAX(EmployeeID) FROM Employees WHERE ELastName = @p0", LastName))
+        Execute("INSERT INTO PayrollItems (PaymentID, PayTypeID, IsTax, IsSuper, Quantity, Rate, Total) VALUES (@p0, @p1, 1, 1, @p2, @p3, @p4)", -EID, PT, Hours, Rate, CDec(Hours) * Rate)
+        Execute("INSERT INTO PayrollItems (PaymentID, PayTypeID, AccountID) VALUES (@p0, @p1, @p2)", -EID, Ui(Function() PR_Super), Ui(Function() Acc_Super))
+        Execute("INSERT INTO PayrollItems (PaymentID, PayTypeID, AccountID) VALUES (@p0, @p1, @p2)", -EID, Ui(Function() PR_Tax), Ui(Function() Acc_PAYGWith))
+        Return EID
+    End Function
+
+    ''' <summary>The payroll media type the tests pay by.</summary>
+    Friend Shared Function PayrollMedia() As Integer
+        Dim M = Scalar("SELECT MediaTypeID FROM MediaTypes WHERE MediaType = @p0", "EFT jobs29")
+        If M Is Nothing Then
+            Execute("INSERT INTO MediaTypes (MediaType, Payroll) VALUES (@p0, 1)", "EFT jobs29")
+            M = Scalar("SELECT MediaTypeID FROM MediaTypes WHERE MediaType = @p0", "EFT jobs29")
+        End If
+        Return CInt(M)
+    End Function
+
+    ''' <summary>Chooses the record in the last open picklist, as a user selects its row and clicks Select.</summary>
+    Friend Shared Sub Pick(id As Integer)
+        Dim PL = Opened(Of PicklistForm)()
+        Assert.NotNull(PL)
+        Ui(Sub()
+               PL.HighlightRecord(id, False)
+               PL.OKBut.PerformClick()
+           End Sub)
+    End Sub
+
+    ''' <summary>A new pay from the payroll list: employee, account, media and period chosen as a user does.</summary>
+    Friend Shared Function NewPay(EID As Integer, FromDate As String) As PayrollForm
+        Dim MT = PayrollMedia()
+        Ui(Sub() MainOption("Payroll"))
+        Dim L = Opened(Of PayrollListForm)()
+        Assert.True(L IsNot Nothing, String.Join(vbLf, Seen))
+        Ui(Sub() L.NewBut.PerformClick())
+        Dim P = Opened(Of PayrollForm)()
+        Assert.True(P IsNot Nothing, String.Join(vbLf, Seen))
+        Ui(Sub() P.ChooseEmployeeBut.PerformClick())
+        Pick(EID)
+        Ui(Sub() P.ChooseAccountBut.PerformClick())
+        Pick(Ui(Function() Acc_COH))
+        Ui(Sub()
+               For i = 0 To P.Media.Items.Count - 1
+                   If P.Media.Items(i).IntValue = MT Then P.Media.SelectedIndex = i
+               Next
+               P.PFromDate.Text = FromDate
+           End Sub)
+        Return P
+    End Function
+
+    <Fact>
+    Public Sub PayForAnEmployeeIsCalculatedSavedAndPosted()
+        Dim EID = NewEmployee("Payne", 38, 30D)
+        Dim P = NewPay(EID, "01/07/24")
+        Ui(Sub() P.CalcTaxBut.PerformClick())
+        Dim Tax As Decimal = Ui(Function() CalcPAYG(1140D, "Weekly"))
+        Assert.Equal("07/07/24", Ui(Function() P.PToDate.Text))
+        Assert.Equal(1140D, Ui(Function() GetCurrency(P.Gross.Text)))
+        Assert.Equal(Tax, Ui(Function() GetCurrency(P.Tax.Text)))
+        Assert.Equal(131.1D, Ui(Function() GetCurrency(P.Super.Text)))
+        Assert.Equal(1140D - Tax, Ui(Function() GetCurrency(P.PaymentAmount.Text)))
+        Ui(Sub() P.OKBut.PerformClick())
+        Dim PID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE EmployeeID = @p0", EID))
+        Assert.Equal(1140D - Tax, CDec(Scalar("SELECT PaymentAmount FROM Payments WHERE PaymentID = @p0", PID)))
+        Assert.Equal(Tax, CDec(Scalar("SELECT Tax FROM Payments WHERE PaymentID = @p0", PID)))
+        Dim L = Opened(Of PayrollListForm)()
+        Ui(Sub() L.DateCombo.Text = "All dates")
+        Assert.True(Ui(Function() Enumerable.Range(0, L.PayrollGrid.Rows.Count).Any(Function(r) GetInteger(L.PayrollGrid.CellValues(r, 0)) = PID)), String.Join(vbLf, Seen))
+        Ui(Sub() L.Close())
+        Ui(Sub() MainOption("General ledger"))
+        Dim G = Opened(Of LedgerForm)()
+        Ui(Sub() G.DateCombo.Text = "All dates")
+        Assert.True(Ui(Function() Enumerable.Range(0, G.TransGrid.Rows.Count).Any(Function(r) GetInteger(G.TransGrid.CellValues(r, 1)) = PID AndAlso GetCurrency(G.TransGrid.CellValues(r, 9)) = 1140D - Tax)), String.Join(vbLf, Seen))
+        Ui(Sub() G.Close())
+    End Sub
+
+End Class
