@@ -85,4 +85,28 @@ Public Class PayrollTests
         Ui(Sub() G.Close())
     End Sub
 
+    <Fact>
+    Public Sub PayslipIsPrintedAndEmailedAsPDF()
+        Dim Addr = "slip." & Guid.NewGuid.ToString("N").Substring(0, 8) & ".jobs29@example.com"
+        Dim EID = NewEmployee("Slipper", 20, 25D, Addr)
+        ' The site's own address, as set in the settings.
+        Execute("UPDATE Control SET Email = @p0", "office.jobs29@example.com")
+        Ui(Sub() GetControlVariables())
+        Dim P = NewPay(EID, "01/08/24")
+        Ui(Sub() P.EmailBut.PerformClick())
+        Dim PID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE EmployeeID = @p0", EID))
+        Assert.NotEqual(0, CInt(Scalar("SELECT SentDate FROM Payments WHERE PaymentID = @p0", PID)))
+        Dim Mail = IO.Directory.GetFiles("/var/lib/automation-stubs/mail", "*.eml").Select(Function(f) IO.File.ReadAllText(f)).FirstOrDefault(Function(t) t.Contains(Addr))
+        Assert.NotNull(Mail)
+        Assert.Contains("application/pdf", Mail)
+        Ui(Sub() P.PrintBut.PerformClick())
+        Dim V = Ui(Function() Application.OpenForms.OfType(Of Form).SelectMany(Function(f) AllControls(f)).OfType(Of Stimulsoft.Report.Viewer.StiViewerControl).LastOrDefault())
+        Assert.NotNull(V)
+        Assert.Equal("Pay advice", Ui(Function() V.Report.ReportName))
+        Ui(Sub()
+               V.FindForm().Close()
+               P.Close()
+           End Sub)
+    End Sub
+
 End Class
