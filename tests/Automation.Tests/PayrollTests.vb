@@ -7,6 +7,8 @@ Public Class PayrollTests
         If PT Is Nothing Then
             Execute("INSERT INTO PayTypes (PayType, Deduction, System, Sequence) VALUES (@p0, 0, 0, 8)", "Ordinary hours")
             PT = Scalar("SELECT PayTypeID FROM PayTypes WHERE PayType = @p0", "Ordinary hours")
+            ' The program reads its pay types as it starts.
+            Ui(Sub() LoadPayTypeInfo())
         End If
         Execute("INSERT INTO Employees (ELastName, EFirstName, EType, PayFreq, SuperPercent, EHourlyRate, Email, DH, SuperAccountID, WagesAccountID, IsTech, SickDPY, HolDPY) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, 1, 10, 20)",
                 LastName, "Pat", "Full-time", "Weekly", 11.5, Rate, Email, "days", Ui(Function() Acc_Wages), Ui(Function() Acc_Wages))
@@ -34,6 +36,19 @@ Public Class PayrollTests
         Ui(Sub()
                PL.HighlightRecord(id, False)
                PL.OKBut.PerformClick()
+           End Sub)
+    End Sub
+
+    ''' <summary>Enters a value in a grid cell as a user does: the cell's editor opens, takes the text (or, in a list, the item with that text) and commits.</summary>
+    Friend Shared Sub EnterInCell(G As TenTec.Windows.iGridLib.iGrid, r As Integer, c As Integer, Text As String)
+        Ui(Sub()
+               G.SetCurCell(r, c)
+               Dim Flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+               G.GetType().GetMethod("StartEdit", Flags).Invoke(G, {G.Rows(r), G.Cols(c), Nothing, False})
+               Dim Ed = CType(G.GetType().GetField("_editor", Flags).GetValue(G), Control)
+               Dim CB = TryCast(Ed, ComboBox)
+               If CB IsNot Nothing AndAlso CB.DropDownStyle = ComboBoxStyle.DropDownList Then CB.SelectedIndex = CB.Items.IndexOf(Text) Else Ed.Text = Text
+               G.CommitEditCurCell()
            End Sub)
     End Sub
 
