@@ -625,7 +625,7 @@ Partial Module FormUtilModule
             If YesNo(msg & "Are you sure you want to delete this payroll transaction?", "Delete payroll?") = False Then Exit Sub
         End If
         If Not MyBeginTransaction("DeletePayroll") Then Exit Sub
-        If TransactionPayrollUndo(id) Then
+        If TransactionPayrollUndo(id, True) Then
             MyCommit("DeletePayroll")
             FormMessage(0, "Payroll Update", id)
             PickListIsOld(PickMode.PM_Accounts)

@@ -124,4 +124,57 @@ Public Class PayrollTests
            End Sub)
     End Sub
 
+    <Fact>
+    Public Sub PayWithNoEmployeeIsRefused()
+        Ui(Sub() MainOption("Payroll"))
+        Dim L = Opened(Of PayrollListForm)()
+        Dim Before = CInt(Scalar("SELECT COUNT(*) FROM Payments"))
+        Ui(Sub() L.NewBut.PerformClick())
+        Dim P = Opened(Of PayrollForm)()
+        Ui(Sub() P.OKBut.PerformClick())
+        Assert.Contains("You must select an employee for this payment.", Seen.LastOrDefault())
+        Assert.Equal(Before, CInt(Scalar("SELECT COUNT(*) FROM Payments")))
+        Assert.True(Ui(Function() P.Visible))
+        Ui(Sub()
+               P.Close()
+               L.Close()
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PayIsEditedAndDeletedFromTheList()
+        Dim EID = NewEmployee("Editson", 10, 40D)
+        Dim P = NewPay(EID, "01/09/24")
+        Ui(Sub() P.OKBut.PerformClick())
+        Dim PID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE EmployeeID = @p0", EID))
+        Dim L = Opened(Of PayrollListForm)()
+        Ui(Sub() L.DateCombo.Text = "All dates")
+        Dim Row = Function() Ui(Function() Enumerable.Range(0, L.PayrollGrid.Rows.Count).Where(Function(r) GetInteger(L.PayrollGrid.CellValues(r, 0)) = PID).DefaultIfEmpty(-1).First())
+        ' Edit: the pay opens with its saved figures; a changed comment is saved.
+        Ui(Sub()
+               L.PayrollGrid.SetCurRow(Row())
+               L.EditBut.PerformClick()
+           End Sub)
+        Dim E = Opened(Of PayrollForm)()
+        Assert.Equal(PID, Ui(Function() GetInteger(E.PaymentID.Text)))
+        Assert.Equal(400D, Ui(Function() GetCurrency(E.Gross.Text)))
+        Ui(Sub()
+               E.Comments.Text = "Edited by jobs29"
+               E.OKBut.PerformClick()
+           End Sub)
+        Assert.Equal("Edited by jobs29", CStr(Scalar("SELECT Comments FROM Payments WHERE PaymentID = @p0", PID)))
+        ' Delete: confirmed, the pay leaves the list and the ledger.
+        Answer(Click("Yes"))
+        Ui(Sub()
+               L.PayrollGrid.SetCurRow(Row())
+               L.DeleteBut.PerformClick()
+           End Sub)
+        Assert.Contains("Are you sure you want to delete this payroll transaction?", Seen.LastOrDefault())
+        Assert.Equal(-1, Row())
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Transactions WHERE TransType = @p0 AND TransLinkID = @p1", Ui(Function() CInt(TransactionType.TT_Payroll)), PID)))
+        ' Update transactions are STP's (HaveModule6, off): the list does not offer them.
+        Assert.False(Ui(Function() L.UpdateBut.Visible))
+        Ui(Sub() L.Close())
+    End Sub
+
 End Class
