@@ -14,8 +14,9 @@ Public Class PayrollTests
                 LastName, "Pat", "Full-time", "Weekly", 11.5, Rate, Email, "days", Ui(Function() Acc_Wages), Ui(Function() Acc_Wages))
         Dim EID = CInt(Scalar("SELECT MAX(EmployeeID) FROM Employees WHERE ELastName = @p0", LastName))
         Execute("INSERT INTO PayrollItems (PaymentID, PayTypeID, IsTax, IsSuper, Quantity, Rate, Total) VALUES (@p0, @p1, 1, 1, @p2, @p3, @p4)", -EID, PT, Hours, Rate, CDec(Hours) * Rate)
-        Execute("INSERT INTO PayrollItems (PaymentID, PayTypeID, AccountID) VALUES (@p0, @p1, @p2)", -EID, Ui(Function() PR_Super), Ui(Function() Acc_Super))
-        Execute("INSERT INTO PayrollItems (PaymentID, PayTypeID, AccountID) VALUES (@p0, @p1, @p2)", -EID, Ui(Function() PR_Tax), Ui(Function() Acc_PAYGWith))
+        ' Super and tax as the employee's tax calculator works them out.
+        Execute("INSERT INTO PayrollItems (PaymentID, PayTypeID, AccountID, Total) VALUES (@p0, @p1, @p2, @p3)", -EID, Ui(Function() PR_Super), Ui(Function() Acc_Super), CDec(Hours) * Rate * 0.115D)
+        Execute("INSERT INTO PayrollItems (PaymentID, PayTypeID, AccountID, Total) VALUES (@p0, @p1, @p2, @p3)", -EID, Ui(Function() PR_Tax), Ui(Function() Acc_PAYGWith), Ui(Function() CalcPAYG(CDec(Hours) * Rate, "Weekly")))
         Return EID
     End Function
 
@@ -174,6 +175,39 @@ Public Class PayrollTests
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Transactions WHERE TransType = @p0 AND TransLinkID = @p1", Ui(Function() CInt(TransactionType.TT_Payroll)), PID)))
         ' Update transactions are STP's (HaveModule6, off): the list does not offer them.
         Assert.False(Ui(Function() L.UpdateBut.Visible))
+        Ui(Sub() L.Close())
+    End Sub
+
+    <Fact>
+    Public Sub AutomaticPayRunMakesThePaysTheListShows()
+        Dim EID = NewEmployee("Autumn", 38, 25D)
+        ' The last pay ended a week ago, so the next one is due today.
+        Dim LastEnd = GetMyDateFromDate(Date.Today.AddDays(-7))
+        Execute("INSERT INTO Payments (EmployeeID, PFromDate, PToDate, PaymentDate, IsUpdate) VALUES (@p0, @p1, @p1, @p1, 0)", EID, LastEnd)
+        Dim MT = PayrollMedia()
+        Ui(Sub() MainOption("Payroll"))
+        Dim L = Opened(Of PayrollListForm)()
+        Ui(Sub() L.AutoBut.PerformClick())
+        Dim A = Opened(Of PayrollAutoForm)()
+        Assert.True(A IsNot Nothing, String.Join(vbLf, Seen))
+        Ui(Sub() A.AccountBut.PerformClick())
+        Pick(Ui(Function() Acc_COH))
+        Ui(Sub()
+               For i = 0 To A.Media.Items.Count - 1
+                   If A.Media.Items(i).IntValue = MT Then A.Media.SelectedIndex = i
+               Next
+               ' Only this test's employee is paid in this run.
+               For r = 0 To A.EmpGrid.Rows.Count - 1
+                   If GetInteger(A.EmpGrid.CellValues(r, 0)) <> EID AndAlso GetBoolean(A.EmpGrid.CellValues(r, 6)) Then A.EmpGrid.Cells(r, 6).Value = False
+               Next
+           End Sub)
+        Assert.True(Ui(Function() Enumerable.Range(0, A.EmpGrid.Rows.Count).Any(Function(r) GetInteger(A.EmpGrid.CellValues(r, 0)) = EID AndAlso GetBoolean(A.EmpGrid.CellValues(r, 6)))))
+        Ui(Sub() A.OKBut.PerformClick())
+        Assert.Contains("1 pay created.", Seen.LastOrDefault())
+        Dim PID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE EmployeeID = @p0 AND PToDate = @p1", EID, GetMyDateFromDate(Date.Today)))
+        Assert.Equal(950D, CDec(Scalar("SELECT Gross FROM Payments WHERE PaymentID = @p0", PID)))
+        Assert.Equal(Ui(Function() CalcPAYG(950D, "Weekly")), CDec(Scalar("SELECT Tax FROM Payments WHERE PaymentID = @p0", PID)))
+        Assert.True(Ui(Function() Enumerable.Range(0, L.PayrollGrid.Rows.Count).Any(Function(r) GetInteger(L.PayrollGrid.CellValues(r, 0)) = PID)))
         Ui(Sub() L.Close())
     End Sub
 
