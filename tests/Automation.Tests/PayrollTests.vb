@@ -211,4 +211,30 @@ Public Class PayrollTests
         Ui(Sub() L.Close())
     End Sub
 
+    <Fact>
+    Public Sub PayrollBankFileIsWrittenForTheTickedPays()
+        Dim EID = NewEmployee("Banksia", 10, 33D)
+        Execute("UPDATE Employees SET Branch = @p0, AccountNumber = @p1, AccountName = @p2 WHERE EmployeeID = @p3", "062-000", "12345678", "B BANKSIA", EID)
+        Dim P = NewPay(EID, "01/10/24")
+        Ui(Sub() P.OKBut.PerformClick())
+        Dim PID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE EmployeeID = @p0", EID))
+        Dim Net = CDec(Scalar("SELECT PaymentAmount FROM Payments WHERE PaymentID = @p0", PID))
+        Dim L = Opened(Of PayrollListForm)()
+        Ui(Sub()
+               L.DateCombo.Text = "All dates"
+               For r = 0 To L.PayrollGrid.Rows.Count - 1
+                   L.PayrollGrid.Cells(r, 19).Value = GetInteger(L.PayrollGrid.CellValues(r, 0)) = PID
+               Next
+           End Sub)
+        Dim FileName = Ui(Function() AppDotPath() & BankCode & ".aba")
+        If IO.File.Exists(FileName) Then IO.File.Delete(FileName)
+        Ui(Sub() L.ExportBut.PerformClick())
+        Assert.True(IO.File.Exists(FileName), String.Join(vbLf, Seen))
+        Dim Lines = IO.File.ReadAllLines(FileName)
+        Assert.Equal(4, Lines.Length)
+        Assert.StartsWith("1062-000 12345678 53" & (Net * 100).ToString("0000000000") & "B BANKSIA", Lines(1))
+        Assert.True(CBool(Scalar("SELECT ABAD FROM Payments WHERE PaymentID = @p0", PID)))
+        Ui(Sub() L.Close())
+    End Sub
+
 End Class
