@@ -41,14 +41,23 @@ Namespace StubServer
 
         ''' <summary>
         ''' Fields DBName, PayrollID, SubmissionID. Answers "{status}\t{message}" for a submission
-        ''' recorded for that database and payroll, or "ERROR\t{message}". A submission is accepted
-        ''' unless its .status file says otherwise.
+        ''' recorded for that database and payroll (an empty SubmissionID: its latest one), or
+        ''' "ERROR\t{message}". A submission is accepted unless its .status file says otherwise.
         ''' </summary>
         Private Function Check(R As StubRequest) As Object
-            Dim Miss As String = R.Missing("DBName", "PayrollID", "SubmissionID")
+            Dim Miss As String = R.Missing("DBName", "PayrollID")
             If Miss <> "" Then Return "ERROR" & vbTab & "Missing field(s): " & Miss
             Dim Id As String = R.Field("SubmissionID")
             Dim Dir As String = Folder("stp", "submissions")
+            If Id = "" Then
+                ' Ids sort by time, so the last match is the latest submission for that payroll.
+                Id = Directory.GetFiles(Dir, "*.txt").OrderBy(Function(F) F, StringComparer.Ordinal).Select(Function(F) Path.GetFileNameWithoutExtension(F)).
+                    LastOrDefault(Function(F)
+                                      Dim S As StubRecord = ReadRecord(Path.Combine(Dir, F & ".txt"))
+                                      Return S.Field("DBName") = R.Field("DBName") And S.Field("PayrollID") = R.Field("PayrollID")
+                                  End Function)
+                If Id Is Nothing Then Return "ERROR" & vbTab & "No submission for payroll " & R.Field("PayrollID") & " of " & R.Field("DBName")
+            End If
             Dim Rec As StubRecord = If(Regex.IsMatch(Id, "^[0-9-]+$"), ReadRecord(Path.Combine(Dir, Id & ".txt")), Nothing)
             If Rec Is Nothing Then Return "ERROR" & vbTab & "Unknown submission " & Id
             If Rec.Field("DBName") <> R.Field("DBName") Or Rec.Field("PayrollID") <> R.Field("PayrollID") Then
