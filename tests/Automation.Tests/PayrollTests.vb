@@ -237,4 +237,41 @@ Public Class PayrollTests
         Ui(Sub() L.Close())
     End Sub
 
+    <Fact>
+    Public Sub SingleTouchPayrollStaysBehindItsModuleAndItsRoutinesReachTheService()
+        Dim EID = NewEmployee("Stepford", 30, 31D)
+        Execute("UPDATE Employees SET TFN = @p0 WHERE EmployeeID = @p1", "123 456 782", EID)
+        Dim P = NewPay(EID, "01/11/24")
+        ' The licence is refused, so HaveModule6 is off: the pay and the list offer no STP.
+        Assert.False(Ui(Function() HaveModule6))
+        Assert.False(Ui(Function() P.STPFrame.Visible))
+        Ui(Sub() P.OKBut.PerformClick())
+        Dim L = Opened(Of PayrollListForm)()
+        Assert.False(Ui(Function() L.STPSendBut.Visible Or L.STPCheckBut.Visible Or L.STPLogBut.Visible Or L.STPFrame.Visible))
+        Ui(Sub() L.Close())
+        ' The guarded routines themselves: the pay event goes to the STP service, which then reports on it.
+        Dim PID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE EmployeeID = @p0", EID))
+        Assert.True(Ui(Function() STP_Send(PID, True, False)), String.Join(vbLf, Seen))
+        Assert.Equal(2, CInt(Scalar("SELECT STPStatus FROM Payments WHERE PaymentID = @p0", PID)))
+        Dim Sent = IO.Directory.GetFiles("/var/lib/automation-stubs/stp/submissions", "*.txt").Select(Function(f) IO.File.ReadAllText(f)).LastOrDefault(Function(t) t.Contains("DBName: adb_jobs29") AndAlso t.Contains("PayrollID: " & PID & vbLf))
+        Assert.True(Sent IsNot Nothing)
+        Assert.Contains("TFN=123456782", Sent)
+        Assert.Contains("Gross=930.00", Sent)
+        Assert.True(Ui(Function() STP_Check(PID, "")), String.Join(vbLf, Seen))
+        Assert.Equal(6, CInt(Scalar("SELECT STPStatus FROM Payments WHERE PaymentID = @p0", PID)))
+        ' The STP log, as the list's (hidden) log button opens it.
+        Dim X = Ui(Function()
+                       Dim F As New STPLogForm
+                       F.PrepMe()
+                       F.FormReady = False
+                       F.DateCombo.Text = "Today"
+                       F.FormReady = True
+                       F.DoRefresh()
+                       MyShowForm(F)
+                       Return F
+                   End Function)
+        Assert.True(Ui(Function() Enumerable.Range(0, X.LogGrid.Rows.Count).Any(Function(r) CStr(X.LogGrid.CellValues(r, 14)).Contains("Payroll " & PID))), String.Join(vbLf, Seen))
+        Ui(Sub() X.Close())
+    End Sub
+
 End Class
