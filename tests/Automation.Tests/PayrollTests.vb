@@ -274,4 +274,45 @@ Public Class PayrollTests
         Ui(Sub() X.Close())
     End Sub
 
+    ''' <summary>In the report options window: all dates, and only this employee.</summary>
+    Friend Shared Function ReportFor(EID As Integer) As ReportOptionsForm
+        Dim RO = Opened(Of ReportOptionsForm)()
+        Assert.True(RO IsNot Nothing, String.Join(vbLf, Seen))
+        Ui(Sub()
+               RO.DateCombo.Text = "All dates"
+               RO.EmployeesSelected.Checked = True
+               RO.SelectEmployeesBut.PerformClick()
+           End Sub)
+        Dim PL = Opened(Of PicklistForm)()
+        Ui(Sub()
+               PL.HighlightRecord(EID, True)
+               PL.OKBut.PerformClick()
+           End Sub)
+        Return RO
+    End Function
+
+    <Fact>
+    Public Sub SuperFileIsWrittenAndLogged()
+        Dim EID = NewEmployee("Saffron", 38, 30D)
+        Execute("INSERT INTO Funds (EmployeeID, Fund, MemberNo, ABN, USI) VALUES (@p0, @p1, @p2, @p3, @p4)", EID, "Jobs29 Super", "M123", "53 004 085 616", "STA0100AU")
+        Execute("UPDATE Employees SET EmployerFundID = (SELECT MAX(FundID) FROM Funds WHERE EmployeeID = @p0) WHERE EmployeeID = @p0", EID)
+        Dim P = NewPay(EID, "01/12/24")
+        Ui(Sub() P.OKBut.PerformClick())
+        Ui(Sub() MainOption("SAFF data file"))
+        Dim S = Opened(Of SAFFForm)()
+        Assert.True(S IsNot Nothing, String.Join(vbLf, Seen))
+        Ui(Sub() S.NewBut.PerformClick())
+        Dim RO = ReportFor(EID)
+        Ui(Sub() RO.OKBut.PerformClick())
+        Assert.True(Seen.LastOrDefault() = "SAFF file created. | Automation", String.Join(vbLf, Seen))
+        Dim Details = CStr(Scalar("SELECT LogDetails FROM Log WHERE LogType = 'SAFF' ORDER BY LogID DESC LIMIT 1"))
+        Assert.Contains("Saffron", Details)
+        Assert.Contains("$131.10", Details)
+        Dim FileName = Details.Split({vbCrLf}, StringSplitOptions.None)(0).Substring("SAFF File: ".Length)
+        Assert.Contains(",53004085616,STA0100AU,Jobs29 Super,", IO.File.ReadAllText(FileName.Replace("\", "/")))
+        Assert.True(Ui(Function() Enumerable.Range(0, S.SAFFGrid.Rows.Count).Any(Function(r) CStr(S.SAFFGrid.CellValues(r, 2)).Contains("Saffron"))))
+        Ui(Sub() S.Close())
+    End Sub
+
 End Class
+
