@@ -314,5 +314,27 @@ Public Class PayrollTests
         Ui(Sub() S.Close())
     End Sub
 
-End Class
+    <Fact>
+    Public Sub PaymentSummaryFileIsWrittenForTheChosenEmployee()
+        Dim EID = NewEmployee("Dupont", 20, 50D)
+        Execute("UPDATE Employees SET TFN = @p0 WHERE EmployeeID = @p1", "123 456 782", EID)
+        Dim P = NewPay(EID, "01/01/25")
+        Ui(Sub() P.CalcTaxBut.PerformClick())
+        Ui(Sub() P.OKBut.PerformClick())
+        Dim Tax = CDec(Scalar("SELECT Tax FROM Payments WHERE EmployeeID = @p0", EID))
+        Dim FileName = Ui(Function() AppDotPath() & "EMPDUPE")
+        If IO.File.Exists(FileName) Then IO.File.Delete(FileName)
+        Ui(Sub() MainOption("EMPDUPE data file"))
+        Dim RO = ReportFor(EID)
+        Ui(Sub() RO.OKBut.PerformClick())
+        Assert.True(Seen.LastOrDefault().StartsWith("EMPDUPE file for 1 employees written to: "), String.Join(vbLf, Seen))
+        Dim Recs = IO.File.ReadAllLines(FileName)
+        Assert.True(Recs.All(Function(r) r.Length = 628))
+        Dim Payee = Recs.Single(Function(r) r.StartsWith("628DINB"))
+        Assert.StartsWith("628DINB123456782", Payee)
+        Assert.Contains("DUPONT", Payee)
+        Assert.Contains(Tax.ToString("0").PadLeft(11, "0"c) & "00000001000", Payee)
+        Assert.StartsWith("628FILE-TOTAL0000000007", Recs.Last())
+    End Sub
 
+End Class
