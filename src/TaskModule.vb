@@ -1871,7 +1871,7 @@ Module TaskModule
             ' previous check (LCC), and only while somebody is still clocked on.
             If LCC < x And Now() >= x Then
                 If MySQLCheckQuery("Select True FROM (Clocks INNER JOIN Employees ON Clocks.EmployeeID = Employees.EmployeeID ) LEFT JOIN NCs ON Clocks.JobID < 0 AND -Clocks.JobID = NCs.NCID WHERE ClockOff IS NULL LIMIT 1") Then
-                    GoToUniqueForm(GetType(ClockCheckForm))
+                    GoToUniqueForm(GetType(ClockCheckForm), True)
                 End If
             End If
         End If

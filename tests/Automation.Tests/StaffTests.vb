@@ -35,4 +35,128 @@ Public Class StaffTests
         Ui(Sub() PL.Close())
     End Sub
 
+    ''' <summary>An open job to clock on to.</summary>
+    Private Shared Function OpenJob() As Integer
+        Execute("INSERT INTO Jobs (JobType, OpenedDate, ClosedDate) VALUES (@p0, @p1, 0)", "Job", GetMyDateFromDate(Date.Today))
+        Return CInt(Scalar("SELECT MAX(JobID) FROM Jobs"))
+    End Function
+
+    ''' <summary>Clocks the technician on or off the job in the clock window, as a user picks the job and the technician.</summary>
+    Private Shared Sub ClockOnOff(JID As Integer, EID As Integer)
+        Ui(Sub() MainOption("Clock on/off"))
+        Dim C = Opened(Of ClockForm)()
+        Ui(Sub()
+               C.JobCombo.SelectedIndex = Enumerable.Range(0, C.JobCombo.Items.Count).First(Function(i) C.JobCombo.Items(i).IntValue = JID)
+               C.TechCombo.SelectedIndex = Enumerable.Range(0, C.TechCombo.Items.Count).First(Function(i) C.TechCombo.Items(i).IntValue = EID)
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TechnicianClocksOnAndOffAJob()
+        Dim EID = PayrollTests.NewEmployee("Clocker", 1, 1D)
+        Dim JID = OpenJob()
+        ClockOnOff(JID, EID)
+        Assert.EndsWith("Clocker, Pat clocked ON to Job " & JID & ". | Automation", Seen.LastOrDefault())
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM Clocks WHERE EmployeeID = @p0 AND JobID = @p1 AND ClockOff IS NULL", EID, JID)))
+        Assert.Null(Opened(Of ClockForm)())
+        ClockOnOff(JID, EID)
+        Assert.EndsWith("Clocker, Pat clocked OFF from Job " & JID & ". | Automation", Seen.LastOrDefault())
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Clocks WHERE EmployeeID = @p0 AND ClockOff IS NULL", EID)))
+    End Sub
+
+    <Fact>
+    Public Sub ClockRecordIsEditedFromTheJobsClockList()
+        Dim EID = PayrollTests.NewEmployee("Editclock", 1, 1D)
+        Dim JID = OpenJob()
+        Execute("INSERT INTO Clocks (EmployeeID, JobID, ClockOn, ClockOff, CalcTime) VALUES (@p0, @p1, @p2, @p3, 60)", EID, JID, Date.Today.AddHours(8), Date.Today.AddHours(9))
+        Dim CID = CInt(Scalar("SELECT MAX(ClockID) FROM Clocks WHERE EmployeeID = @p0", EID))
+        ' The clock window's View lists the job's clock records.
+        Ui(Sub() MainOption("Clock on/off"))
+        Dim C = Opened(Of ClockForm)()
+        Ui(Sub()
+               C.JobCombo.SelectedIndex = Enumerable.Range(0, C.JobCombo.Items.Count).First(Function(i) C.JobCombo.Items(i).IntValue = JID)
+               C.ViewBut.PerformClick()
+           End Sub)
+        Dim PL = Opened(Of PicklistForm)()
+        Ui(Sub()
+               PL.HighlightRecord(CID, False)
+               PL.EditBut.PerformClick()
+           End Sub)
+        Dim D = Opened(Of ClockDetailsForm)()
+        Assert.True(D IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.Equal("8:00AM", Ui(Function() D.ClockOnTime.Text))
+        Assert.Equal("9:00AM", Ui(Function() D.ClockOffTime.Text))
+        Ui(Sub()
+               D.ClockOffTime.Text = "10:30AM"
+               D.OKBut.PerformClick()
+           End Sub)
+        Assert.Equal(150, CInt(Scalar("SELECT CalcTime FROM Clocks WHERE ClockID = @p0", CID)))
+        Assert.Equal(Date.Today.AddHours(10.5), CDate(Scalar("SELECT ClockOff FROM Clocks WHERE ClockID = @p0", CID)))
+        Ui(Sub() PL.Close())
+    End Sub
+
+    <Fact>
+    Public Sub EndOfDayClockCheckClocksOffWhoIsStillOn()
+        Dim EID = PayrollTests.NewEmployee("Lateworker", 1, 1D)
+        Dim JID = OpenJob()
+        ClockOnOff(JID, EID)
+        ' The check time has passed since the last check (the main window's timer passes that time).
+        Ui(Sub() SetIniVal("General", "ClockCheckTime", "12:15AM"))
+        Ui(Sub() DoClockCheck(Date.Today))
+        Ui(Sub() SetIniVal("General", "ClockCheckTime", ""))
+        Dim K = Opened(Of ClockCheckForm)()
+        Assert.True(K IsNot Nothing, String.Join(vbLf, Seen))
+        Ui(Sub()
+               Dim R = Enumerable.Range(0, K.ClockGrid.Rows.Count).First(Function(x) GetInteger(K.ClockGrid.CellValues(x, 2)) = EID)
+               K.ClockGrid.SetCurRow(R)
+               K.ClockOffBut.PerformClick()
+           End Sub)
+        Assert.EndsWith("Lateworker, Pat clocked OFF from Job " & JID & ". | Automation", Seen.LastOrDefault())
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Clocks WHERE EmployeeID = @p0 AND ClockOff IS NULL", EID)))
+        Ui(Sub() K.Close())
+    End Sub
+
+    <Fact>
+    Public Sub TimeOnAndOffIsRecordedAndItsRecordEdited()
+        Dim EID = PayrollTests.NewEmployee("Timekeeper", 1, 1D)
+        For Each What In {"ON", "OFF"}
+            Ui(Sub() MainOption("Time on/off"))
+            Dim T = Opened(Of TimeForm)()
+            Ui(Sub() T.EmployeeCombo.SelectedIndex = Enumerable.Range(0, T.EmployeeCombo.Items.Count).First(Function(i) T.EmployeeCombo.Items(i).IntValue = EID))
+            Assert.EndsWith("Timekeeper, Pat time " & What & ". | Automation", Seen.LastOrDefault())
+        Next
+        Dim TID = CInt(Scalar("SELECT TimeID FROM Times WHERE EmployeeID = @p0 AND TimeOff IS NOT NULL", EID))
+        ' The time records: View lists them, Edit opens one, which saves what it shows.
+        Ui(Sub() MainOption("Time on/off"))
+        Ui(Sub() Opened(Of TimeForm)().ViewBut.PerformClick())
+        Dim PL = Opened(Of PicklistForm)()
+        Ui(Sub()
+               PL.HighlightRecord(TID, False)
+               PL.EditBut.PerformClick()
+           End Sub)
+        Dim D = Opened(Of TimeDetailsForm)()
+        Assert.True(D IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.Equal("Timekeeper, Pat", Ui(Function() D.TechBox.Text))
+        Ui(Sub()
+               D.TimeOnDate.Text = "02/01/25"
+               D.TimeOnTime.Text = "7:30AM"
+               D.TimeOffDate.Text = "02/01/25"
+               D.TimeOffTime.Text = "4:00PM"
+               D.OKBut.PerformClick()
+           End Sub)
+        Assert.Equal(510, CInt(Scalar("SELECT CalcTime FROM Times WHERE TimeID = @p0", TID)))
+        Assert.Equal(New Date(2025, 1, 2, 7, 30, 0), CDate(Scalar("SELECT TimeOn FROM Times WHERE TimeID = @p0", TID)))
+        ' Read back: the record opens with the saved times.
+        Ui(Sub()
+               PL.HighlightRecord(TID, False)
+               PL.EditBut.PerformClick()
+           End Sub)
+        D = Opened(Of TimeDetailsForm)()
+        Assert.Equal("4:00PM", Ui(Function() D.TimeOffTime.Text))
+        Ui(Sub()
+               D.Close()
+               PL.Close()
+           End Sub)
+    End Sub
+
 End Class
