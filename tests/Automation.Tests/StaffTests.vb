@@ -159,4 +159,68 @@ Public Class StaffTests
            End Sub)
     End Sub
 
+    <Fact>
+    Public Sub EmployeeSuperFundLeaveLogAndTaxTreatment()
+        Dim EID = PayrollTests.NewEmployee("Fundsworth", 1, 1D)
+        Ui(Sub() MainOption("Employees"))
+        Dim PL = Opened(Of PicklistForm)()
+        Ui(Sub()
+               PL.HighlightRecord(EID, False)
+               PL.EditBut.PerformClick()
+           End Sub)
+        Dim E = Opened(Of EmployeeDetailsForm)()
+        ' Tax treatment: the code is built from the choices made.
+        Ui(Sub()
+               E.EmployeeTab.SelectedTab = E.PayrollTab
+               E.TTCBut.PerformClick()
+           End Sub)
+        Dim T = Opened(Of TTCForm)()
+        Ui(Sub()
+               T.Combo2.Text = "No tax free threshold"
+               T.OKBut.PerformClick()
+           End Sub)
+        Assert.StartsWith("RN", Ui(Function() E.TTC.Text))
+        ' A super fund added to the employee, who is saved first.
+        Ui(Sub()
+               E.EmployeeTab.SelectedTab = E.BankingTab
+               E.AddFundBut.PerformClick()
+           End Sub)
+        Dim F = Opened(Of FundDetailsForm)()
+        Assert.True(F IsNot Nothing, String.Join(vbLf, Seen))
+        Ui(Sub()
+               F.Fund.Text = "Fundsworth Super"
+               F.MemberNo.Text = "FW1"
+               F.OKBut.PerformClick()
+           End Sub)
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM Funds WHERE EmployeeID = @p0 AND Fund = @p1", EID, "Fundsworth Super")))
+        Assert.True(Ui(Function() Enumerable.Range(0, E.EmployerFundCombo.Items.Count).Any(Function(i) CStr(E.EmployerFundCombo.Items(i).ToString) = "Fundsworth Super")))
+        ' A leave balance changed by hand is confirmed, then shows in the leave log.
+        Ui(Sub() E.EmployeeTab.SelectedTab = E.PayrollTab)
+        Answer(Click("Yes"))
+        Ui(Sub()
+               E.SickDaysB.Text = "2.5"
+               E.OKBut.PerformClick()
+           End Sub)
+        Assert.Contains("Sick days by: 2.5", String.Join(vbLf, Seen))
+        Assert.Equal(2.5, CDbl(Scalar("SELECT SickDays FROM Employees WHERE EmployeeID = @p0", EID)))
+        Assert.Equal("RN", CStr(Scalar("SELECT TTC FROM Employees WHERE EmployeeID = @p0", EID)).Substring(0, 2))
+        Ui(Sub()
+               PL.HighlightRecord(EID, False)
+               PL.EditBut.PerformClick()
+           End Sub)
+        E = Opened(Of EmployeeDetailsForm)()
+        Ui(Sub()
+               E.EmployeeTab.SelectedTab = E.PayrollTab
+               E.LogBut.PerformClick()
+           End Sub)
+        Dim L = Opened(Of EALForm)()
+        Assert.True(L IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.Equal("0.000 / 2.500 / 2.500", Ui(Function() CStr(L.LogGrid.CellValues(0, 4))))
+        Ui(Sub()
+               L.Close()
+               E.Close()
+               PL.Close()
+           End Sub)
+    End Sub
+
 End Class
