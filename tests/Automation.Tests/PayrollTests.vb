@@ -119,6 +119,7 @@ Public Class PayrollTests
         Dim V = Ui(Function() Application.OpenForms.OfType(Of Form).SelectMany(Function(f) AllControls(f)).OfType(Of Stimulsoft.Report.Viewer.StiViewerControl).LastOrDefault())
         Assert.NotNull(V)
         Assert.Equal("Pay advice", Ui(Function() V.Report.ReportName))
+        Assert.Contains("Slipper", StaffTests.ViewerText())
         Ui(Sub()
                V.FindForm().Close()
                P.Close()
@@ -335,6 +336,30 @@ Public Class PayrollTests
         Assert.Contains("DUPONT", Payee)
         Assert.Contains(Tax.ToString("0").PadLeft(11, "0"c) & "00000001000", Payee)
         Assert.StartsWith("628FILE-TOTAL0000000007", Recs.Last())
+    End Sub
+
+    <Fact>
+    Public Sub PayAccruesLeaveUnlessExcludedOrSetByHand()
+        Dim EID = NewEmployee("Leaver", 38, 30D)
+        Dim P = NewPay(EID, "01/02/25")
+        ' A week of a 20-days-a-year holiday entitlement: 20 x 7 / 365 days.
+        Assert.Equal("0.384", Ui(Function() P.HDTP.Text))
+        Ui(Sub() P.ExcludeDays.Checked = True)
+        Assert.Equal("0.000", Ui(Function() P.HDTP.Text))
+        Ui(Sub() P.ExcludeDays.Checked = False)
+        ' A double-click asks for this pay's own accrual, shown in red and saved with the pay.
+        Answer(Function(F)
+                   Dim B = AllControls(F).OfType(Of TextBox).First()
+                   B.Text = "1.5"
+                   Return False
+               End Function)
+        Ui(Sub() GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(P.HDTP, {EventArgs.Empty}))
+        Assert.Equal("1.500", Ui(Function() P.HDTP.Text))
+        Assert.Equal(Drawing.Color.Red, Ui(Function() P.HDTP.ForeColor))
+        Ui(Sub() P.OKBut.PerformClick())
+        Assert.Equal(1.5, CDbl(Scalar("SELECT HolAcc FROM Payments WHERE EmployeeID = @p0", EID)))
+        Assert.Equal(1.5, CDbl(Scalar("SELECT HolDays FROM Employees WHERE EmployeeID = @p0", EID)))
+        Ui(Sub() Opened(Of PayrollListForm)().Close())
     End Sub
 
 End Class

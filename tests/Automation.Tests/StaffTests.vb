@@ -223,4 +223,58 @@ Public Class StaffTests
            End Sub)
     End Sub
 
+    ''' <summary>The text of the last report shown in a viewer window.</summary>
+    Friend Shared Function ViewerText() As String
+        Return Ui(Function()
+                      Dim V = Application.OpenForms.OfType(Of Form).SelectMany(Function(f) AllControls(f)).OfType(Of Stimulsoft.Report.Viewer.StiViewerControl).LastOrDefault()
+                      Return If(V Is Nothing, "", V.Controls(0).Text)
+                  End Function)
+    End Function
+
+    <Fact>
+    Public Sub EmployeeBarcodesReportListsEachEmployeesBarcode()
+        Dim EID = PayrollTests.NewEmployee("Barcoder", 1, 1D)
+        Ui(Sub() MainOption("Employee barcodes"))
+        Dim RO = Opened(Of ReportOptionsForm)()
+        Assert.True(RO IsNot Nothing, String.Join(vbLf, Seen))
+        Ui(Sub() RO.OKBut.PerformClick())
+        Dim Text = ViewerText()
+        Assert.Contains("Barcoder, Pat", Text)
+        Assert.Contains("*" & EID.ToString("000000") & "*", Text)
+        Ui(Sub() Application.OpenForms.OfType(Of Form).Last(Function(f) AllControls(f).OfType(Of Stimulsoft.Report.Viewer.StiViewerControl).Any()).Close())
+    End Sub
+
+    <Fact>
+    Public Sub TaxFileNumberABNAndStateAreChecked()
+        ' A TFN is 8 or 9 digits (spaces allowed) whose weighted sum is a multiple of 11.
+        Assert.True(ValidTFN("123 456 782"))
+        Assert.True(ValidTFN("81854402"))
+        Assert.False(ValidTFN("123 456 789"))
+        Assert.False(ValidTFN("12345678A"))
+        Assert.False(ValidTFN(""))
+        Assert.True(ValidABN("53 004 085 616"))
+        Assert.False(ValidABN("53 004 085 617"))
+        Assert.True(ValidState(" vic"))
+        Assert.False(ValidState("Victoria"))
+        ' The check and its note are STP's (HaveModule6, off while the licence is refused): an
+        ' employee with an invalid TFN is saved without the note.
+        Ui(Sub() MainOption("Employees"))
+        Dim PL = Opened(Of PicklistForm)()
+        Ui(Sub() PL.NewBut.PerformClick())
+        Dim E = Opened(Of EmployeeDetailsForm)()
+        Ui(Sub()
+               E.ELastName.Text = "Taxless"
+               E.EFirstName.Text = "Terry"
+               E.TFN.Text = "123 456 789"
+               E.EmployeeTab.SelectedTab = E.BankingTab
+               E.SuperAccBut.PerformClick()
+           End Sub)
+        PayrollTests.Pick(Ui(Function() Acc_Wages))
+        Dim Before = Seen.Count
+        Ui(Sub() E.OKBut.PerformClick())
+        Assert.Equal("123 456 789", CStr(Scalar("SELECT TFN FROM Employees WHERE ELastName = @p0", "Taxless")))
+        Assert.DoesNotContain(Seen.Skip(Before), Function(s) s.Contains("valid Tax File Number"))
+        Ui(Sub() PL.Close())
+    End Sub
+
 End Class
