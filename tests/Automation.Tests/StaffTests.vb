@@ -277,4 +277,42 @@ Public Class StaffTests
         Ui(Sub() PL.Close())
     End Sub
 
+    <Fact>
+    Public Sub EmployeeAddressIsLookedUpAndContactsOpen()
+        Dim Book = "/var/lib/automation-stubs/addressify/addresses.txt"
+        Const Line As String = "29 Jobstwentynine St, NINEVILLE QLD 4029"
+        If Not IO.File.Exists(Book) OrElse Not IO.File.ReadAllLines(Book).Contains(Line) Then IO.File.AppendAllText(Book, Line & vbLf)
+        Dim EID = PayrollTests.NewEmployee("Addresson", 1, 1D)
+        Ui(Sub() MainOption("Employees"))
+        Dim PL = Opened(Of PicklistForm)()
+        Ui(Sub()
+               PL.HighlightRecord(EID, False)
+               PL.EditBut.PerformClick()
+           End Sub)
+        Dim E = Opened(Of EmployeeDetailsForm)()
+        ' Contacts: the employee's other contact details open in their own window.
+        Ui(Sub() E.AltContBut.PerformClick())
+        Assert.True(Opened(Of EMSDetailsForm)() IsNot Nothing, String.Join(vbLf, Seen))
+        Ui(Sub() Opened(Of EMSDetailsForm)().Close())
+        Ui(Sub()
+               E.EmployeeTab.SelectedTab = E.DetailsTab
+               E.Address.Text = "29 Jobstwentynine"
+               E.LookupBut.PerformClick()
+           End Sub)
+        ' The addresses found are offered in a list; a double-click takes one.
+        Ui(Sub()
+               Dim LB = AllControls(E).OfType(Of ListBox).Last(Function(l) CStr(l.Tag) = "Regular")
+               LB.SelectedIndex = LB.Items.IndexOf(Line)
+               GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(LB, {EventArgs.Empty})
+           End Sub)
+        Assert.Equal("NINEVILLE", Ui(Function() UCase(E.Suburb.Text)))
+        Assert.Equal("QLD", Ui(Function() E.State.Text))
+        Assert.Equal("4029", Ui(Function() E.PostCode.Text))
+        Ui(Sub()
+               E.OKBut.PerformClick()
+               PL.Close()
+           End Sub)
+        Assert.Equal("4029", CStr(Scalar("SELECT PostCode FROM Employees WHERE EmployeeID = @p0", EID)))
+    End Sub
+
 End Class
