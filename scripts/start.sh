@@ -8,6 +8,8 @@ bash scripts/build.sh
 bash scripts/server.sh start
 cd src/bin/Debug/net48
 export MONO_IOMAP=all
+# The program writes and reads its dates as dd/MM/yy and its money in dollars: an Australian locale.
+export LANG=en_AU.UTF-8
 # On the virtual screen a window manager runs too (Mono raises a window's Activated event, on which
 # MainForm asks for the login and opens the start-up screen, only once a window manager marks it
 # active), and the screen stays while the program runs again after restarting itself (Logout, Change
