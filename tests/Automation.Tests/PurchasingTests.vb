@@ -1,0 +1,220 @@
+<Collection("Program")>
+Public Class PurchasingTests
+
+    ''' <summary>The site's GST code posts its tax to the GST account, as a site sets it up.</summary>
+    Public Sub New()
+        Execute("UPDATE TaxCodes SET AccountID = @p0 WHERE TaxCodeID = 1 AND AccountID = 0", Ui(Function() Acc_TPG))
+    End Sub
+
+    Private Shared Function NewSupplier(Name As String) As Integer
+        Execute("INSERT INTO Suppliers (Supplier, FullSupplier, Email, Terms) VALUES (@p0, @p0, @p1, '30 days')", Name, "orders@example.com")
+        Return CInt(Scalar("SELECT MAX(SupplierID) FROM Suppliers"))
+    End Function
+
+    Private Shared Function NewPart(Name As String, Cost As Decimal) As Integer
+        Execute("INSERT INTO Parts (Part, PartNumber, PartType, Cost, Price1, TaxCodeID, AccountID, COGSAccountID) VALUES (@p0, @p0, 'Inventory', @p1, @p1, 1, 9, 12)", Name, Cost)
+        Return CInt(Scalar("SELECT MAX(PartID) FROM Parts"))
+    End Function
+
+    Private Shared Function Why() As String
+        Return String.Join(vbLf, Seen) & " | forms: " & String.Join(",", Ui(Function() Application.OpenForms.Cast(Of Form).Select(Function(f) f.Name).ToList()))
+    End Function
+
+    ''' <summary>Picks these rows in the pick list that is open now, as a user ticks or selects them.</summary>
+    Private Shared Sub Pick(ParamArray IDs() As Integer)
+        Dim PL = Opened(Of PicklistForm)()
+        Assert.True(PL IsNot Nothing, "No pick list: " & Why())
+        Ui(Sub()
+               If PL.IsMulti Then PL.LoadSelections(IDs.ToList()) Else PL.HighlightRecord(IDs(0), False)
+               PL.OKBut.PerformClick()
+           End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Fills the POForm that a menu option opened as a user does: the supplier from its pick list,
+    ''' the parts through Add part, the reference; then OK. Returns the saved record's ID.
+    ''' </summary>
+    Private Shared Function SaveNew(MenuOption As String, Supplier As Integer, Ref As String, ParamArray Parts() As Integer) As Integer
+        Ui(Sub() MainOption(MenuOption))
+        Pick(Supplier)
+        Dim F = Opened(Of POForm)()
+        Ui(Sub() F.AddPartBut.PerformClick())
+        Pick(Parts)
+        Ui(Sub()
+               F.PORef.Text = Ref
+               F.OKBut.PerformClick()
+           End Sub)
+        Dim ID = Scalar("SELECT POID FROM POs WHERE PORef = @p0", Ref)
+        Assert.True(ID IsNot Nothing, Why())
+        Assert.False(Ui(Function() Application.OpenForms.OfType(Of POForm).Any()), Why())
+        Return CInt(ID)
+    End Function
+
+    Private Shared Function NewBank(Name As String) As Integer
+        Execute("INSERT INTO Accounts (Account, FullAccount, AccountTypeID) VALUES (@p0, @p0, 1)", Name)
+        Return CInt(Scalar("SELECT MAX(AccountID) FROM Accounts"))
+    End Function
+
+    Private Shared Function NewBillMedia(Name As String) As Integer
+        Execute("INSERT INTO MediaTypes (MediaType, BillPayment) VALUES (@p0, 1)", Name)
+        Return CInt(Scalar("SELECT MAX(MediaTypeID) FROM MediaTypes"))
+    End Function
+
+    ''' <summary>Fills the bill payment window that is open: account and media type, as the user picks them.</summary>
+    Private Shared Function PayFrom(Bank As Integer, Media As Integer) As BillPaymentForm
+        Dim F = Opened(Of BillPaymentForm)()
+        Assert.True(F IsNot Nothing, Why())
+        Ui(Sub() F.ChooseAccountBut.PerformClick())
+        Pick(Bank)
+        Ui(Sub() F.Media.SelectedIndex = Enumerable.Range(0, F.Media.Items.Count).First(Function(i) F.Media.Items(i).IntValue = Media))
+        Return F
+    End Function
+
+    Private Shared Function Balance(Table As String, ID As Integer) As Decimal
+        Return CDec(Scalar("SELECT CurrentBalance FROM " & Table & " WHERE " & Table.TrimEnd("s"c) & "ID = @p0", ID))
+    End Function
+
+    <Fact>
+    Public Sub BillRaisesStockAndSupplierBalanceAndACreditLowersThem()
+        Dim Sup = NewSupplier("Bill Supplier")
+        Dim P1 = NewPart("BILLPART1", 10D), P2 = NewPart("BILLPART2", 20D)
+        SaveNew("Enter bill / receive items", Sup, "BILL-26", P1, P2)
+        Assert.Equal(1.0, CDbl(Scalar("SELECT Quantity FROM Parts WHERE PartID = @p0", P2)))
+        Assert.Equal(33D, Balance("Suppliers", Sup))
+
+        Dim Credit = SaveNew("Supplier credit", Sup, "CR-26", P2)
+        Assert.Equal("C", Scalar("SELECT POType FROM POs WHERE POID = @p0", Credit))
+        Assert.Equal(0.0, CDbl(Scalar("SELECT Quantity FROM Parts WHERE PartID = @p0", P2)))
+        Assert.Equal(11D, Balance("Suppliers", Sup))
+    End Sub
+
+    <Fact>
+    Public Sub PurchaseOrderIsPrintedAndEmailedToTheSupplier()
+        Execute("UPDATE Control SET Email = 'workshop@example.com', TradingName = 'Jobs26 Motors'")
+        Ui(Sub() GetControlVariables())
+        Dim Sup = NewSupplier("Mail Supplier")
+        Execute("UPDATE Suppliers SET Email = 'po-jobs26@example.com' WHERE SupplierID = @p0", Sup)
+        Dim POID = SaveNew("Create purchase order", Sup, "MAIL-26", NewPart("MAILPART", 12D))
+        Ui(Sub() DoPurchaseOrder(POID))
+        Dim F = Opened(Of POForm)()
+        Seen.Clear()
+        Answer(Click("OK"))
+        Ui(Sub() F.EmailBut.PerformClick())
+        Pump()
+        Assert.Contains("Purchase order emailed successfully. | Automation", Seen)
+        Dim Mail = IO.Directory.GetFiles("/var/lib/automation-stubs/mail").Select(Function(m) IO.File.ReadAllText(m)).FirstOrDefault(Function(t) t.Contains("po-jobs26@example.com") AndAlso t.Contains("MAIL-26"))
+        Assert.True(Mail IsNot Nothing, Why())
+        Assert.Contains("application/pdf", Mail)
+        Assert.Equal(1, CInt(Scalar("SELECT Sent FROM POs WHERE POID = @p0", POID)))
+
+        Seen.Clear()
+        Ui(Sub() F.PrintBut.PerformClick())
+        Pump()
+        Assert.True(Seen.Any(Function(m) m.Contains("include prices")), Why())
+        Dim Viewer = Ui(Function() Application.OpenForms.Cast(Of Form).LastOrDefault(Function(v) v.Text = "Purchase order" AndAlso AllControls(v).OfType(Of Stimulsoft.Report.Viewer.StiViewerControl).Any()))
+        Assert.True(Viewer IsNot Nothing, Why())
+        Ui(Sub()
+               Viewer.Close()
+               F.Close()
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BillIsPaidThroughItsPaymentButton()
+        Dim Sup = NewSupplier("Paid Supplier")
+        Dim Bank = NewBank("Jobs26 Cheque"), Media = NewBillMedia("Jobs26 EFT")
+        Dim Bill = SaveNew("Enter bill / receive items", Sup, "PAY-26", NewPart("PAYPART", 50D))
+        Ui(Sub() DoBill(Bill))
+        Dim F = Opened(Of POForm)()
+        Ui(Sub() F.PaymentBut.PerformClick())
+        Dim P = PayFrom(Bank, Media)
+        Assert.Equal(55D, Ui(Function() GetCurrency(P.PaymentAmount.Text)))
+        Ui(Sub() P.OKBut.PerformClick())
+        Assert.Equal(55D, CDec(Scalar("SELECT Paid FROM POs WHERE POID = @p0", Bill)))
+        Assert.Equal(0D, Balance("Suppliers", Sup))
+        Ui(Sub() F.Close())
+    End Sub
+
+    <Fact>
+    Public Sub PayBillsPaysOneBillInFullAndOneInPart()
+        Dim Sup = NewSupplier("Two Bills Supplier")
+        Dim Bank = NewBank("Jobs26 Savings"), Media = NewBillMedia("Jobs26 Card")
+        Dim B1 = SaveNew("Enter bill / receive items", Sup, "TWO-1", NewPart("TWOPART1", 100D))
+        Dim B2 = SaveNew("Enter bill / receive items", Sup, "TWO-2", NewPart("TWOPART2", 200D))
+        Ui(Sub() MainOption("Pay bills"))
+        Dim F = Opened(Of BillPaymentForm)()
+        Ui(Sub() F.ChooseSupplierBut.PerformClick())
+        Pick(Sup)
+        PayFrom(Bank, Media)
+        Ui(Sub()
+               F.PaymentAmount.Text = "150.00"
+               F.AllocRemainderBut.PerformClick()
+               F.OKBut.PerformClick()
+           End Sub)
+        Dim Pay = CInt(Scalar("SELECT PaymentID FROM Payments WHERE SupplierID = @p0", Sup))
+        Assert.Equal(150D, CDec(Scalar("SELECT PaymentAmount FROM Payments WHERE PaymentID = @p0", Pay)))
+        Assert.Equal(110D, CDec(Scalar("SELECT Amount FROM PayAlloc WHERE PaymentID = @p0 AND POID = @p1", Pay, B1)))
+        Assert.Equal(40D, CDec(Scalar("SELECT Amount FROM PayAlloc WHERE PaymentID = @p0 AND POID = @p1", Pay, B2)))
+        Assert.Equal(0D, CDec(Scalar("SELECT POTotalInc - Paid FROM POs WHERE POID = @p0", B1)))
+        Assert.Equal(180D, CDec(Scalar("SELECT POTotalInc - Paid FROM POs WHERE POID = @p0", B2)))
+        Assert.Equal(180D, Balance("Suppliers", Sup))
+        Assert.Equal(-150D, Ui(Function() GetAccountBalance(Bank)))
+
+        ' The bill payments list shows the payment.
+        Ui(Sub() GoToUniqueForm(GetType(BillPayListForm), False, 0))
+        Dim L = Opened(Of BillPayListForm)()
+        Pump()
+        Dim Cells = Ui(Function() Enumerable.Range(0, L.BillGrid.Rows.Count).SelectMany(Function(r) Enumerable.Range(0, L.BillGrid.Cols.Count).Select(Function(c) CStr(If(L.BillGrid.CellValues(r, c), "")))).ToList())
+        Assert.True(Cells.Any(Function(c) c.Contains("Two Bills Supplier")), String.Join(",", Cells))
+        Ui(Sub() L.Close())
+    End Sub
+
+    <Fact>
+    Public Sub PurchaseOrderForTwoPartsIsSavedAndReceivedAsABill()
+        Dim Sup = NewSupplier("Order Supplier")
+        Dim P1 = NewPart("ORDPART1", 10D), P2 = NewPart("ORDPART2", 20D)
+        Dim POID = SaveNew("Create purchase order", Sup, "ORD-26", P1, P2)
+        Assert.Equal("P", Scalar("SELECT POType FROM POs WHERE POID = @p0", POID))
+        Assert.Equal(33D, CDec(Scalar("SELECT POTotalInc FROM POs WHERE POID = @p0", POID)))
+        Assert.Equal(1.0, CDbl(Scalar("SELECT OnOrder FROM Parts WHERE PartID = @p0", P1)))
+        Assert.Equal(0D, CDec(Scalar("SELECT CurrentBalance FROM Suppliers WHERE SupplierID = @p0", Sup)))
+
+        ' The order is opened from the purchasing list and copied into a bill as the goods arrive.
+        Ui(Sub() DoPurchaseOrder(POID))
+        Dim F = Opened(Of POForm)()
+        Answer(Click("Copy"))
+        Ui(Sub() F.TypeOption0.Checked = True)
+        Ui(Sub()
+               F.PORef.Text = "INV-26"
+               F.OKBut.PerformClick()
+           End Sub)
+        Dim Bill = CInt(Scalar("SELECT POID FROM POs WHERE PORef = 'INV-26'"))
+        Assert.True(Bill > 0, Why())
+        Assert.Equal("B", Scalar("SELECT POType FROM POs WHERE POID = @p0", Bill))
+        Assert.Equal(POID, CInt(Scalar("SELECT LinkPOID FROM POs WHERE POID = @p0", Bill)))
+        Assert.Equal(1.0, CDbl(Scalar("SELECT Quantity FROM Parts WHERE PartID = @p0", P1)))
+        Assert.Equal(1.0, CDbl(Scalar("SELECT Quantity FROM Parts WHERE PartID = @p0", P2)))
+        Assert.Equal(0.0, CDbl(Scalar("SELECT SUM(Qty - Received) FROM POItems WHERE POID = @p0", POID)))
+        Assert.Equal(33D, CDec(Scalar("SELECT CurrentBalance FROM Suppliers WHERE SupplierID = @p0", Sup)))
+    End Sub
+
+    <Fact>
+    Public Sub PurchaseOrderWithNoSupplierIsRefused()
+        Dim P1 = NewPart("NOSUPPART", 5D)
+        Ui(Sub() MainOption("Create purchase order"))
+        Dim PL = Opened(Of PicklistForm)()
+        Ui(Sub() PL.CancelBut.PerformClick())
+        Dim F = Opened(Of POForm)()
+        Ui(Sub() F.AddPartBut.PerformClick())
+        Pick(P1)
+        Seen.Clear()
+        Ui(Sub()
+               F.PORef.Text = "NOSUP-26"
+               F.OKBut.PerformClick()
+           End Sub)
+        Pump()
+        Assert.Contains("You must select a supplier. | Automation", Seen)
+        Assert.Null(Scalar("SELECT POID FROM POs WHERE PORef = 'NOSUP-26'"))
+        Ui(Sub() F.Close())
+    End Sub
+End Class
