@@ -35,6 +35,10 @@ Public Class PurchasingTests
     ''' the parts through Add part, the reference; then OK. Returns the saved record's ID.
     ''' </summary>
     Private Shared Function SaveNew(MenuOption As String, Supplier As Integer, Ref As String, ParamArray Parts() As Integer) As Integer
+        Return SaveNew(MenuOption, Supplier, Ref, Nothing, Parts)
+    End Function
+
+    Private Shared Function SaveNew(MenuOption As String, Supplier As Integer, Ref As String, Fill As Action(Of POForm), ParamArray Parts() As Integer) As Integer
         Ui(Sub() MainOption(MenuOption))
         Pick(Supplier)
         Dim F = Opened(Of POForm)()
@@ -42,6 +46,7 @@ Public Class PurchasingTests
         Pick(Parts)
         Ui(Sub()
                F.PORef.Text = Ref
+               Fill?.Invoke(F)
                F.OKBut.PerformClick()
            End Sub)
         Dim ID = Scalar("SELECT POID FROM POs WHERE PORef = @p0", Ref)
@@ -166,6 +171,91 @@ Public Class PurchasingTests
         Pump()
         Dim Cells = Ui(Function() Enumerable.Range(0, L.BillGrid.Rows.Count).SelectMany(Function(r) Enumerable.Range(0, L.BillGrid.Cols.Count).Select(Function(c) CStr(If(L.BillGrid.CellValues(r, c), "")))).ToList())
         Assert.True(Cells.Any(Function(c) c.Contains("Two Bills Supplier")), String.Join(",", Cells))
+        Ui(Sub() L.Close())
+    End Sub
+
+    <Fact>
+    Public Sub RecurringBillDueTodayIsCopiedOnce()
+        Dim Sup = NewSupplier("Rent Supplier")
+        Dim Today = Date.Now.ToString("dd/MM/yy")
+        Dim Bill = SaveNew("Enter bill / receive items", Sup, "REC-26", Sub(F)
+                                                                          F.RepeatCheck.Checked = True
+                                                                          F.RepeatCombo.SelectedIndex = 3
+                                                                          F.RepeatDate.Text = Today
+                                                                      End Sub, NewPart("RENTPART", 100D))
+        Assert.Equal(4, CInt(Scalar("SELECT `Repeat` FROM POs WHERE POID = @p0", Bill)))
+
+        ' The menu item opens the window once.
+        Ui(Sub() GetMainFormRef().RecurringBillsJournalsToolStripMenuItem.PerformClick())
+        Assert.Equal(1, Ui(Function() Application.OpenForms.OfType(Of RecBillsForm).Count()))
+        Dim R = Opened(Of RecBillsForm)()
+        Seen.Clear()
+        Ui(Sub() R.ProcessBut.PerformClick())
+        Pump()
+        Assert.Contains("1 bill(s) and 0 journal(s) created. | Automation", Seen)
+        Dim Copy = CInt(Scalar("SELECT POID FROM POs WHERE PORef = 'REC-26-002'"))
+        Assert.Equal(Ui(Function() GetMyDateFromDate(Date.Now)), CInt(Scalar("SELECT PODate FROM POs WHERE POID = @p0", Copy)))
+        Assert.Equal(0, CInt(Scalar("SELECT `Repeat` FROM POs WHERE POID = @p0", Bill)))
+        Assert.Equal(220D, Balance("Suppliers", Sup))
+
+        ' The copy repeats next month, so nothing more is due today.
+        Seen.Clear()
+        Ui(Sub() MainOption("Recurring bills && journals"))
+        Pump()
+        Assert.Contains("There are no recurring bills or journals due. | Automation", Seen)
+        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM POs WHERE SupplierID = @p0", Sup)))
+    End Sub
+
+    <Fact>
+    Public Sub PurchasingListOpensPaysLocatesAndRemovesCompletedOrders()
+        Dim Sup = NewSupplier("Listed Supplier")
+        Dim Part = NewPart("LISTPART", 8D)
+        Dim Order = SaveNew("Create purchase order", Sup, "LIST-PO", Part)
+        Dim Bill = SaveNew("Enter bill / receive items", Sup, "LIST-BILL", Part)
+        Ui(Sub() MainOption("Purchasing"))
+        Dim L = Opened(Of POListForm)()
+        Assert.True(L IsNot Nothing, Why())
+        Dim Rows = Function() Ui(Function() Enumerable.Range(0, L.POGrid.Rows.Count).ToDictionary(Function(r) CStr(L.POGrid.CellValues(r, 4)), Function(r) r))
+
+        ' Bills: Edit opens the bill, Payment starts its payment, Locate the bill payments list.
+        Ui(Sub() L.TypeOption1.Checked = True)
+        Assert.True(Rows().ContainsKey("LIST-BILL"), Why())
+        Ui(Sub() L.POGrid.SetCurRow(Rows()("LIST-BILL")))
+        Ui(Sub() L.EditBut.PerformClick())
+        Assert.Equal(Bill, Ui(Function() GetInteger(Opened(Of POForm).POID.Text)))
+        Ui(Sub() Opened(Of POForm).Close())
+        Ui(Sub() L.PaymentBut.PerformClick())
+        Dim P = Opened(Of BillPaymentForm)()
+        Assert.Equal(8.8D, Ui(Function() GetCurrency(P.PaymentAmount.Text)))
+        Ui(Sub() P.Close())
+        Ui(Sub() L.LocateBut.PerformClick())
+        Assert.True(Opened(Of BillPayListForm)() IsNot Nothing, Why())
+        Ui(Sub() Opened(Of BillPayListForm).Close())
+
+        ' Stock required: the reorder report, after its options.
+        Ui(Sub() L.StockBut.PerformClick())
+        Dim RO = Opened(Of ReportOptionsForm)()
+        Assert.True(RO IsNot Nothing, Why())
+        Ui(Sub() RO.OKBut.PerformClick())
+        Dim Viewer = Ui(Function() Application.OpenForms.Cast(Of Form).LastOrDefault(Function(v) v.Text = "Stock required"))
+        Assert.True(Viewer IsNot Nothing, Why())
+        Ui(Sub() Viewer.Close())
+
+        ' Orders: New opens a new order; an order received in full is removed.
+        Ui(Sub() L.TypeOption4.Checked = True)
+        Assert.True(Rows().ContainsKey("LIST-PO"), Why())
+        Ui(Sub() L.NewBut.PerformClick())
+        Assert.Equal("P", Ui(Function() Opened(Of POForm).POType.Text))
+        Ui(Sub() Opened(Of PicklistForm).Close())
+        Ui(Sub() Opened(Of POForm).Close())
+        Execute("UPDATE POItems SET Received = Qty WHERE POID = @p0", Order)
+        Seen.Clear()
+        Answer(Click("OK"))
+        Ui(Sub() L.RemoveBut.PerformClick())
+        Pump()
+        Assert.True(Seen.Any(Function(m) m.StartsWith("Successfully removed ")), Why())
+        Assert.Null(Scalar("SELECT POID FROM POs WHERE POID = @p0", Order))
+        Assert.False(Rows().ContainsKey("LIST-PO"))
         Ui(Sub() L.Close())
     End Sub
 
