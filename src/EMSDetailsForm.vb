@@ -680,11 +680,11 @@ Public Class EMSDetailsForm
     End Sub
 
     ''' <summary>
-    ''' Once activated, the dialog closes as soon as it loses focus, and any unsaved edits are
-    ''' dropped.
+    ''' Once activated, the dialog closes as soon as the focus leaves it, and any unsaved edits are
+    ''' dropped. Focus passing to one of its own boxes (the form's LostFocus under Mono) keeps it.
     ''' </summary>
     Private Sub EMSDetailsForm_LostFocus(sender As Object, e As EventArgs) Handles Me.LostFocus
-        If ReadyToClose Then Me.Close()
+        If ReadyToClose And Not ContainsFocus Then Me.Close()
     End Sub
 
     Private Sub EMSDetailsForm_Activated(sender As Object, e As EventArgs) Handles Me.Activated
