@@ -58,10 +58,10 @@ Partial Public Class POForm
 
         For i = 0 To POGrid.Rows.Count - 1
 
-            partID = GetInteger(POGrid.Cells(i, "_PartID"))
+            partID = GetInteger(POGrid.Cells(i, "_PartID").Value)
 
-            quantity = GetDouble(POGrid.Cells(i, "Quantity"))
-            price = GetCurrency(POGrid.Cells(i, "Rate"))
+            quantity = GetDouble(POGrid.Cells(i, "Quantity").Value)
+            price = GetCurrency(POGrid.Cells(i, "Rate").Value)
 
             ' assume that this PartID exists as this should always be the case
             If MySQLQuickQuery("Select SKU,PartNumber FROM Parts WHERE PartID = " & partID, dt, False) Then

@@ -84,7 +84,10 @@ Partial Public Class POForm
 
     Private Sub NavBut_Click(sender As Object, e As EventArgs) Handles NavBut.Click
 
-        ' With both links enabled the choice is offered in a menu above the button.
+        ' The link marks the stored order as sent, so a new or changed one is saved first, as for
+        ' email. With both links enabled the choice is offered in a menu above the button.
+        If Not SavedPO() Then Exit Sub
+
         If NavEnable And Not PROEnable Then
             ContinueNav()
         ElseIf PROEnable And Not NavEnable Then
@@ -146,7 +149,11 @@ Partial Public Class POForm
             i += 1
         Loop
 
-        NavSentDate.Text = GetDateStringFromMyDate(GetMyDateFromDate(Date.Now))
+        ' The label is not a saved field, so the sent date is stored here, as EmailBut stores its own.
+        Dim SentDateR As Integer = GetMyDateFromDate(Date.Now)
+        MySQLExecute("UPDATE POs SET NavSentDate = @NavSentDate WHERE POID = @POID", False, "", False,
+                     New Dictionary(Of String, Object) From {{"@NavSentDate", SentDateR}, {"@POID", GetInteger(POID.Text)}})
+        NavSentDate.Text = GetDateStringFromMyDate(SentDateR)
         ShowTick()
 
     End Sub
