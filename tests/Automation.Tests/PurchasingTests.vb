@@ -260,6 +260,58 @@ Public Class PurchasingTests
     End Sub
 
     <Fact>
+    Public Sub OrderIsPlacedThroughTheSuppliersOrderPortal()
+        Dim Dir = "/var/lib/automation-stubs/orderportal"
+        IO.Directory.CreateDirectory(Dir & "/sessions")
+        Dim Account = "JOBS26" & vbTab & "jobs26" & vbTab & "portal26"
+        If Not IO.File.Exists(Dir & "/accounts.txt") OrElse Not IO.File.ReadAllLines(Dir & "/accounts.txt").Contains(Account) Then IO.File.AppendAllText(Dir & "/accounts.txt", Account & vbLf)
+        Dim Sup = NewSupplier("Repco26")
+        Dim Part = NewPart("NAVPART", 15D)
+        Execute("UPDATE Parts SET SKU = 'SKU26NAV' WHERE PartID = @p0", Part)
+        ' The site's Navigator settings, as the settings window keeps them.
+        Ui(Sub()
+               RepcoSupplierID = Sup
+               NavEnable = True
+               NavSitecode = "JOBS26"
+               NavUsername = "jobs26"
+               NavPassword = "portal26"
+           End Sub)
+        Try
+            Dim Ref = "NAV26-" & Date.Now.Ticks
+            Ui(Sub() MainOption("Create purchase order"))
+            Pick(Sup)
+            Dim F = Opened(Of POForm)()
+            Ui(Sub() F.AddPartBut.PerformClick())
+            Pick(Part)
+            Ui(Sub() F.PORef.Text = Ref)
+            Ui(Sub() F.NavBut.PerformClick())
+
+            ' The portal's page, where the user orders three and places the order.
+            Dim Session = IO.Directory.GetFiles(Dir & "/sessions").FirstOrDefault(Function(s) IO.File.ReadAllText(s).Contains(": " & Ref & vbLf))
+            Assert.True(Session IsNot Nothing, Why())
+            Using W As New Net.WebClient
+                W.UploadValues("https://www.orderportal.example/client/nav3.php", New Specialized.NameValueCollection From {{"NavID", IO.Path.GetFileNameWithoutExtension(Session)}, {"qty_SKU26NAV", "3"}})
+            End Using
+
+            ' The program polls the portal and takes the order as placed.
+            Dim Until = Date.Now.AddSeconds(30)
+            Do While Ui(Function() F.NavSentDate.Text) = "" AndAlso Date.Now < Until
+                Pump(500)
+            Loop
+            Assert.Equal(3.0, Ui(Function() GetDouble(F.POGrid.Cells(0, "Quantity").Value)))
+            Ui(Sub() F.OKBut.PerformClick())
+            Dim POID = CInt(Scalar("SELECT POID FROM POs WHERE PORef = @p0", Ref))
+            Assert.Equal(3.0, CDbl(Scalar("SELECT Qty FROM POItems WHERE POID = @p0", POID)))
+            Assert.Equal(Ui(Function() GetMyDateFromDate(Date.Now)), CInt(Scalar("SELECT NavSentDate FROM POs WHERE POID = @p0", POID)))
+        Finally
+            Ui(Sub()
+                   NavEnable = False
+                   RepcoSupplierID = 0
+               End Sub)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PurchaseOrderForTwoPartsIsSavedAndReceivedAsABill()
         Dim Sup = NewSupplier("Order Supplier")
         Dim P1 = NewPart("ORDPART1", 10D), P2 = NewPart("ORDPART2", 20D)
