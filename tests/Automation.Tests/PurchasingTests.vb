@@ -312,6 +312,50 @@ Public Class PurchasingTests
     End Sub
 
     <Fact>
+    Public Sub SupplierInvoicesOnlineBecomeBillsAndADuplicateIsAskedAbout()
+        Dim Sup = NewSupplier("Online26 Parts")
+        Dim Gln = "GLN26-" & Date.Now.Ticks
+        Dim Dir = "/var/lib/automation-stubs/invoices/" & Gln
+        IO.Directory.CreateDirectory(Dir)
+        Dim Invoice = "Type: B" & vbLf & "Date: " & Date.Today.ToString("yyyy-MM-dd") & vbLf & vbLf &
+                      "RET26-1" & vbTab & "Retrieved filter" & vbTab & "2" & vbTab & "12.50" & vbTab & "30.00" & vbLf
+        IO.File.WriteAllText(Dir & "/R26-100.txt", Invoice)
+        ' The site takes Repco invoices (the database's and this machine's settings).
+        Execute("UPDATE Control SET DBRID = 1, GLN = @p0, RepcoSupplierID = @p1", Gln, Sup)
+        Ui(Sub()
+               GetControlVariables()
+               RID = True
+           End Sub)
+        Try
+            Seen.Clear()
+            Ui(Sub() DoInvoiceRetrieval())
+            Pump()
+            Assert.True(Seen.Any(Function(m) m.StartsWith("Repco Invoice Retrieval Complete.") AndAlso m.Contains("1 bills created.") AndAlso m.Contains("1 new part records created.")), Why())
+            Dim Bill = CInt(Scalar("SELECT POID FROM POs WHERE PORef = 'R26-100' AND SupplierID = @p0", Sup))
+            Assert.Equal(27.5D, CDec(Scalar("SELECT POTotalInc FROM POs WHERE POID = @p0 AND POType = 'B' AND RIT = 1", Bill)))
+            Assert.Equal(2.0, CDbl(Scalar("SELECT Quantity FROM Parts WHERE PartNumber = 'RET26-1'")))
+            Assert.Equal(27.5D, Balance("Suppliers", Sup))
+            Assert.True(IO.File.Exists(Dir & "/got/R26-100.txt"))
+
+            ' The supplier puts the same invoice up again: the user is asked, and New keeps both.
+            IO.File.WriteAllText(Dir & "/R26-100.txt", Invoice)
+            Seen.Clear()
+            Answer(Click("New"))
+            Ui(Sub() DoInvoiceRetrieval())
+            Pump()
+            Assert.True(Seen.Any(Function(m) m.Contains("New data has been downloaded for the existing Bill R26-100.")), Why())
+            Assert.Equal(27.5D, CDec(Scalar("SELECT POTotalInc FROM POs WHERE PORef = 'R26-100_1' AND SupplierID = @p0", Sup)))
+            Assert.Equal(55D, Balance("Suppliers", Sup))
+        Finally
+            Execute("UPDATE Control SET DBRID = 0, GLN = '', RepcoSupplierID = 0")
+            Ui(Sub()
+                   GetControlVariables()
+                   RID = False
+               End Sub)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PurchaseOrderForTwoPartsIsSavedAndReceivedAsABill()
         Dim Sup = NewSupplier("Order Supplier")
         Dim P1 = NewPart("ORDPART1", 10D), P2 = NewPart("ORDPART2", 20D)
