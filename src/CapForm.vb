@@ -39,6 +39,8 @@ Public Class CapForm
 #Region "Setup"
     Private Sub CapForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Call BigForm(Me)
+        ' The payment of the matched bills is made to the Capricorn supplier (DoCapPayment).
+        CapID.Text = CapSupplierID.ToString
         Call SetupCapGrid()
         Call CreateImageList()
     End Sub
