@@ -356,6 +356,44 @@ Public Class PurchasingTests
     End Sub
 
     <Fact>
+    Public Sub CapricornStatementIsMatchedToItsBillAndPaid()
+        Dim Cap = NewSupplier("Capricorn26")
+        Dim Member = NewSupplier("Member26 Spares")
+        Execute("UPDATE Suppliers SET SubOfID = @p0, CapNo = '2626' WHERE SupplierID = @p1", Cap, Member)
+        Dim Bank = NewBank("Jobs26 Cap Account"), Media = NewBillMedia("Jobs26 Cap EFT")
+        Dim Bill = SaveNew("Enter bill / receive items", Member, "CAP26-1", NewPart("CAPPART", 25D))
+        Dim Statement = IO.Path.Combine(IO.Path.GetTempPath(), "jobs26-capricorn.csv")
+        IO.File.WriteAllLines(Statement, {"Payables Supplier Statement,,", ",Statement," & Date.Today.ToString("dd/MM/yyyy") & ",,,,",
+                                          "77001," & Date.Today.ToString("dd/MM/yyyy") & ",SUP,0002626,MEM26,CAP26-1,27.50",
+                                          "77002," & Date.Today.ToString("dd/MM/yyyy") & ",SUP,0009999,OTHER,X1,10.00"})
+        Execute("UPDATE Control SET CapSupplierID = @p0", Cap)
+        Ui(Sub() GetControlVariables())
+        Try
+            Ui(Sub() DoCapricorn(Statement))
+            Dim C = Opened(Of CapForm)()
+            Assert.True(C IsNot Nothing, Why())
+            Dim Rows = Ui(Function() Enumerable.Range(0, C.CapGrid.Rows.Count).Select(Function(r) CStr(C.CapGrid.CellValues(r, 0)) & "|" & CStr(C.CapGrid.CellValues(r, 3)) & "|" & CStr(C.CapGrid.CellValues(r, 11))).ToList())
+            Assert.Equal({Bill & "| |", "-1||Could not find matching supplier."}, Rows)
+            Ui(Sub() C.PrintBut.PerformClick())
+            Dim Viewer = Ui(Function() Application.OpenForms.Cast(Of Form).LastOrDefault(Function(v) v.Text = "Capricorn reconciliation"))
+            Assert.True(Viewer IsNot Nothing, Why())
+            Ui(Sub() Viewer.Close())
+
+            ' Payment pays the matched bills from the Capricorn account.
+            Ui(Sub() C.PaymentBut.PerformClick())
+            Dim P = PayFrom(Bank, Media)
+            Assert.Equal(Cap, Ui(Function() GetInteger(P.SupplierID.Text)))
+            Assert.Equal(27.5D, Ui(Function() GetCurrency(P.PaymentAmount.Text)))
+            Ui(Sub() P.OKBut.PerformClick())
+            Assert.Equal(27.5D, CDec(Scalar("SELECT Paid FROM POs WHERE POID = @p0", Bill)))
+            Ui(Sub() C.Close())
+        Finally
+            Execute("UPDATE Control SET CapSupplierID = 0")
+            Ui(Sub() GetControlVariables())
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PurchaseOrderForTwoPartsIsSavedAndReceivedAsABill()
         Dim Sup = NewSupplier("Order Supplier")
         Dim P1 = NewPart("ORDPART1", 10D), P2 = NewPart("ORDPART2", 20D)
