@@ -1313,7 +1313,7 @@ CREATE TABLE `TaxCodes` (
   `AccountID` INT DEFAULT 0,
   `Description` TEXT DEFAULT '',
   `Hidden` SMALLINT DEFAULT 0,
-  `Rate` DECIMAL(15,2) DEFAULT 0,
+  `Rate` DECIMAL(15,4) DEFAULT 0,
   `System` SMALLINT DEFAULT 0,
   `TaxCode` VARCHAR(255) DEFAULT ''
 );
@@ -1506,7 +1506,7 @@ INSERT INTO `Accounts` (`AccountID`, `Account`, `FullAccount`, `AccountTypeID`, 
  (12, 'Cost Of Goods Sold', 'Cost Of Goods Sold', 9, 0, 1);
 
 -- TaxCodes: the Setup routines give their services and parts tax code 1; InitAccounts looks up
--- the system code CAP. The code reads Rate as a fraction (10% is 0.1).
+-- the system code CAP. Rate is a fraction (TaxDetailsForm stores 10% as 0.1, CalcTaxAmt).
 INSERT INTO `TaxCodes` (`TaxCodeID`, `TaxCode`, `Description`, `Rate`, `System`) VALUES
  (1, 'GST', 'Goods and services tax', 0.1, 1),
  (2, 'CAP', 'Capital acquisitions', 0.1, 1);
