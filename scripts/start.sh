@@ -3,11 +3,11 @@
 # Automation.exe from its folder on the current DISPLAY, or under xvfb-run where there is none.
 set -euo pipefail
 cd "$(dirname "$0")/.."
+# The program is written for an Australian machine: dates as dd/MM/yy, amounts in dollars.
+export LANG=en_AU.UTF-8
 bash scripts/setup.sh
 bash scripts/build.sh
 bash scripts/server.sh start
 cd src/bin/Debug/net48
 export MONO_IOMAP=all
-# The program is written for an Australian machine: dates as dd/MM/yy, amounts in dollars.
-export LANG=en_AU.UTF-8
 if [ -n "${DISPLAY:-}" ]; then exec mono Automation.exe; else exec xvfb-run -a mono Automation.exe; fi
