@@ -393,6 +393,57 @@ Public Class PurchasingTests
         End Try
     End Sub
 
+    ''' <summary>A double click with the left button in the middle of the cell, as the mouse gives it.</summary>
+    Private Shared Sub DoubleClickCell(G As TenTec.Windows.iGridLib.iGrid, Row As Integer, Col As Integer)
+        Ui(Sub()
+               Dim B = G.Cells(Row, Col).GetBounds()
+               Dim E As New MouseEventArgs(MouseButtons.Left, 1, B.X + B.Width \ 2, B.Y + B.Height \ 2, 0)
+               For Each M In {"OnMouseDown", "OnMouseUp", "OnMouseDown", "OnMouseDoubleClick", "OnMouseUp"}
+                   GetType(Control).GetMethod(M, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(G, {E})
+               Next
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OrderRequestFromTheOnlineJobCardBecomesAPurchaseOrder()
+        Dim Sup = NewSupplier("Requested26 Supplier")
+        Dim Part = NewPart("REQPART", 9D)
+        ' This machine is the comms node, which alone shows the online requests.
+        Dim Node = Ui(Function() GetAutomationClientName())
+        Execute("DELETE FROM NodeSettings WHERE SettingName = 'NodeName'")
+        Execute("INSERT INTO NodeSettings (SettingName, SettingValue) VALUES ('NodeName', @p0)", Node)
+        Ui(Sub() GetCommsNode())
+        Execute("INSERT INTO IntMsgs (`From`, ReplyToID, Status, Subject, `To`) VALUES ('Tech26', 0, 0, 'Order', @p0)", Node)
+        Dim IMID = CInt(Scalar("SELECT MAX(IMID) FROM IntMsgs"))
+        For Each Item In {({"Note", "Pads for the jobs26 brake job"}), ({"PartID_1", CStr(Part)}), ({"Qty_1", "4"}), ({"Pref", CStr(Sup)})}
+            Execute("INSERT INTO IntMsgItems (IMID, ItemName, ItemValue) VALUES (@p0, @p1, @p2)", IMID, Item(0), Item(1))
+        Next
+        Try
+            Ui(Sub() MainOption("Online requests"))
+            Dim R = Opened(Of OnlineRequestForm)()
+            Assert.True(R IsNot Nothing, Why())
+            Dim Row = Ui(Function() Enumerable.Range(0, R.RequestGrid.Rows.Count).First(Function(i) CInt(R.RequestGrid.CellValues(i, 0)) = IMID))
+            DoubleClickCell(R.RequestGrid, Row, 2)
+            Dim O = Opened(Of OrderRequestForm)()
+            Assert.True(O IsNot Nothing, Why())
+            Ui(Sub() O.OKBut.PerformClick())
+            Dim F = Opened(Of POForm)()
+            Assert.Equal(Sup, Ui(Function() GetInteger(F.SupplierID.Text)))
+            Assert.Equal(4.0, Ui(Function() GetDouble(F.POGrid.Cells(0, "Quantity").Value)))
+            Assert.Contains("Pads for the jobs26 brake job", Ui(Function() F.Comments.Text))
+            Assert.Null(Scalar("SELECT IMID FROM IntMsgs WHERE IMID = @p0", IMID))
+            Ui(Sub()
+                   F.PORef.Text = "REQ-26"
+                   F.OKBut.PerformClick()
+               End Sub)
+            Assert.Equal(4.0, CDbl(Scalar("SELECT Qty FROM POItems INNER JOIN POs ON POItems.POID = POs.POID WHERE PORef = 'REQ-26' AND POType = 'P'")))
+            Ui(Sub() R.Close())
+        Finally
+            Execute("DELETE FROM NodeSettings WHERE SettingName = 'NodeName'")
+            Ui(Sub() GetCommsNode())
+        End Try
+    End Sub
+
     <Fact>
     Public Sub PurchaseOrderForTwoPartsIsSavedAndReceivedAsABill()
         Dim Sup = NewSupplier("Order Supplier")
