@@ -175,7 +175,7 @@ Public Class PurchasingTests
     End Sub
 
     <Fact>
-    Public Sub RecurringBillDueTodayIsCopiedOnce()
+    Public Sub RecurringBillAndJournalDueTodayAreCopiedOnce()
         Dim Sup = NewSupplier("Rent Supplier")
         Dim Today = Date.Now.ToString("dd/MM/yy")
         Dim Bill = SaveNew("Enter bill / receive items", Sup, "REC-26", Sub(F)
@@ -184,6 +184,25 @@ Public Class PurchasingTests
                                                                           F.RepeatDate.Text = Today
                                                                       End Sub, NewPart("RENTPART", 100D))
         Assert.Equal(4, CInt(Scalar("SELECT `Repeat` FROM POs WHERE POID = @p0", Bill)))
+        ' A monthly journal moving 40.00 from cash to a bank account, due today as well.
+        Dim Bank = NewBank("Jobs26 Recurring Bank")
+        Ui(Sub() DoJournalEntry(0))
+        Dim J = Opened(Of JournalEntryForm)()
+        Ui(Sub()
+               J.EntryMemo.Text = "Jobs26 monthly float"
+               J.EntryGrid.Cells(0, 0).Value = Bank
+               J.EntryGrid.Cells(0, 1).Value = GetAccount(Bank, False)
+               J.EntryGrid.Cells(0, 2).Value = 40D
+               J.EntryGrid.Rows.Add()
+               J.EntryGrid.Cells(1, 0).Value = Acc_COH
+               J.EntryGrid.Cells(1, 1).Value = GetAccount(Acc_COH, False)
+               J.EntryGrid.Cells(1, 3).Value = 40D
+               J.RepeatCheck.Checked = True
+               J.RepeatCombo.SelectedIndex = 3
+               J.RepeatDate.Text = Today
+               J.OKBut.PerformClick()
+           End Sub)
+        Dim Entry = CInt(Scalar("SELECT EntryID FROM Entries WHERE EntryMemo = 'Jobs26 monthly float'"))
 
         ' The menu item opens the window once.
         Ui(Sub() GetMainFormRef().RecurringBillsJournalsToolStripMenuItem.PerformClick())
@@ -192,11 +211,13 @@ Public Class PurchasingTests
         Seen.Clear()
         Ui(Sub() R.ProcessBut.PerformClick())
         Pump()
-        Assert.Contains("1 bill(s) and 0 journal(s) created. | Automation", Seen)
+        Assert.Contains("1 bill(s) and 1 journal(s) created. | Automation", Seen)
         Dim Copy = CInt(Scalar("SELECT POID FROM POs WHERE PORef = 'REC-26-002'"))
         Assert.Equal(Ui(Function() GetMyDateFromDate(Date.Now)), CInt(Scalar("SELECT PODate FROM POs WHERE POID = @p0", Copy)))
         Assert.Equal(0, CInt(Scalar("SELECT `Repeat` FROM POs WHERE POID = @p0", Bill)))
         Assert.Equal(220D, Balance("Suppliers", Sup))
+        Assert.Equal(0, CInt(Scalar("SELECT `Repeat` FROM Entries WHERE EntryID = @p0", Entry)))
+        Assert.Equal(80D, Ui(Function() GetAccountBalance(Bank)))
 
         ' The copy repeats next month, so nothing more is due today.
         Seen.Clear()
