@@ -16,6 +16,16 @@ Public Class PurchasingTests
         Return CInt(Scalar("SELECT MAX(PartID) FROM Parts"))
     End Function
 
+    Private Shared Function NewBank(Name As String) As Integer
+        Execute("INSERT INTO Accounts (Account, FullAccount, AccountTypeID) VALUES (@p0, @p0, 1)", Name)
+        Return CInt(Scalar("SELECT MAX(AccountID) FROM Accounts"))
+    End Function
+
+    Private Shared Function NewBillMedia(Name As String) As Integer
+        Execute("INSERT INTO MediaTypes (MediaType, BillPayment) VALUES (@p0, 1)", Name)
+        Return CInt(Scalar("SELECT MAX(MediaTypeID) FROM MediaTypes"))
+    End Function
+
     Private Shared Function Why() As String
         Return String.Join(vbLf, Seen) & " | forms: " & String.Join(",", Ui(Function() Application.OpenForms.Cast(Of Form).Select(Function(f) f.Name).ToList()))
     End Function
@@ -55,16 +65,6 @@ Public Class PurchasingTests
         Return CInt(ID)
     End Function
 
-    Private Shared Function NewBank(Name As String) As Integer
-        Execute("INSERT INTO Accounts (Account, FullAccount, AccountTypeID) VALUES (@p0, @p0, 1)", Name)
-        Return CInt(Scalar("SELECT MAX(AccountID) FROM Accounts"))
-    End Function
-
-    Private Shared Function NewBillMedia(Name As String) As Integer
-        Execute("INSERT INTO MediaTypes (MediaType, BillPayment) VALUES (@p0, 1)", Name)
-        Return CInt(Scalar("SELECT MAX(MediaTypeID) FROM MediaTypes"))
-    End Function
-
     ''' <summary>Fills the bill payment window that is open: account and media type, as the user picks them.</summary>
     Private Shared Function PayFrom(Bank As Integer, Media As Integer) As BillPaymentForm
         Dim F = Opened(Of BillPaymentForm)()
@@ -75,9 +75,69 @@ Public Class PurchasingTests
         Return F
     End Function
 
-    Private Shared Function Balance(Table As String, ID As Integer) As Decimal
-        Return CDec(Scalar("SELECT CurrentBalance FROM " & Table & " WHERE " & Table.TrimEnd("s"c) & "ID = @p0", ID))
+    Private Shared Function SupplierBalance(ID As Integer) As Decimal
+        Return CDec(Scalar("SELECT CurrentBalance FROM Suppliers WHERE SupplierID = @p0", ID))
     End Function
+
+    ''' <summary>A double click with the left button in the middle of the cell, as the mouse gives it.</summary>
+    Private Shared Sub DoubleClickCell(G As TenTec.Windows.iGridLib.iGrid, Row As Integer, Col As Integer)
+        Ui(Sub()
+               Dim B = G.Cells(Row, Col).GetBounds()
+               Dim E As New MouseEventArgs(MouseButtons.Left, 1, B.X + B.Width \ 2, B.Y + B.Height \ 2, 0)
+               For Each M In {"OnMouseDown", "OnMouseUp", "OnMouseDown", "OnMouseDoubleClick", "OnMouseUp"}
+                   GetType(Control).GetMethod(M, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(G, {E})
+               Next
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PurchaseOrderForTwoPartsIsSavedAndReceivedAsABill()
+        Dim Sup = NewSupplier("Order Supplier")
+        Dim P1 = NewPart("ORDPART1", 10D), P2 = NewPart("ORDPART2", 20D)
+        Dim POID = SaveNew("Create purchase order", Sup, "ORD-26", P1, P2)
+        Assert.Equal("P", Scalar("SELECT POType FROM POs WHERE POID = @p0", POID))
+        Assert.Equal(33D, CDec(Scalar("SELECT POTotalInc FROM POs WHERE POID = @p0", POID)))
+        Assert.Equal(1.0, CDbl(Scalar("SELECT OnOrder FROM Parts WHERE PartID = @p0", P1)))
+        Assert.Equal(0D, CDec(Scalar("SELECT CurrentBalance FROM Suppliers WHERE SupplierID = @p0", Sup)))
+
+        ' The order is opened from the purchasing list and copied into a bill as the goods arrive.
+        Ui(Sub() DoPurchaseOrder(POID))
+        Dim F = Opened(Of POForm)()
+        Answer(Click("Copy"))
+        Ui(Sub() F.TypeOption0.Checked = True)
+        Ui(Sub()
+               F.PORef.Text = "INV-26"
+               F.OKBut.PerformClick()
+           End Sub)
+        Dim Bill = CInt(Scalar("SELECT POID FROM POs WHERE PORef = 'INV-26'"))
+        Assert.True(Bill > 0, Why())
+        Assert.Equal("B", Scalar("SELECT POType FROM POs WHERE POID = @p0", Bill))
+        Assert.Equal(POID, CInt(Scalar("SELECT LinkPOID FROM POs WHERE POID = @p0", Bill)))
+        Assert.Equal(1.0, CDbl(Scalar("SELECT Quantity FROM Parts WHERE PartID = @p0", P1)))
+        Assert.Equal(1.0, CDbl(Scalar("SELECT Quantity FROM Parts WHERE PartID = @p0", P2)))
+        Assert.Equal(0.0, CDbl(Scalar("SELECT SUM(Qty - Received) FROM POItems WHERE POID = @p0", POID)))
+        Assert.Equal(33D, CDec(Scalar("SELECT CurrentBalance FROM Suppliers WHERE SupplierID = @p0", Sup)))
+    End Sub
+
+    <Fact>
+    Public Sub PurchaseOrderWithNoSupplierIsRefused()
+        Dim P1 = NewPart("NOSUPPART", 5D)
+        Ui(Sub() MainOption("Create purchase order"))
+        Dim PL = Opened(Of PicklistForm)()
+        Ui(Sub() PL.CancelBut.PerformClick())
+        Dim F = Opened(Of POForm)()
+        Ui(Sub() F.AddPartBut.PerformClick())
+        Pick(P1)
+        Seen.Clear()
+        Ui(Sub()
+               F.PORef.Text = "NOSUP-26"
+               F.OKBut.PerformClick()
+           End Sub)
+        Pump()
+        Assert.Contains("You must select a supplier. | Automation", Seen)
+        Assert.Null(Scalar("SELECT POID FROM POs WHERE PORef = 'NOSUP-26'"))
+        Ui(Sub() F.Close())
+    End Sub
 
     <Fact>
     Public Sub BillRaisesStockAndSupplierBalanceAndACreditLowersThem()
@@ -85,12 +145,62 @@ Public Class PurchasingTests
         Dim P1 = NewPart("BILLPART1", 10D), P2 = NewPart("BILLPART2", 20D)
         SaveNew("Enter bill / receive items", Sup, "BILL-26", P1, P2)
         Assert.Equal(1.0, CDbl(Scalar("SELECT Quantity FROM Parts WHERE PartID = @p0", P2)))
-        Assert.Equal(33D, Balance("Suppliers", Sup))
+        Assert.Equal(33D, SupplierBalance(Sup))
 
         Dim Credit = SaveNew("Supplier credit", Sup, "CR-26", P2)
         Assert.Equal("C", Scalar("SELECT POType FROM POs WHERE POID = @p0", Credit))
         Assert.Equal(0.0, CDbl(Scalar("SELECT Quantity FROM Parts WHERE PartID = @p0", P2)))
-        Assert.Equal(11D, Balance("Suppliers", Sup))
+        Assert.Equal(11D, SupplierBalance(Sup))
+    End Sub
+
+    <Fact>
+    Public Sub BillIsPaidThroughItsPaymentButton()
+        Dim Sup = NewSupplier("Paid Supplier")
+        Dim Bank = NewBank("Jobs26 Cheque"), Media = NewBillMedia("Jobs26 EFT")
+        Dim Bill = SaveNew("Enter bill / receive items", Sup, "PAY-26", NewPart("PAYPART", 50D))
+        Ui(Sub() DoBill(Bill))
+        Dim F = Opened(Of POForm)()
+        Ui(Sub() F.PaymentBut.PerformClick())
+        Dim P = PayFrom(Bank, Media)
+        Assert.Equal(55D, Ui(Function() GetCurrency(P.PaymentAmount.Text)))
+        Ui(Sub() P.OKBut.PerformClick())
+        Assert.Equal(55D, CDec(Scalar("SELECT Paid FROM POs WHERE POID = @p0", Bill)))
+        Assert.Equal(0D, SupplierBalance(Sup))
+        Ui(Sub() F.Close())
+    End Sub
+
+    <Fact>
+    Public Sub PayBillsPaysOneBillInFullAndOneInPart()
+        Dim Sup = NewSupplier("Two Bills Supplier")
+        Dim Bank = NewBank("Jobs26 Savings"), Media = NewBillMedia("Jobs26 Card")
+        Dim B1 = SaveNew("Enter bill / receive items", Sup, "TWO-1", NewPart("TWOPART1", 100D))
+        Dim B2 = SaveNew("Enter bill / receive items", Sup, "TWO-2", NewPart("TWOPART2", 200D))
+        Ui(Sub() MainOption("Pay bills"))
+        Dim F = Opened(Of BillPaymentForm)()
+        Ui(Sub() F.ChooseSupplierBut.PerformClick())
+        Pick(Sup)
+        PayFrom(Bank, Media)
+        Ui(Sub()
+               F.PaymentAmount.Text = "150.00"
+               F.AllocRemainderBut.PerformClick()
+               F.OKBut.PerformClick()
+           End Sub)
+        Dim Pay = CInt(Scalar("SELECT PaymentID FROM Payments WHERE SupplierID = @p0", Sup))
+        Assert.Equal(150D, CDec(Scalar("SELECT PaymentAmount FROM Payments WHERE PaymentID = @p0", Pay)))
+        Assert.Equal(110D, CDec(Scalar("SELECT Amount FROM PayAlloc WHERE PaymentID = @p0 AND POID = @p1", Pay, B1)))
+        Assert.Equal(40D, CDec(Scalar("SELECT Amount FROM PayAlloc WHERE PaymentID = @p0 AND POID = @p1", Pay, B2)))
+        Assert.Equal(0D, CDec(Scalar("SELECT POTotalInc - Paid FROM POs WHERE POID = @p0", B1)))
+        Assert.Equal(180D, CDec(Scalar("SELECT POTotalInc - Paid FROM POs WHERE POID = @p0", B2)))
+        Assert.Equal(180D, SupplierBalance(Sup))
+        Assert.Equal(-150D, Ui(Function() GetAccountBalance(Bank)))
+
+        ' The bill payments list shows the payment.
+        Ui(Sub() GoToUniqueForm(GetType(BillPayListForm), False, 0))
+        Dim L = Opened(Of BillPayListForm)()
+        Pump()
+        Dim Cells = Ui(Function() Enumerable.Range(0, L.BillGrid.Rows.Count).SelectMany(Function(r) Enumerable.Range(0, L.BillGrid.Cols.Count).Select(Function(c) CStr(If(L.BillGrid.CellValues(r, c), "")))).ToList())
+        Assert.True(Cells.Any(Function(c) c.Contains("Two Bills Supplier")), String.Join(",", Cells))
+        Ui(Sub() L.Close())
     End Sub
 
     <Fact>
@@ -125,106 +235,55 @@ Public Class PurchasingTests
     End Sub
 
     <Fact>
-    Public Sub BillIsPaidThroughItsPaymentButton()
-        Dim Sup = NewSupplier("Paid Supplier")
-        Dim Bank = NewBank("Jobs26 Cheque"), Media = NewBillMedia("Jobs26 EFT")
-        Dim Bill = SaveNew("Enter bill / receive items", Sup, "PAY-26", NewPart("PAYPART", 50D))
-        Ui(Sub() DoBill(Bill))
-        Dim F = Opened(Of POForm)()
-        Ui(Sub() F.PaymentBut.PerformClick())
-        Dim P = PayFrom(Bank, Media)
-        Assert.Equal(55D, Ui(Function() GetCurrency(P.PaymentAmount.Text)))
-        Ui(Sub() P.OKBut.PerformClick())
-        Assert.Equal(55D, CDec(Scalar("SELECT Paid FROM POs WHERE POID = @p0", Bill)))
-        Assert.Equal(0D, Balance("Suppliers", Sup))
-        Ui(Sub() F.Close())
-    End Sub
-
-    <Fact>
-    Public Sub PayBillsPaysOneBillInFullAndOneInPart()
-        Dim Sup = NewSupplier("Two Bills Supplier")
-        Dim Bank = NewBank("Jobs26 Savings"), Media = NewBillMedia("Jobs26 Card")
-        Dim B1 = SaveNew("Enter bill / receive items", Sup, "TWO-1", NewPart("TWOPART1", 100D))
-        Dim B2 = SaveNew("Enter bill / receive items", Sup, "TWO-2", NewPart("TWOPART2", 200D))
-        Ui(Sub() MainOption("Pay bills"))
-        Dim F = Opened(Of BillPaymentForm)()
-        Ui(Sub() F.ChooseSupplierBut.PerformClick())
-        Pick(Sup)
-        PayFrom(Bank, Media)
+    Public Sub OrderIsPlacedThroughTheSuppliersOrderPortal()
+        Dim Dir = "/var/lib/automation-stubs/orderportal"
+        IO.Directory.CreateDirectory(Dir & "/sessions")
+        Dim Account = "JOBS26" & vbTab & "jobs26" & vbTab & "portal26"
+        If Not IO.File.Exists(Dir & "/accounts.txt") OrElse Not IO.File.ReadAllLines(Dir & "/accounts.txt").Contains(Account) Then IO.File.AppendAllText(Dir & "/accounts.txt", Account & vbLf)
+        Dim Sup = NewSupplier("Repco26")
+        Dim Part = NewPart("NAVPART", 15D)
+        Execute("UPDATE Parts SET SKU = 'SKU26NAV' WHERE PartID = @p0", Part)
+        ' The site's Navigator settings, as the settings window keeps them.
         Ui(Sub()
-               F.PaymentAmount.Text = "150.00"
-               F.AllocRemainderBut.PerformClick()
-               F.OKBut.PerformClick()
+               RepcoSupplierID = Sup
+               NavEnable = True
+               NavSitecode = "JOBS26"
+               NavUsername = "jobs26"
+               NavPassword = "portal26"
            End Sub)
-        Dim Pay = CInt(Scalar("SELECT PaymentID FROM Payments WHERE SupplierID = @p0", Sup))
-        Assert.Equal(150D, CDec(Scalar("SELECT PaymentAmount FROM Payments WHERE PaymentID = @p0", Pay)))
-        Assert.Equal(110D, CDec(Scalar("SELECT Amount FROM PayAlloc WHERE PaymentID = @p0 AND POID = @p1", Pay, B1)))
-        Assert.Equal(40D, CDec(Scalar("SELECT Amount FROM PayAlloc WHERE PaymentID = @p0 AND POID = @p1", Pay, B2)))
-        Assert.Equal(0D, CDec(Scalar("SELECT POTotalInc - Paid FROM POs WHERE POID = @p0", B1)))
-        Assert.Equal(180D, CDec(Scalar("SELECT POTotalInc - Paid FROM POs WHERE POID = @p0", B2)))
-        Assert.Equal(180D, Balance("Suppliers", Sup))
-        Assert.Equal(-150D, Ui(Function() GetAccountBalance(Bank)))
+        Try
+            Dim Ref = "NAV26-" & Date.Now.Ticks
+            Ui(Sub() MainOption("Create purchase order"))
+            Pick(Sup)
+            Dim F = Opened(Of POForm)()
+            Ui(Sub() F.AddPartBut.PerformClick())
+            Pick(Part)
+            Ui(Sub() F.PORef.Text = Ref)
+            Ui(Sub() F.NavBut.PerformClick())
 
-        ' The bill payments list shows the payment.
-        Ui(Sub() GoToUniqueForm(GetType(BillPayListForm), False, 0))
-        Dim L = Opened(Of BillPayListForm)()
-        Pump()
-        Dim Cells = Ui(Function() Enumerable.Range(0, L.BillGrid.Rows.Count).SelectMany(Function(r) Enumerable.Range(0, L.BillGrid.Cols.Count).Select(Function(c) CStr(If(L.BillGrid.CellValues(r, c), "")))).ToList())
-        Assert.True(Cells.Any(Function(c) c.Contains("Two Bills Supplier")), String.Join(",", Cells))
-        Ui(Sub() L.Close())
-    End Sub
+            ' The portal's page, where the user orders three and places the order.
+            Dim Session = IO.Directory.GetFiles(Dir & "/sessions").FirstOrDefault(Function(s) IO.File.ReadAllText(s).Contains(": " & Ref & vbLf))
+            Assert.True(Session IsNot Nothing, Why())
+            Using W As New Net.WebClient
+                W.UploadValues("https://www.orderportal.example/client/nav3.php", New Specialized.NameValueCollection From {{"NavID", IO.Path.GetFileNameWithoutExtension(Session)}, {"qty_SKU26NAV", "3"}})
+            End Using
 
-    <Fact>
-    Public Sub RecurringBillAndJournalDueTodayAreCopiedOnce()
-        Dim Sup = NewSupplier("Rent Supplier")
-        Dim Today = Date.Now.ToString("dd/MM/yy")
-        Dim Bill = SaveNew("Enter bill / receive items", Sup, "REC-26", Sub(F)
-                                                                          F.RepeatCheck.Checked = True
-                                                                          F.RepeatCombo.SelectedIndex = 3
-                                                                          F.RepeatDate.Text = Today
-                                                                      End Sub, NewPart("RENTPART", 100D))
-        Assert.Equal(4, CInt(Scalar("SELECT `Repeat` FROM POs WHERE POID = @p0", Bill)))
-        ' A monthly journal moving 40.00 from cash to a bank account, due today as well.
-        Dim Bank = NewBank("Jobs26 Recurring Bank")
-        Ui(Sub() DoJournalEntry(0))
-        Dim J = Opened(Of JournalEntryForm)()
-        Ui(Sub()
-               J.EntryMemo.Text = "Jobs26 monthly float"
-               J.EntryGrid.Cells(0, 0).Value = Bank
-               J.EntryGrid.Cells(0, 1).Value = GetAccount(Bank, False)
-               J.EntryGrid.Cells(0, 2).Value = 40D
-               J.EntryGrid.Rows.Add()
-               J.EntryGrid.Cells(1, 0).Value = Acc_COH
-               J.EntryGrid.Cells(1, 1).Value = GetAccount(Acc_COH, False)
-               J.EntryGrid.Cells(1, 3).Value = 40D
-               J.RepeatCheck.Checked = True
-               J.RepeatCombo.SelectedIndex = 3
-               J.RepeatDate.Text = Today
-               J.OKBut.PerformClick()
-           End Sub)
-        Dim Entry = CInt(Scalar("SELECT EntryID FROM Entries WHERE EntryMemo = 'Jobs26 monthly float'"))
-
-        ' The menu item opens the window once.
-        Ui(Sub() GetMainFormRef().RecurringBillsJournalsToolStripMenuItem.PerformClick())
-        Assert.Equal(1, Ui(Function() Application.OpenForms.OfType(Of RecBillsForm).Count()))
-        Dim R = Opened(Of RecBillsForm)()
-        Seen.Clear()
-        Ui(Sub() R.ProcessBut.PerformClick())
-        Pump()
-        Assert.Contains("1 bill(s) and 1 journal(s) created. | Automation", Seen)
-        Dim Copy = CInt(Scalar("SELECT POID FROM POs WHERE PORef = 'REC-26-002'"))
-        Assert.Equal(Ui(Function() GetMyDateFromDate(Date.Now)), CInt(Scalar("SELECT PODate FROM POs WHERE POID = @p0", Copy)))
-        Assert.Equal(0, CInt(Scalar("SELECT `Repeat` FROM POs WHERE POID = @p0", Bill)))
-        Assert.Equal(220D, Balance("Suppliers", Sup))
-        Assert.Equal(0, CInt(Scalar("SELECT `Repeat` FROM Entries WHERE EntryID = @p0", Entry)))
-        Assert.Equal(80D, Ui(Function() GetAccountBalance(Bank)))
-
-        ' The copy repeats next month, so nothing more is due today.
-        Seen.Clear()
-        Ui(Sub() MainOption("Recurring bills && journals"))
-        Pump()
-        Assert.Contains("There are no recurring bills or journals due. | Automation", Seen)
-        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM POs WHERE SupplierID = @p0", Sup)))
+            ' The program polls the portal and takes the order as placed.
+            Dim Until = Date.Now.AddSeconds(30)
+            Do While Ui(Function() F.NavSentDate.Text) = "" AndAlso Date.Now < Until
+                Pump(500)
+            Loop
+            Assert.Equal(3.0, Ui(Function() GetDouble(F.POGrid.Cells(0, "Quantity").Value)))
+            Ui(Sub() F.OKBut.PerformClick())
+            Dim POID = CInt(Scalar("SELECT POID FROM POs WHERE PORef = @p0", Ref))
+            Assert.Equal(3.0, CDbl(Scalar("SELECT Qty FROM POItems WHERE POID = @p0", POID)))
+            Assert.Equal(Ui(Function() GetMyDateFromDate(Date.Now)), CInt(Scalar("SELECT NavSentDate FROM POs WHERE POID = @p0", POID)))
+        Finally
+            Ui(Sub()
+                   NavEnable = False
+                   RepcoSupplierID = 0
+               End Sub)
+        End Try
     End Sub
 
     <Fact>
@@ -281,58 +340,6 @@ Public Class PurchasingTests
     End Sub
 
     <Fact>
-    Public Sub OrderIsPlacedThroughTheSuppliersOrderPortal()
-        Dim Dir = "/var/lib/automation-stubs/orderportal"
-        IO.Directory.CreateDirectory(Dir & "/sessions")
-        Dim Account = "JOBS26" & vbTab & "jobs26" & vbTab & "portal26"
-        If Not IO.File.Exists(Dir & "/accounts.txt") OrElse Not IO.File.ReadAllLines(Dir & "/accounts.txt").Contains(Account) Then IO.File.AppendAllText(Dir & "/accounts.txt", Account & vbLf)
-        Dim Sup = NewSupplier("Repco26")
-        Dim Part = NewPart("NAVPART", 15D)
-        Execute("UPDATE Parts SET SKU = 'SKU26NAV' WHERE PartID = @p0", Part)
-        ' The site's Navigator settings, as the settings window keeps them.
-        Ui(Sub()
-               RepcoSupplierID = Sup
-               NavEnable = True
-               NavSitecode = "JOBS26"
-               NavUsername = "jobs26"
-               NavPassword = "portal26"
-           End Sub)
-        Try
-            Dim Ref = "NAV26-" & Date.Now.Ticks
-            Ui(Sub() MainOption("Create purchase order"))
-            Pick(Sup)
-            Dim F = Opened(Of POForm)()
-            Ui(Sub() F.AddPartBut.PerformClick())
-            Pick(Part)
-            Ui(Sub() F.PORef.Text = Ref)
-            Ui(Sub() F.NavBut.PerformClick())
-
-            ' The portal's page, where the user orders three and places the order.
-            Dim Session = IO.Directory.GetFiles(Dir & "/sessions").FirstOrDefault(Function(s) IO.File.ReadAllText(s).Contains(": " & Ref & vbLf))
-            Assert.True(Session IsNot Nothing, Why())
-            Using W As New Net.WebClient
-                W.UploadValues("https://www.orderportal.example/client/nav3.php", New Specialized.NameValueCollection From {{"NavID", IO.Path.GetFileNameWithoutExtension(Session)}, {"qty_SKU26NAV", "3"}})
-            End Using
-
-            ' The program polls the portal and takes the order as placed.
-            Dim Until = Date.Now.AddSeconds(30)
-            Do While Ui(Function() F.NavSentDate.Text) = "" AndAlso Date.Now < Until
-                Pump(500)
-            Loop
-            Assert.Equal(3.0, Ui(Function() GetDouble(F.POGrid.Cells(0, "Quantity").Value)))
-            Ui(Sub() F.OKBut.PerformClick())
-            Dim POID = CInt(Scalar("SELECT POID FROM POs WHERE PORef = @p0", Ref))
-            Assert.Equal(3.0, CDbl(Scalar("SELECT Qty FROM POItems WHERE POID = @p0", POID)))
-            Assert.Equal(Ui(Function() GetMyDateFromDate(Date.Now)), CInt(Scalar("SELECT NavSentDate FROM POs WHERE POID = @p0", POID)))
-        Finally
-            Ui(Sub()
-                   NavEnable = False
-                   RepcoSupplierID = 0
-               End Sub)
-        End Try
-    End Sub
-
-    <Fact>
     Public Sub SupplierInvoicesOnlineBecomeBillsAndADuplicateIsAskedAbout()
         Dim Sup = NewSupplier("Online26 Parts")
         Dim Gln = "GLN26-" & Date.Now.Ticks
@@ -355,7 +362,7 @@ Public Class PurchasingTests
             Dim Bill = CInt(Scalar("SELECT POID FROM POs WHERE PORef = 'R26-100' AND SupplierID = @p0", Sup))
             Assert.Equal(27.5D, CDec(Scalar("SELECT POTotalInc FROM POs WHERE POID = @p0 AND POType = 'B' AND RIT = 1", Bill)))
             Assert.Equal(2.0, CDbl(Scalar("SELECT Quantity FROM Parts WHERE PartNumber = 'RET26-1'")))
-            Assert.Equal(27.5D, Balance("Suppliers", Sup))
+            Assert.Equal(27.5D, SupplierBalance(Sup))
             Assert.True(IO.File.Exists(Dir & "/got/R26-100.txt"))
 
             ' The supplier puts the same invoice up again: the user is asked, and New keeps both.
@@ -366,7 +373,7 @@ Public Class PurchasingTests
             Pump()
             Assert.True(Seen.Any(Function(m) m.Contains("New data has been downloaded for the existing Bill R26-100.")), Why())
             Assert.Equal(27.5D, CDec(Scalar("SELECT POTotalInc FROM POs WHERE PORef = 'R26-100_1' AND SupplierID = @p0", Sup)))
-            Assert.Equal(55D, Balance("Suppliers", Sup))
+            Assert.Equal(55D, SupplierBalance(Sup))
         Finally
             Execute("UPDATE Control SET DBRID = 0, GLN = '', RepcoSupplierID = 0")
             Ui(Sub()
@@ -414,17 +421,6 @@ Public Class PurchasingTests
         End Try
     End Sub
 
-    ''' <summary>A double click with the left button in the middle of the cell, as the mouse gives it.</summary>
-    Private Shared Sub DoubleClickCell(G As TenTec.Windows.iGridLib.iGrid, Row As Integer, Col As Integer)
-        Ui(Sub()
-               Dim B = G.Cells(Row, Col).GetBounds()
-               Dim E As New MouseEventArgs(MouseButtons.Left, 1, B.X + B.Width \ 2, B.Y + B.Height \ 2, 0)
-               For Each M In {"OnMouseDown", "OnMouseUp", "OnMouseDown", "OnMouseDoubleClick", "OnMouseUp"}
-                   GetType(Control).GetMethod(M, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(G, {E})
-               Next
-           End Sub)
-    End Sub
-
     <Fact>
     Public Sub OrderRequestFromTheOnlineJobCardBecomesAPurchaseOrder()
         Dim Sup = NewSupplier("Requested26 Supplier")
@@ -466,51 +462,55 @@ Public Class PurchasingTests
     End Sub
 
     <Fact>
-    Public Sub PurchaseOrderForTwoPartsIsSavedAndReceivedAsABill()
-        Dim Sup = NewSupplier("Order Supplier")
-        Dim P1 = NewPart("ORDPART1", 10D), P2 = NewPart("ORDPART2", 20D)
-        Dim POID = SaveNew("Create purchase order", Sup, "ORD-26", P1, P2)
-        Assert.Equal("P", Scalar("SELECT POType FROM POs WHERE POID = @p0", POID))
-        Assert.Equal(33D, CDec(Scalar("SELECT POTotalInc FROM POs WHERE POID = @p0", POID)))
-        Assert.Equal(1.0, CDbl(Scalar("SELECT OnOrder FROM Parts WHERE PartID = @p0", P1)))
-        Assert.Equal(0D, CDec(Scalar("SELECT CurrentBalance FROM Suppliers WHERE SupplierID = @p0", Sup)))
-
-        ' The order is opened from the purchasing list and copied into a bill as the goods arrive.
-        Ui(Sub() DoPurchaseOrder(POID))
-        Dim F = Opened(Of POForm)()
-        Answer(Click("Copy"))
-        Ui(Sub() F.TypeOption0.Checked = True)
+    Public Sub RecurringBillAndJournalDueTodayAreCopiedOnce()
+        Dim Sup = NewSupplier("Rent Supplier")
+        Dim Today = Date.Now.ToString("dd/MM/yy")
+        Dim Bill = SaveNew("Enter bill / receive items", Sup, "REC-26", Sub(F)
+                                                                          F.RepeatCheck.Checked = True
+                                                                          F.RepeatCombo.SelectedIndex = 3
+                                                                          F.RepeatDate.Text = Today
+                                                                      End Sub, NewPart("RENTPART", 100D))
+        Assert.Equal(4, CInt(Scalar("SELECT `Repeat` FROM POs WHERE POID = @p0", Bill)))
+        ' A monthly journal moving 40.00 from cash to a bank account, due today as well.
+        Dim Bank = NewBank("Jobs26 Recurring Bank")
+        Ui(Sub() DoJournalEntry(0))
+        Dim J = Opened(Of JournalEntryForm)()
         Ui(Sub()
-               F.PORef.Text = "INV-26"
-               F.OKBut.PerformClick()
+               J.EntryMemo.Text = "Jobs26 monthly float"
+               J.EntryGrid.Cells(0, 0).Value = Bank
+               J.EntryGrid.Cells(0, 1).Value = GetAccount(Bank, False)
+               J.EntryGrid.Cells(0, 2).Value = 40D
+               J.EntryGrid.Rows.Add()
+               J.EntryGrid.Cells(1, 0).Value = Acc_COH
+               J.EntryGrid.Cells(1, 1).Value = GetAccount(Acc_COH, False)
+               J.EntryGrid.Cells(1, 3).Value = 40D
+               J.RepeatCheck.Checked = True
+               J.RepeatCombo.SelectedIndex = 3
+               J.RepeatDate.Text = Today
+               J.OKBut.PerformClick()
            End Sub)
-        Dim Bill = CInt(Scalar("SELECT POID FROM POs WHERE PORef = 'INV-26'"))
-        Assert.True(Bill > 0, Why())
-        Assert.Equal("B", Scalar("SELECT POType FROM POs WHERE POID = @p0", Bill))
-        Assert.Equal(POID, CInt(Scalar("SELECT LinkPOID FROM POs WHERE POID = @p0", Bill)))
-        Assert.Equal(1.0, CDbl(Scalar("SELECT Quantity FROM Parts WHERE PartID = @p0", P1)))
-        Assert.Equal(1.0, CDbl(Scalar("SELECT Quantity FROM Parts WHERE PartID = @p0", P2)))
-        Assert.Equal(0.0, CDbl(Scalar("SELECT SUM(Qty - Received) FROM POItems WHERE POID = @p0", POID)))
-        Assert.Equal(33D, CDec(Scalar("SELECT CurrentBalance FROM Suppliers WHERE SupplierID = @p0", Sup)))
-    End Sub
+        Dim Entry = CInt(Scalar("SELECT EntryID FROM Entries WHERE EntryMemo = 'Jobs26 monthly float'"))
 
-    <Fact>
-    Public Sub PurchaseOrderWithNoSupplierIsRefused()
-        Dim P1 = NewPart("NOSUPPART", 5D)
-        Ui(Sub() MainOption("Create purchase order"))
-        Dim PL = Opened(Of PicklistForm)()
-        Ui(Sub() PL.CancelBut.PerformClick())
-        Dim F = Opened(Of POForm)()
-        Ui(Sub() F.AddPartBut.PerformClick())
-        Pick(P1)
+        ' The menu item opens the window once.
+        Ui(Sub() GetMainFormRef().RecurringBillsJournalsToolStripMenuItem.PerformClick())
+        Assert.Equal(1, Ui(Function() Application.OpenForms.OfType(Of RecBillsForm).Count()))
+        Dim R = Opened(Of RecBillsForm)()
         Seen.Clear()
-        Ui(Sub()
-               F.PORef.Text = "NOSUP-26"
-               F.OKBut.PerformClick()
-           End Sub)
+        Ui(Sub() R.ProcessBut.PerformClick())
         Pump()
-        Assert.Contains("You must select a supplier. | Automation", Seen)
-        Assert.Null(Scalar("SELECT POID FROM POs WHERE PORef = 'NOSUP-26'"))
-        Ui(Sub() F.Close())
+        Assert.Contains("1 bill(s) and 1 journal(s) created. | Automation", Seen)
+        Dim Copy = CInt(Scalar("SELECT POID FROM POs WHERE PORef = 'REC-26-002'"))
+        Assert.Equal(Ui(Function() GetMyDateFromDate(Date.Now)), CInt(Scalar("SELECT PODate FROM POs WHERE POID = @p0", Copy)))
+        Assert.Equal(0, CInt(Scalar("SELECT `Repeat` FROM POs WHERE POID = @p0", Bill)))
+        Assert.Equal(220D, SupplierBalance(Sup))
+        Assert.Equal(0, CInt(Scalar("SELECT `Repeat` FROM Entries WHERE EntryID = @p0", Entry)))
+        Assert.Equal(80D, Ui(Function() GetAccountBalance(Bank)))
+
+        ' The copy repeats next month, so nothing more is due today.
+        Seen.Clear()
+        Ui(Sub() MainOption("Recurring bills && journals"))
+        Pump()
+        Assert.Contains("There are no recurring bills or journals due. | Automation", Seen)
+        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM POs WHERE SupplierID = @p0", Sup)))
     End Sub
 End Class
