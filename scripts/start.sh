@@ -3,6 +3,8 @@
 # Automation.exe from its folder on the current DISPLAY, or under xvfb-run where there is none.
 set -euo pipefail
 cd "$(dirname "$0")/.."
+# The program is written for an Australian machine: dates as dd/MM/yy, amounts in dollars.
+export LANG=en_AU.UTF-8
 bash scripts/setup.sh
 bash scripts/build.sh
 bash scripts/server.sh start
