@@ -222,13 +222,13 @@ Partial Module FormUtilModule
     End Function
 
     ''' <summary>
-    ''' Looks up a public type in the entry assembly by simple name, so the namespace is ignored and
+    ''' Looks up a public type in the program's own assembly by simple name, so the namespace is ignored and
     ''' the first match wins. Returns Nothing when there is no such type, when it is not a
     ''' MyBaseFormClass, or when construction throws.
     ''' </summary>
     Public Function CreateFormFromName(ByVal FormName As String) As MyBaseFormClass
         Try
-            Dim F1 = TryCast(Activator.CreateInstance(Assembly.GetEntryAssembly.GetExportedTypes.FirstOrDefault(Function(T) T.Name = FormName)), MyBaseFormClass)
+            Dim F1 = TryCast(Activator.CreateInstance(Assembly.GetExecutingAssembly.GetExportedTypes.FirstOrDefault(Function(T) T.Name = FormName)), MyBaseFormClass)
             Return F1
         Catch ex As Exception
         End Try
@@ -236,7 +236,7 @@ Partial Module FormUtilModule
     End Function
     Public Function GetFormTypeFromName(ByVal FormName As String) As Type
         Try
-            Dim F1 = Assembly.GetEntryAssembly.GetExportedTypes.FirstOrDefault(Function(T) T.Name = FormName)
+            Dim F1 = Assembly.GetExecutingAssembly.GetExportedTypes.FirstOrDefault(Function(T) T.Name = FormName)
             Return F1
         Catch ex As Exception
         End Try
