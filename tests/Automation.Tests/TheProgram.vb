@@ -132,3 +132,33 @@ Friend Module TheProgram
         Ui(Sub() MySQLParamExecute(SQL, P))
     End Sub
 End Module
+
+''' <summary>What a user does in a picklist and in a grid: pick a record, type into a cell, click a cell's "..." button.</summary>
+Friend Module UserActions
+    ''' <summary>In the last picklist opened, selects the record with this ID and clicks Select.</summary>
+    Public Sub Pick(id As Integer)
+        Dim PL = Opened(Of PicklistForm)()
+        If PL Is Nothing Then Throw New Exception("No picklist open")
+        Ui(Sub()
+               PL.HighlightRecord(id, False)
+               PL.OKBut.PerformClick()
+           End Sub)
+    End Sub
+
+    ''' <summary>Types text into a grid cell and ends the edit (as Enter does), so the grid's commit events run.</summary>
+    Public Sub TypeInCell(G As TenTec.Windows.iGridLib.iGrid, r As Integer, c As Integer, Text As String)
+        Ui(Sub()
+               G.SetCurCell(r, c)
+               G.GetType().GetMethod("StartEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(G, {G.Rows(r), G.Cols(c), Text, False})
+               G.CommitEditCurCell()
+           End Sub)
+    End Sub
+
+    ''' <summary>Clicks the "..." button of a grid cell.</summary>
+    Public Sub ClickEllipsis(G As TenTec.Windows.iGridLib.iGrid, r As Integer, c As Integer)
+        Ui(Sub()
+               Dim H = CType(G.GetType().GetField("CellEllipsisButtonClickEvent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(G), [Delegate])
+               H?.DynamicInvoke(G, New TenTec.Windows.iGridLib.iGEllipsisButtonClickEventArgs With {.RowIndex = r, .ColIndex = c})
+           End Sub)
+    End Sub
+End Module
