@@ -1,0 +1,103 @@
+<Collection("Program")>
+Public Class LedgerTests
+
+    ''' <summary>A new account of the named type (AccountTypes), with a name unique to the test.</summary>
+    Private Shared Function NewAccount(Name As String, AccType As String) As Integer
+        Dim TypeID = CInt(Scalar("SELECT AccountTypeID FROM AccountTypes WHERE AccountType = @p0", AccType))
+        Execute("INSERT INTO Accounts (Account, FullAccount, AccountTypeID) VALUES (@p0, @p0, @p1)", Name, TypeID)
+        Return CInt(Scalar("SELECT AccountID FROM Accounts WHERE Account = @p0", Name))
+    End Function
+
+    Private Shared Function Balance(AccountID As Integer) As Decimal
+        Return CDec(Scalar("SELECT CurrentBalance FROM Accounts WHERE AccountID = @p0", AccountID))
+    End Function
+
+    ''' <summary>The text of every cell of a grid, row by row.</summary>
+    Private Shared Function GridText(G As TenTec.Windows.iGridLib.iGrid) As List(Of String)
+        Return Ui(Function() Enumerable.Range(0, G.Rows.Count).Select(Function(r) String.Join("|", Enumerable.Range(0, G.Cols.Count).Select(Function(c) CStr(If(G.CellValues(r, c), ""))))).ToList())
+    End Function
+
+    <Fact>
+    Public Sub TransferFundsMovesMoneyBetweenTwoAccountsAndTheBankingWindowShowsIt()
+        Dim A = NewAccount("Transfer from jobs28", "Bank")
+        Dim B = NewAccount("Transfer to jobs28", "Bank")
+        Ui(Sub() MainOption("Transfer funds"))
+        Dim F = Opened(Of TransferForm)()
+        Assert.NotNull(F)
+        Ui(Sub() F.ChooseFromBut.PerformClick())
+        Pick(A)
+        Ui(Sub() F.ChooseToBut.PerformClick())
+        Pick(B)
+        Ui(Sub()
+               F.PaymentAmount.Text = "125.50"
+               F.Record.Text = "T28"
+               F.OKBut.PerformClick()
+           End Sub)
+        Assert.Equal(125.5D, Balance(A))
+        Assert.Equal(-125.5D, Balance(B))
+        Dim PID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE FromAccountID = @p0 AND AccountID = @p1", A, B))
+        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM Transactions WHERE TransLinkID = @p0 AND TransType = @p1", PID, CInt(TransactionType.TT_Transfer))))
+
+        ' The banking window of the receiving account lists the transfer as money in.
+        Ui(Sub() MainOption("Transactions"))
+        Dim BF = Opened(Of BankingForm)()
+        Ui(Sub() BF.ChooseAccountBut.PerformClick())
+        Pick(B)
+        Dim Rows = GridText(BF.TransGrid)
+        Assert.Contains(Rows, Function(r) r.Contains("|Transfer|T28|") AndAlso r.Contains("Transfer from jobs28"))
+        Ui(Sub() BF.Close())
+    End Sub
+
+    ''' <summary>Fills a journal line as a user does: the account through its picklist, then the debit or credit.</summary>
+    Private Shared Sub JournalLine(F As JournalEntryForm, r As Integer, AccountID As Integer, Debit As String, Credit As String)
+        ClickEllipsis(F.EntryGrid, r, 1)
+        Pick(AccountID)
+        If Debit <> "" Then TypeInCell(F.EntryGrid, r, 2, Debit)
+        If Credit <> "" Then TypeInCell(F.EntryGrid, r, 3, Credit)
+    End Sub
+
+    <Fact>
+    Public Sub JournalEntryPostsBalancedLinesAndRefusesAnUnbalancedOne()
+        Dim Exp = NewAccount("Journal expense jobs28", "Expense")
+        Dim Bank = NewAccount("Journal bank jobs28", "Bank")
+        Ui(Sub() MainOption("Journal entry"))
+        Dim F = Opened(Of JournalEntryForm)()
+        Assert.NotNull(F)
+        Ui(Sub() F.EntryMemo.Text = "Journal jobs28")
+        JournalLine(F, 0, Exp, "80", "")
+        JournalLine(F, 1, Bank, "", "70")
+
+        ' Out by 10: the window says so and refuses to post.
+        Dim n = Seen.Count
+        Ui(Sub() F.OKBut.PerformClick())
+        Pump(200)
+        Assert.Contains(Seen.Skip(n), Function(s) s.Contains("This journal entry does not balance"))
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Entries WHERE EntryMemo = 'Journal jobs28'")))
+        Assert.Equal(0D, Balance(Exp))
+
+        TypeInCell(F.EntryGrid, 1, 3, "80")
+        Ui(Sub() F.OKBut.PerformClick())
+        Dim EID = CInt(Scalar("SELECT EntryID FROM Entries WHERE EntryMemo = 'Journal jobs28'"))
+        Assert.Equal(-80D, Balance(Exp))
+        Assert.Equal(80D, Balance(Bank))
+        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM Transactions WHERE TransLinkID = @p0 AND TransType = @p1", EID, CInt(TransactionType.TT_Entry))))
+
+        ' The general ledger shows the entry, and its Edit opens the entry again.
+        Ui(Sub() MainOption("General ledger"))
+        Dim L = Opened(Of LedgerForm)()
+        Dim Rows = GridText(L.TransGrid)
+        Dim R = Rows.FindIndex(Function(x) x.Contains("|Entry|" & EID & "|"))
+        Assert.True(R >= 0, String.Join(vbLf, Rows.Take(5)))
+        Assert.Contains(Rows, Function(x) x.Contains("Journal expense jobs28|80.00|0"))
+        Ui(Sub() F.Close())
+        Ui(Sub()
+               L.TransGrid.SetCurRow(R)
+               L.EditBut.PerformClick()
+           End Sub)
+        Dim F2 = Opened(Of JournalEntryForm)()
+        Assert.True(F2 IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.Equal(EID.ToString, Ui(Function() F2.EntryID.Text))
+        Ui(Sub() F2.Close())
+        Ui(Sub() L.Close())
+    End Sub
+End Class
