@@ -100,4 +100,54 @@ Public Class LedgerTests
         Ui(Sub() F2.Close())
         Ui(Sub() L.Close())
     End Sub
+
+    Private Shared Function NewClient(Name As String) As Integer
+        Execute("INSERT INTO Clients (FirstName, ClientCompany, FullClientCompany) VALUES ('', @p0, @p0)", Name)
+        Return CInt(Scalar("SELECT ClientID FROM Clients WHERE ClientCompany = @p0", Name))
+    End Function
+
+    ''' <summary>
+    ''' A journal, posted by the program's TransactionEntry, that debits the client's receivable
+    ''' and credits an income account: something the client owes, with its JEs row. Returns the JEID.
+    ''' </summary>
+    Private Shared Function ClientDebit(ClientID As Integer, Amount As Decimal, Memo As String) As Integer
+        Execute("INSERT INTO Entries (EntryDate, EntryMemo) VALUES (@p0, @p1)", CInt(Date.Now.ToString("yyyyMMdd")), Memo)
+        Dim EID = CInt(Scalar("SELECT EntryID FROM Entries WHERE EntryMemo = @p0", Memo))
+        Assert.True(Ui(Function() TransactionEntry(EID, New List(Of EntryDataType) From {
+            New EntryDataType With {.AccountID = Acc_AR, .Amount = -Amount, .OtherType = "C", .OtherID = ClientID.ToString},
+            New EntryDataType With {.AccountID = Acc_Labour, .Amount = Amount, .OtherType = "", .OtherID = "0"}})))
+        Return CInt(Scalar("SELECT JEID FROM JEs INNER JOIN Transactions ON JEs.TransactionID = Transactions.TransactionID WHERE TransLinkID = @p0 AND TransType = @p1", EID, CInt(TransactionType.TT_Entry)))
+    End Function
+
+    <Fact>
+    Public Sub ReceivePaymentAllocatesItToWhatTheClientOwesAndTheReceiptsListShowsIt()
+        Dim C = NewClient("Payer jobs28")
+        Dim JEID = ClientDebit(C, 200D, "Owed jobs28")
+        Dim UF0 = Balance(Acc_UF)
+        Ui(Sub() MainOption("Receive payment"))
+        Dim F = Opened(Of PaymentForm)()
+        Assert.NotNull(F)
+        Ui(Sub() F.ChooseClientBut.PerformClick())
+        Pick(C)
+        Assert.Equal(1, Ui(Function() F.AllocGrid.Rows.Count))
+        Ui(Sub()
+               F.Media.SelectedIndex = 0
+               F.PaymentAmount.Text = "150"
+               F.Record.Text = "R28"
+               F.AutoApplyBut.PerformClick()
+               F.OKBut.PerformClick()
+           End Sub)
+        Dim PID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE ClientID = @p0", C))
+        Assert.Equal(150D, CDec(Scalar("SELECT Amount FROM PayAlloc WHERE PaymentID = @p0 AND JEID = @p1", PID, JEID)))
+        Assert.Equal(150D, CDec(Scalar("SELECT Paid FROM JEs WHERE JEID = @p0", JEID)))
+        Assert.Equal(0D, CDec(Scalar("SELECT Remainder FROM Payments WHERE PaymentID = @p0", PID)))
+        ' The money waits in Undeposited Funds; the client owes the other 50.
+        Assert.Equal(UF0 - 150D, Balance(Acc_UF))
+        Assert.Equal(-50D, CDec(Scalar("SELECT CurrentBalance FROM Clients WHERE ClientID = @p0", C)))
+
+        Ui(Sub() MainOption("Receipts"))
+        Dim L = Opened(Of PayListForm)()
+        Assert.Contains(GridText(L.PayGrid), Function(r) r.Contains("Payer jobs28") AndAlso r.Contains("R28"))
+        Ui(Sub() L.Close())
+    End Sub
 End Class
