@@ -150,4 +150,60 @@ Public Class LedgerTests
         Assert.Contains(GridText(L.PayGrid), Function(r) r.Contains("Payer jobs28") AndAlso r.Contains("R28"))
         Ui(Sub() L.Close())
     End Sub
+
+    ''' <summary>A receipt into Undeposited Funds, saved and posted as the program's TransactionReceipt posts it. Returns the PaymentID.</summary>
+    Private Shared Function NewReceipt(ClientID As Integer, Amount As Decimal, Record As String) As Integer
+        Execute("INSERT INTO Payments (ClientID, AccountID, MediaTypeID, PaymentDate, PaymentAmount, Remainder, Record) VALUES (@p0, @p1, 1, @p2, @p3, @p3, @p4)",
+                ClientID, Acc_UF, CInt(Date.Now.ToString("yyyyMMdd")), Amount, Record)
+        Dim PID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE Record = @p0", Record))
+        Assert.True(Ui(Function() TransactionReceipt(PID)))
+        Return PID
+    End Function
+
+    <Fact>
+    Public Sub MakeDepositMovesUndepositedPaymentsToTheBankAndItsDeleteUndoesThat()
+        Dim C = NewClient("Depositor jobs28")
+        Dim P1 = NewReceipt(C, 40D, "D28a")
+        Dim P2 = NewReceipt(C, 60D, "D28b")
+        Dim Bank = NewAccount("Deposit bank jobs28", "Bank")
+        Dim UF0 = Balance(Acc_UF)
+        Ui(Sub() MainOption("Make deposit"))
+        Dim F = Opened(Of DepositForm)()
+        Assert.NotNull(F)
+        Ui(Sub() F.ChooseAccountBut.PerformClick())
+        Pick(Bank)
+        ' Tick the two payments (the grid's tick column is 1).
+        Dim Rows = GridText(F.PayGrid)
+        For Each PID In {P1, P2}
+            Dim R = Rows.FindIndex(Function(x) x.StartsWith(PID & "|"))
+            Ui(Sub()
+                   F.PayGrid.Cells(R, 1).Value = True
+               End Sub)
+        Next
+        Ui(Sub()
+               F.DepositMemo.Text = "Deposit jobs28"
+               F.OKBut.PerformClick()
+           End Sub)
+        Dim DID = CInt(Scalar("SELECT DepositID FROM Deposits WHERE DepositMemo = 'Deposit jobs28'"))
+        Assert.Equal(100D, CDec(Scalar("SELECT DepositAmount FROM Deposits WHERE DepositID = @p0", DID)))
+        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM Payments WHERE DepositID = @p0 AND AccountID = @p1", DID, Bank)))
+        Assert.Equal(-100D, Balance(Bank))
+        Assert.Equal(UF0 + 100D, Balance(Acc_UF))
+
+        ' The deposits list shows it; its Delete undoes the postings and releases the payments.
+        Ui(Sub() MainOption("Deposits"))
+        Dim L = Opened(Of DepositListForm)()
+        Dim LR = GridText(L.DepositGrid).FindIndex(Function(x) x.Contains("Deposit jobs28"))
+        Assert.True(LR >= 0)
+        Answer(Click("Yes"))
+        Ui(Sub()
+               L.DepositGrid.SetCurRow(LR)
+               L.DeleteBut.PerformClick()
+           End Sub)
+        Assert.Equal(0D, Balance(Bank))
+        Assert.Equal(UF0, Balance(Acc_UF))
+        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM Payments WHERE PaymentID IN (@p0, @p1) AND DepositID = 0 AND AccountID = @p2", P1, P2, Acc_UF)))
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Transactions WHERE TransLinkID = @p0 AND TransType = @p1", DID, CInt(TransactionType.TT_Deposit))))
+        Ui(Sub() L.Close())
+    End Sub
 End Class
