@@ -701,7 +701,7 @@ Module MainModule
                                 "` IS NULL"
                         End If
                         If UpdSQL <> "" Then
-                            AddToBatchSQL(UpdSQL, ApplySum)
+                            AddToBatchSQL(UpdSQL, ApplySum, False, True)
                             BC += 1
 
                             If BatchApply(ApplySum, BC, 100, "Nullify", Affected) Then
@@ -1356,7 +1356,7 @@ Module MainModule
 
             AddToBatchSQL("UPDATE Clients SET CurrentBalance = " & TBal.Balance &
                                     " WHERE ClientID = " & TBal.ID &
-                                    " AND CurrentBalance <> " & TBal.Balance, ApplySQL)
+                                    " AND CurrentBalance <> " & TBal.Balance, ApplySQL, False, True)
             ApplySum += 1
 
             If BatchApply(ApplySQL, ApplySum, 1000, "Client balances", Affected) Then
@@ -1395,7 +1395,7 @@ Module MainModule
 
                 If R("Paid") <> Alloc Then
 
-                    AddToBatchSQL("UPDATE Jobs SET `paid` = " & Alloc & " WHERE JobID = " & R("JobID"), ApplySQL)
+                    AddToBatchSQL("UPDATE Jobs SET `paid` = " & Alloc & " WHERE JobID = " & R("JobID"), ApplySQL, False, True)
                     ApplySum += 1
 
                     If BatchApply(ApplySQL, ApplySum, 1000, "RecalcJobPayAlloc", Affected) Then
@@ -1443,7 +1443,7 @@ Module MainModule
 
                 If R("Paid") <> Alloc Then
 
-                    AddToBatchSQL("UPDATE POs SET `paid` = " & Alloc & " WHERE POID = " & R("POID"), ApplySQL)
+                    AddToBatchSQL("UPDATE POs SET `paid` = " & Alloc & " WHERE POID = " & R("POID"), ApplySQL, False, True)
                     ApplySum += 1
 
                     If BatchApply(ApplySQL, ApplySum, 1000, "RecalcPOPayAlloc", Affected) Then
@@ -1482,7 +1482,7 @@ Module MainModule
                 Dim R As DataRow = DT.Rows(DR)
 
                 AddToBatchSQL("UPDATE JEs SET `paid` = " & R("Alloc") &
-                                    " WHERE JEID = " & R("JEID"), ApplySQL)
+                                    " WHERE JEID = " & R("JEID"), ApplySQL, False, True)
                 ApplySum += 1
 
                 If BatchApply(ApplySQL, ApplySum, 1000, "RecalcJournalPayAlloc", Affected) Then
@@ -1607,7 +1607,7 @@ Module MainModule
 
             AddToBatchSQL("UPDATE Payments SET Remainder = " & TBal.Balance &
                           " WHERE PaymentID = " & TBal.ID &
-                          " AND Remainder <> " & TBal.Balance, ApplySQL)
+                          " AND Remainder <> " & TBal.Balance, ApplySQL, False, True)
             ApplySum += 1
 
             If BatchApply(ApplySQL, ApplySum, 1000, "Payment remainders", Affected) Then
@@ -1671,7 +1671,7 @@ Module MainModule
 
             AddToBatchSQL("UPDATE Suppliers SET CurrentBalance = " & TBal.Balance &
                                     " WHERE SupplierID = " & TBal.ID &
-                                    " AND CurrentBalance <> " & TBal.Balance, ApplySQL)
+                                    " AND CurrentBalance <> " & TBal.Balance, ApplySQL, False, True)
             ApplySum += 1
 
             If BatchApply(ApplySQL, ApplySum, 1000, "Supplier balances", Affected) Then
@@ -1706,7 +1706,7 @@ Module MainModule
                 Dim R As DataRow = DT.Rows(DR)
 
                 AddToBatchSQL("UPDATE Accounts SET `CurrentBalance` = " & R("TTotal") &
-                              " WHERE AccountID = " & R("AccountID"), ApplySQL)
+                              " WHERE AccountID = " & R("AccountID"), ApplySQL, False, True)
                 ApplySum += 1
 
                 If BatchApply(ApplySQL, ApplySum, 1000, "Acount balances (accrual)", Affected) Then
@@ -1736,7 +1736,7 @@ Module MainModule
                 Dim R As DataRow = DT.Rows(DR)
 
                 AddToBatchSQL("UPDATE Accounts SET `CurrentCashBalance` = " & R("TTotal") &
-                              " WHERE AccountID = " & R("AccountID"), ApplySQL)
+                              " WHERE AccountID = " & R("AccountID"), ApplySQL, False, True)
                 ApplySum += 1
 
                 If BatchApply(ApplySQL, ApplySum, 1000, "Account balances (cash)", Affected) Then
