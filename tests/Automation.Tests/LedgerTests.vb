@@ -151,11 +151,18 @@ Public Class LedgerTests
         Ui(Sub() L.Close())
     End Sub
 
-    ''' <summary>A receipt into Undeposited Funds, saved and posted as the program's TransactionReceipt posts it. Returns the PaymentID.</summary>
-    Private Shared Function NewReceipt(ClientID As Integer, Amount As Decimal, Record As String) As Integer
-        Execute("INSERT INTO Payments (ClientID, AccountID, MediaTypeID, PaymentDate, PaymentAmount, Remainder, Record) VALUES (@p0, @p1, 1, @p2, @p3, @p3, @p4)",
-                ClientID, Acc_UF, CInt(Date.Now.ToString("yyyyMMdd")), Amount, Record)
+    ''' <summary>
+    ''' A receipt into Undeposited Funds, with part of it allocated to a journal the client owes,
+    ''' saved and posted as the program's TransactionReceipt posts it. Returns the PaymentID.
+    ''' </summary>
+    Private Shared Function NewReceipt(ClientID As Integer, Amount As Decimal, Record As String, Optional JEID As Integer = 0, Optional Alloc As Decimal = 0) As Integer
+        Execute("INSERT INTO Payments (ClientID, AccountID, MediaTypeID, PaymentDate, PaymentAmount, Remainder, Record) VALUES (@p0, @p1, 1, @p2, @p3, @p4, @p5)",
+                ClientID, Acc_UF, CInt(Date.Now.ToString("yyyyMMdd")), Amount, Amount - Alloc, Record)
         Dim PID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE Record = @p0", Record))
+        If Alloc <> 0 Then
+            Execute("INSERT INTO PayAlloc (PaymentID, JEID, Amount) VALUES (@p0, @p1, @p2)", PID, JEID, Alloc)
+            Execute("UPDATE JEs SET Paid = Paid + @p0 WHERE JEID = @p1", Alloc, JEID)
+        End If
         Assert.True(Ui(Function() TransactionReceipt(PID)))
         Return PID
     End Function
@@ -205,5 +212,72 @@ Public Class LedgerTests
         Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM Payments WHERE PaymentID IN (@p0, @p1) AND DepositID = 0 AND AccountID = @p2", P1, P2, Acc_UF)))
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Transactions WHERE TransLinkID = @p0 AND TransType = @p1", DID, CInt(TransactionType.TT_Deposit))))
         Ui(Sub() L.Close())
+    End Sub
+
+    ''' <summary>
+    ''' What the integrity check would change: the balances and allocations its recalculations put
+    ''' right, plus the postings it reports as unbalanced (its own query).
+    ''' </summary>
+    Private Shared Function IntegrityFixes() As String
+        Dim Fixes = Ui(Function() New Dictionary(Of String, Integer) From {
+            {"client balances", CalcClientBalances()}, {"supplier balances", CalcSupplierBalances()},
+            {"job allocations", RecalcJobPayAlloc()}, {"PO allocations", RecalcPOPayAlloc()},
+            {"journal allocations", RecalcJEPayAlloc()}, {"payment remainders", RecalcPayRemainder()},
+            {"account balances", RecalcAccounts()}})
+        Fixes.Add("unbalanced postings", CInt(Scalar("SELECT COUNT(*) FROM (Select BaseID from Transactions WHERE MimicID = 0 AND TransRef <> '-SUMMARY-' AND TransAccID <> @p0" &
+                        " GROUP BY BaseID,TransType,TransLinkID,TransRef HAVING Sum(TransAmount) <> 0) AS U", Acc_WIP)))
+        Return String.Join(", ", Fixes.Where(Function(x) x.Value <> 0).Select(Function(x) x.Value & " " & x.Key))
+    End Function
+
+    <Fact>
+    Public Sub PostingsAndTheirUndoBalanceAsTheIntegrityCheckRecomputesThem()
+        Dim C = NewClient("Engine client jobs28")
+        Execute("INSERT INTO Suppliers (Supplier) VALUES ('Engine tax office jobs28')")
+        Dim S = CInt(Scalar("SELECT SupplierID FROM Suppliers WHERE Supplier = 'Engine tax office jobs28'"))
+        Dim Bank = NewAccount("Engine bank jobs28", "Bank")
+        Dim Bank2 = NewAccount("Engine savings jobs28", "Bank")
+        Dim Today = CInt(Date.Now.ToString("yyyyMMdd"))
+        IntegrityFixes()
+        Dim Before = CInt(Scalar("SELECT COUNT(*) FROM Transactions"))
+        Dim UF0 = Balance(Acc_UF), AR0 = Balance(Acc_AR), TP0 = Balance(Acc_TP), Lab0 = Balance(Acc_Labour)
+
+        ' Post: a journal the client owes, a receipt paying part of it, a deposit of that
+        ' receipt, a transfer and a tax payment.
+        Dim JEID = ClientDebit(C, 300D, "Engine owed jobs28")
+        Dim EID = CInt(Scalar("SELECT EntryID FROM Entries WHERE EntryMemo = 'Engine owed jobs28'"))
+        Dim PID = NewReceipt(C, 120D, "Engine R jobs28", JEID, 100D)
+        Execute("INSERT INTO Deposits (AccountID, FromAccountID, DepositDate, DepositMemo) VALUES (@p0, @p1, @p2, 'Engine D jobs28')", Bank, Acc_UF, Today)
+        Dim DID = CInt(Scalar("SELECT DepositID FROM Deposits WHERE DepositMemo = 'Engine D jobs28'"))
+        Execute("UPDATE Payments SET DepositID = @p0, AccountID = @p1 WHERE PaymentID = @p2", DID, Bank, PID)
+        Assert.True(Ui(Function() DepositUpdate(DID)))
+        Execute("INSERT INTO Payments (FromAccountID, AccountID, PaymentDate, PaymentAmount, Record) VALUES (@p0, @p1, @p2, 50, 'Engine T jobs28')", Bank, Bank2, Today)
+        Dim TID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE Record = 'Engine T jobs28'"))
+        Assert.True(Ui(Function() TransactionTransfer(TID)))
+        Execute("INSERT INTO Payments (SupplierID, POID, AccountID, MediaTypeID, PaymentDate, PaymentAmount, Record) VALUES (@p0, -2, @p1, 1, @p2, 30, 'Engine B jobs28')", S, Bank, Today)
+        Dim BID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE Record = 'Engine B jobs28'"))
+        Execute("INSERT INTO PayAlloc (PaymentID, AccountID, Amount) VALUES (@p0, @p1, 30)", BID, Acc_TP)
+        Assert.True(Ui(Function() TransactionBillPayment(BID)))
+
+        Assert.Equal(-120D + 50D + 30D, Balance(Bank))
+        Assert.Equal(-50D, Balance(Bank2))
+        Assert.Equal(UF0, Balance(Acc_UF))
+        Assert.Equal(AR0 - 300D + 120D, Balance(Acc_AR))
+        Assert.Equal(TP0 - 30D, Balance(Acc_TP))
+        Assert.Equal(-180D, CDec(Scalar("SELECT CurrentBalance FROM Clients WHERE ClientID = @p0", C)))
+        Assert.Equal("", IntegrityFixes())
+
+        ' Undo them all, the deposit first (it hands the receipt back to Undeposited Funds).
+        Assert.True(Ui(Function() TransactionDepositUndo(DID, True)))
+        Assert.Equal("", IntegrityFixes())
+        Assert.True(Ui(Function() TransactionReceiptUndo(PID, True)))
+        Assert.True(Ui(Function() TransactionEntryUndo(EID, True)))
+        Assert.True(Ui(Function() TransactionTransferUndo(TID, True)))
+        Assert.True(Ui(Function() TransactionBillPaymentUndo(BID, True)))
+        Assert.Equal("", IntegrityFixes())
+        Assert.Equal(Before, CInt(Scalar("SELECT COUNT(*) FROM Transactions")))
+        Assert.Equal({UF0, AR0, TP0, Lab0, 0D, 0D}, {Balance(Acc_UF), Balance(Acc_AR), Balance(Acc_TP), Balance(Acc_Labour), Balance(Bank), Balance(Bank2)})
+        Assert.Equal(0D, CDec(Scalar("SELECT CurrentBalance FROM Clients WHERE ClientID = @p0", C)))
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM PayAlloc WHERE PaymentID IN (@p0, @p1)", PID, BID)))
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM JEs WHERE JEID = @p0", JEID)))
     End Sub
 End Class
