@@ -44,7 +44,24 @@ Public Class LedgerTests
         Ui(Sub() BF.ChooseAccountBut.PerformClick())
         Pick(B)
         Dim Rows = GridText(BF.TransGrid)
-        Assert.Contains(Rows, Function(r) r.Contains("|Transfer|T28|") AndAlso r.Contains("Transfer from jobs28"))
+        Dim R = Rows.FindIndex(Function(x) x.Contains("|Transfer|T28|") AndAlso x.Contains("Transfer from jobs28"))
+        Assert.True(R >= 0, String.Join(vbLf, Rows))
+
+        ' Its Edit opens the transfer; a new amount replaces the old postings.
+        Ui(Sub()
+               BF.TransGrid.SetCurRow(R)
+               BF.EditBut.PerformClick()
+           End Sub)
+        Dim F2 = Opened(Of TransferForm)()
+        Assert.Equal(PID.ToString, Ui(Function() F2.PaymentID.Text))
+        Ui(Sub()
+               F2.PaymentAmount.Text = "100"
+               F2.OKBut.PerformClick()
+           End Sub)
+        Assert.Equal(100D, Balance(A))
+        Assert.Equal(-100D, Balance(B))
+        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM Transactions WHERE TransLinkID = @p0 AND TransType = @p1", PID, CInt(TransactionType.TT_Transfer))))
+        Assert.Contains(GridText(BF.TransGrid), Function(x) x.Contains("|Transfer|T28|") AndAlso x.Contains("|100"))
         Ui(Sub() BF.Close())
     End Sub
 
