@@ -297,4 +297,52 @@ Public Class LedgerTests
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM PayAlloc WHERE PaymentID IN (@p0, @p1)", PID, BID)))
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM JEs WHERE JEID = @p0", JEID)))
     End Sub
+
+    <Fact>
+    Public Sub ChartOfAccountsAddsAFixedAssetWithItsOpeningBalanceAndEquipmentRecord()
+        Ui(Sub() MainOption("Chart of accounts"))
+        Dim PL = Opened(Of PicklistForm)()
+        Ui(Sub() PL.NewBut.PerformClick())
+        Dim F = Opened(Of AccountDetailsForm)()
+        Assert.NotNull(F)
+        Ui(Sub()
+               F.Account.Text = "Hoist jobs28"
+               F.AccCombo.SelectedIndex = Enumerable.Range(0, F.AccCombo.Items.Count).First(Function(i) F.AccCombo.Items(i).ToString() = "Fixed Asset")
+               F.CBBox.Text = "1000"
+           End Sub)
+        ' Asked whether to add it to the equipment register: yes.
+        Answer(Click("Yes"))
+        Ui(Sub() F.OKBut.PerformClick())
+        Pump(200)
+        Dim AID = CInt(Scalar("SELECT AccountID FROM Accounts WHERE Account = 'Hoist jobs28'"))
+        Assert.Equal(-1000D, Balance(AID))
+        Assert.Equal(1000D, CDec(Scalar("SELECT SUM(TransAmount) FROM Transactions WHERE TransAccID = @p0 AND BaseID IN (SELECT BaseID FROM Transactions WHERE TransAccID = @p1)", Acc_OBalE, AID)))
+        Dim E = Opened(Of EquipmentDetailsForm)()
+        Assert.True(E IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.Equal("Hoist jobs28", Ui(Function() E.Equipment.Text))
+        Ui(Sub()
+               E.SerialNo.Text = "SN28"
+               E.OKBut.PerformClick()
+           End Sub)
+        Assert.Equal("SN28", CStr(Scalar("SELECT SerialNo FROM Equipment WHERE Equipment = 'Hoist jobs28'")))
+
+        ' Opened again from the list, the account shows its opening balance and its Ledger button
+        ' lists the account's postings.
+        Ui(Sub()
+               PL.HighlightRecord(AID, False)
+               PL.EditBut.PerformClick()
+           End Sub)
+        Dim F2 = Opened(Of AccountDetailsForm)()
+        Assert.Equal(1000D, Ui(Function() GetCurrency(F2.CBBox.Text)))
+        Ui(Sub() F2.LedgerBut.PerformClick())
+        Dim L = Opened(Of LedgerForm)()
+        Pump(1300)
+        Dim Rows = GridText(L.TransGrid)
+        Assert.True(Rows.Count > 0 AndAlso Rows.All(Function(x) x.Contains("Hoist jobs28")), String.Join(vbLf, Rows))
+        Ui(Sub()
+               L.Close()
+               F2.Close()
+               PL.Close()
+           End Sub)
+    End Sub
 End Class
