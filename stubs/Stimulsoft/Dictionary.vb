@@ -34,6 +34,11 @@ Namespace Stimulsoft.Report.Dictionary
         Friend Sub Fill(db As StiSqlDatabase)
             Dim cols As String = If(Columns.Count = 0, "*", String.Join(",", Columns.Select(Function(c) "[" & c & "]")))
             Data = New DataTable(Name)
+            ' The table's columns have no declared type, so each keeps what each row holds (0 in
+            ' one row and 42.5 in the next) instead of taking the type of the first value read.
+            For Each c As String In Columns
+                Data.Columns.Add(c, GetType(Object))
+            Next
             Dim conn As New SQLiteConnection(db.ConnectionString)
             Try
                 conn.Open()
