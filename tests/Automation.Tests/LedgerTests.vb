@@ -345,4 +345,59 @@ Public Class LedgerTests
                PL.Close()
            End Sub)
     End Sub
+
+    ''' <summary>The text of the open report window with this title (closing it), or Nothing.</summary>
+    Private Shared Function ReportText(Title As String) As String
+        Pump()
+        Return Ui(Function()
+                      Dim F = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Text = Title AndAlso x.Controls.OfType(Of Stimulsoft.Report.Viewer.StiViewerControl).Any())
+                      If F Is Nothing Then Return Nothing
+                      Dim T = AllControls(F).OfType(Of TextBox).First().Text
+                      F.Close()
+                      Return T
+                  End Function)
+    End Function
+
+    <Fact>
+    Public Sub GeneralLedgerFindsAPostingOpensItsSourceDocumentAndPrintsIt()
+        Dim C = NewClient("Ledger client jobs28")
+        Dim PID = NewReceipt(C, 42D, "LG28")
+        Ui(Sub() MainOption("General ledger"))
+        Dim L = Opened(Of LedgerForm)()
+        Try
+            LedgerFindsOpensAndPrints(L, PID)
+        Finally
+            Ui(Sub() L.Close())
+        End Try
+    End Sub
+
+    Private Shared Sub LedgerFindsOpensAndPrints(L As LedgerForm, PID As Integer)
+        Ui(Sub()
+               L.Reference.Text = "LG28"
+               L.RestrictRef.Checked = True
+           End Sub)
+        Pump(1300)
+        Dim Rows = GridText(L.TransGrid)
+        Assert.True(Rows.Count = 2 AndAlso Rows(0).Contains("|Receipt|LG28|"), String.Join(vbLf, Rows))
+
+        ' Edit opens the receipt the posting came from.
+        Ui(Sub()
+               L.TransGrid.SetCurRow(1)
+               L.EditBut.PerformClick()
+           End Sub)
+        Dim P = Opened(Of PaymentForm)()
+        Assert.Equal(PID.ToString, Ui(Function() P.PaymentID.Text))
+        Ui(Sub() P.Close())
+
+        ' Print reports what the grid shows.
+        Ui(Sub() L.PrintBut.PerformClick())
+        Dim T = ReportText("General ledger printout")
+        Assert.True(T IsNot Nothing AndAlso T.Contains("LG28") AndAlso T.Contains("Accounts Receivable - Ledger client"), T & String.Join(vbLf, Seen))
+
+        ' New entry opens a blank journal.
+        Ui(Sub() L.EntryBut.PerformClick())
+        Dim J = Opened(Of JournalEntryForm)()
+        Assert.False(Ui(Function() ValidID(J.EntryID.Text)))
+        Ui(Sub() J.Close())
+    End Sub
 End Class
