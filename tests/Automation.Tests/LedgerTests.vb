@@ -400,4 +400,68 @@ Public Class LedgerTests
         Assert.False(Ui(Function() ValidID(J.EntryID.Text)))
         Ui(Sub() J.Close())
     End Sub
+
+    <Fact>
+    Public Sub ReconcileMatchesABankStatementAddsChargesAndInterestAndPrints()
+        Dim Bank = NewAccount("Reconcile bank jobs28", "Bank")
+        Dim Other = NewAccount("Reconcile other jobs28", "Bank")
+        Dim Fees = NewAccount("Reconcile fees jobs28", "Expense")
+        Dim Interest = NewAccount("Reconcile interest jobs28", "Other Income")
+        Dim Today = Date.Now
+        ' Money in (200) and out (50), each a transfer with the other account.
+        For Each T In {New With {.From = Other, .To_ = Bank, .Amt = 200D, .Ref = "IN28"}, New With {.From = Bank, .To_ = Other, .Amt = 50D, .Ref = "OUT28"}}
+            Execute("INSERT INTO Payments (FromAccountID, AccountID, PaymentDate, PaymentAmount, Record) VALUES (@p0, @p1, @p2, @p3, @p4)", T.From, T.To_, CInt(Today.ToString("yyyyMMdd")), T.Amt, T.Ref)
+            Dim PID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE Record = @p0", T.Ref))
+            Assert.True(Ui(Function() TransactionTransfer(PID)))
+        Next
+        Dim Csv = IO.Path.Combine(IO.Path.GetTempPath(), "jobs28-statement.csv")
+        Dim D = Today.ToString("dd/MM/yy")
+        IO.File.WriteAllText(Csv, D & ",200.00,IN28" & vbCrLf & D & ",-50.00,OUT28" & vbCrLf & D & ",-999.00,NOTOURS" & vbCrLf)
+
+        Ui(Sub() MainOption("Reconcile"))
+        Pick(Bank)
+        Dim F = Opened(Of ReconcileForm)()
+        Assert.True(F IsNot Nothing, String.Join(vbLf, Seen))
+        Try
+            Dim n = Seen.Count
+            Answer(ChooseFile(Csv))
+            Ui(Sub() F.ImportBut.PerformClick())
+            Pump(200)
+            Assert.Contains(Seen.Skip(n), Function(s) s.Contains("3 records processed.") AndAlso s.Contains("2 records with good matches.") AndAlso s.Contains("1 records with no match."))
+            Assert.Equal(2, GridText(F.TransGrid).Where(Function(r) r.EndsWith("|True")).Count())
+
+            ' Bank charges of 5 and interest of 2, each its own entry, ticked as they are made.
+            Ui(Sub() F.ChooseChargesAccount.PerformClick())
+            Pick(Fees)
+            Ui(Sub()
+                   F.ChargesAmount.Text = "5"
+                   F.CreateChargeBut.PerformClick()
+               End Sub)
+            Ui(Sub() F.ChooseEarningsAccount.PerformClick())
+            Pick(Interest)
+            Ui(Sub()
+                   F.EarningsAmount.Text = "2"
+                   F.CreateEarnBut.PerformClick()
+               End Sub)
+            Assert.Equal(-5D, Balance(Fees))
+            Assert.Equal(2D, Balance(Interest))
+            Assert.Equal(4, GridText(F.TransGrid).Where(Function(r) r.EndsWith("|True")).Count())
+
+            ' 200 - 50 - 5 + 2 leaves nothing to adjust; Print saves the reconciliation and reports it.
+            Ui(Sub()
+                   F.CBal.Text = "147.00"
+                   F.UpdateBal()
+               End Sub)
+            Assert.Equal(0D, Ui(Function() GetCurrency(F.Difference.Text)))
+            Ui(Sub() F.PrintBut.PerformClick())
+            Dim RID = CInt(Scalar("SELECT ReconcileID FROM Reconciles WHERE AccountID = @p0", Bank))
+            Assert.Equal(147D, CDec(Scalar("SELECT CBal FROM Reconciles WHERE ReconcileID = @p0", RID)))
+            Assert.Equal(4, CInt(Scalar("SELECT COUNT(*) FROM Transactions WHERE TransAccID = @p0 AND ReconcileID = @p1", Bank, RID)))
+            Dim T = Ui(Function() Application.OpenForms.Cast(Of Form).Select(Function(x) x.Text).ToList())
+            Dim Report = ReportText(T.Last(Function(x) x.ToLower().Contains("reconcil") AndAlso Not x.Contains("Reconcile bank")))
+            Assert.True(Report IsNot Nothing AndAlso Report.Contains("OUT28"), Report & String.Join(vbLf, T))
+        Finally
+            Ui(Sub() F.Close())
+        End Try
+    End Sub
 End Class

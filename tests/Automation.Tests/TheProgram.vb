@@ -154,6 +154,17 @@ Friend Module UserActions
            End Sub)
     End Sub
 
+    ''' <summary>An answer for a file dialog: types this path as the file name and accepts.</summary>
+    Public Function ChooseFile(Path As String) As Func(Of Form, Boolean)
+        Return Function(F)
+                   Dim Box = AllControls(F).OfType(Of ComboBox).FirstOrDefault(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+                   If Box Is Nothing OrElse F.AcceptButton Is Nothing Then Return False
+                   Box.Text = Path
+                   F.AcceptButton.PerformClick()
+                   Return True
+               End Function
+    End Function
+
     ''' <summary>Clicks the "..." button of a grid cell.</summary>
     Public Sub ClickEllipsis(G As TenTec.Windows.iGridLib.iGrid, r As Integer, c As Integer)
         Ui(Sub()
