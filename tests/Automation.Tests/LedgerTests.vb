@@ -464,4 +464,55 @@ Public Class LedgerTests
             Ui(Sub() F.Close())
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ReconciliationsListOpensOneAndUndoesOnlyTheLatest()
+        Dim Bank = NewAccount("Reconciled bank jobs28", "Bank")
+        Dim Other = NewAccount("Reconciled other jobs28", "Bank")
+        Dim Today = CInt(Date.Now.ToString("yyyyMMdd"))
+        Dim RIDs As New List(Of Integer)
+        For Each Ref In {"RL28a", "RL28b"}
+            Execute("INSERT INTO Payments (FromAccountID, AccountID, PaymentDate, PaymentAmount, Record) VALUES (@p0, @p1, @p2, 10, @p3)", Other, Bank, Today, Ref)
+            Dim PID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE Record = @p0", Ref))
+            Assert.True(Ui(Function() TransactionTransfer(PID)))
+            Execute("INSERT INTO Reconciles (AccountID, ReconcileDate, StatementNo, OBal, CBal) VALUES (@p0, @p1, @p2, @p3, @p4)", Bank, Today, Ref, 10 * RIDs.Count, 10 * RIDs.Count + 10)
+            RIDs.Add(CInt(Scalar("SELECT ReconcileID FROM Reconciles WHERE StatementNo = @p0", Ref)))
+            Execute("UPDATE Transactions SET ReconcileID = @p0 WHERE TransAccID = @p1 AND TransLinkID = @p2 AND TransType = @p3", RIDs.Last, Bank, PID, CInt(TransactionType.TT_Transfer))
+        Next
+
+        Ui(Sub() MainOption("Reconciliations"))
+        Dim L = Opened(Of ReconcileListForm)()
+        Try
+            Dim Rows = GridText(L.RecGrid)
+            Dim Row = Function(RID As Integer) Rows.FindIndex(Function(x) x.StartsWith(RID & "|"))
+            Assert.True(Row(RIDs(0)) >= 0 AndAlso Row(RIDs(1)) >= 0, String.Join(vbLf, Rows))
+
+            ' Opened from the list, the older one shows only its own item.
+            Ui(Sub()
+                   L.RecGrid.SetCurRow(Row(RIDs(0)))
+                   L.EditBut.PerformClick()
+               End Sub)
+            Dim F = Opened(Of ReconcileForm)()
+            Assert.Equal(RIDs(0).ToString, Ui(Function() F.ReconcileID.Text))
+            Assert.Equal(1, Ui(Function() F.TransGrid.Rows.Count))
+            Ui(Sub() F.Close())
+
+            ' The older one cannot be undone; the latest can.
+            Dim n = Seen.Count
+            Ui(Sub() L.DeleteBut.PerformClick())
+            Assert.Contains(Seen.Skip(n), Function(s) s.Contains("only the most recent reconciliation for an account can be undone"))
+            Answer(Click("Yes"))
+            Ui(Sub()
+                   L.RecGrid.SetCurRow(Row(RIDs(1)))
+                   L.DeleteBut.PerformClick()
+               End Sub)
+            Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Reconciles WHERE ReconcileID = @p0", RIDs(1))))
+            Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Transactions WHERE ReconcileID = @p0", RIDs(1))))
+            Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM Transactions WHERE ReconcileID = @p0", RIDs(0))))
+            Pump(1200)
+            Assert.DoesNotContain(GridText(L.RecGrid), Function(x) x.StartsWith(RIDs(1) & "|"))
+        Finally
+            Ui(Sub() L.Close())
+        End Try
+    End Sub
 End Class
