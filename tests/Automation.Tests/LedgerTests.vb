@@ -515,4 +515,41 @@ Public Class LedgerTests
             Ui(Sub() L.Close())
         End Try
     End Sub
+
+    <Fact>
+    Public Sub BillPaymentsListExportsTheTickedPaymentsToABankFileAndPrints()
+        Execute("INSERT INTO Suppliers (Supplier, FullSupplier, BankBSB, BankAccountNumber, BankAccountName) VALUES ('Payee jobs28', 'Payee jobs28', '062-000', '12345678', 'PAYEE JOBS28')")
+        Dim S = CInt(Scalar("SELECT SupplierID FROM Suppliers WHERE Supplier = 'Payee jobs28'"))
+        Dim Bank = NewAccount("Bill pay bank jobs28", "Bank")
+        Execute("INSERT INTO Payments (SupplierID, AccountID, MediaTypeID, PaymentDate, PaymentAmount, Remainder, Record) VALUES (@p0, @p1, 1, @p2, 123.45, 123.45, 'ABA28')", S, Bank, CInt(Date.Now.ToString("yyyyMMdd")))
+        Dim PID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE Record = 'ABA28'"))
+        Assert.True(Ui(Function() TransactionBillPayment(PID)))
+
+        Ui(Sub() MainOption("Bill payments"))
+        Dim L = Opened(Of BillPayListForm)()
+        Try
+            Dim R = GridText(L.BillGrid).FindIndex(Function(x) x.StartsWith(PID & "|"))
+            Assert.True(R >= 0)
+            ClickCell(L.BillGrid, R, Ui(Function() L.BillGrid.Cols.Count - 1))
+            Dim FileName = IO.Path.Combine(IO.Path.GetTempPath(), "jobs28-" & Guid.NewGuid().ToString("N") & ".aba")
+            Answer(ChooseFile(FileName))
+            Ui(Sub() L.ExportBut.PerformClick())
+            Assert.True(IO.File.Exists(FileName), String.Join(vbLf, Seen))
+            Dim Lines = IO.File.ReadAllLines(FileName)
+            IO.File.Delete(FileName)
+            ' Descriptive record, the payment, the balancing debit and the file total.
+            Assert.Equal(4, Lines.Length)
+            Assert.StartsWith("1062-000 12345678 500000012345PAYEE JOBS28", Lines(1))
+            Assert.Contains("ABA28", Lines(1))
+            Assert.StartsWith("7999-999", Lines(3))
+            Assert.True(CBool(Scalar("SELECT ABAD FROM Payments WHERE PaymentID = @p0", PID)))
+
+            ' The list prints what it shows.
+            Ui(Sub() L.PrintBut.PerformClick())
+            Dim T = ReportText("Bill payment list")
+            Assert.True(T IsNot Nothing AndAlso T.Contains("Payee jobs28"), T & String.Join(vbLf, Seen))
+        Finally
+            Ui(Sub() L.Close())
+        End Try
+    End Sub
 End Class

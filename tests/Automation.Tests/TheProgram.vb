@@ -167,9 +167,18 @@ Friend Module UserActions
 
     ''' <summary>Clicks the "..." button of a grid cell.</summary>
     Public Sub ClickEllipsis(G As TenTec.Windows.iGridLib.iGrid, r As Integer, c As Integer)
+        RaiseGridEvent(G, "CellEllipsisButtonClick", New TenTec.Windows.iGridLib.iGEllipsisButtonClickEventArgs With {.RowIndex = r, .ColIndex = c})
+    End Sub
+
+    ''' <summary>Clicks a grid cell (e.g. a tick box that the window ticks itself).</summary>
+    Public Sub ClickCell(G As TenTec.Windows.iGridLib.iGrid, r As Integer, c As Integer)
+        RaiseGridEvent(G, "CellClick", New TenTec.Windows.iGridLib.iGCellClickEventArgs With {.RowIndex = r, .ColIndex = c})
+    End Sub
+
+    Private Sub RaiseGridEvent(G As TenTec.Windows.iGridLib.iGrid, Name As String, e As EventArgs)
         Ui(Sub()
-               Dim H = CType(G.GetType().GetField("CellEllipsisButtonClickEvent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(G), [Delegate])
-               H?.DynamicInvoke(G, New TenTec.Windows.iGridLib.iGEllipsisButtonClickEventArgs With {.RowIndex = r, .ColIndex = c})
+               Dim H = CType(G.GetType().GetField(Name & "Event", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(G), [Delegate])
+               H?.DynamicInvoke(G, e)
            End Sub)
     End Sub
 End Module
