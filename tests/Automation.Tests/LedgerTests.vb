@@ -552,4 +552,39 @@ Public Class LedgerTests
             Ui(Sub() L.Close())
         End Try
     End Sub
+
+    <Fact>
+    Public Sub BudgetingKeepsTypedFiguresImportsLastYearsAndReports()
+        Dim Exp = NewAccount("Budget expense jobs28", "Expense")
+        ' Last year's figure for February, waiting to be imported.
+        Execute("INSERT INTO Budget (AccountID, Month, Budget) VALUES (@p0, 20270201, 300)", Exp)
+        Ui(Sub() MainOption("Budgeting"))
+        Dim F = Opened(Of BudgetForm)()
+        Try
+            Ui(Sub()
+                   F.MonthsCombo.Text = "12"
+                   F.YearCombo.Text = "2028"
+                   F.MonthCombo.Text = "January"
+               End Sub)
+            Dim R = GridText(F.BudgetGrid).FindIndex(Function(x) x.StartsWith(Exp & "|"))
+            TypeInCell(F.BudgetGrid, R, 2, "500")
+            Assert.Equal(500D, CDec(Scalar("SELECT Budget FROM Budget WHERE AccountID = @p0 AND Month = 20280101", Exp)))
+            Dim Rows = GridText(F.BudgetGrid)
+            Dim TotalExp = Rows.First(Function(x) x.StartsWith("-2|Total Expenses|"))
+            Assert.StartsWith("-2|Total Expenses|500", TotalExp)
+
+            Answer(Click("Yes"))
+            Ui(Sub() F.ImportBut.PerformClick())
+            Assert.Equal(300D, CDec(Scalar("SELECT Budget FROM Budget WHERE AccountID = @p0 AND Month = 20280201", Exp)))
+            Assert.Equal(300D, Ui(Function() GetCurrency(F.BudgetGrid.CellValues(R, 3))))
+
+            ' The report, without the actual figures.
+            Answer(Click("No"))
+            Ui(Sub() F.ReportBut.PerformClick())
+            Dim T = ReportText("Budget")
+            Assert.True(T IsNot Nothing AndAlso T.Contains("Budget expense jobs28") AndAlso T.Contains("300.00"), T & String.Join(vbLf, Seen))
+        Finally
+            Ui(Sub() F.Close())
+        End Try
+    End Sub
 End Class
