@@ -587,4 +587,32 @@ Public Class LedgerTests
             Ui(Sub() F.Close())
         End Try
     End Sub
+
+    <Fact>
+    Public Sub TechnicianCostSetupKeepsTheTickedAccounts()
+        Dim Tools = NewAccount("Tech tools jobs28", "Expense")
+        Ui(Sub() MainOption("Efficiency/productivity report"))
+        Dim RO = Opened(Of ReportOptionsForm)()
+        Assert.NotNull(RO)
+        Try
+            Ui(Sub() RO.TechCostBut.PerformClick())
+            Dim F = Opened(Of TechCostForm)()
+            Assert.NotNull(F)
+            Dim R = GridText(F.TCGrid).FindIndex(Function(x) x.StartsWith(Tools & "|"))
+            Assert.True(R >= 0)
+            ClickCell(F.TCGrid, R, 3)
+            Ui(Sub() F.OKBut.PerformClick())
+            Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM TechCost WHERE AccountID = @p0", Tools)))
+
+            ' Opened again, the account comes ticked; unticking it takes it out.
+            Ui(Sub() RO.TechCostBut.PerformClick())
+            F = Opened(Of TechCostForm)()
+            Assert.EndsWith("|True", GridText(F.TCGrid)(R))
+            ClickCell(F.TCGrid, R, 3)
+            Ui(Sub() F.OKBut.PerformClick())
+            Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM TechCost WHERE AccountID = @p0", Tools)))
+        Finally
+            Ui(Sub() RO.Close())
+        End Try
+    End Sub
 End Class
