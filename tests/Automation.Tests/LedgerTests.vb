@@ -14,7 +14,7 @@ Public Class LedgerTests
 
     ''' <summary>The text of every cell of a grid, row by row.</summary>
     Private Shared Function GridText(G As TenTec.Windows.iGridLib.iGrid) As List(Of String)
-        Return Ui(Function() Enumerable.Range(0, G.Rows.Count).Select(Function(r) String.Join("|", Enumerable.Range(0, G.Cols.Count).Select(Function(c) CStr(If(G.CellValues(r, c), ""))))).ToList())
+        Return Ui(Function() Enumerable.Range(0, G.Rows.Count).Select(Function(r) String.Join("|", Enumerable.Range(0, G.Cols.Count).Select(Function(c) Convert.ToString(G.CellValues(r, c))))).ToList())
     End Function
 
     <Fact>
@@ -613,6 +613,53 @@ Public Class LedgerTests
             Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM TechCost WHERE AccountID = @p0", Tools)))
         Finally
             Ui(Sub() RO.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EquipmentRegisterKeepsAnItemWithItsMaintenanceTaskAndDeletesBoth()
+        Ui(Sub() MainOption("Equipment maintenance register"))
+        Dim L = Opened(Of EquipListForm)()
+        Try
+            Ui(Sub() L.NewBut.PerformClick())
+            Dim E = Opened(Of EquipmentDetailsForm)()
+            Ui(Sub()
+                   E.Equipment.Text = "Compressor jobs28"
+                   E.MainType.Text = "Service"
+                   E.FrequencyCombo.SelectedIndex = 3
+                   E.TaskBut.PerformClick()
+               End Sub)
+            Dim EID = CInt(Scalar("SELECT EquipmentID FROM Equipment WHERE Equipment = 'Compressor jobs28'"))
+            Dim T = Opened(Of TaskForm)()
+            Assert.Equal("Compressor jobs28 - Service", Ui(Function() T.TaskTitle.Text))
+            Dim Due = Date.Now.AddDays(30)
+            Ui(Sub()
+                   T.DueDate.Text = Due.ToString("dd/MM/yy")
+                   T.DueTime.Text = "09:00"
+                   T.OKBut.PerformClick()
+               End Sub)
+            Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM Tasks WHERE LinkID = @p0 AND ItemType = 3 AND TaskType = 3", EID)))
+            ' The open task is the next service.
+            Assert.Equal(CInt(Due.ToString("yyyyMMdd")), CInt(Scalar("SELECT NextServiceDate FROM Equipment WHERE EquipmentID = @p0", EID)))
+            Ui(Sub() E.OKBut.PerformClick())
+            Assert.Equal(4, CInt(Scalar("SELECT Frequency FROM Equipment WHERE EquipmentID = @p0", EID)))
+
+            Dim Rows = GridText(L.EquipGrid)
+            Dim R = Rows.FindIndex(Function(x) x.StartsWith(EID & "|Compressor jobs28|"))
+            Assert.True(R >= 0 AndAlso Rows(R).EndsWith("|Yes") AndAlso Rows(R).Contains(Due.ToString("dd/MM/yy")), String.Join(vbLf, Rows))
+
+            ' Deleting it warns that its task goes too.
+            Dim n = Seen.Count
+            Answer(Click("Yes"))
+            Ui(Sub()
+                   L.EquipGrid.SetCurRow(R)
+                   L.DeleteBut.PerformClick()
+               End Sub)
+            Assert.Contains(Seen.Skip(n), Function(s) s.Contains("Deleting the item will also delete the associated tasks."))
+            Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Equipment WHERE EquipmentID = @p0", EID)))
+            Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Tasks WHERE LinkID = @p0 AND ItemType = 3 AND TaskType = 3", EID)))
+        Finally
+            Ui(Sub() L.Close())
         End Try
     End Sub
 End Class
