@@ -662,4 +662,45 @@ Public Class LedgerTests
             Ui(Sub() L.Close())
         End Try
     End Sub
+
+    <Fact>
+    Public Sub SalesListShowsTheInvoicesAndEstimatesAndOpensTheirJobCards()
+        Dim C = NewClient("Sales client jobs28")
+        Dim Today = CInt(Date.Now.ToString("yyyyMMdd"))
+        Execute("INSERT INTO Jobs (ClientID, JobType, OpenedDate, ClosedDate, JobTotalInc, Paid, OrderNumber) VALUES (@p0, 'Invoice', @p1, @p1, 110, 40, 'S28i')", C, Today)
+        Execute("INSERT INTO Jobs (ClientID, JobType, OpenedDate, JobTotalInc, OrderNumber) VALUES (@p0, 'Estimate', @p1, 55, 'S28e')", C, Today)
+        Dim Inv = CInt(Scalar("SELECT JobID FROM Jobs WHERE OrderNumber = 'S28i'"))
+        Dim Est = CInt(Scalar("SELECT JobID FROM Jobs WHERE OrderNumber = 'S28e'"))
+
+        Ui(Sub() MainOption("Sales"))
+        Dim S = Opened(Of SalesForm)()
+        Try
+            ' The unpaid invoices list shows what is still owing.
+            Ui(Sub() S.TypeCombo.Text = "Unpaid invoices")
+            Dim Rows = GridText(S.SalesGrid)
+            Assert.Contains(Rows, Function(x) x.StartsWith(Inv & "|") AndAlso x.Contains("|Invoice|Sales client jobs28|") AndAlso x.EndsWith("|110.00|40.00|70.00"))
+            Assert.DoesNotContain(Rows, Function(x) x.StartsWith(Est & "|"))
+
+            ' "View estimates" switches the same window to all estimates.
+            Ui(Sub() MainOption("View estimates"))
+            Assert.Same(S, Opened(Of SalesForm)())
+            Assert.Equal("Estimates - All", Ui(Function() S.TypeCombo.Text))
+            Rows = GridText(S.SalesGrid)
+            Dim R = Rows.FindIndex(Function(x) x.StartsWith(Est & "|") AndAlso x.Contains("|Estimate|"))
+            Assert.True(R >= 0, String.Join(vbLf, Rows))
+            Assert.DoesNotContain(Rows, Function(x) x.StartsWith(Inv & "|"))
+
+            ' Open shows the estimate's job card.
+            Ui(Sub()
+                   S.SalesGrid.SetCurRow(R)
+                   S.OpenBut.PerformClick()
+               End Sub)
+            Dim J = Opened(Of JobCardForm)()
+            Assert.True(J IsNot Nothing, String.Join(vbLf, Seen))
+            Assert.Equal(Est.ToString, Ui(Function() J.JobID.Text))
+            Ui(Sub() J.Close())
+        Finally
+            Ui(Sub() S.Close())
+        End Try
+    End Sub
 End Class
