@@ -63,7 +63,7 @@ Public Class BankingForm
             ' Only the first returned row is used.
             AccountID.Text = MyTable.Rows(0)("AccountID")
             Account.Text = MyTable.Rows(0)("FullAccount")
-            Balance.Text = FormatCurrency(MyTable.Rows(0)("CurrentBalance"))
+            Balance.Text = FormatCurrency(GetAccountBalance(GetInteger(AccountID.Text)))
             DBCR.Text = MyTable.Rows(0)("DBCR")
         Else
 
