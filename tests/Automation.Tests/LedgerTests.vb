@@ -214,6 +214,21 @@ Public Class LedgerTests
         Assert.Equal(-100D, Balance(Bank))
         Assert.Equal(UF0 + 100D, Balance(Acc_UF))
 
+        ' The banking window of the bank shows the deposit and the bank's balance.
+        Ui(Sub() MainOption("Transactions"))
+        Dim BF = Opened(Of BankingForm)()
+        Ui(Sub() BF.ChooseAccountBut.PerformClick())
+        Pick(Bank)
+        Assert.Contains(GridText(BF.TransGrid), Function(r) r.Contains("|Deposit|") AndAlso r.Contains("|100.00|"))
+        Assert.Equal(Ui(Function() FormatCurrency(100D)), Ui(Function() BF.Balance.Text))
+        ' Opened again, it starts on that bank, with the same balance.
+        Ui(Sub() BF.Close())
+        Ui(Sub() MainOption("Transactions"))
+        BF = Opened(Of BankingForm)()
+        Assert.Equal(Bank.ToString, Ui(Function() BF.AccountID.Text))
+        Assert.Equal(Ui(Function() FormatCurrency(100D)), Ui(Function() BF.Balance.Text))
+        Ui(Sub() BF.Close())
+
         ' The deposits list shows it; its Delete undoes the postings and releases the payments.
         Ui(Sub() MainOption("Deposits"))
         Dim L = Opened(Of DepositListForm)()
