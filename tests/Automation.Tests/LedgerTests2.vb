@@ -1,0 +1,307 @@
+<Collection("Program")>
+Public Class LedgerTests2
+    Inherits LedgerTestData
+
+    <Fact>
+    Public Sub ReconcileMatchesABankStatementAddsChargesAndInterestAndPrints()
+        Dim Bank = NewAccount("Reconcile bank jobs28", "Bank")
+        Dim Other = NewAccount("Reconcile other jobs28", "Bank")
+        Dim Fees = NewAccount("Reconcile fees jobs28", "Expense")
+        Dim Interest = NewAccount("Reconcile interest jobs28", "Other Income")
+        Dim Today = Date.Now
+        ' Money in (200) and out (50), each a transfer with the other account.
+        For Each T In {New With {.From = Other, .To_ = Bank, .Amt = 200D, .Ref = "IN28"}, New With {.From = Bank, .To_ = Other, .Amt = 50D, .Ref = "OUT28"}}
+            Execute("INSERT INTO Payments (FromAccountID, AccountID, PaymentDate, PaymentAmount, Record) VALUES (@p0, @p1, @p2, @p3, @p4)", T.From, T.To_, CInt(Today.ToString("yyyyMMdd")), T.Amt, T.Ref)
+            Dim PID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE Record = @p0", T.Ref))
+            Assert.True(Ui(Function() TransactionTransfer(PID)))
+        Next
+        Dim Csv = IO.Path.Combine(IO.Path.GetTempPath(), "jobs28-statement.csv")
+        Dim D = Today.ToString("dd/MM/yy")
+        IO.File.WriteAllText(Csv, D & ",200.00,IN28" & vbCrLf & D & ",-50.00,OUT28" & vbCrLf & D & ",-999.00,NOTOURS" & vbCrLf)
+
+        Ui(Sub() MainOption("Reconcile"))
+        Pick(Bank)
+        Dim F = Opened(Of ReconcileForm)()
+        Assert.True(F IsNot Nothing, String.Join(vbLf, Seen))
+        Try
+            Dim n = Seen.Count
+            Answer(ChooseFile(Csv))
+            Ui(Sub() F.ImportBut.PerformClick())
+            Pump(200)
+            Assert.Contains(Seen.Skip(n), Function(s) s.Contains("3 records processed.") AndAlso s.Contains("2 records with good matches.") AndAlso s.Contains("1 records with no match."))
+            Assert.Equal(2, GridText(F.TransGrid).Where(Function(r) r.EndsWith("|True")).Count())
+
+            ' Bank charges of 5 and interest of 2, each its own entry, ticked as they are made.
+            Ui(Sub() F.ChooseChargesAccount.PerformClick())
+            Pick(Fees)
+            Ui(Sub()
+                   F.ChargesAmount.Text = "5"
+                   F.CreateChargeBut.PerformClick()
+               End Sub)
+            Ui(Sub() F.ChooseEarningsAccount.PerformClick())
+            Pick(Interest)
+            Ui(Sub()
+                   F.EarningsAmount.Text = "2"
+                   F.CreateEarnBut.PerformClick()
+               End Sub)
+            Assert.Equal(-5D, Balance(Fees))
+            Assert.Equal(2D, Balance(Interest))
+            Assert.Equal(4, GridText(F.TransGrid).Where(Function(r) r.EndsWith("|True")).Count())
+
+            ' 200 - 50 - 5 + 2 leaves nothing to adjust; Print saves the reconciliation and reports it.
+            Ui(Sub()
+                   F.CBal.Text = "147.00"
+                   F.UpdateBal()
+               End Sub)
+            Assert.Equal(0D, Ui(Function() GetCurrency(F.Difference.Text)))
+            Ui(Sub() F.PrintBut.PerformClick())
+            Dim RID = CInt(Scalar("SELECT ReconcileID FROM Reconciles WHERE AccountID = @p0", Bank))
+            Assert.Equal(147D, CDec(Scalar("SELECT CBal FROM Reconciles WHERE ReconcileID = @p0", RID)))
+            Assert.Equal(4, CInt(Scalar("SELECT COUNT(*) FROM Transactions WHERE TransAccID = @p0 AND ReconcileID = @p1", Bank, RID)))
+            Dim T = Ui(Function() Application.OpenForms.Cast(Of Form).Select(Function(x) x.Text).ToList())
+            Dim Report = ReportText(T.Last(Function(x) x.ToLower().Contains("reconcil") AndAlso Not x.Contains("Reconcile bank")))
+            Assert.True(Report IsNot Nothing AndAlso Report.Contains("OUT28"), Report & String.Join(vbLf, T))
+        Finally
+            Ui(Sub() F.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ReconciliationsListOpensOneAndUndoesOnlyTheLatest()
+        Dim Bank = NewAccount("Reconciled bank jobs28", "Bank")
+        Dim Other = NewAccount("Reconciled other jobs28", "Bank")
+        Dim Today = CInt(Date.Now.ToString("yyyyMMdd"))
+        Dim RIDs As New List(Of Integer)
+        For Each Ref In {"RL28a", "RL28b"}
+            Execute("INSERT INTO Payments (FromAccountID, AccountID, PaymentDate, PaymentAmount, Record) VALUES (@p0, @p1, @p2, 10, @p3)", Other, Bank, Today, Ref)
+            Dim PID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE Record = @p0", Ref))
+            Assert.True(Ui(Function() TransactionTransfer(PID)))
+            Execute("INSERT INTO Reconciles (AccountID, ReconcileDate, StatementNo, OBal, CBal) VALUES (@p0, @p1, @p2, @p3, @p4)", Bank, Today, Ref, 10 * RIDs.Count, 10 * RIDs.Count + 10)
+            RIDs.Add(CInt(Scalar("SELECT ReconcileID FROM Reconciles WHERE StatementNo = @p0", Ref)))
+            Execute("UPDATE Transactions SET ReconcileID = @p0 WHERE TransAccID = @p1 AND TransLinkID = @p2 AND TransType = @p3", RIDs.Last, Bank, PID, CInt(TransactionType.TT_Transfer))
+        Next
+
+        Ui(Sub() MainOption("Reconciliations"))
+        Dim L = Opened(Of ReconcileListForm)()
+        Try
+            Dim Rows = GridText(L.RecGrid)
+            Dim Row = Function(RID As Integer) Rows.FindIndex(Function(x) x.StartsWith(RID & "|"))
+            Assert.True(Row(RIDs(0)) >= 0 AndAlso Row(RIDs(1)) >= 0, String.Join(vbLf, Rows))
+
+            ' Opened from the list, the older one shows only its own item.
+            Ui(Sub()
+                   L.RecGrid.SetCurRow(Row(RIDs(0)))
+                   L.EditBut.PerformClick()
+               End Sub)
+            Dim F = Opened(Of ReconcileForm)()
+            Assert.Equal(RIDs(0).ToString, Ui(Function() F.ReconcileID.Text))
+            Assert.Equal(1, Ui(Function() F.TransGrid.Rows.Count))
+            Ui(Sub() F.Close())
+
+            ' The older one cannot be undone; the latest can.
+            Dim n = Seen.Count
+            Ui(Sub() L.DeleteBut.PerformClick())
+            Assert.Contains(Seen.Skip(n), Function(s) s.Contains("only the most recent reconciliation for an account can be undone"))
+            Answer(Click("Yes"))
+            Ui(Sub()
+                   L.RecGrid.SetCurRow(Row(RIDs(1)))
+                   L.DeleteBut.PerformClick()
+               End Sub)
+            Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Reconciles WHERE ReconcileID = @p0", RIDs(1))))
+            Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Transactions WHERE ReconcileID = @p0", RIDs(1))))
+            Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM Transactions WHERE ReconcileID = @p0", RIDs(0))))
+            Pump(1200)
+            Assert.DoesNotContain(GridText(L.RecGrid), Function(x) x.StartsWith(RIDs(1) & "|"))
+        Finally
+            Ui(Sub() L.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BillPaymentsListExportsTheTickedPaymentsToABankFileAndPrints()
+        Execute("INSERT INTO Suppliers (Supplier, FullSupplier, BankBSB, BankAccountNumber, BankAccountName) VALUES ('Payee jobs28', 'Payee jobs28', '062-000', '12345678', 'PAYEE JOBS28')")
+        Dim S = CInt(Scalar("SELECT SupplierID FROM Suppliers WHERE Supplier = 'Payee jobs28'"))
+        Dim Bank = NewAccount("Bill pay bank jobs28", "Bank")
+        Execute("INSERT INTO Payments (SupplierID, AccountID, MediaTypeID, PaymentDate, PaymentAmount, Remainder, Record) VALUES (@p0, @p1, 1, @p2, 123.45, 123.45, 'ABA28')", S, Bank, CInt(Date.Now.ToString("yyyyMMdd")))
+        Dim PID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE Record = 'ABA28'"))
+        Assert.True(Ui(Function() TransactionBillPayment(PID)))
+
+        Ui(Sub() MainOption("Bill payments"))
+        Dim L = Opened(Of BillPayListForm)()
+        Try
+            Dim R = GridText(L.BillGrid).FindIndex(Function(x) x.StartsWith(PID & "|"))
+            Assert.True(R >= 0)
+            ClickCell(L.BillGrid, R, Ui(Function() L.BillGrid.Cols.Count - 1))
+            Dim FileName = IO.Path.Combine(IO.Path.GetTempPath(), "jobs28-" & Guid.NewGuid().ToString("N") & ".aba")
+            Answer(ChooseFile(FileName))
+            Ui(Sub() L.ExportBut.PerformClick())
+            Assert.True(IO.File.Exists(FileName), String.Join(vbLf, Seen))
+            Dim Lines = IO.File.ReadAllLines(FileName)
+            IO.File.Delete(FileName)
+            ' Descriptive record, the payment, the balancing debit and the file total.
+            Assert.Equal(4, Lines.Length)
+            Assert.StartsWith("1062-000 12345678 500000012345PAYEE JOBS28", Lines(1))
+            Assert.Contains("ABA28", Lines(1))
+            Assert.StartsWith("7999-999", Lines(3))
+            Assert.True(CBool(Scalar("SELECT ABAD FROM Payments WHERE PaymentID = @p0", PID)))
+
+            ' The list prints what it shows.
+            Ui(Sub() L.PrintBut.PerformClick())
+            Dim T = ReportText("Bill payment list")
+            Assert.True(T IsNot Nothing AndAlso T.Contains("Payee jobs28"), T & String.Join(vbLf, Seen))
+        Finally
+            Ui(Sub() L.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BudgetingKeepsTypedFiguresImportsLastYearsAndReports()
+        Dim Exp = NewAccount("Budget expense jobs28", "Expense")
+        ' Last year's figure for February, waiting to be imported.
+        Execute("INSERT INTO Budget (AccountID, Month, Budget) VALUES (@p0, 20270201, 300)", Exp)
+        Ui(Sub() MainOption("Budgeting"))
+        Dim F = Opened(Of BudgetForm)()
+        Try
+            Ui(Sub()
+                   F.MonthsCombo.Text = "12"
+                   F.YearCombo.Text = "2028"
+                   F.MonthCombo.Text = "January"
+               End Sub)
+            Dim R = GridText(F.BudgetGrid).FindIndex(Function(x) x.StartsWith(Exp & "|"))
+            TypeInCell(F.BudgetGrid, R, 2, "500")
+            Assert.Equal(500D, CDec(Scalar("SELECT Budget FROM Budget WHERE AccountID = @p0 AND Month = 20280101", Exp)))
+            Dim Rows = GridText(F.BudgetGrid)
+            Dim TotalExp = Rows.First(Function(x) x.StartsWith("-2|Total Expenses|"))
+            Assert.StartsWith("-2|Total Expenses|500", TotalExp)
+
+            Answer(Click("Yes"))
+            Ui(Sub() F.ImportBut.PerformClick())
+            Assert.Equal(300D, CDec(Scalar("SELECT Budget FROM Budget WHERE AccountID = @p0 AND Month = 20280201", Exp)))
+            Assert.Equal(300D, Ui(Function() GetCurrency(F.BudgetGrid.CellValues(R, 3))))
+
+            ' The report, without the actual figures.
+            Answer(Click("No"))
+            Ui(Sub() F.ReportBut.PerformClick())
+            Dim T = ReportText("Budget")
+            Assert.True(T IsNot Nothing AndAlso T.Contains("Budget expense jobs28") AndAlso T.Contains("300.00"), T & String.Join(vbLf, Seen))
+        Finally
+            Ui(Sub() F.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TechnicianCostSetupKeepsTheTickedAccounts()
+        Dim Tools = NewAccount("Tech tools jobs28", "Expense")
+        Ui(Sub() MainOption("Efficiency/productivity report"))
+        Dim RO = Opened(Of ReportOptionsForm)()
+        Assert.NotNull(RO)
+        Try
+            Ui(Sub() RO.TechCostBut.PerformClick())
+            Dim F = Opened(Of TechCostForm)()
+            Assert.NotNull(F)
+            Dim R = GridText(F.TCGrid).FindIndex(Function(x) x.StartsWith(Tools & "|"))
+            Assert.True(R >= 0)
+            ClickCell(F.TCGrid, R, 3)
+            Ui(Sub() F.OKBut.PerformClick())
+            Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM TechCost WHERE AccountID = @p0", Tools)))
+
+            ' Opened again, the account comes ticked; unticking it takes it out.
+            Ui(Sub() RO.TechCostBut.PerformClick())
+            F = Opened(Of TechCostForm)()
+            Assert.EndsWith("|True", GridText(F.TCGrid)(R))
+            ClickCell(F.TCGrid, R, 3)
+            Ui(Sub() F.OKBut.PerformClick())
+            Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM TechCost WHERE AccountID = @p0", Tools)))
+        Finally
+            Ui(Sub() RO.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EquipmentRegisterKeepsAnItemWithItsMaintenanceTaskAndDeletesBoth()
+        Ui(Sub() MainOption("Equipment maintenance register"))
+        Dim L = Opened(Of EquipListForm)()
+        Try
+            Ui(Sub() L.NewBut.PerformClick())
+            Dim E = Opened(Of EquipmentDetailsForm)()
+            Ui(Sub()
+                   E.Equipment.Text = "Compressor jobs28"
+                   E.MainType.Text = "Service"
+                   E.FrequencyCombo.SelectedIndex = 3
+                   E.TaskBut.PerformClick()
+               End Sub)
+            Dim EID = CInt(Scalar("SELECT EquipmentID FROM Equipment WHERE Equipment = 'Compressor jobs28'"))
+            Dim T = Opened(Of TaskForm)()
+            Assert.Equal("Compressor jobs28 - Service", Ui(Function() T.TaskTitle.Text))
+            Dim Due = Date.Now.AddDays(30)
+            Ui(Sub()
+                   T.DueDate.Text = Due.ToString("dd/MM/yy")
+                   T.DueTime.Text = "09:00"
+                   T.OKBut.PerformClick()
+               End Sub)
+            Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM Tasks WHERE LinkID = @p0 AND ItemType = 3 AND TaskType = 3", EID)))
+            ' The open task is the next service.
+            Assert.Equal(CInt(Due.ToString("yyyyMMdd")), CInt(Scalar("SELECT NextServiceDate FROM Equipment WHERE EquipmentID = @p0", EID)))
+            Ui(Sub() E.OKBut.PerformClick())
+            Assert.Equal(4, CInt(Scalar("SELECT Frequency FROM Equipment WHERE EquipmentID = @p0", EID)))
+
+            Dim Rows = GridText(L.EquipGrid)
+            Dim R = Rows.FindIndex(Function(x) x.StartsWith(EID & "|Compressor jobs28|"))
+            Assert.True(R >= 0 AndAlso Rows(R).EndsWith("|Yes") AndAlso Rows(R).Contains(Due.ToString("dd/MM/yy")), String.Join(vbLf, Rows))
+
+            ' Deleting it warns that its task goes too.
+            Dim n = Seen.Count
+            Answer(Click("Yes"))
+            Ui(Sub()
+                   L.EquipGrid.SetCurRow(R)
+                   L.DeleteBut.PerformClick()
+               End Sub)
+            Assert.Contains(Seen.Skip(n), Function(s) s.Contains("Deleting the item will also delete the associated tasks."))
+            Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Equipment WHERE EquipmentID = @p0", EID)))
+            Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Tasks WHERE LinkID = @p0 AND ItemType = 3 AND TaskType = 3", EID)))
+        Finally
+            Ui(Sub() L.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SalesListShowsTheInvoicesAndEstimatesAndOpensTheirJobCards()
+        Dim C = NewClient("Sales client jobs28")
+        Dim Today = CInt(Date.Now.ToString("yyyyMMdd"))
+        Execute("INSERT INTO Jobs (ClientID, JobType, OpenedDate, ClosedDate, JobTotalInc, Paid, OrderNumber) VALUES (@p0, 'Invoice', @p1, @p1, 110, 40, 'S28i')", C, Today)
+        Execute("INSERT INTO Jobs (ClientID, JobType, OpenedDate, JobTotalInc, OrderNumber) VALUES (@p0, 'Estimate', @p1, 55, 'S28e')", C, Today)
+        Dim Inv = CInt(Scalar("SELECT JobID FROM Jobs WHERE OrderNumber = 'S28i'"))
+        Dim Est = CInt(Scalar("SELECT JobID FROM Jobs WHERE OrderNumber = 'S28e'"))
+
+        Ui(Sub() MainOption("Sales"))
+        Dim S = Opened(Of SalesForm)()
+        Try
+            ' The unpaid invoices list shows what is still owing.
+            Ui(Sub() S.TypeCombo.Text = "Unpaid invoices")
+            Dim Rows = GridText(S.SalesGrid)
+            Assert.Contains(Rows, Function(x) x.StartsWith(Inv & "|") AndAlso x.Contains("|Invoice|Sales client jobs28|") AndAlso x.EndsWith("|110.00|40.00|70.00"))
+            Assert.DoesNotContain(Rows, Function(x) x.StartsWith(Est & "|"))
+
+            ' "View estimates" switches the same window to all estimates.
+            Ui(Sub() MainOption("View estimates"))
+            Assert.Same(S, Opened(Of SalesForm)())
+            Assert.Equal("Estimates - All", Ui(Function() S.TypeCombo.Text))
+            Rows = GridText(S.SalesGrid)
+            Dim R = Rows.FindIndex(Function(x) x.StartsWith(Est & "|") AndAlso x.Contains("|Estimate|"))
+            Assert.True(R >= 0, String.Join(vbLf, Rows))
+            Assert.DoesNotContain(Rows, Function(x) x.StartsWith(Inv & "|"))
+
+            ' Open shows the estimate's job card.
+            Ui(Sub()
+                   S.SalesGrid.SetCurRow(R)
+                   S.OpenBut.PerformClick()
+               End Sub)
+            Dim J = Opened(Of JobCardForm)()
+            Assert.True(J IsNot Nothing, String.Join(vbLf, Seen))
+            Assert.Equal(Est.ToString, Ui(Function() J.JobID.Text))
+            Ui(Sub() J.Close())
+        Finally
+            Ui(Sub() S.Close())
+        End Try
+    End Sub
+End Class
