@@ -475,7 +475,7 @@ Partial Module FormUtilModule
         If YesNo("Are you sure you want to delete this deposit?", "Delete deposit?") = False Then Return False
 
         If Not MyBeginTransaction("DepositUndo") Then Return False
-        If TransactionDepositUndo(id) Then
+        If TransactionDepositUndo(id, True) Then
             MyCommit("DepositUndo")
             FormMessage(0, "Deposit Update", id)
             PickListIsOld(PickMode.PM_Accounts)
