@@ -194,6 +194,9 @@ Public Class LedgerTests
         Assert.Equal(UF0, Balance(Acc_UF))
         Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM Payments WHERE PaymentID IN (@p0, @p1) AND DepositID = 0 AND AccountID = @p2", P1, P2, Acc_UF)))
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Transactions WHERE TransLinkID = @p0 AND TransType = @p1", DID, CInt(TransactionType.TT_Deposit))))
+        ' The deleted deposit is gone from the list.
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Deposits WHERE DepositID = @p0", DID)))
+        Assert.DoesNotContain(GridText(L.DepositGrid), Function(x) x.Contains("Deposit jobs28"))
         Ui(Sub() L.Close())
     End Sub
 
