@@ -705,7 +705,7 @@ Module MainModule
                                 "` IS NULL"
                         End If
                         If UpdSQL <> "" Then
-                            AddToBatchSQL(UpdSQL, ApplySum)
+                            AddToBatchSQL(UpdSQL, ApplySum, False, True)
                             BC += 1
 
                             If BatchApply(ApplySum, BC, 100, "Nullify", Affected) Then
@@ -1360,7 +1360,7 @@ Module MainModule
 
             AddToBatchSQL("UPDATE Clients SET CurrentBalance = " & TBal.Balance &
                                     " WHERE ClientID = " & TBal.ID &
-                                    " AND CurrentBalance <> " & TBal.Balance, ApplySQL)
+                                    " AND CurrentBalance <> " & TBal.Balance, ApplySQL, False, True)
             ApplySum += 1
 
             If BatchApply(ApplySQL, ApplySum, 1000, "Client balances", Affected) Then
@@ -1399,7 +1399,7 @@ Module MainModule
 
                 If R("Paid") <> Alloc Then
 
-                    AddToBatchSQL("UPDATE Jobs SET `paid` = " & Alloc & " WHERE JobID = " & R("JobID"), ApplySQL)
+                    AddToBatchSQL("UPDATE Jobs SET `paid` = " & Alloc & " WHERE JobID = " & R("JobID"), ApplySQL, False, True)
                     ApplySum += 1
 
                     If BatchApply(ApplySQL, ApplySum, 1000, "RecalcJobPayAlloc", Affected) Then
@@ -1447,7 +1447,7 @@ Module MainModule
 
                 If R("Paid") <> Alloc Then
 
-                    AddToBatchSQL("UPDATE POs SET `paid` = " & Alloc & " WHERE POID = " & R("POID"), ApplySQL)
+                    AddToBatchSQL("UPDATE POs SET `paid` = " & Alloc & " WHERE POID = " & R("POID"), ApplySQL, False, True)
                     ApplySum += 1
 
                     If BatchApply(ApplySQL, ApplySum, 1000, "RecalcPOPayAlloc", Affected) Then
@@ -1486,7 +1486,7 @@ Module MainModule
                 Dim R As DataRow = DT.Rows(DR)
 
                 AddToBatchSQL("UPDATE JEs SET `paid` = " & R("Alloc") &
-                                    " WHERE JEID = " & R("JEID"), ApplySQL)
+                                    " WHERE JEID = " & R("JEID"), ApplySQL, False, True)
                 ApplySum += 1
 
                 If BatchApply(ApplySQL, ApplySum, 1000, "RecalcJournalPayAlloc", Affected) Then
@@ -1611,7 +1611,7 @@ Module MainModule
 
             AddToBatchSQL("UPDATE Payments SET Remainder = " & TBal.Balance &
                           " WHERE PaymentID = " & TBal.ID &
-                          " AND Remainder <> " & TBal.Balance, ApplySQL)
+                          " AND Remainder <> " & TBal.Balance, ApplySQL, False, True)
             ApplySum += 1
 
             If BatchApply(ApplySQL, ApplySum, 1000, "Payment remainders", Affected) Then
@@ -1675,7 +1675,7 @@ Module MainModule
 
             AddToBatchSQL("UPDATE Suppliers SET CurrentBalance = " & TBal.Balance &
                                     " WHERE SupplierID = " & TBal.ID &
-                                    " AND CurrentBalance <> " & TBal.Balance, ApplySQL)
+                                    " AND CurrentBalance <> " & TBal.Balance, ApplySQL, False, True)
             ApplySum += 1
 
             If BatchApply(ApplySQL, ApplySum, 1000, "Supplier balances", Affected) Then
@@ -1710,7 +1710,7 @@ Module MainModule
                 Dim R As DataRow = DT.Rows(DR)
 
                 AddToBatchSQL("UPDATE Accounts SET `CurrentBalance` = " & R("TTotal") &
-                              " WHERE AccountID = " & R("AccountID"), ApplySQL)
+                              " WHERE AccountID = " & R("AccountID"), ApplySQL, False, True)
                 ApplySum += 1
 
                 If BatchApply(ApplySQL, ApplySum, 1000, "Acount balances (accrual)", Affected) Then
@@ -1740,7 +1740,7 @@ Module MainModule
                 Dim R As DataRow = DT.Rows(DR)
 
                 AddToBatchSQL("UPDATE Accounts SET `CurrentCashBalance` = " & R("TTotal") &
-                              " WHERE AccountID = " & R("AccountID"), ApplySQL)
+                              " WHERE AccountID = " & R("AccountID"), ApplySQL, False, True)
                 ApplySum += 1
 
                 If BatchApply(ApplySQL, ApplySum, 1000, "Account balances (cash)", Affected) Then

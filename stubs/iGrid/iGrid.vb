@@ -1238,7 +1238,8 @@ Namespace TenTec.Windows.iGridLib
                 End If
                 Return
             End If
-            If CellType(h.Row, h.Col) = iGCellType.Check AndAlso CanEdit(h.Row, h.Col) Then ToggleCheck(h.Row, h.Col)
+            ' In RowMode the program's CellClick handler ticks a check cell itself (Grid_CheckClick).
+            If Not RowMode AndAlso CellType(h.Row, h.Col) = iGCellType.Check AndAlso CanEdit(h.Row, h.Col) Then ToggleCheck(h.Row, h.Col)
         End Sub
 
         Protected Overrides Sub OnMouseMove(e As MouseEventArgs)

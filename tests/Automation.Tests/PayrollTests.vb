@@ -254,7 +254,7 @@ Public Class PayrollTests
         Dim PID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE EmployeeID = @p0", EID))
         Assert.True(Ui(Function() STP_Send(PID, True, False)), String.Join(vbLf, Seen))
         Assert.Equal(2, CInt(Scalar("SELECT STPStatus FROM Payments WHERE PaymentID = @p0", PID)))
-        Dim Sent = IO.Directory.GetFiles("/var/lib/automation-stubs/stp/submissions", "*.txt").Select(Function(f) IO.File.ReadAllText(f)).LastOrDefault(Function(t) t.Contains("DBName: adb_jobs29") AndAlso t.Contains("PayrollID: " & PID & vbLf))
+        Dim Sent = IO.Directory.GetFiles("/var/lib/automation-stubs/stp/submissions", "*.txt").OrderBy(Function(f) f, StringComparer.Ordinal).Select(Function(f) IO.File.ReadAllText(f)).LastOrDefault(Function(t) t.Contains("DBName: " & Ui(Function() GetIniVal("Credentials", "DBName")) & vbLf) AndAlso t.Contains("PayrollID: " & PID & vbLf))
         Assert.True(Sent IsNot Nothing)
         Assert.Contains("TFN=123456782", Sent)
         Assert.Contains("Gross=930.00", Sent)

@@ -184,9 +184,12 @@ Friend Module ReportRuns
         Dim DT As New DataTable
         Using C As New System.Data.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Reports", "Reports.sqlite") & ";Version=3;")
             C.Open()
-            Using A As New System.Data.SQLite.SQLiteDataAdapter("SELECT * FROM [" & Table & "]", C)
-                A.Fill(DT)
-            End Using
+            ' The columns come from an empty result first: untyped, they take numbers and text alike.
+            For Each Q In {" LIMIT 0", ""}
+                Using A As New System.Data.SQLite.SQLiteDataAdapter("SELECT * FROM [" & Table & "]" & Q, C)
+                    A.Fill(DT)
+                End Using
+            Next
         End Using
         Return DT
     End Function
@@ -271,4 +274,50 @@ Friend Module BackgroundChecks
         Next
         Return False
     End Function
+End Module
+
+''' <summary>What a user does in a picklist and in a grid: pick a record, type into a cell, click a cell's "..." button.</summary>
+Friend Module UserActions
+    ''' <summary>In the last picklist opened, selects the record with this ID and clicks Select.</summary>
+    Public Sub Pick(id As Integer)
+        Dim PL = Opened(Of PicklistForm)()
+        If PL Is Nothing Then Throw New Exception("No picklist open")
+        Ui(Sub()
+               PL.HighlightRecord(id, False)
+               PL.OKBut.PerformClick()
+           End Sub)
+    End Sub
+
+    ''' <summary>Types text into a grid cell and ends the edit (as Enter does), so the grid's commit events run.</summary>
+    Public Sub TypeInCell(G As TenTec.Windows.iGridLib.iGrid, r As Integer, c As Integer, Text As String)
+        Ui(Sub()
+               G.SetCurCell(r, c)
+               G.GetType().GetMethod("StartEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(G, {G.Rows(r), G.Cols(c), Text, False})
+               G.CommitEditCurCell()
+           End Sub)
+    End Sub
+
+    ''' <summary>An answer for a file dialog: types this path as the file name and accepts.</summary>
+    Public Function ChooseFile(Path As String) As Func(Of Form, Boolean)
+        Return Function(F)
+                   Dim Box = AllControls(F).OfType(Of ComboBox).FirstOrDefault(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+                   If Box Is Nothing OrElse F.AcceptButton Is Nothing Then Return False
+                   Box.Text = Path
+                   F.AcceptButton.PerformClick()
+                   Return True
+               End Function
+    End Function
+
+    ''' <summary>Clicks the "..." button of a grid cell.</summary>
+    Public Sub ClickEllipsis(G As TenTec.Windows.iGridLib.iGrid, r As Integer, c As Integer)
+        RaiseGridEvent(G, "CellEllipsisButtonClick", New TenTec.Windows.iGridLib.iGEllipsisButtonClickEventArgs With {.RowIndex = r, .ColIndex = c})
+    End Sub
+
+    ''' <summary>Clicks a grid cell (e.g. a tick box that the window ticks itself).</summary>
+    Private Sub RaiseGridEvent(G As TenTec.Windows.iGridLib.iGrid, Name As String, e As EventArgs)
+        Ui(Sub()
+               Dim H = CType(G.GetType().GetField(Name & "Event", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(G), [Delegate])
+               H?.DynamicInvoke(G, e)
+           End Sub)
+    End Sub
 End Module
