@@ -228,7 +228,7 @@ Partial Module FormUtilModule
     ''' </summary>
     Public Function CreateFormFromName(ByVal FormName As String) As MyBaseFormClass
         Try
-            Dim F1 = TryCast(Activator.CreateInstance(Assembly.GetEntryAssembly.GetExportedTypes.FirstOrDefault(Function(T) T.Name = FormName)), MyBaseFormClass)
+            Dim F1 = TryCast(Activator.CreateInstance(Assembly.GetExecutingAssembly.GetExportedTypes.FirstOrDefault(Function(T) T.Name = FormName)), MyBaseFormClass)
             Return F1
         Catch ex As Exception
         End Try
@@ -236,7 +236,7 @@ Partial Module FormUtilModule
     End Function
     Public Function GetFormTypeFromName(ByVal FormName As String) As Type
         Try
-            Dim F1 = Assembly.GetEntryAssembly.GetExportedTypes.FirstOrDefault(Function(T) T.Name = FormName)
+            Dim F1 = Assembly.GetExecutingAssembly.GetExportedTypes.FirstOrDefault(Function(T) T.Name = FormName)
             Return F1
         Catch ex As Exception
         End Try
