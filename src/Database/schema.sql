@@ -1506,10 +1506,10 @@ INSERT INTO `Accounts` (`AccountID`, `Account`, `FullAccount`, `AccountTypeID`, 
  (12, 'Cost Of Goods Sold', 'Cost Of Goods Sold', 9, 0, 1);
 
 -- TaxCodes: the Setup routines give their services and parts tax code 1; InitAccounts looks up
--- the system code CAP.
+-- the system code CAP. Rate is a fraction (TaxDetailsForm: 10% is 0.1).
 INSERT INTO `TaxCodes` (`TaxCodeID`, `TaxCode`, `Description`, `Rate`, `System`) VALUES
- (1, 'GST', 'Goods and services tax', 10, 1),
- (2, 'CAP', 'Capital acquisitions', 10, 1);
+ (1, 'GST', 'Goods and services tax', 0.1, 1),
+ (2, 'CAP', 'Capital acquisitions', 0.1, 1);
 
 -- PayTypes: InitPayroll and SetupPayrollSpecial stop with an error while the table is empty;
 -- InitPayroll looks these names up. The super reports read employer super as pay type 23 and
