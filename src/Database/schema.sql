@@ -1499,17 +1499,21 @@ INSERT INTO `AccountTypes` (`AccountTypeID`, `AccountType`, `DBCR`) VALUES
  (14, 'Long Term Liability', 'CR');
 
 -- Accounts: InitAccounts makes the system accounts, but stops with an error while the table is
--- empty. These two are system accounts it looks for by name; InvUtilForm files its part
--- accounts under parents 9 (Parts, Income) and 12 (Cost Of Goods Sold).
+-- empty. These are system accounts it looks for by name; InvUtilForm files its part
+-- accounts under parents 9 (Parts, Income) and 12 (Cost Of Goods Sold); the tax codes below post
+-- their tax to 14 (GST under Tax Payable, as InitAccounts files it).
 INSERT INTO `Accounts` (`AccountID`, `Account`, `FullAccount`, `AccountTypeID`, `SubOfID`, `System`) VALUES
  (9, 'Parts', 'Parts', 8, 0, 1),
- (12, 'Cost Of Goods Sold', 'Cost Of Goods Sold', 9, 0, 1);
+ (12, 'Cost Of Goods Sold', 'Cost Of Goods Sold', 9, 0, 1),
+ (13, 'Tax Payable', 'Tax Payable', 6, 0, 1),
+ (14, 'GST', 'Tax Payable - GST', 6, 13, 1);
 
 -- TaxCodes: the Setup routines give their services and parts tax code 1; InitAccounts looks up
--- the system code CAP. Rate is a fraction (TaxDetailsForm: 10% is 0.1).
-INSERT INTO `TaxCodes` (`TaxCodeID`, `TaxCode`, `Description`, `Rate`, `System`) VALUES
- (1, 'GST', 'Goods and services tax', 0.1, 1),
- (2, 'CAP', 'Capital acquisitions', 0.1, 1);
+-- the system code CAP. Rate is a fraction (TaxDetailsForm: 10% is 0.1); a code with a rate needs
+-- its tax account (TaxDetailsForm), or no taxed sale can be posted.
+INSERT INTO `TaxCodes` (`TaxCodeID`, `TaxCode`, `Description`, `Rate`, `System`, `AccountID`) VALUES
+ (1, 'GST', 'Goods and services tax', 0.1, 1, 14),
+ (2, 'CAP', 'Capital acquisitions', 0.1, 1, 14);
 
 -- PayTypes: InitPayroll and SetupPayrollSpecial stop with an error while the table is empty;
 -- InitPayroll looks these names up. The super reports read employer super as pay type 23 and
