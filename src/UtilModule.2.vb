@@ -512,7 +512,7 @@ Partial Module UtilModule
             Return Date.MinValue
         Else
             Dim day As Integer = mydate Mod 10000 Mod 100
-            Dim month As Integer = Int(mydate Mod 10000 \ 100)
+            Dim month As Integer = Int((mydate Mod 10000) \ 100)
             Dim year As Integer = Int(mydate \ 10000)
             ' The month number fills both day and month of the 1900 date, so the month name comes
             ' out right in either day/month order. For example, 20240305 becomes "5 March 2024 "
