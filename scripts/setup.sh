@@ -6,7 +6,7 @@ cd "$(dirname "$0")/.."
 SUDO=""; [ "$(id -u)" -eq 0 ] || SUDO=sudo
 
 need=()
-for p in mono-complete xvfb xauth mariadb-server gcc hunspell-en-au libxss1 sqlite3; do
+for p in mono-complete xvfb xauth mariadb-server gcc hunspell-en-au libxss1 sqlite3 poppler-utils; do
   dpkg -s "$p" >/dev/null 2>&1 || need+=("$p")
 done
 if [ ${#need[@]} -gt 0 ]; then
