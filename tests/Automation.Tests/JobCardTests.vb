@@ -1,0 +1,76 @@
+Imports System.IO
+
+''' <summary>Job cards, estimates and invoicing (shared/JOBS.md §5), as their user starts them.</summary>
+<Collection("Program")>
+Public Class JobCardTests
+
+    ''' <summary>A stock part the job card can sell: income and cost accounts, and its stock at cost.</summary>
+    Friend Shared Function NewPart(Number As String, Price As Decimal, Qty As Double, Optional Cost As Decimal = 8) As Integer
+        Execute("INSERT INTO Parts (Part, PartNumber, PartType, Price1, Cost, Quantity, TotalValue, TaxCodeID, AccountID, COGSAccountID) VALUES (@p0, @p1, 'Inventory', @p2, @p3, @p4, @p5, 1, 9, 12)",
+                Number & " filter", Number, Price, Cost, Qty, Cost * Qty)
+        Return CInt(Scalar("SELECT PartID FROM Parts WHERE PartNumber = @p0", Number))
+    End Function
+
+    Friend Shared Function NewClient(Name As String, Optional Email As String = "", Optional Mobile As String = "") As Integer
+        Execute("INSERT INTO Clients (FirstName, ClientCompany, FullClientCompany, Email, Mobile) VALUES (@p0, @p1, @p1, @p2, @p3)", "Pat", Name, Email, Mobile)
+        Return CInt(Scalar("SELECT MAX(ClientID) FROM Clients WHERE ClientCompany = @p0", Name))
+    End Function
+
+    ''' <summary>Picks the records in the open picklist as its user does: ticks them (or selects one) and clicks OK.</summary>
+    Friend Shared Sub Pick(ParamArray IDs() As Integer)
+        Dim PL = Opened(Of PicklistForm)()
+        Assert.True(PL IsNot Nothing, "no picklist; " & String.Join(vbLf, Seen))
+        Ui(Sub()
+               For Each id In IDs
+                   PL.HighlightRecord(id, PL.IsMulti)
+               Next
+               PL.OKBut.PerformClick()
+           End Sub)
+    End Sub
+
+    ''' <summary>The text of a PDF file as pdftotext (poppler-utils) reads it.</summary>
+    Friend Shared Function PdfText(File As String) As String
+        Dim P = Process.Start(New ProcessStartInfo("pdftotext", """" & File & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim T = P.StandardOutput.ReadToEnd()
+        P.WaitForExit()
+        Return T
+    End Function
+
+    ''' <summary>A new cash sale with this part on it, saved; its job card.</summary>
+    Private Shared Function CashSaleWith(PartID As Integer) As JobCardForm
+        Ui(Sub() MainOption("Cash sale"))
+        Dim J = Opened(Of JobCardForm)()
+        Assert.True(J IsNot Nothing, String.Join(vbLf, Seen))
+        Ui(Sub() J.PartBut.PerformClick())
+        Pick(PartID)
+        Ui(Sub() J.SaveBut.PerformClick())
+        Return J
+    End Function
+
+    <Fact>
+    Public Sub CashSaleClosesWithItsRowsAndInvoice()
+        Dim PID = NewPart("J24-CASH", 22, 5)
+        Dim J = CashSaleWith(PID)
+        Dim JID = Ui(Function() CInt(J.JobID.Text))
+        Assert.True(JID > 0, String.Join(vbLf, Seen))
+        Ui(Sub() J.CloseJobBut.PerformClick())
+        Dim C = Opened(Of JobCloseForm)()
+        Assert.NotNull(C)
+        Ui(Sub() C.OKBut.PerformClick())
+
+        Assert.Equal("Cash|24.20", CStr(Scalar("SELECT CONCAT_WS('|', JobType, JobTotalInc) FROM Jobs WHERE JobID = @p0 AND ClosedDate > 0", JID)))
+        Assert.Equal("1|22.00|24.20", CStr(Scalar("SELECT CONCAT_WS('|', Qty, TotalEx, TotalInc) FROM JobItems WHERE JobID = @p0 AND PartID = @p1", JID, PID)))
+        ' TransactionJob: income, tax, and the part's cost moved from stock to cost of sales.
+        Assert.Equal(22D, CDec(Scalar("SELECT SUM(TransAmount) FROM Transactions WHERE OtherID = @p0 AND TransAccID = 9", JID)))
+        Assert.Equal(2.2D, CDec(Scalar("SELECT SUM(TransAmount) FROM Transactions WHERE OtherID = @p0 AND TransAccID = 14", JID)))
+        Assert.Equal(-8D, CDec(Scalar("SELECT SUM(TransAmount) FROM Transactions WHERE OtherID = @p0 AND TransAccID = 12", JID)))
+        Assert.Equal(4.0, CDbl(Scalar("SELECT Quantity FROM Parts WHERE PartID = @p0", PID)))
+
+        ' The invoice as its print makes it, to a PDF file.
+        Dim Pdf = Path.Combine(Path.GetTempPath(), "jobs24-invoice-" & JID & ".pdf")
+        Ui(Sub() DoInvoice(JID, Pdf, True))
+        Dim Text = PdfText(Pdf)
+        Assert.Contains("InvNo: " & JID, Text)
+        Assert.Contains("TotalInc: 24.20", Text)
+    End Sub
+End Class
