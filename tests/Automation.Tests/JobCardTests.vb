@@ -36,6 +36,29 @@ Public Class JobCardTests
         Return T
     End Function
 
+    ''' <summary>Closes a window the test is done with, dropping what is unsaved on it.</summary>
+    Friend Shared Sub Done(F As MyBaseFormClass)
+        If F Is Nothing Then Exit Sub
+        Ui(Sub()
+               F.IgnoreChanges = True
+               F.Close()
+           End Sub)
+    End Sub
+
+    Friend Shared Function NewVehicle(ClientID As Integer, Rego As String) As Integer
+        Execute("INSERT INTO Vehicles (ClientID, Registration) VALUES (@p0, @p1)", ClientID, Rego)
+        Return CInt(Scalar("SELECT MAX(VehicleID) FROM Vehicles WHERE Registration = @p0", Rego))
+    End Function
+
+    ''' <summary>The job card that opened last: its type, client and vehicle.</summary>
+    Private Shared Function NewCard() As String
+        Dim J = Opened(Of JobCardForm)()
+        Assert.True(J IsNot Nothing, String.Join(vbLf, Seen))
+        Dim R = Ui(Function() J.JobType.Text & "|" & J.ClientID.Text & "|" & GetInteger(J.VehicleID.Text))
+        Done(J)
+        Return R
+    End Function
+
     ''' <summary>A new cash sale with this part on it, saved; its job card.</summary>
     Private Shared Function CashSaleWith(PartID As Integer) As JobCardForm
         Ui(Sub() MainOption("Cash sale"))
@@ -72,5 +95,44 @@ Public Class JobCardTests
         Dim Text = PdfText(Pdf)
         Assert.Contains("InvNo: " & JID, Text)
         Assert.Contains("TotalInc: 24.20", Text)
+        Done(J)
+    End Sub
+
+    <Fact>
+    Public Sub ChargeInvoiceOpensForThePickedClient()
+        Dim CID = NewClient("J24 Charge Co")
+        Ui(Sub() MainOption("Charge invoice"))
+        Pick(CID)
+        Assert.Equal("Charge|" & CID & "|0", NewCard())
+    End Sub
+
+    <Fact>
+    Public Sub VehicleInvoiceOpensForTheClientsVehicle()
+        Dim CID = NewClient("J24 Vehicle Co")
+        Dim VID = NewVehicle(CID, "J24VEH")
+        ' The note first, then the choice to start from the client.
+        Answer(Click("OK"), Click("Client"))
+        Ui(Sub() MainOption("Vehicle invoice"))
+        Pick(CID)
+        Pick(VID)
+        Assert.Equal("Vehicle|" & CID & "|" & VID, NewCard())
+    End Sub
+
+    <Fact>
+    Public Sub EstimateOpensForThePickedClientAndVehicle()
+        Dim CID = NewClient("J24 Estimate Co")
+        Dim VID = NewVehicle(CID, "J24EST")
+        Ui(Sub() MainOption("Create estimate"))
+        Pick(CID)
+        Pick(VID)
+        Assert.Equal("Estimate|" & CID & "|" & VID, NewCard())
+    End Sub
+
+    <Fact>
+    Public Sub CreditMemoOpensForThePickedClient()
+        Dim CID = NewClient("J24 Credit Co")
+        Ui(Sub() MainOption("Create credit memo"))
+        Pick(CID)
+        Assert.Equal("Credit|" & CID & "|0", NewCard())
     End Sub
 End Class
