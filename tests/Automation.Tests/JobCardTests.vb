@@ -84,9 +84,9 @@ Public Class JobCardTests
         Assert.Equal("Cash|24.20", CStr(Scalar("SELECT CONCAT_WS('|', JobType, JobTotalInc) FROM Jobs WHERE JobID = @p0 AND ClosedDate > 0", JID)))
         Assert.Equal("1|22.00|24.20", CStr(Scalar("SELECT CONCAT_WS('|', Qty, TotalEx, TotalInc) FROM JobItems WHERE JobID = @p0 AND PartID = @p1", JID, PID)))
         ' TransactionJob: income, tax, and the part's cost moved from stock to cost of sales.
-        Assert.Equal(22D, CDec(Scalar("SELECT SUM(TransAmount) FROM Transactions WHERE OtherID = @p0 AND TransAccID = 9", JID)))
-        Assert.Equal(2.2D, CDec(Scalar("SELECT SUM(TransAmount) FROM Transactions WHERE OtherID = @p0 AND TransAccID = 14", JID)))
-        Assert.Equal(-8D, CDec(Scalar("SELECT SUM(TransAmount) FROM Transactions WHERE OtherID = @p0 AND TransAccID = 12", JID)))
+        Assert.Equal(22D, CDec(Scalar("SELECT SUM(TransAmount) FROM Transactions WHERE BaseID = (SELECT TransactionID FROM Jobs WHERE JobID = @p0) AND TransAccID = 9", JID)))
+        Assert.Equal(2.2D, CDec(Scalar("SELECT SUM(TransAmount) FROM Transactions WHERE BaseID = (SELECT TransactionID FROM Jobs WHERE JobID = @p0) AND TransAccID = 14", JID)))
+        Assert.Equal(-8D, CDec(Scalar("SELECT SUM(TransAmount) FROM Transactions WHERE BaseID = (SELECT TransactionID FROM Jobs WHERE JobID = @p0) AND TransAccID = 12", JID)))
         Assert.Equal(4.0, CDbl(Scalar("SELECT Quantity FROM Parts WHERE PartID = @p0", PID)))
 
         ' The invoice as its print makes it, to a PDF file.
@@ -126,6 +126,19 @@ Public Class JobCardTests
         Pick(CID)
         Pick(VID)
         Assert.Equal("Estimate|" & CID & "|" & VID, NewCard())
+    End Sub
+
+    <Fact>
+    Public Sub ViewEstimatesListsTheEstimates()
+        Dim CID = NewClient("J24 Listed Estimate Co")
+        Execute("INSERT INTO Jobs (JobType, ClientID, OpenedDate, JobTotalInc) VALUES ('Estimate', @p0, @p1, 330)", CID, CInt(Now.ToString("yyyyMMdd")))
+        Ui(Sub() MainOption("View estimates"))
+        Dim S = Opened(Of SalesForm)()
+        Assert.True(S IsNot Nothing, String.Join(vbLf, Seen))
+        Dim Rows = Ui(Function() S.TypeCombo.Text & ": " & String.Join(vbLf, Enumerable.Range(0, S.SalesGrid.Rows.Count).Select(Function(r) S.SalesGrid.Cells(r, 4).Value & "|" & S.SalesGrid.Cells(r, 5).Value & "|" & S.SalesGrid.Cells(r, 7).Value)))
+        Done(S)
+        Assert.StartsWith("Estimates - All: ", Rows)
+        Assert.Contains("Estimate|J24 Listed Estimate Co|330", Rows)
     End Sub
 
     <Fact>
