@@ -98,6 +98,77 @@ Public Class JobCardTests
         Done(J)
     End Sub
 
+    Friend Shared Function NewService(Code As String, Price As Decimal) As Integer
+        Execute("INSERT INTO Services (Code, Service, Price1, FixedPrice, TaxCodeID, AccountID) VALUES (@p0, @p1, @p2, 1, 1, 9)", Code, Code & " service", Price)
+        Return CInt(Scalar("SELECT ServiceID FROM Services WHERE Code = @p0", Code))
+    End Function
+
+    <Fact>
+    Public Sub JobCardSavesItsItemsStockAndLedger()
+        Dim CID = NewClient("J24 Saved Co")
+        Dim SID = NewService("J24SVC", 100)
+        Dim PID = NewPart("J24-SAVE", 30, 6)
+        Ui(Sub() MainOption("Charge invoice"))
+        Pick(CID)
+        Dim J = Opened(Of JobCardForm)()
+        Ui(Sub() J.ServiceBut.PerformClick())
+        Pick(SID)
+        ' The user clicks the service's line, then adds the part to it.
+        Ui(Sub()
+               J.JobGrid.SetCurRow(Enumerable.Range(0, J.JobGrid.Rows.Count).First(Function(r) CStr(J.JobGrid.CellValues(r, "Item")) = "J24SVC"))
+               J.PartBut.PerformClick()
+           End Sub)
+        Pick(PID)
+        Ui(Sub()
+               J.OrderNumber.Text = "PO-J24"
+               J.SaveBut.PerformClick()
+           End Sub)
+        Dim JID = Ui(Function() CInt(J.JobID.Text))
+        Done(J)
+
+        ' A fixed-price service includes the parts put on it: 100 plus tax.
+        Assert.Equal("Charge|PO-J24|110.00", CStr(Scalar("SELECT CONCAT_WS('|', JobType, OrderNumber, JobTotalInc) FROM Jobs WHERE JobID = @p0 AND ClientID = @p1", JID, CID)))
+        ' The part sits on the added service; the stock it takes is allocated, not yet sold.
+        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM JobItems WHERE JobID = @p0 AND ServiceID = @p1 AND PartID = @p2", JID, SID, PID)))
+        Assert.Equal("6|1", CStr(Scalar("SELECT CONCAT_WS('|', Quantity, Allocated) FROM Parts WHERE PartID = @p0", PID)))
+        ' The open job is posted to the ledger as work in progress, at its total.
+        Assert.Equal("Work In Progress|110.00", CStr(Scalar("SELECT CONCAT_WS('|', FullAccount, TransAmount) FROM Transactions INNER JOIN Accounts ON TransAccID = AccountID WHERE TransactionID = (SELECT TransactionID FROM Jobs WHERE JobID = @p0)", JID)))
+
+        ' The saved job opens again with its lines.
+        Ui(Sub() DoJobCard(JID))
+        Dim J2 = Opened(Of JobCardForm)()
+        Dim Lines = Ui(Function() String.Join(",", Enumerable.Range(0, J2.JobGrid.Rows.Count).Select(Function(r) CStr(J2.JobGrid.CellValues(r, "Item")))))
+        Done(J2)
+        Assert.Equal("CHARGE,J24SVC,J24-SAVE", Lines)
+    End Sub
+
+    <Fact>
+    Public Sub BlockedClientGetsNoSale()
+        Dim CID = NewClient("J24 Blocked Co")
+        Execute("UPDATE Clients SET Blocked = 1 WHERE ClientID = @p0", CID)
+        Dim Before = Seen.Count
+        Ui(Sub() MainOption("Charge invoice"))
+        Pick(CID)
+        Assert.Contains("NOTE - This client has been blocked. No sales can be processed.", String.Join(vbLf, Seen.Skip(Before)))
+        Assert.True(Ui(Function() Application.OpenForms.OfType(Of JobCardForm).All(Function(f) GetInteger(f.ClientID.Text) <> CID)))
+    End Sub
+
+    <Fact>
+    Public Sub ClosingAJobWithNoLinesIsRefused()
+        Dim CID = NewClient("J24 Empty Co")
+        Dim VID = NewVehicle(CID, "J24NIL")
+        Answer(Click("OK"), Click("Client"))
+        Ui(Sub() MainOption("Vehicle invoice"))
+        Pick(CID)
+        Pick(VID)
+        Dim J = Opened(Of JobCardForm)()
+        Dim Before = Seen.Count
+        Ui(Sub() J.CloseJobBut.PerformClick())
+        Assert.Contains("There is nothing on this job!", String.Join(vbLf, Seen.Skip(Before)))
+        Assert.Null(Opened(Of JobCloseForm)())
+        Done(J)
+    End Sub
+
     <Fact>
     Public Sub ChargeInvoiceOpensForThePickedClient()
         Dim CID = NewClient("J24 Charge Co")
