@@ -142,6 +142,58 @@ Public Class JobCardTests
         Assert.Equal("CHARGE,J24SVC,J24-SAVE", Lines)
     End Sub
 
+    Friend Shared Function NewTextItem(TheClass As String, Title As String, Description As String) As Integer
+        Execute("INSERT INTO TextItems (Class, Title, Description) VALUES (@p0, @p1, @p2)", TheClass, Title, Description)
+        Return CInt(Scalar("SELECT MAX(TextItemID) FROM TextItems WHERE Title = @p0", Title))
+    End Function
+
+    <Fact>
+    Public Sub FaultsAndWorkDonePickedGoOnTheJob()
+        Dim FID = NewTextItem("F", "J24 rattle", "Rattle from the rear left wheel")
+        Dim WID = NewTextItem("W", "J24 bearing", "Replaced the rear left wheel bearing")
+        Dim CID = NewClient("J24 Faults Co")
+        Ui(Sub() MainOption("Charge invoice"))
+        Pick(CID)
+        Dim J = Opened(Of JobCardForm)()
+        Ui(Sub() J.FaultsBut.PerformClick())
+        Pick(FID)
+        Ui(Sub() J.WorkBut.PerformClick())
+        Pick(WID)
+        Ui(Sub() J.SaveBut.PerformClick())
+        Dim JID = Ui(Function() CInt(J.JobID.Text))
+        Done(J)
+        ' Both are kept as rich text.
+        Assert.Contains("Rattle from the rear left wheel", CStr(Scalar("SELECT Faults FROM Jobs WHERE JobID = @p0", JID)))
+        Assert.Contains("Replaced the rear left wheel bearing", CStr(Scalar("SELECT WorkDone FROM Jobs WHERE JobID = @p0", JID)))
+    End Sub
+
+    <Fact>
+    Public Sub BuyInIsBilledToTheJob()
+        Execute("INSERT INTO Suppliers (Supplier, FullSupplier) VALUES ('J24 Parts Supply', 'J24 Parts Supply')")
+        Dim SupID = CInt(Scalar("SELECT MAX(SupplierID) FROM Suppliers WHERE Supplier = 'J24 Parts Supply'"))
+        Execute("INSERT INTO Parts (Part, PartNumber, PartType, Price1, Cost, TaxCodeID, AccountID, COGSAccountID) VALUES ('J24 windscreen', 'J24-BUY', 'Buy-In', 400, 250, 1, 9, 12)")
+        Dim PID = CInt(Scalar("SELECT PartID FROM Parts WHERE PartNumber = 'J24-BUY'"))
+        Dim CID = NewClient("J24 BuyIn Co")
+        Ui(Sub() MainOption("Charge invoice"))
+        Pick(CID)
+        Dim J = Opened(Of JobCardForm)()
+        Ui(Sub() J.BuyInBut.PerformClick())
+        Pick(SupID)
+        Dim B = Opened(Of POForm)()
+        Assert.True(B IsNot Nothing, String.Join(vbLf, Seen))
+        Ui(Sub() B.AddBuyInBut.PerformClick())
+        Pick(PID)
+        Ui(Sub()
+               B.PORef.Text = "J24-INV-1"
+               B.OKBut.PerformClick()
+           End Sub)
+        Dim JID = Ui(Function() CInt(J.JobID.Text))
+        Dim Lines = Ui(Function() String.Join(",", Enumerable.Range(0, J.JobGrid.Rows.Count).Select(Function(r) CStr(J.JobGrid.CellValues(r, "Item")))))
+        Done(J)
+        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM POItems INNER JOIN POs ON POItems.POID = POs.POID WHERE POItems.JobID = @p0 AND POItems.PartID = @p1 AND POs.SupplierID = @p2", JID, PID, SupID)))
+        Assert.Contains("J24-BUY", Lines)
+    End Sub
+
     <Fact>
     Public Sub BlockedClientGetsNoSale()
         Dim CID = NewClient("J24 Blocked Co")
