@@ -59,6 +59,32 @@ Public Class JobCardTests
         Return R
     End Function
 
+    ''' <summary>The site's own email address, as site settings save it, without which nothing is emailed.</summary>
+    Friend Shared Sub SiteEmailSet()
+        Execute("UPDATE Control SET Email = 'workshop-jobs24@example.com'")
+        Ui(Sub() GetControlVariables())
+    End Sub
+
+    ''' <summary>The email that the SMTP stand-in received for this address.</summary>
+    Friend Shared Function MailTo(Address As String) As String
+        Dim Dir = "/var/lib/automation-stubs/mail"
+        For i = 1 To 50
+            Dim Found = IO.Directory.GetFiles(Dir, "*.eml").Select(Function(f) File.ReadAllText(f)).FirstOrDefault(Function(t) t.Contains(Address))
+            If Found IsNot Nothing Then Return Found
+            Pump(100)
+        Next
+        Return ""
+    End Function
+
+    ''' <summary>The text of the PDF attached to an email.</summary>
+    Friend Shared Function AttachedPdfText(Eml As String) As String
+        Dim M = Text.RegularExpressions.Regex.Match(Eml, "Content-Type: application/pdf.*?\r?\n\r?\n([A-Za-z0-9+/=\r\n]+)", Text.RegularExpressions.RegexOptions.Singleline Or Text.RegularExpressions.RegexOptions.IgnoreCase)
+        Assert.True(M.Success, "no PDF attached: " & Left(Eml, 2000))
+        Dim Pdf = Path.GetTempFileName()
+        File.WriteAllBytes(Pdf, Convert.FromBase64String(M.Groups(1).Value.Replace(vbCr, "").Replace(vbLf, "")))
+        Return PdfText(Pdf)
+    End Function
+
     ''' <summary>A new cash sale with this part on it, saved; its job card.</summary>
     Private Shared Function CashSaleWith(PartID As Integer) As JobCardForm
         Ui(Sub() MainOption("Cash sale"))
@@ -192,6 +218,34 @@ Public Class JobCardTests
         Done(J)
         Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM POItems INNER JOIN POs ON POItems.POID = POs.POID WHERE POItems.JobID = @p0 AND POItems.PartID = @p1 AND POs.SupplierID = @p2", JID, PID, SupID)))
         Assert.Contains("J24-BUY", Lines)
+    End Sub
+
+    <Fact>
+    Public Sub EstimateIsEmailedAsAPdf()
+        SiteEmailSet()
+        Dim Address = "estimate-" & Guid.NewGuid().ToString("N") & "@jobs24.example"
+        Dim CID = NewClient("J24 Emailed Co", Address)
+        Dim VID = NewVehicle(CID, "J24EML")
+        Dim SID = NewService("J24EMAIL", 250)
+        Ui(Sub() MainOption("Create estimate"))
+        Pick(CID)
+        Pick(VID)
+        Dim J = Opened(Of JobCardForm)()
+        Ui(Sub() J.ServiceBut.PerformClick())
+        Pick(SID)
+        Dim Before = Seen.Count
+        Answer(Click("OK"))
+        Ui(Sub() J.EmailBut.PerformClick())
+        Dim JID = Ui(Function() CInt(J.JobID.Text))
+        Done(J)
+        Assert.Contains("Estimate " & JID & " emailed successfully.", String.Join(vbLf, Seen.Skip(Before)))
+        Dim Eml = MailTo(Address)
+        Assert.Contains("Estimate " & JID & " from ", Eml)
+        Dim Text = AttachedPdfText(Eml)
+        Assert.Contains("InvNo: " & JID, Text)
+        Assert.Contains("TotalInc: 275.00", Text)
+        ' The job is flagged as emailed.
+        Assert.Equal(1, CInt(Scalar("SELECT EmailFlag FROM Jobs WHERE JobID = @p0", JID)))
     End Sub
 
     <Fact>
