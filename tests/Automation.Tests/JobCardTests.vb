@@ -249,6 +249,32 @@ Public Class JobCardTests
     End Sub
 
     <Fact>
+    Public Sub SmsFromAJobReachesTheGatewayAndIsLogged()
+        ' SMS turned on in site settings.
+        Execute("UPDATE Control SET SMS = 1")
+        Ui(Sub() GetControlVariables())
+        Dim Mobile = "04" & (DateTime.Now.Ticks Mod 100000000).ToString("00000000")
+        Dim CID = NewClient("J24 Texted Co", "", Mobile)
+        Ui(Sub() MainOption("Charge invoice"))
+        Pick(CID)
+        Dim J = Opened(Of JobCardForm)()
+        Ui(Sub() J.SMSBut.PerformClick())
+        Dim S = Opened(Of SendSMSForm)()
+        Assert.True(S IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.Equal(Mobile, Ui(Function() S.Number.Text))
+        Dim Before = Seen.Count
+        Ui(Sub()
+               S.Message.Text = "Your car is ready, jobs24 " & Mobile
+               S.OKBut.PerformClick()
+           End Sub)
+        Done(J)
+        Assert.Contains("SMS sent.", String.Join(vbLf, Seen.Skip(Before)))
+        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM SMSLog WHERE ClientID = @p0 AND Mobile = @p1", CID, Mobile)))
+        Dim Sent = IO.Directory.GetFiles("/var/lib/automation-stubs/sms/sent").Select(Function(f) File.ReadAllText(f)).Where(Function(t) t.Contains("Your car is ready, jobs24 " & Mobile))
+        Assert.Single(Sent)
+    End Sub
+
+    <Fact>
     Public Sub BlockedClientGetsNoSale()
         Dim CID = NewClient("J24 Blocked Co")
         Execute("UPDATE Clients SET Blocked = 1 WHERE ClientID = @p0", CID)
