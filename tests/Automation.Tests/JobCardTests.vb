@@ -302,6 +302,45 @@ Public Class JobCardTests
     End Sub
 
     <Fact>
+    Public Sub ClosedChargeInvoiceIsEmailedAndWrittenForThePos()
+        SiteEmailSet()
+        ' The POS interface on, writing to this folder (site settings).
+        Dim PosDir = Path.Combine(Path.GetTempPath(), "jobs24-pos-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(PosDir)
+        Ui(Sub()
+               SetIniVal("POS", "Enabled", "1")
+               SetIniVal("POS", "Folder", PosDir & "\")
+           End Sub)
+        Dim Address = "invoice-" & Guid.NewGuid().ToString("N") & "@jobs24.example"
+        Dim CID = NewClient("J24 Invoiced Co", Address)
+        Dim PID = NewPart("J24-CLOSE", 50, 3)
+        Ui(Sub() MainOption("Charge invoice"))
+        Pick(CID)
+        Dim J = Opened(Of JobCardForm)()
+        Ui(Sub() J.PartBut.PerformClick())
+        Pick(PID)
+        Ui(Sub() J.CloseJobBut.PerformClick())
+        Dim C = Opened(Of JobCloseForm)()
+        Dim JID = Ui(Function() CInt(C.JobID.Text))
+        Answer(Click("OK"))
+        Ui(Sub()
+               C.EmailInvoice.Checked = True
+               C.OKBut.PerformClick()
+           End Sub)
+        Ui(Sub() SetIniVal("POS", "Enabled", "0"))
+        Done(J)
+
+        ' A charge invoice is owed by the client (a debit account holds its amounts negated).
+        Assert.Equal(-55D, CDec(Scalar("SELECT TransAmount FROM Transactions INNER JOIN Accounts ON TransAccID = AccountID WHERE TransactionID = (SELECT TransactionID FROM Jobs WHERE JobID = @p0 AND ClosedDate > 0) AND FullAccount = 'Accounts Receivable'", JID)))
+        Dim Eml = MailTo(Address)
+        Assert.Contains("Invoice " & JID & " from ", Eml)
+        Assert.Contains("TotalInc: 55.00", AttachedPdfText(Eml))
+        Dim Pos = Directory.GetFiles(PosDir, "SR_*.txt")
+        Assert.Single(Pos)
+        Assert.StartsWith(Pad(JID.ToString, 10) & "1", File.ReadAllText(Pos(0)))
+    End Sub
+
+    <Fact>
     Public Sub ChargeInvoiceOpensForThePickedClient()
         Dim CID = NewClient("J24 Charge Co")
         Ui(Sub() MainOption("Charge invoice"))
