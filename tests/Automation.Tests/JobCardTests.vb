@@ -86,7 +86,7 @@ Public Class JobCardTests
     End Function
 
     ''' <summary>A new cash sale with this part on it, saved; its job card.</summary>
-    Private Shared Function CashSaleWith(PartID As Integer) As JobCardForm
+    Friend Shared Function CashSaleWith(PartID As Integer) As JobCardForm
         Ui(Sub() MainOption("Cash sale"))
         Dim J = Opened(Of JobCardForm)()
         Assert.True(J IsNot Nothing, String.Join(vbLf, Seen))
