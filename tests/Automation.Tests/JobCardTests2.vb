@@ -27,6 +27,58 @@ Public Class JobCardTests2
            End Sub)
     End Sub
 
+    ''' <summary>The pages of the report viewer window that opened last (its title and text); the window is closed.</summary>
+    Friend Shared Function Viewed() As String
+        Return Ui(Function()
+                      Dim V = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.GetType() Is GetType(MyBaseFormClass))
+                      If V Is Nothing Then Return "no viewer; " & String.Join(vbLf, Seen)
+                      Dim T = V.Text & vbLf & String.Join(vbLf, AllControls(V).OfType(Of TextBox).Select(Function(b) b.Text))
+                      V.Close()
+                      Return T
+                  End Function)
+    End Function
+
+    ''' <summary>The job card's Print button, then one of the print window's buttons, shown on screen.</summary>
+    Private Shared Function PrintShown(J As JobCardForm, Button As String) As String
+        Ui(Sub() J.PrintBut.PerformClick())
+        Dim P = Opened(Of JobPrintForm)()
+        Assert.True(P IsNot Nothing, String.Join(vbLf, Seen))
+        Ui(Sub()
+               P.PrintOption0.Checked = True
+               AllControls(P).OfType(Of Button).First(Function(b) b.Name = Button).PerformClick()
+           End Sub)
+        Return Viewed()
+    End Function
+
+    <Fact>
+    Public Sub JobCardWorkOrderAndInvoicePrintToTheViewer()
+        Dim CID = NewClient("J24 Printed Co")
+        Dim VID = NewVehicle(CID, "J24PRT")
+        Dim PID = NewPart("J24-PRINT", 60, 4)
+        Answer(Click("OK"), Click("Client"))
+        Ui(Sub() MainOption("Vehicle invoice"))
+        Pick(CID)
+        Pick(VID)
+        Dim J = Opened(Of JobCardForm)()
+        Dim SID = NewService("J24PRTSVC", 80)
+        Ui(Sub() J.ServiceBut.PerformClick())
+        Pick(SID)
+        Ui(Sub() J.PartBut.PerformClick())
+        Pick(PID)
+
+        Dim Card = PrintShown(J, "PrintJobCardBut")
+        Assert.StartsWith("Job card", Card)
+        Assert.Contains("J24PRT", Card)
+        Assert.Contains("J24-PRINT", Card)
+        Dim Order = PrintShown(J, "PrintWorkOrderBut")
+        Assert.Contains("J24PRT", Order)
+        ' An open job prints its invoice as a summary.
+        Dim Summary = PrintShown(J, "PrintInvoiceBut")
+        Assert.Contains("J24 Printed Co", Summary)
+        Assert.Contains("TotalInc: 88.00", Summary)
+        Done(J)
+    End Sub
+
     <Fact>
     Public Sub ClosedJobIsReopenedThenDeleted()
         Dim PID = NewPart("J24-REOPEN", 40, 3)
