@@ -257,10 +257,10 @@ Module JobModule
                 ' without a valid service id are always skipped and counted as duplicates.
                 If ValidID(SID) And Not ValidID(PID) Then
                     'service with no part
-                    If JC.FindSidPid(SID, 0) = 0 Then ItemOK = True
+                    If JC.FindSidPid(SID, 0) = -1 Then ItemOK = True
                 ElseIf ValidID(SID) And ValidID(PID) Then
                     're-stocking item
-                    If JC.FindSidPid(SID, 0) <> 0 And JC.FindSidPid(SID, PID) = 0 Then ItemOK = True
+                    If JC.FindSidPid(SID, 0) <> -1 And JC.FindSidPid(SID, PID) = -1 Then ItemOK = True
                 End If
                 If ItemOK = True Then
                     JC.JobGrid.Rows.Add()
