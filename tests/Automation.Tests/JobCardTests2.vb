@@ -79,6 +79,40 @@ Public Class JobCardTests2
         Done(J)
     End Sub
 
+    Private Shared Function Items(J As JobCardForm) As String
+        Return Ui(Function() String.Join(",", Enumerable.Range(0, J.JobGrid.Rows.Count).Select(Function(r) CStr(J.JobGrid.CellValues(r, "Item")))))
+    End Function
+
+    <Fact>
+    Public Sub JobIsCopiedAndAppendedToAnother()
+        Dim CID = NewClient("J24 Copied Co")
+        Dim SID = NewService("J24COPY", 70)
+        Dim PID = NewPart("J24-COPY", 12, 5)
+        Ui(Sub() MainOption("Charge invoice"))
+        Pick(CID)
+        Dim A = Opened(Of JobCardForm)()
+        Ui(Sub() A.ServiceBut.PerformClick())
+        Pick(SID)
+        Ui(Sub()
+               A.JobGrid.SetCurRow(1)
+               A.PartBut.PerformClick()
+           End Sub)
+        Pick(PID)
+        Ui(Sub() A.CopyBut.PerformClick())
+        Done(A)
+
+        Ui(Sub() MainOption("Cash sale"))
+        Dim B = Opened(Of JobCardForm)()
+        ' Append (the first choice), to the cash sale's own line.
+        Answer(Click("Convert"))
+        Ui(Sub() B.PasteBut.PerformClick())
+        Assert.Equal("CASH,CHARGE,J24COPY,J24-COPY", Items(B))
+        Ui(Sub() B.SaveBut.PerformClick())
+        Dim JID = Ui(Function() CInt(B.JobID.Text))
+        Done(B)
+        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM JobItems WHERE JobID = @p0 AND ServiceID = @p1 AND PartID = @p2", JID, SID, PID)))
+    End Sub
+
     <Fact>
     Public Sub ClosedJobIsReopenedThenDeleted()
         Dim PID = NewPart("J24-REOPEN", 40, 3)
