@@ -113,6 +113,36 @@ Public Class JobCardTests2
         Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM JobItems WHERE JobID = @p0 AND ServiceID = @p1 AND PartID = @p2", JID, SID, PID)))
     End Sub
 
+    ''' <summary>A new estimate for a new client and vehicle with this service on it; its job card.</summary>
+    Private Shared Function EstimateWith(Name As String, SID As Integer) As JobCardForm
+        Dim CID = NewClient(Name)
+        Dim VID = NewVehicle(CID, Left(Name.Replace(" ", ""), 10))
+        Ui(Sub() MainOption("Create estimate"))
+        Pick(CID)
+        Pick(VID)
+        Dim E = Opened(Of JobCardForm)()
+        Ui(Sub() E.ServiceBut.PerformClick())
+        Pick(SID)
+        Return E
+    End Function
+
+    <Fact>
+    Public Sub EstimateIsConvertedToAJob()
+        Dim SID = NewService("J24CONV", 120)
+        Dim E = EstimateWith("J24 Converted Co", SID)
+        Answer(Click("Job card"))
+        Ui(Sub() E.ConvertBut.PerformClick())
+        Dim EstID = CInt(Scalar("SELECT MAX(JobID) FROM Jobs WHERE JobType = 'Estimate'"))
+        Dim NewID = CInt(Scalar("SELECT Converted FROM Jobs WHERE JobID = @p0", EstID))
+        Assert.True(NewID > EstID, String.Join(vbLf, Seen))
+        Assert.Equal("Invoice|" & EstID & "|132.00", CStr(Scalar("SELECT CONCAT_WS('|', JobType, Converted, JobTotalInc) FROM Jobs WHERE JobID = @p0", NewID)))
+        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM JobItems WHERE JobID = @p0 AND ServiceID = @p1", NewID, SID)))
+        ' The new job opens in the booking editor.
+        Dim B = Opened(Of BookingDetailsForm)()
+        Assert.True(B IsNot Nothing AndAlso Ui(Function() GetInteger(B.JobID.Text)) = NewID)
+        Done(B)
+    End Sub
+
     <Fact>
     Public Sub ClosedJobIsReopenedThenDeleted()
         Dim PID = NewPart("J24-REOPEN", 40, 3)
