@@ -143,6 +143,36 @@ Public Class JobCardTests2
         Done(B)
     End Sub
 
+    Friend Shared Function NewSupplier(Name As String) As Integer
+        Execute("INSERT INTO Suppliers (Supplier, FullSupplier) VALUES (@p0, @p0)", Name)
+        Return CInt(Scalar("SELECT MAX(SupplierID) FROM Suppliers WHERE Supplier = @p0", Name))
+    End Function
+
+    <Fact>
+    Public Sub PartsShortForAJobAreOrdered()
+        Dim SupID = NewSupplier("J24 Order Supply")
+        Dim PID = NewPart("J24-ORDER", 35, 0)
+        Dim CID = NewClient("J24 Ordering Co")
+        Ui(Sub() MainOption("Charge invoice"))
+        Pick(CID)
+        Dim J = Opened(Of JobCardForm)()
+        Ui(Sub() J.PartBut.PerformClick())
+        Pick(PID)
+        Ui(Sub() J.OrderBut.PerformClick())
+        Pick(SupID)
+        Dim O = Opened(Of POForm)()
+        Assert.True(O IsNot Nothing, String.Join(vbLf, Seen))
+        Ui(Sub()
+               O.PORef.Text = "J24-PO-1"
+               O.OKBut.PerformClick()
+           End Sub)
+        Dim JID = Ui(Function() CInt(J.JobID.Text))
+        Done(J)
+        Assert.Equal("P|1", CStr(Scalar("SELECT CONCAT_WS('|', POType, Qty) FROM POs INNER JOIN POItems ON POs.POID = POItems.POID WHERE SupplierID = @p0 AND PartID = @p1", SupID, PID)))
+        Assert.Equal(1.0, CDbl(Scalar("SELECT OnOrder FROM Parts WHERE PartID = @p0", PID)))
+        Assert.Equal(JID, CInt(Scalar("SELECT LinkJobID FROM POs WHERE SupplierID = @p0", SupID)))
+    End Sub
+
     <Fact>
     Public Sub ClosedJobIsReopenedThenDeleted()
         Dim PID = NewPart("J24-REOPEN", 40, 3)
