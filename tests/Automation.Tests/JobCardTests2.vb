@@ -173,6 +173,35 @@ Public Class JobCardTests2
         Assert.Equal(JID, CInt(Scalar("SELECT LinkJobID FROM POs WHERE SupplierID = @p0", SupID)))
     End Sub
 
+    Friend Shared Function NewTech(First As String, Last As String) As Integer
+        Execute("INSERT INTO Employees (EFirstName, ELastName, IsTech) VALUES (@p0, @p1, 1)", First, Last)
+        Return CInt(Scalar("SELECT MAX(EmployeeID) FROM Employees WHERE ELastName = @p0", Last))
+    End Function
+
+    <Fact>
+    Public Sub LabourIsAllocatedToATechnician()
+        Dim EID = NewTech("Tess", "J24Allocated")
+        Dim LabID = CInt(Scalar("SELECT ServiceID FROM Services WHERE Code = 'LAB'"))
+        Dim CID = NewClient("J24 Labour Co")
+        Ui(Sub() MainOption("Charge invoice"))
+        Pick(CID)
+        Dim J = Opened(Of JobCardForm)()
+        Ui(Sub() J.ServiceBut.PerformClick())
+        Pick(LabID)
+        Ui(Sub() J.LabourBut.PerformClick())
+        Dim L = Opened(Of LabourAllocationForm)()
+        Assert.True(L IsNot Nothing, String.Join(vbLf, Seen))
+        ' The technician's row takes what is left to allocate.
+        Ui(Sub()
+               L.AllocGrid.SetCurRow(Enumerable.Range(0, L.AllocGrid.Rows.Count).First(Function(r) GetInteger(L.AllocGrid.CellValues(r, 0)) = EID))
+               L.RemainderBut.PerformClick()
+               L.OKBut.PerformClick()
+           End Sub)
+        Dim JID = Ui(Function() CInt(J.JobID.Text))
+        Done(J)
+        Assert.Equal("1|50", CStr(Scalar("SELECT CONCAT_WS('|', Charged, Worth) FROM LabourAllocations WHERE JobID = @p0 AND EmployeeID = @p1", JID, EID)))
+    End Sub
+
     <Fact>
     Public Sub ClosedJobIsReopenedThenDeleted()
         Dim PID = NewPart("J24-REOPEN", 40, 3)
