@@ -203,6 +203,29 @@ Public Class JobCardTests2
     End Sub
 
     <Fact>
+    Public Sub TechnicianClocksOnFromTheJob()
+        Dim EID = NewTech("Tom", "J24Clocked")
+        Dim CID = NewClient("J24 Clock Co")
+        Ui(Sub() MainOption("Charge invoice"))
+        Pick(CID)
+        Dim J = Opened(Of JobCardForm)()
+        Ui(Sub() J.SaveBut.PerformClick())
+        Dim JID = Ui(Function() CInt(J.JobID.Text))
+        Ui(Sub()
+               J.Activate()
+               J.ClockBut.PerformClick()
+           End Sub)
+        Dim C = Opened(Of ClockForm)()
+        Assert.True(C IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.Equal(JID.ToString, Ui(Function() C.JobID.Text))
+        Dim Before = Seen.Count
+        Ui(Sub() C.TechCombo.SelectedIndex = Enumerable.Range(0, C.TechCombo.Items.Count).First(Function(i) CType(C.TechCombo.Items(i), MyComboItem).IntValue = EID))
+        Done(J)
+        Assert.Contains("clocked ON to Job " & JID & ".", String.Join(vbLf, Seen.Skip(Before)))
+        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM Clocks WHERE JobID = @p0 AND EmployeeID = @p1 AND ClockOff IS NULL", JID, EID)))
+    End Sub
+
+    <Fact>
     Public Sub ClosedJobIsReopenedThenDeleted()
         Dim PID = NewPart("J24-REOPEN", 40, 3)
         Dim JID = ClosedCashSale(PID)
