@@ -226,6 +226,30 @@ Public Class JobCardTests2
     End Sub
 
     <Fact>
+    Public Sub DiscountTakesItsAmountOffTheJob()
+        Dim PID = NewPart("J24-DISC", 100, 2)
+        Ui(Sub() MainOption("Cash sale"))
+        Dim J = Opened(Of JobCardForm)()
+        Ui(Sub() J.PartBut.PerformClick())
+        Pick(PID)
+        Ui(Sub() J.DiscountBut.PerformClick())
+        ' The user types the discount's total into its line.
+        Ui(Sub()
+               Dim R = Enumerable.Range(0, J.JobGrid.Rows.Count).First(Function(i) GetInteger(J.JobGrid.CellValues(i, "_PartID")) = DiscountPartID)
+               J.JobGrid.CellValues(R, "Total (Inc.)") = -11
+               J.JobChange(R, "Total (Inc.)", -11)
+               J.SaveBut.PerformClick()
+           End Sub)
+        Dim JID = Ui(Function() CInt(J.JobID.Text))
+        Dim Before = Seen.Count
+        Ui(Sub() J.DiscountBut.PerformClick())
+        Done(J)
+        Assert.Contains("Discount is already part of this job.", String.Join(vbLf, Seen.Skip(Before)))
+        Assert.Equal(99D, CDec(Scalar("SELECT JobTotalInc FROM Jobs WHERE JobID = @p0", JID)))
+        Assert.Equal(-11D, CDec(Scalar("SELECT TotalInc FROM JobItems WHERE JobID = @p0 AND PartID = @p1", JID, DiscountPartID)))
+    End Sub
+
+    <Fact>
     Public Sub ClosedJobIsReopenedThenDeleted()
         Dim PID = NewPart("J24-REOPEN", 40, 3)
         Dim JID = ClosedCashSale(PID)
