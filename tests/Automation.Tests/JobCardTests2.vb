@@ -249,6 +249,42 @@ Public Class JobCardTests2
         Assert.Equal(-11D, CDec(Scalar("SELECT TotalInc FROM JobItems WHERE JobID = @p0 AND PartID = @p1", JID, DiscountPartID)))
     End Sub
 
+    ''' <summary>Clicks an item of one of the job card's own pop-up menus (shown by its button).</summary>
+    Private Shared Sub MenuItemClick(J As JobCardForm, Menu As String, Item As String)
+        Ui(Sub()
+               Dim M = CType(GetType(JobCardForm).GetField(Menu, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(J), ContextMenuStrip)
+               ' A mouse click raises the menu's ItemClicked (Mono's PerformClick raises only the item's Click).
+               Dim I = M.Items.Cast(Of ToolStripItem).First(Function(x) x.Text = Item)
+               GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(M, {New ToolStripItemClickedEventArgs(I)})
+               M.Close()
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TechNoteIsAddedToTheJob()
+        Dim CID = NewClient("J24 Noted Co")
+        Ui(Sub() MainOption("Charge invoice"))
+        Pick(CID)
+        Dim J = Opened(Of JobCardForm)()
+        Ui(Sub() J.SaveBut.PerformClick())
+        Dim JID = Ui(Function() CInt(J.JobID.Text))
+        Ui(Sub() J.NoteBut.PerformClick())
+        MenuItemClick(J, "NotesMenu", "Tech notes")
+        Dim T = Opened(Of TechNotesForm)()
+        Assert.True(T IsNot Nothing, String.Join(vbLf, Seen))
+        Ui(Sub() T.AddNoteBut.PerformClick())
+        Dim C = Opened(Of CommentForm)()
+        Ui(Sub()
+               C.Comment.Text = "Customer says it pulls left"
+               C.OKBut.PerformClick()
+           End Sub)
+        Dim Shown = Ui(Function() T.CommentGrid.Rows.Count)
+        Done(T)
+        Done(J)
+        Assert.Equal("Customer says it pulls left", CStr(Scalar("SELECT Comment FROM Comments WHERE LinkType = 'Job' AND LinkID = @p0", JID)))
+        Assert.Equal(1, Shown)
+    End Sub
+
     <Fact>
     Public Sub ClosedJobIsReopenedThenDeleted()
         Dim PID = NewPart("J24-REOPEN", 40, 3)
