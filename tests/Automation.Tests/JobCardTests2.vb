@@ -286,6 +286,35 @@ Public Class JobCardTests2
     End Sub
 
     <Fact>
+    Public Sub ChecklistOfTheJobsServiceIsPassed()
+        ' A checklist template with two items, attached to a service.
+        Dim TID = NewTextItem("A", "J24 safety check", "")
+        Execute("UPDATE TextItems SET Active = 1 WHERE TextItemID = @p0", TID)
+        Execute("INSERT INTO AAItems (TextItemID, Item) VALUES (@p0, 'Brakes'), (@p0, 'Lights')", TID)
+        Dim SID = NewService("J24CHECK", 90)
+        Execute("INSERT INTO ServiceItems (ServiceID, ItemID, ItemType) VALUES (@p0, @p1, 'A')", SID, TID)
+        Dim CID = NewClient("J24 Checked Co")
+        Ui(Sub() MainOption("Charge invoice"))
+        Pick(CID)
+        Dim J = Opened(Of JobCardForm)()
+        Ui(Sub() J.ServiceBut.PerformClick())
+        Pick(SID)
+        Ui(Sub() J.ChecklistsBut.PerformClick())
+        Dim A = Opened(Of AttachmentShowForm)()
+        Assert.True(A IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.Equal("J24 safety check", Ui(Function() CStr(A.AttachmentGrid.CellValues(0, 1))))
+        Answer(Click("Yes"))
+        Ui(Sub()
+               A.PassBut.PerformClick()
+               A.OKBut.PerformClick()
+           End Sub)
+        Dim JID = Ui(Function() CInt(J.JobID.Text))
+        Done(J)
+        ' Both items passed (value 1).
+        Assert.Equal("1,1", CStr(Scalar("SELECT GROUP_CONCAT(ItemValue ORDER BY AAItemID) FROM AAValues WHERE JobID = @p0 AND TextItemID = @p1", JID, TID)))
+    End Sub
+
+    <Fact>
     Public Sub ClosedJobIsReopenedThenDeleted()
         Dim PID = NewPart("J24-REOPEN", 40, 3)
         Dim JID = ClosedCashSale(PID)
