@@ -315,6 +315,36 @@ Public Class JobCardTests2
     End Sub
 
     <Fact>
+    Public Sub PaymentIsTakenWhileClosingTheJob()
+        ' (Media type 3 is the program's credit card.)
+        Execute("INSERT INTO MediaTypes (MediaTypeID, MediaType, Receipt) VALUES (924, 'J24 Cash', 1)")
+        Dim CID = NewClient("J24 Paying Co")
+        Dim PID = NewPart("J24-PAY", 50, 2)
+        Ui(Sub() MainOption("Charge invoice"))
+        Pick(CID)
+        Dim J = Opened(Of JobCardForm)()
+        Ui(Sub() J.PartBut.PerformClick())
+        Pick(PID)
+        Ui(Sub() J.CloseJobBut.PerformClick())
+        Dim C = Opened(Of JobCloseForm)()
+        Dim JID = Ui(Function() CInt(C.JobID.Text))
+        Ui(Sub() C.PaymentBut.PerformClick())
+        Dim P = Opened(Of PaymentForm)()
+        Assert.True(P IsNot Nothing, String.Join(vbLf, Seen))
+        Ui(Sub()
+               P.Media.SelectedIndex = Enumerable.Range(0, P.Media.Items.Count).First(Function(i) P.Media.Items(i).ToString = "J24 Cash")
+               P.PaymentAmount.Text = "55.00"
+               P.OKBut.PerformClick()
+           End Sub)
+        Dim Listed = Ui(Function() String.Join(vbLf, C.ReportList.Items.Cast(Of Object)))
+        Ui(Sub() C.OKBut.PerformClick())
+        Done(J)
+        Assert.Contains("Payment made - amount: $55.00", Listed)
+        Assert.Equal("55.00", CStr(Scalar("SELECT PaymentAmount FROM Payments WHERE JobID = @p0 AND ClientID = @p1", JID, CID)))
+        Assert.True(CInt(Scalar("SELECT ClosedDate FROM Jobs WHERE JobID = @p0", JID)) > 0)
+    End Sub
+
+    <Fact>
     Public Sub ClosedJobIsReopenedThenDeleted()
         Dim PID = NewPart("J24-REOPEN", 40, 3)
         Dim JID = ClosedCashSale(PID)
