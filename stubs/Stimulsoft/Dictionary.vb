@@ -34,6 +34,11 @@ Namespace Stimulsoft.Report.Dictionary
         Friend Sub Fill(db As StiSqlDatabase)
             Dim cols As String = If(Columns.Count = 0, "*", String.Join(",", Columns.Select(Function(c) "[" & c & "]")))
             Data = New DataTable(Name)
+            ' The staging tables' columns have no declared type, so each column is filled as Object:
+            ' a column typed from its first value (an integer 0) could not take a later 40.00.
+            For Each c As String In Columns
+                Data.Columns.Add(c, GetType(Object))
+            Next
             Dim conn As New SQLiteConnection(db.ConnectionString)
             Try
                 conn.Open()
