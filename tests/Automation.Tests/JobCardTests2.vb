@@ -345,6 +345,49 @@ Public Class JobCardTests2
     End Sub
 
     <Fact>
+    Public Sub ProfitReportShowsTheJobAndIsLogged()
+        Dim PID = NewPart("J24-PROFIT", 100, 2, 40)
+        Ui(Sub() MainOption("Cash sale"))
+        Dim J = Opened(Of JobCardForm)()
+        Ui(Sub() J.PartBut.PerformClick())
+        Pick(PID)
+        ' No wages taken into account.
+        Answer(Click("No"))
+        Ui(Sub() J.ReportBut.PerformClick())
+        Dim Report = Viewed()
+        Dim JID = Ui(Function() CInt(J.JobID.Text))
+        Done(J)
+        Assert.StartsWith("Profit report", Report)
+        Assert.Contains("J24-PROFIT", Report)
+        Assert.Equal(110D, CDec(Scalar("SELECT JobValue FROM JRV WHERE JobID = @p0", JID)))
+    End Sub
+
+    <Fact>
+    Public Sub ProfitCheckStopsACloseUntilTheReportIsSeen()
+        Execute("UPDATE Control SET ProfitCheck = 1, ProfitCheckOpt = 2")
+        Ui(Sub() GetControlVariables())
+        Try
+            Dim PID = NewPart("J24-CHECKED", 80, 2)
+            Dim J = CashSaleWith(PID)
+            Dim JID = Ui(Function() CInt(J.JobID.Text))
+            ' The first close shows the profit report instead of the close window.
+            Ui(Sub() J.CloseJobBut.PerformClick())
+            Assert.Null(Opened(Of JobCloseForm)())
+            Assert.StartsWith("Profit report", Viewed())
+            Assert.Equal(88D, CDec(Scalar("SELECT JobValue FROM JRV WHERE JobID = @p0", JID)))
+            ' With the job unchanged since, the next close goes ahead.
+            Ui(Sub() J.CloseJobBut.PerformClick())
+            Dim C = Opened(Of JobCloseForm)()
+            Assert.NotNull(C)
+            Done(C)
+            Done(J)
+        Finally
+            Execute("UPDATE Control SET ProfitCheck = 0")
+            Ui(Sub() GetControlVariables())
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ClosedJobIsReopenedThenDeleted()
         Dim PID = NewPart("J24-REOPEN", 40, 3)
         Dim JID = ClosedCashSale(PID)
