@@ -388,6 +388,29 @@ Public Class JobCardTests2
     End Sub
 
     <Fact>
+    Public Sub SpellCheckReplacesAMisspeltWordWithTheChosenSuggestion()
+        Dim CID = NewClient("J24 Spelled Co")
+        Ui(Sub() MainOption("Charge invoice"))
+        Pick(CID)
+        Dim J = Opened(Of JobCardForm)()
+        Ui(Sub() J.WorkDone.Text = "Replaced the brkae pads")
+        Dim Marked As String = Nothing
+        ' The checker marks the unknown word; the user picks "brake" from its suggestions and clicks Change.
+        Answer(Function(F)
+                   Marked = String.Join("|", AllControls(F).OfType(Of Label).Select(Function(x) x.Text))
+                   Dim L = AllControls(F).OfType(Of ListBox).FirstOrDefault()
+                   If L Is Nothing OrElse Not L.Items.Contains("brake") Then Return False
+                   L.SelectedItem = "brake"
+                   Return Click("Change")(F)
+               End Function)
+        Ui(Sub() J.SP1But.PerformClick())
+        Dim Text = Ui(Function() J.WorkDone.Text)
+        Done(J)
+        Assert.Contains("Not in dictionary: brkae", Marked)
+        Assert.Equal("Replaced the brake pads", Text)
+    End Sub
+
+    <Fact>
     Public Sub ClosedJobIsReopenedThenDeleted()
         Dim PID = NewPart("J24-REOPEN", 40, 3)
         Dim JID = ClosedCashSale(PID)
