@@ -411,6 +411,34 @@ Public Class JobCardTests2
     End Sub
 
     <Fact>
+    Public Sub ScannedCodeAddsThePartBehindItsModule()
+        Dim PID = NewPart("J24-SCAN", 15, 4)
+        Execute("UPDATE Parts SET Barcode = 'J24SCAN001' WHERE PartID = @p0", PID)
+        Ui(Sub() MainOption("Cash sale"))
+        Dim J = Opened(Of JobCardForm)()
+        ' Module 1 is off: the scan button gives the code's own answer.
+        Dim Before = Seen.Count
+        Ui(Sub() J.ScanBut.PerformClick())
+        Assert.Contains("This feature has not been unlocked.", String.Join(vbLf, Seen.Skip(Before)))
+        Assert.Null(Opened(Of ScanForm)())
+        ' What the gate guards: the scan window for this job card, and a code scanned into it.
+        Ui(Sub()
+               J.SetCurrentService()
+               GoToUniqueForm(GetType(ScanForm), , J.FormID)
+           End Sub)
+        Dim S = Opened(Of ScanForm)()
+        Ui(Sub()
+               S.ScanCode.Text = "J24SCAN001"
+               S.OKBut.PerformClick()
+           End Sub)
+        Dim Result = Ui(Function() S.ResultLabel.Text)
+        Done(S)
+        Assert.Equal("CASH,J24-SCAN", Items(J))
+        Assert.Equal("J24SCAN001: J24-SCAN J24-SCAN filter", Result)
+        Done(J)
+    End Sub
+
+    <Fact>
     Public Sub ClosedJobIsReopenedThenDeleted()
         Dim PID = NewPart("J24-REOPEN", 40, 3)
         Dim JID = ClosedCashSale(PID)
