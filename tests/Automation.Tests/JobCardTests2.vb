@@ -439,6 +439,34 @@ Public Class JobCardTests2
     End Sub
 
     <Fact>
+    Public Sub JobFilesAreListedFromTheWebApp()
+        Dim CID = NewClient("J24 Photo Co")
+        Ui(Sub() MainOption("Charge invoice"))
+        Pick(CID)
+        Dim J = Opened(Of JobCardForm)()
+        Ui(Sub() J.SaveBut.PerformClick())
+        Dim JID = Ui(Function() CInt(J.JobID.Text))
+        ' A file the user added to the job through the web app (the site's online ID is 0: the
+        ' licence server gives it no profile).
+        Dim Name = "jobs24-" & Guid.NewGuid().ToString("N") & ".pdf"
+        Dim Dir = "/var/lib/automation-stubs/webapp/0/" & JID
+        Directory.CreateDirectory(Dir)
+        File.WriteAllText(Path.Combine(Dir, Name), "%PDF-1.4 jobs24")
+        Try
+            Ui(Sub() J.FilesBut.PerformClick())
+            Dim T = Opened(Of ThumbForm)()
+            Assert.True(T IsNot Nothing, String.Join(vbLf, Seen))
+            Assert.Equal("Files for Job " & JID, Ui(Function() T.Text))
+            Dim Listed = Ui(Function() Enumerable.Range(0, T.PicGrid.Rows.Count).Select(Function(r) CStr(T.PicGrid.CellValues(r, 2))).ToList())
+            Done(T)
+            Done(J)
+            Assert.Contains(Name, Listed)
+        Finally
+            File.Delete(Path.Combine(Dir, Name))
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ClosedJobIsReopenedThenDeleted()
         Dim PID = NewPart("J24-REOPEN", 40, 3)
         Dim JID = ClosedCashSale(PID)
