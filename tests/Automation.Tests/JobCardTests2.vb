@@ -467,6 +467,35 @@ Public Class JobCardTests2
     End Sub
 
     <Fact>
+    Public Sub DiagnosticSheetOfAJobIsSavedAndPrinted()
+        Dim CID = NewClient("J24 Diagnosed Co")
+        Dim VID = NewVehicle(CID, "J24DIAG")
+        Answer(Click("OK"), Click("Client"))
+        Ui(Sub() MainOption("Vehicle invoice"))
+        Pick(CID)
+        Pick(VID)
+        Dim J = Opened(Of JobCardForm)()
+        Ui(Sub() J.SaveBut.PerformClick())
+        Dim JID = Ui(Function() CInt(J.JobID.Text))
+        Done(J)
+        Ui(Sub() DoDiagnostic(JID))
+        Dim D = Opened(Of DiagnosticForm)()
+        Assert.True(D IsNot Nothing, String.Join(vbLf, Seen))
+        Dim Tag = Ui(Function()
+                         Dim Box = D.Controls.OfType(Of CheckBox).First(Function(c) c.Name <> "HaveDiag")
+                         Box.Checked = True
+                         D.Other1.Text = "Knock when cold"
+                         D.PrintBut.PerformClick()
+                         Return CStr(Box.Tag)
+                     End Function)
+        Dim Sheet = Viewed()
+        Assert.StartsWith("Diagnostic sheet", Sheet)
+        Assert.Contains("Knock when cold", Sheet)
+        Assert.Contains("J24DIAG", Sheet)
+        Assert.Equal("1|" & Tag & "|Knock when cold", CStr(Scalar("SELECT CONCAT_WS('|', HaveDiag, Choices, Other1) FROM Jobs WHERE JobID = @p0", JID)))
+    End Sub
+
+    <Fact>
     Public Sub ClosedJobIsReopenedThenDeleted()
         Dim PID = NewPart("J24-REOPEN", 40, 3)
         Dim JID = ClosedCashSale(PID)
