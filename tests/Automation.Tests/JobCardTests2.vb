@@ -496,6 +496,85 @@ Public Class JobCardTests2
     End Sub
 
     <Fact>
+    Public Sub ServiceInspectionOfTheJobOpens()
+        Dim CID = NewClient("J24 Inspected Co")
+        Ui(Sub() MainOption("Charge invoice"))
+        Pick(CID)
+        Dim J = Opened(Of JobCardForm)()
+        Ui(Sub() J.SaveBut.PerformClick())
+        Dim JID = Ui(Function() CInt(J.JobID.Text))
+        ' With no inspection yet, one is made through Navigator or PRO link; both are off in the
+        ' INI, so agreeing opens nothing.
+        Answer(Click("Yes"))
+        Ui(Sub() J.SIBut.PerformClick())
+        Assert.Null(Opened(Of InspectionForm)())
+        Done(J)
+        ' An inspection on the job (as a Navigator link leaves it) opens in its window.
+        Execute("INSERT INTO Inspections (InspectionName, FurtherNotes) VALUES ('J24 logbook 60000', 'Rear tyres at 3mm')")
+        Execute("UPDATE Jobs SET InspectionID = (SELECT MAX(InspectionID) FROM Inspections) WHERE JobID = @p0", JID)
+        Ui(Sub() DoJobCard(JID))
+        Dim J2 = Opened(Of JobCardForm)()
+        Ui(Sub() J2.SIBut.PerformClick())
+        Dim I = Opened(Of InspectionForm)()
+        Assert.True(I IsNot Nothing, Ui(Function() J2.InspectionID.Text & "/" & J2.JobID.Text) & String.Join(vbLf, Seen))
+        Assert.Equal("J24 logbook 60000|Rear tyres at 3mm", Ui(Function() I.InspectionName.Text & "|" & I.FurtherNotes.Text))
+        Done(I)
+        Done(J2)
+    End Sub
+
+    <Fact>
+    Public Sub NavigatorQuoteIsImportedIntoTheJob()
+        ' Navigator turned on in site settings, with this site's portal login (which the portal
+        ' stand-in knows).
+        Dim Dir = "/var/lib/automation-stubs/navlink"
+        Directory.CreateDirectory(Dir)
+        File.AppendAllText(Path.Combine(Dir, "accounts.txt"), vbLf & "J24SITE" & vbTab & "jobs24" & vbTab & "pw-jobs24" & vbLf)
+        Ui(Sub()
+               SetIniVal("Navigator", "NavEnable", "1")
+               SetIniVal("Navigator", "NavSitecode", "J24SITE")
+               SetIniVal("Navigator", "NavUsername", "jobs24")
+               SetIniVal("Navigator", "NavPassword", "pw-jobs24")
+               GetControlVariables()
+           End Sub)
+        Try
+            Dim CID = NewClient("J24 Quoted Co")
+            Dim VID = NewVehicle(CID, "J24NAV")
+            Answer(Click("OK"), Click("Client"))
+            Ui(Sub() MainOption("Vehicle invoice"))
+            Pick(CID)
+            Pick(VID)
+            Dim J = Opened(Of JobCardForm)()
+            Ui(Sub() J.NavBut.PerformClick())
+            ' The user picks a part in the portal (in the browser), which posts it back to the portal.
+            Dim Session = Directory.GetFiles(Path.Combine(Dir, "sessions")).Select(Function(f) New With {.F = f, .T = File.ReadAllText(f)}).
+                Where(Function(s) s.T.Contains("J24SITE") AndAlso s.T.Contains("J24NAV")).OrderBy(Function(s) File.GetLastWriteTimeUtc(s.F)).Last()
+            Dim NavID = Path.GetFileNameWithoutExtension(Session.F)
+            Using W As New Net.WebClient()
+                W.UploadValues("https://www.navlink.example/client/nav3.php", New Specialized.NameValueCollection From {
+                    {"NavID", NavID},
+                    {"NEW_ITEM-EXT_PRODUCT_ID[1]", "J24NAVSKU1"}, {"NEW_ITEM-CUST_FIELD30[1]", "J24-NAV-PAD"},
+                    {"NEW_ITEM-DESCRIPTION[1]", "Brake pad set"}, {"NEW_ITEM-CUST_FIELD33[1]", "1"},
+                    {"NEW_ITEM-CUST_FIELD35[1]", "90.00"}, {"NEW_ITEM-CUST_FIELD36[1]", "99.00"}, {"NEW_ITEM-CUST_FIELD38[1]", "45.00"}})
+            End Using
+            ' The job card polls the portal every five seconds and then takes the part.
+            Dim Lines As String = ""
+            For i = 1 To 60
+                Pump(250)
+                Lines = Items(J)
+                If Lines.Contains("J24-NAV-PAD") Then Exit For
+            Next
+            Done(J)
+            Assert.Contains("J24-NAV-PAD", Lines)
+            Assert.Equal("Brake pad set|J24NAVSKU1", CStr(Scalar("SELECT CONCAT_WS('|', Part, SKU) FROM Parts WHERE PartNumber = 'J24-NAV-PAD'")))
+        Finally
+            Ui(Sub()
+                   SetIniVal("Navigator", "NavEnable", "0")
+                   GetControlVariables()
+               End Sub)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ClosedJobIsReopenedThenDeleted()
         Dim PID = NewPart("J24-REOPEN", 40, 3)
         Dim JID = ClosedCashSale(PID)
