@@ -108,11 +108,7 @@ Partial Public Class JobCardForm : Inherits MyBaseFormClass
     Private NotesMenu As New ContextMenuStrip
     Private NavMenu As New ContextMenuStrip
     Private TheAltPartID As Integer
-    ''' <summary>
-    ''' EzyParts is Nothing until a list is assigned, so calling Add or reading Count before then
-    ''' throws a NullReferenceException.
-    ''' </summary>
-    Private EzyParts As List(Of UtilModule.EzyItemDetailsType)
+    Private EzyParts As New List(Of UtilModule.EzyItemDetailsType)
     ''' <summary>
     ''' The spell checker is not WithEvents either, so its events reach code only through
     ''' AddHandler.
