@@ -575,6 +575,62 @@ Public Class JobCardTests2
     End Sub
 
     <Fact>
+    Public Sub EzyPartsQuoteIsImportedIntoTheJob()
+        ' The EzyParts stand-in knows this site and has the part in its catalogue.
+        Dim Dir = "/var/lib/automation-stubs/ezyparts"
+        Directory.CreateDirectory(Dir)
+        File.AppendAllText(Path.Combine(Dir, "accounts.txt"), vbLf & "J24EZY" & vbTab & "J24TERM" & vbLf)
+        File.AppendAllText(Path.Combine(Dir, "catalogue.txt"), vbLf & String.Join(vbTab, "J24EZYSKU", "J24-EZY-FILTER", "Oil filter jobs24", "Filters", "Ryco", "", "EA", "8.00", "15.00") & vbLf)
+        ' EzyParts turned on, with its settings, as site settings save them.
+        Ui(Sub()
+               SetIniVal("EzyParts", "EzySitecode", "J24EZY")
+               SetIniVal("EzyParts", "EzyServer", "ezyparts.example")
+               SetIniVal("EzyParts", "EzyTerminalID", "")
+               SetIniVal("EzyParts", "EzyEnable", "1")
+               GetControlVariables()
+           End Sub)
+        Try
+            Dim CID = NewClient("J24 Ezy Co")
+            Dim VID = NewVehicle(CID, "J24EZY")
+            Answer(Click("OK"), Click("Client"))
+            Ui(Sub() MainOption("Vehicle invoice"))
+            Pick(CID)
+            Pick(VID)
+            Dim J = Opened(Of JobCardForm)()
+            ' Incomplete settings are refused with the code's own message.
+            Dim Before = Seen.Count
+            Ui(Sub() J.EzyBut.PerformClick())
+            Assert.Contains("Your EzyParts settings are incomplete.", String.Join(vbLf, Seen.Skip(Before)))
+            Ui(Sub()
+                   SetIniVal("EzyParts", "EzyTerminalID", "J24TERM")
+                   GetControlVariables()
+                   J.EzyBut.PerformClick()
+               End Sub)
+            ' The user builds the quote in EzyParts (in the browser) and finalises it.
+            Dim Request = Directory.GetFiles(Path.Combine(Dir, "requests")).Select(Function(f) New With {.F = f, .T = File.ReadAllText(f)}).
+                Where(Function(s) s.T.Contains("J24EZY") AndAlso s.T.Contains("Open")).OrderBy(Function(s) File.GetLastWriteTimeUtc(s.F)).Last()
+            Using W As New Net.WebClient()
+                W.UploadValues("http://ezyparts.example/OconneX/quote.aspx?RequestID=" & Path.GetFileNameWithoutExtension(Request.F),
+                               New Specialized.NameValueCollection From {{"qty_J24EZYSKU", "1"}})
+            End Using
+            Dim Lines As String = ""
+            For i = 1 To 60
+                Pump(250)
+                Lines = Items(J)
+                If Lines.Contains("J24-EZY-FILTER") Then Exit For
+            Next
+            Done(J)
+            Assert.Contains("J24-EZY-FILTER", Lines)
+            Assert.Equal("Oil filter jobs24", CStr(Scalar("SELECT Part FROM Parts WHERE PartNumber = 'J24-EZY-FILTER'")))
+        Finally
+            Ui(Sub()
+                   SetIniVal("EzyParts", "EzyEnable", "0")
+                   GetControlVariables()
+               End Sub)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ClosedJobIsReopenedThenDeleted()
         Dim PID = NewPart("J24-REOPEN", 40, 3)
         Dim JID = ClosedCashSale(PID)
