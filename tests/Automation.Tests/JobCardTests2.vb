@@ -498,28 +498,39 @@ Public Class JobCardTests2
     <Fact>
     Public Sub ServiceInspectionOfTheJobOpens()
         Dim CID = NewClient("J24 Inspected Co")
-        Ui(Sub() MainOption("Charge invoice"))
+        Dim VID = NewVehicle(CID, "J24SI")
+        Answer(Click("OK"), Click("Client"))
+        Ui(Sub() MainOption("Vehicle invoice"))
         Pick(CID)
+        Pick(VID)
         Dim J = Opened(Of JobCardForm)()
         Ui(Sub() J.SaveBut.PerformClick())
         Dim JID = Ui(Function() CInt(J.JobID.Text))
-        ' With no inspection yet, one is made through Navigator or PRO link; both are off in the
-        ' INI, so agreeing opens nothing.
-        Answer(Click("Yes"))
-        Ui(Sub() J.SIBut.PerformClick())
-        Assert.Null(Opened(Of InspectionForm)())
+        ' Inspections go through Navigator or PRO link: with both off in the INI the button is not shown.
+        Assert.False(Ui(Function() J.SIBut.Visible))
         Done(J)
-        ' An inspection on the job (as a Navigator link leaves it) opens in its window.
+        ' An inspection on the job (as a Navigator link leaves it), with Navigator on.
         Execute("INSERT INTO Inspections (InspectionName, FurtherNotes) VALUES ('J24 logbook 60000', 'Rear tyres at 3mm')")
         Execute("UPDATE Jobs SET InspectionID = (SELECT MAX(InspectionID) FROM Inspections) WHERE JobID = @p0", JID)
-        Ui(Sub() DoJobCard(JID))
-        Dim J2 = Opened(Of JobCardForm)()
-        Ui(Sub() J2.SIBut.PerformClick())
-        Dim I = Opened(Of InspectionForm)()
-        Assert.True(I IsNot Nothing, Ui(Function() J2.InspectionID.Text & "/" & J2.JobID.Text) & String.Join(vbLf, Seen))
-        Assert.Equal("J24 logbook 60000|Rear tyres at 3mm", Ui(Function() I.InspectionName.Text & "|" & I.FurtherNotes.Text))
-        Done(I)
-        Done(J2)
+        Ui(Sub()
+               SetIniVal("Navigator", "NavEnable", "1")
+               GetControlVariables()
+           End Sub)
+        Try
+            Ui(Sub() DoJobCard(JID))
+            Dim J2 = Opened(Of JobCardForm)()
+            Ui(Sub() J2.SIBut.PerformClick())
+            Dim I = Opened(Of InspectionForm)()
+            Assert.True(I IsNot Nothing, String.Join(vbLf, Seen))
+            Assert.Equal("J24 logbook 60000|Rear tyres at 3mm", Ui(Function() I.InspectionName.Text & "|" & I.FurtherNotes.Text))
+            Done(I)
+            Done(J2)
+        Finally
+            Ui(Sub()
+                   SetIniVal("Navigator", "NavEnable", "0")
+                   GetControlVariables()
+               End Sub)
+        End Try
     End Sub
 
     <Fact>
