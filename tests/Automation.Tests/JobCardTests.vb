@@ -59,9 +59,9 @@ Public Class JobCardTests
         Return R
     End Function
 
-    ''' <summary>The site's own email address, as site settings save it, without which nothing is emailed.</summary>
-    Friend Shared Sub SiteEmailSet()
-        Execute("UPDATE Control SET Email = 'workshop-jobs24@example.com'")
+    ''' <summary>The site's own email address, as site settings save it, without which nothing is emailed ("" clears it).</summary>
+    Friend Shared Sub SiteEmailSet(Optional Email As String = "workshop-jobs24@example.com")
+        Execute("UPDATE Control SET Email = @p0", Email)
         Ui(Sub() GetControlVariables())
     End Sub
 
@@ -223,55 +223,64 @@ Public Class JobCardTests
     <Fact>
     Public Sub EstimateIsEmailedAsAPdf()
         SiteEmailSet()
-        Dim Address = "estimate-" & Guid.NewGuid().ToString("N") & "@jobs24.example"
-        Dim CID = NewClient("J24 Emailed Co", Address)
-        Dim VID = NewVehicle(CID, "J24EML")
-        Dim SID = NewService("J24EMAIL", 250)
-        Ui(Sub() MainOption("Create estimate"))
-        Pick(CID)
-        Pick(VID)
-        Dim J = Opened(Of JobCardForm)()
-        Ui(Sub() J.ServiceBut.PerformClick())
-        Pick(SID)
-        Dim Before = Seen.Count
-        Answer(Click("OK"))
-        Ui(Sub() J.EmailBut.PerformClick())
-        Dim JID = Ui(Function() CInt(J.JobID.Text))
-        Done(J)
-        Assert.Contains("Estimate " & JID & " emailed successfully.", String.Join(vbLf, Seen.Skip(Before)))
-        Dim Eml = MailTo(Address)
-        Assert.Contains("Estimate " & JID & " from ", Eml)
-        Dim Text = AttachedPdfText(Eml)
-        Assert.Contains("InvNo: " & JID, Text)
-        Assert.Contains("TotalInc: 275.00", Text)
-        ' The job is flagged as emailed.
-        Assert.Equal(1, CInt(Scalar("SELECT EmailFlag FROM Jobs WHERE JobID = @p0", JID)))
+        Try
+            Dim Address = "estimate-" & Guid.NewGuid().ToString("N") & "@jobs24.example"
+            Dim CID = NewClient("J24 Emailed Co", Address)
+            Dim VID = NewVehicle(CID, "J24EML")
+            Dim SID = NewService("J24EMAIL", 250)
+            Ui(Sub() MainOption("Create estimate"))
+            Pick(CID)
+            Pick(VID)
+            Dim J = Opened(Of JobCardForm)()
+            Ui(Sub() J.ServiceBut.PerformClick())
+            Pick(SID)
+            Dim Before = Seen.Count
+            Answer(Click("OK"))
+            Ui(Sub() J.EmailBut.PerformClick())
+            Dim JID = Ui(Function() CInt(J.JobID.Text))
+            Done(J)
+            Assert.Contains("Estimate " & JID & " emailed successfully.", String.Join(vbLf, Seen.Skip(Before)))
+            Dim Eml = MailTo(Address)
+            Assert.Contains("Estimate " & JID & " from ", Eml)
+            Dim Text = AttachedPdfText(Eml)
+            Assert.Contains("InvNo: " & JID, Text)
+            Assert.Contains("TotalInc: 275.00", Text)
+            ' The job is flagged as emailed.
+            Assert.Equal(1, CInt(Scalar("SELECT EmailFlag FROM Jobs WHERE JobID = @p0", JID)))
+        Finally
+            SiteEmailSet("")
+        End Try
     End Sub
 
     <Fact>
     Public Sub SmsFromAJobReachesTheGatewayAndIsLogged()
-        ' SMS turned on in site settings.
+        ' SMS turned on in site settings (and off again after).
         Execute("UPDATE Control SET SMS = 1")
         Ui(Sub() GetControlVariables())
-        Dim Mobile = "04" & (DateTime.Now.Ticks Mod 100000000).ToString("00000000")
-        Dim CID = NewClient("J24 Texted Co", "", Mobile)
-        Ui(Sub() MainOption("Charge invoice"))
-        Pick(CID)
-        Dim J = Opened(Of JobCardForm)()
-        Ui(Sub() J.SMSBut.PerformClick())
-        Dim S = Opened(Of SendSMSForm)()
-        Assert.True(S IsNot Nothing, String.Join(vbLf, Seen))
-        Assert.Equal(Mobile, Ui(Function() S.Number.Text))
-        Dim Before = Seen.Count
-        Ui(Sub()
-               S.Message.Text = "Your car is ready, jobs24 " & Mobile
-               S.OKBut.PerformClick()
-           End Sub)
-        Done(J)
-        Assert.Contains("SMS sent.", String.Join(vbLf, Seen.Skip(Before)))
-        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM SMSLog WHERE ClientID = @p0 AND Mobile = @p1", CID, Mobile)))
-        Dim Sent = IO.Directory.GetFiles("/var/lib/automation-stubs/sms/sent").Select(Function(f) File.ReadAllText(f)).Where(Function(t) t.Contains("Your car is ready, jobs24 " & Mobile))
-        Assert.Single(Sent)
+        Try
+            Dim Mobile = "04" & (DateTime.Now.Ticks Mod 100000000).ToString("00000000")
+            Dim CID = NewClient("J24 Texted Co", "", Mobile)
+            Ui(Sub() MainOption("Charge invoice"))
+            Pick(CID)
+            Dim J = Opened(Of JobCardForm)()
+            Ui(Sub() J.SMSBut.PerformClick())
+            Dim S = Opened(Of SendSMSForm)()
+            Assert.True(S IsNot Nothing, String.Join(vbLf, Seen))
+            Assert.Equal(Mobile, Ui(Function() S.Number.Text))
+            Dim Before = Seen.Count
+            Ui(Sub()
+                   S.Message.Text = "Your car is ready, jobs24 " & Mobile
+                   S.OKBut.PerformClick()
+               End Sub)
+            Done(J)
+            Assert.Contains("SMS sent.", String.Join(vbLf, Seen.Skip(Before)))
+            Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM SMSLog WHERE ClientID = @p0 AND Mobile = @p1", CID, Mobile)))
+            Dim Sent = IO.Directory.GetFiles("/var/lib/automation-stubs/sms/sent").Select(Function(f) File.ReadAllText(f)).Where(Function(t) t.Contains("Your car is ready, jobs24 " & Mobile))
+            Assert.Single(Sent)
+        Finally
+            Execute("UPDATE Control SET SMS = 0")
+            Ui(Sub() GetControlVariables())
+        End Try
     End Sub
 
     <Fact>
@@ -304,40 +313,44 @@ Public Class JobCardTests
     <Fact>
     Public Sub ClosedChargeInvoiceIsEmailedAndWrittenForThePos()
         SiteEmailSet()
-        ' The POS interface on, writing to this folder (site settings).
-        Dim PosDir = Path.Combine(Path.GetTempPath(), "jobs24-pos-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(PosDir)
-        Ui(Sub()
-               SetIniVal("POS", "Enabled", "1")
-               SetIniVal("POS", "Folder", PosDir & "\")
-           End Sub)
-        Dim Address = "invoice-" & Guid.NewGuid().ToString("N") & "@jobs24.example"
-        Dim CID = NewClient("J24 Invoiced Co", Address)
-        Dim PID = NewPart("J24-CLOSE", 50, 3)
-        Ui(Sub() MainOption("Charge invoice"))
-        Pick(CID)
-        Dim J = Opened(Of JobCardForm)()
-        Ui(Sub() J.PartBut.PerformClick())
-        Pick(PID)
-        Ui(Sub() J.CloseJobBut.PerformClick())
-        Dim C = Opened(Of JobCloseForm)()
-        Dim JID = Ui(Function() CInt(C.JobID.Text))
-        Answer(Click("OK"))
-        Ui(Sub()
-               C.EmailInvoice.Checked = True
-               C.OKBut.PerformClick()
-           End Sub)
-        Ui(Sub() SetIniVal("POS", "Enabled", "0"))
-        Done(J)
+        Try
+            ' The POS interface on, writing to this folder (site settings).
+            Dim PosDir = Path.Combine(Path.GetTempPath(), "jobs24-pos-" & Guid.NewGuid().ToString("N"))
+            Directory.CreateDirectory(PosDir)
+            Ui(Sub()
+                   SetIniVal("POS", "Enabled", "1")
+                   SetIniVal("POS", "Folder", PosDir & "\")
+               End Sub)
+            Dim Address = "invoice-" & Guid.NewGuid().ToString("N") & "@jobs24.example"
+            Dim CID = NewClient("J24 Invoiced Co", Address)
+            Dim PID = NewPart("J24-CLOSE", 50, 3)
+            Ui(Sub() MainOption("Charge invoice"))
+            Pick(CID)
+            Dim J = Opened(Of JobCardForm)()
+            Ui(Sub() J.PartBut.PerformClick())
+            Pick(PID)
+            Ui(Sub() J.CloseJobBut.PerformClick())
+            Dim C = Opened(Of JobCloseForm)()
+            Dim JID = Ui(Function() CInt(C.JobID.Text))
+            Answer(Click("OK"))
+            Ui(Sub()
+                   C.EmailInvoice.Checked = True
+                   C.OKBut.PerformClick()
+               End Sub)
+            Ui(Sub() SetIniVal("POS", "Enabled", "0"))
+            Done(J)
 
-        ' A charge invoice is owed by the client (a debit account holds its amounts negated).
-        Assert.Equal(-55D, CDec(Scalar("SELECT TransAmount FROM Transactions INNER JOIN Accounts ON TransAccID = AccountID WHERE TransactionID = (SELECT TransactionID FROM Jobs WHERE JobID = @p0 AND ClosedDate > 0) AND FullAccount = 'Accounts Receivable'", JID)))
-        Dim Eml = MailTo(Address)
-        Assert.Contains("Invoice " & JID & " from ", Eml)
-        Assert.Contains("TotalInc: 55.00", AttachedPdfText(Eml))
-        Dim Pos = Directory.GetFiles(PosDir, "SR_*.txt")
-        Assert.Single(Pos)
-        Assert.StartsWith(Pad(JID.ToString, 10) & "1", File.ReadAllText(Pos(0)))
+            ' A charge invoice is owed by the client (a debit account holds its amounts negated).
+            Assert.Equal(-55D, CDec(Scalar("SELECT TransAmount FROM Transactions INNER JOIN Accounts ON TransAccID = AccountID WHERE TransactionID = (SELECT TransactionID FROM Jobs WHERE JobID = @p0 AND ClosedDate > 0) AND FullAccount = 'Accounts Receivable'", JID)))
+            Dim Eml = MailTo(Address)
+            Assert.Contains("Invoice " & JID & " from ", Eml)
+            Assert.Contains("TotalInc: 55.00", AttachedPdfText(Eml))
+            Dim Pos = Directory.GetFiles(PosDir, "SR_*.txt")
+            Assert.Single(Pos)
+            Assert.StartsWith(Pad(JID.ToString, 10) & "1", File.ReadAllText(Pos(0)))
+        Finally
+            SiteEmailSet("")
+        End Try
     End Sub
 
     <Fact>

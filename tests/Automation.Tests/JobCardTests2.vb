@@ -533,13 +533,18 @@ Public Class JobCardTests2
         End Try
     End Sub
 
+    ''' <summary>Adds a line to a stand-in server's data file, once.</summary>
+    Private Shared Sub StubLine(FileName As String, Line As String)
+        If Not File.Exists(FileName) OrElse Not File.ReadAllLines(FileName).Contains(Line) Then File.AppendAllText(FileName, vbLf & Line & vbLf)
+    End Sub
+
     <Fact>
     Public Sub NavigatorQuoteIsImportedIntoTheJob()
         ' Navigator turned on in site settings, with this site's portal login (which the portal
         ' stand-in knows).
         Dim Dir = "/var/lib/automation-stubs/navlink"
         Directory.CreateDirectory(Dir)
-        File.AppendAllText(Path.Combine(Dir, "accounts.txt"), vbLf & "J24SITE" & vbTab & "jobs24" & vbTab & "pw-jobs24" & vbLf)
+        StubLine(Path.Combine(Dir, "accounts.txt"), "J24SITE" & vbTab & "jobs24" & vbTab & "pw-jobs24")
         Ui(Sub()
                SetIniVal("Navigator", "NavEnable", "1")
                SetIniVal("Navigator", "NavSitecode", "J24SITE")
@@ -590,8 +595,8 @@ Public Class JobCardTests2
         ' The EzyParts stand-in knows this site and has the part in its catalogue.
         Dim Dir = "/var/lib/automation-stubs/ezyparts"
         Directory.CreateDirectory(Dir)
-        File.AppendAllText(Path.Combine(Dir, "accounts.txt"), vbLf & "J24EZY" & vbTab & "J24TERM" & vbLf)
-        File.AppendAllText(Path.Combine(Dir, "catalogue.txt"), vbLf & String.Join(vbTab, "J24EZYSKU", "J24-EZY-FILTER", "Oil filter jobs24", "Filters", "Ryco", "", "EA", "8.00", "15.00") & vbLf)
+        StubLine(Path.Combine(Dir, "accounts.txt"), "J24EZY" & vbTab & "J24TERM")
+        StubLine(Path.Combine(Dir, "catalogue.txt"), String.Join(vbTab, "J24EZYSKU", "J24-EZY-FILTER", "Oil filter jobs24", "Filters", "Ryco", "", "EA", "8.00", "15.00"))
         ' EzyParts turned on, with its settings, as site settings save them.
         Ui(Sub()
                SetIniVal("EzyParts", "EzySitecode", "J24EZY")
