@@ -208,6 +208,10 @@ Partial Public Class PartDetailsForm
         End If
     End Sub
 
+    Private Sub AdjGrid_CellDoubleClick(sender As Object, e As iGCellDoubleClickEventArgs) Handles AdjGrid.CellDoubleClick
+        DoUndoAdj()
+    End Sub
+
     Private Sub AltPart_TextChanged(sender As Object, e As EventArgs) Handles AltPart.TextChanged
 
     End Sub

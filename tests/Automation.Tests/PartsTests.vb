@@ -1,0 +1,178 @@
+<Collection("Program")>
+Public Class PartsTests
+    <Fact>
+    Public Sub ANewPartFromThePartsListIsSaved()
+        Ui(Sub() MainOption("Parts"))
+        Dim PL = Opened(Of PicklistForm)()
+        Ui(Sub() PL.NewBut.PerformClick())
+        Dim F = Opened(Of PartDetailsForm)()
+        Ui(Sub()
+               F.PartType.Text = "Inventory"
+               F.Part.Text = "Oil filter 25"
+               F.PartNumber.Text = "OF-J25"
+               F.Cost.Text = "10.00"
+               F.Price1.Text = "22.00"
+           End Sub)
+        PickIn(Sub() F.SelectAccountBut.PerformClick(), 9)
+        Dim N = Seen.Count
+        Ui(Sub() F.OKBut.PerformClick())
+        Assert.True(Seen.Count = N, String.Join(vbLf, Seen.Skip(N)))
+        Assert.False(Ui(Function() F.Visible))
+        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM Parts WHERE PartNumber = 'OF-J25' AND PartType = 'Inventory'")))
+        Ui(Sub() PL.Close())
+    End Sub
+
+    ''' <summary>A part row of this type and number; returns its ID.</summary>
+    Friend Shared Function NewPart(PartNumber As String, Optional PartType As String = "Inventory", Optional Qty As Double = 0, Optional Cost As Decimal = 0) As Integer
+        Execute("INSERT INTO Parts (Part, PartNumber, PartType, Quantity, Cost, TotalValue, Price1, TaxCodeID, AccountID, COGSAccountID, Units) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, 1, 9, 12, 'each')",
+                "Part " & PartNumber, PartNumber, PartType, Qty, Cost, Cost * CDec(Qty), Cost * 2)
+        Return CInt(Scalar("SELECT MAX(PartID) FROM Parts WHERE PartNumber = @p0", PartNumber))
+    End Function
+
+    ''' <summary>Opens the part from the parts list as its user does: search, choose, Edit.</summary>
+    Friend Shared Function OpenPart(ID As Integer, Optional Mode As String = "Parts") As PartDetailsForm
+        Ui(Sub() MainOption(Mode))
+        Dim PL = Opened(Of PicklistForm)()
+        Ui(Sub()
+               PL.HighlightRecord(ID, False)
+               PL.EditBut.PerformClick()
+               PL.Close()
+           End Sub)
+        Dim F = Opened(Of PartDetailsForm)()
+        Assert.Equal(ID.ToString, Ui(Function() F.PartID.Text))
+        Return F
+    End Function
+
+    <Fact>
+    Public Sub APartShowsItsPurchaseOrderSalesAndAllocationHistory()
+        Dim PID = NewPart("HIST-J25")
+        Execute("INSERT INTO Suppliers (Supplier) VALUES ('Histo Supplies 25')")
+        Dim SID = CInt(Scalar("SELECT MAX(SupplierID) FROM Suppliers"))
+        Dim Today = GetMyDateFromDate(Date.Today)
+        For Each T In {"B", "P"}
+            Execute("INSERT INTO POs (SupplierID, PODate, PORef, POType) VALUES (@p0, @p1, @p2, @p3)", SID, Today, "REF-" & T & "25", T)
+            Execute("INSERT INTO POItems (POID, PartID, Qty) VALUES (@p0, @p1, @p2)", CInt(Scalar("SELECT MAX(POID) FROM POs")), PID, If(T = "B", 5, 3))
+        Next
+        Execute("INSERT INTO Jobs (JobType, OpenedDate, ClosedDate) VALUES ('Invoice', @p0, @p0)", Today)
+        Dim Sold = CInt(Scalar("SELECT MAX(JobID) FROM Jobs"))
+        Execute("INSERT INTO JobItems (JobID, PartID, Qty, TotalInc) VALUES (@p0, @p1, 2, 44)", Sold, PID)
+        Execute("INSERT INTO Jobs (JobType, OpenedDate, ClosedDate) VALUES ('Invoice', @p0, 0)", Today)
+        Dim Open = CInt(Scalar("SELECT MAX(JobID) FROM Jobs"))
+        Execute("INSERT INTO JobItems (JobID, PartID, Qty) VALUES (@p0, @p1, 1)", Open, PID)
+
+        Dim F = OpenPart(PID)
+        Ui(Sub() F.PartTab.SelectedTab = F.PurchasingTab)
+        Assert.Equal({"REF-B25|Histo Supplies 25|5"}, ClientTests.GridTexts(F.PurchaseGrid).Select(Function(t) String.Join("|", t.Split("|"c).Skip(2).Take(3))))
+        Ui(Sub() F.PartTab.SelectedTab = F.OrdersTab)
+        Assert.Equal({"REF-P25|Histo Supplies 25|3"}, ClientTests.GridTexts(F.OrderGrid).Select(Function(t) String.Join("|", t.Split("|"c).Skip(2).Take(3))))
+        Ui(Sub() F.PartTab.SelectedTab = F.SalesTab)
+        Assert.Equal({Sold.ToString}, ClientTests.GridTexts(F.LastSalesGrid).Select(Function(t) t.Split("|"c)(0)))
+        Ui(Sub() F.PartTab.SelectedTab = F.AllocationsTab)
+        Assert.Equal({Open.ToString}, ClientTests.GridTexts(F.AllocGrid).Select(Function(t) t.Split("|"c)(0)))
+        Ui(Sub() F.Close())
+    End Sub
+
+    <Fact>
+    Public Sub AnAdjustmentFromThePartWindowChangesTheStockAndItsDeleteUndoesIt()
+        Dim PID = NewPart("ADJ-J25", "Inventory", 5, 4D)
+        Dim F = OpenPart(PID)
+        Ui(Sub() F.AdjustBut.PerformClick())
+        Dim A = Opened(Of InvAdjustForm)()
+        Ui(Sub()
+               A.NewQuantity.Text = "8"
+               A.DoInvCalc(1)
+               A.Who.Text = "Tester"
+               A.Why.Text = "Found three"
+               A.OKBut.PerformClick()
+           End Sub)
+        Assert.Equal("8|32.00", Scalar("SELECT CONCAT(Quantity, '|', TotalValue) FROM Parts WHERE PartID = @p0", PID))
+        Assert.Equal("3|12.00", Scalar("SELECT CONCAT(Qty, '|', Value) FROM Adjustments WHERE PartID = @p0 AND Why = 'Found three'", PID))
+        Assert.Equal("8", Ui(Function() F.ShowQuantity.Text))
+
+        Ui(Sub() F.PartTab.SelectedTab = F.AdjustmentsTab)
+        Assert.Single(ClientTests.GridTexts(F.AdjGrid), Function(t) t.Contains("Tester - Found three"))
+        Answer(Click("Yes"))
+        ClientTests.DoubleClickCell(F.AdjGrid, 0, 2)
+        Assert.Equal("5|20.00", Scalar("SELECT CONCAT(Quantity, '|', TotalValue) FROM Parts WHERE PartID = @p0", PID))
+        Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM Adjustments WHERE PartID = @p0", PID)))
+        Ui(Sub() F.Close())
+    End Sub
+
+    <Fact>
+    Public Sub AnAdjustmentWithNoQuantityIsRefused()
+        Dim PID = NewPart("NOQ-J25", "Inventory", 2, 3D)
+        Dim F = OpenPart(PID)
+        Ui(Sub() F.AdjustBut.PerformClick())
+        Dim A = Opened(Of InvAdjustForm)()
+        Ui(Sub()
+               A.NewQuantity.Text = ""
+               A.Who.Text = "Tester"
+               A.Why.Text = "Lost count"
+               A.OKBut.PerformClick()
+           End Sub)
+        Assert.Contains("Invalid new quantity on hand.", Seen.Last())
+        Assert.True(Ui(Function() A.Visible))
+        Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM Adjustments WHERE PartID = @p0", PID)))
+        Ui(Sub()
+               A.Close()
+               F.Close()
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ARebuildTakesItsPartsFromStockWhenClosed()
+        Dim Comp = NewPart("COMP-J25", "Inventory", 4, 10D)
+        Ui(Sub() MainOption("Parts"))
+        Dim PL = Opened(Of PicklistForm)()
+        Ui(Sub() PL.NewBut.PerformClick())
+        Dim F = Opened(Of PartDetailsForm)()
+        Ui(Sub()
+               F.PartType.Text = "Rebuild"
+               F.Part.Text = "Rebuilt pump 25"
+               F.PartNumber.Text = "RB-J25"
+               PL.Close()
+           End Sub)
+        PickIn(Sub() F.SelectAccountBut.PerformClick(), 9)
+        Ui(Sub() F.AddPartBut.PerformClick())
+        Dim Pick = Opened(Of PicklistForm)()
+        Ui(Sub()
+               Pick.HighlightRecord(Comp, True)
+               Pick.OKBut.PerformClick()
+           End Sub)
+        Assert.Contains(ClientTests.GridTexts(F.RebuildGrid), Function(t) t.Contains("COMP-J25"))
+        Answer(Click("Yes"))
+        Ui(Sub() F.CloseBut.PerformClick())
+        Dim RB = CInt(Scalar("SELECT PartID FROM Parts WHERE PartNumber = 'RB-J25' AND PartType = 'Rebuild'"))
+        Assert.Equal(3.0, CDbl(Scalar("SELECT Quantity FROM Parts WHERE PartID = @p0", Comp)))
+        Assert.Equal(1.0, CDbl(Scalar("SELECT Quantity FROM Parts WHERE PartID = @p0", RB)))
+        Dim Job = CInt(Scalar("SELECT RebuildJobID FROM Parts WHERE PartID = @p0", RB))
+        Assert.NotEqual(0L, CLng(Scalar("SELECT ClosedDate FROM Jobs WHERE JobID = @p0 AND JobType = 'Rebuild'", Job)))
+        Ui(Sub() F.Close())
+    End Sub
+
+    <Fact>
+    Public Sub ThePriceCalculatorSetsAPriceFromItsMargin()
+        Dim PID = NewPart("CALC-J25", "Inventory", 0, 60D)
+        Dim F = OpenPart(PID)
+        Ui(Sub() F.CalcPricesBut.PerformClick())
+        Dim C = Opened(Of PriceCalcForm)()
+        Ui(Sub()
+               C.GPPer1.Text = "40"
+               C.DoCalc(C.GPPer1)
+               C.OKBut.PerformClick()
+           End Sub)
+        Assert.Equal(100D, GetCurrency(Ui(Function() F.Price1.Text)))
+        Ui(Sub() F.OKBut.PerformClick())
+        Assert.Equal(100D, CDec(Scalar("SELECT Price1 FROM Parts WHERE PartID = @p0", PID)))
+    End Sub
+
+    ''' <summary>Clicks a window's choose button and picks this record in the list it opens, as its user does.</summary>
+    Friend Shared Sub PickIn(ChooseClick As Action, ID As Integer)
+        Ui(ChooseClick)
+        Dim PL = Opened(Of PicklistForm)()
+        Ui(Sub()
+               PL.HighlightRecord(ID, False)
+               PL.OKBut.PerformClick()
+           End Sub)
+    End Sub
+End Class
