@@ -19,7 +19,7 @@ Public Class MyRSClass
     Private Const ModeAddNew As Integer = 2
 
     Public Function FieldExists(Fieldname As String)
-        Return Fields.ContainsKey(Fieldname)
+        Return DT.Columns.Contains(Fieldname)
     End Function
 
     Default Public Property Item(fld As String)
