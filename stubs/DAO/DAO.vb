@@ -193,6 +193,15 @@ Namespace DAO
             Return Convert.ToString(Value)
         End Function
 
+        ''' <summary>A Field compared with a value compares its Value (the program compares the Fields it copied
+        ''' into a MyRSClass row with 0 and "").</summary>
+        Public Shared Operator =(a As Field, b As Object) As Boolean
+            Return Microsoft.VisualBasic.CompilerServices.Operators.ConditionalCompareObjectEqual(a.Value, b, False)
+        End Operator
+        Public Shared Operator <>(a As Field, b As Object) As Boolean
+            Return Not a = b
+        End Operator
+
         Public Function GetTypeCode() As TypeCode Implements IConvertible.GetTypeCode
             Return Convert.GetTypeCode(Value)
         End Function
