@@ -22,6 +22,94 @@ Public Class PartsTests
         Ui(Sub() PL.Close())
     End Sub
 
+    ''' <summary>The IDs of the rows that the list shows (column 0 holds the record ID).</summary>
+    Friend Shared Function ShownIDs(PL As PicklistForm) As List(Of Integer)
+        Return Ui(Function() Enumerable.Range(0, PL.TheGrid.Rows.Count).Where(Function(r) PL.TheGrid.Rows(r).Visible).Select(Function(r) CInt(PL.TheGrid.CellValues(r, 0))).ToList())
+    End Function
+
+    <Fact>
+    Public Sub TheBuyInsListShowsBuyInsAndTheOtherItemsListMakesOtherItems()
+        Dim BuyIn = NewPart("BI-J25", "Buy-In")
+        Dim Inv = NewPart("INV-J25", "Inventory")
+        Ui(Sub() MainOption("Buy-ins"))
+        Dim PL = Opened(Of PicklistForm)()
+        Assert.Contains(BuyIn, ShownIDs(PL))
+        Assert.DoesNotContain(Inv, ShownIDs(PL))
+        Ui(Sub() PL.Close())
+
+        Ui(Sub() MainOption("Other items"))
+        PL = Opened(Of PicklistForm)()
+        Ui(Sub() PL.NewBut.PerformClick())
+        Dim F = Opened(Of PartDetailsForm)()
+        Assert.Equal("Other", Ui(Function() F.PartType.Text))
+        Ui(Sub() F.Part.Text = "Freight 25")
+        PickIn(Sub() F.SelectAccountBut.PerformClick(), 12)
+        Ui(Sub() F.OKBut.PerformClick())
+        Dim ID = CInt(Scalar("SELECT PartID FROM Parts WHERE Part = 'Freight 25' AND PartType = 'Other' AND AccountID = 12"))
+        Assert.Contains(ID, ShownIDs(PL))
+        Ui(Sub() PL.Close())
+    End Sub
+
+    <Fact>
+    Public Sub TheInventoryListShowsStockBelowItsMinimumAndOpensIt()
+        Dim Low = NewPart("LOW-J25", "Inventory", 1, 5D)
+        Execute("UPDATE Parts SET MinimumStock = 4 WHERE PartID = @p0", Low)
+        Dim Full = NewPart("FULL-J25", "Inventory", 9, 5D)
+        Ui(Sub() MainOption("Inventory"))
+        Dim L = Opened(Of InvListForm)()
+        Dim IDs = Function() ClientTests.GridTexts(L.PickGrid).Select(Function(t) CInt(t.Split("|"c)(0))).ToList()
+        Assert.Contains(Full, IDs())
+        Ui(Sub() L.TypeCombo.SelectedIndex = 1)
+        Pump(1500)
+        Assert.Contains(Low, IDs())
+        Assert.DoesNotContain(Full, IDs())
+        Dim Row = IDs().IndexOf(Low)
+        ClientTests.DoubleClickCell(L.PickGrid, Row, 3)
+        Dim F = Opened(Of PartDetailsForm)()
+        Assert.Equal(Low.ToString, Ui(Function() F.PartID.Text))
+        Ui(Sub()
+               F.Close()
+               L.Close()
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PartsExportedToAFileAreImportedBack()
+        Execute("INSERT INTO Categories (Category, FullCategory, AppliesTo) VALUES ('Filters 25', 'Filters 25', 'Parts')")
+        Dim Cat = CInt(Scalar("SELECT MAX(CategoryID) FROM Categories"))
+        Execute("INSERT INTO Locations (Location) VALUES ('Shelf 25')")
+        Dim Loc = CInt(Scalar("SELECT MAX(LocationID) FROM Locations"))
+        Dim PID = NewPart("EXP-J25", "Catalog", 0, 7.5D)
+        Execute("UPDATE Parts SET CategoryID = @p0, LocationID = @p1, Barcode = 'B25' WHERE PartID = @p2", Cat, Loc, PID)
+
+        Ui(Sub() MainOption("Parts && inventory utility"))
+        Dim U = Opened(Of InvUtilForm)()
+        Dim N = Seen.Count
+        Ui(Sub() U.ExportBut.PerformClick())
+        Dim Said = Seen.Last()
+        Assert.True(Said.Contains("Parts export complete."), String.Join(vbLf, Seen.Skip(N)))
+        Dim File = Said.Substring(Said.IndexOf("The export file is: ") + 20).Split("|"c)(0).Trim()
+
+        Execute("DELETE FROM Parts WHERE PartID = @p0", PID)
+        Execute("DELETE FROM Categories WHERE CategoryID = @p0", Cat)
+        Execute("DELETE FROM Locations WHERE LocationID = @p0", Loc)
+        Answer(AnswerFile(File))
+        Ui(Sub() U.ImportBut.PerformClick())
+        Assert.True(Seen.Last().Contains("Parts update complete."), Seen.Last())
+        Assert.Equal("Part EXP-J25|Catalog|7.50|B25|Filters 25|Shelf 25", Scalar("SELECT CONCAT(Part, '|', PartType, '|', Cost, '|', Barcode, '|', FullCategory, '|', Location) FROM (Parts JOIN Categories ON Parts.CategoryID = Categories.CategoryID) JOIN Locations ON Parts.LocationID = Locations.LocationID WHERE PartNumber = 'EXP-J25'"))
+        Ui(Sub() U.Close())
+    End Sub
+
+    ''' <summary>An answer for the open file dialog: types this path as the file name and opens it.</summary>
+    Friend Shared Function AnswerFile(Path As String) As Func(Of Form, Boolean)
+        Return Function(F)
+                   Dim Name = AllControls(F).OfType(Of ComboBox).FirstOrDefault(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+                   If Name Is Nothing Then Return False
+                   Name.Text = Path
+                   Return Click("Open")(F)
+               End Function
+    End Function
+
     ''' <summary>A part row of this type and number; returns its ID.</summary>
     Friend Shared Function NewPart(PartNumber As String, Optional PartType As String = "Inventory", Optional Qty As Double = 0, Optional Cost As Decimal = 0) As Integer
         Execute("INSERT INTO Parts (Part, PartNumber, PartType, Quantity, Cost, TotalValue, Price1, TaxCodeID, AccountID, COGSAccountID, Units) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, 1, 9, 12, 'each')",
