@@ -1123,7 +1123,7 @@ PEerror:
 
     End Sub
 
-    Private Sub SetMinMaxBut_Click()
+    Private Sub SetMinMaxBut_Click() Handles SetMinMaxBut.Click
         If FormReady Then
             FormIsBusy(True)
             SetValueClick()
