@@ -100,6 +100,180 @@ Public Class PartsTests
         Ui(Sub() U.Close())
     End Sub
 
+    ''' <summary>Clicks a window's choose button and ticks these parts in the list it opens, then Select.</summary>
+    Friend Shared Sub PickMany(ChooseClick As Action, ParamArray IDs() As Integer)
+        Ui(ChooseClick)
+        Dim PL = Opened(Of PicklistForm)()
+        Ui(Sub()
+               For Each ID In IDs
+                   PL.HighlightRecord(ID, True)
+               Next
+               PL.OKBut.PerformClick()
+           End Sub)
+    End Sub
+
+    Private Shared Function Utility() As InvUtilForm
+        Ui(Sub() MainOption("Parts && inventory utility"))
+        Return Opened(Of InvUtilForm)()
+    End Function
+
+    <Fact>
+    Public Sub TheUtilityDeletesUnusedCatalogPartsAndConvertsTheRestInOneCategory()
+        Execute("INSERT INTO Categories (Category, FullCategory, AppliesTo) VALUES ('Catalogue 25', 'Catalogue 25', 'Parts')")
+        Dim Cat = CInt(Scalar("SELECT MAX(CategoryID) FROM Categories"))
+        Dim Unused = NewPart("UNUSED-J25", "Catalog")
+        Dim Used = NewPart("USED-J25", "Catalog")
+        Dim Elsewhere = NewPart("ELSE-J25", "Catalog")
+        Execute("UPDATE Parts SET CategoryID = @p0 WHERE PartID IN (@p1, @p2)", Cat, Unused, Used)
+        Execute("INSERT INTO JobItems (JobID, PartID, Qty) VALUES (0, @p0, 1)", Used)
+        Dim U = Utility()
+        PickIn(Sub() U.ChooseCatBut.PerformClick(), Cat)
+        Ui(Sub()
+               U.ApplyCat.Checked = True
+               U.DeleteUnused.Checked = True
+               U.ConvertInv.Checked = True
+           End Sub)
+        Answer(Click("Yes"))
+        Ui(Sub() U.CreateBut.PerformClick())
+        Assert.Contains("1 unused parts deleted." & vbCrLf & vbCrLf & "1 parts converted to inventory.", Seen.Last())
+        Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM Parts WHERE PartID = @p0", Unused)))
+        Assert.Equal("Inventory", Scalar("SELECT PartType FROM Parts WHERE PartID = @p0", Used))
+        Assert.Equal("Catalog", Scalar("SELECT PartType FROM Parts WHERE PartID = @p0", Elsewhere))
+        Ui(Sub() U.Close())
+    End Sub
+
+    <Fact>
+    Public Sub TheUtilityAssignsACategoryAndALocationToChosenParts()
+        Execute("INSERT INTO Categories (Category, FullCategory, AppliesTo) VALUES ('Assigned 25', 'Assigned 25', 'Parts')")
+        Dim Cat = CInt(Scalar("SELECT MAX(CategoryID) FROM Categories"))
+        Execute("INSERT INTO Locations (Location) VALUES ('Bay 25')")
+        Dim Loc = CInt(Scalar("SELECT MAX(LocationID) FROM Locations"))
+        Dim A = NewPart("ASG1-J25", "Catalog")
+        Dim B = NewPart("ASG2-J25", "Inventory")
+        Dim U = Utility()
+        PickIn(Sub() U.AssignBut.PerformClick(), Cat)
+        PickMany(Sub() Return, A, B)
+        Assert.Contains("Category has been assigned to the selected parts.", Seen.Last())
+        PickIn(Sub() U.AssignLocBut.PerformClick(), Loc)
+        PickMany(Sub() Return, A)
+        Assert.Contains("Location has been assigned to the selected parts.", Seen.Last())
+        Assert.Equal($"{Cat}|{Loc}", Scalar("SELECT CONCAT(CategoryID, '|', LocationID) FROM Parts WHERE PartID = @p0", A))
+        Assert.Equal($"{Cat}|0", Scalar("SELECT CONCAT(CategoryID, '|', LocationID) FROM Parts WHERE PartID = @p0", B))
+        Ui(Sub() U.Close())
+    End Sub
+
+    <Fact>
+    Public Sub TheUtilityConvertsHidesAndDeletesChosenPartsButNotStockedOrUsedOnes()
+        Dim A = NewPart("CNV1-J25", "Catalog")
+        Dim B = NewPart("CNV2-J25", "Inventory")
+        Dim Stocked = NewPart("CNV3-J25", "Inventory", 3, 2D)
+        Dim Unused = NewPart("CNV4-J25", "Catalog")
+        Dim Used = NewPart("CNV5-J25", "Catalog")
+        Execute("INSERT INTO POItems (POID, PartID, Qty) VALUES (0, @p0, 1)", Used)
+        Dim U = Utility()
+        Answer(Click("Yes"))
+        PickMany(Sub() U.ConvertInvBut.PerformClick(), A, Stocked)
+        Assert.Contains("1 parts were converted." & vbCrLf & "1 parts were not converted (perhaps they were already inventory).", Seen.Last())
+        Assert.Equal("Inventory", Scalar("SELECT PartType FROM Parts WHERE PartID = @p0", A))
+        Answer(Click("Yes"))
+        PickMany(Sub() U.ConvertBuyBut.PerformClick(), B)
+        Assert.Contains("The selected parts have been converted.", Seen.Last())
+        Assert.Equal("Buy-In", Scalar("SELECT PartType FROM Parts WHERE PartID = @p0", B))
+
+        Answer(Click("Yes"))
+        PickMany(Sub() U.RemoveBut.PerformClick(), A, Stocked)
+        Assert.Contains("1 parts were hidden." & vbCrLf & "1 parts were not hidden due to having a non-zero quantity or value.", Seen.Last())
+        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM Parts WHERE PartID IN (@p0, @p1) AND Hidden <> 0", A, Stocked)))
+        Assert.NotEqual(0L, CLng(Scalar("SELECT Hidden FROM Parts WHERE PartID = @p0", A)))
+
+        Answer(Click("Yes"))
+        PickMany(Sub() U.DeleteBut.PerformClick(), Unused, Used)
+        Assert.Contains("1 parts were deleted." & vbCrLf & "1 parts were not deleted (referenced in the system).", Seen.Last())
+        Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM Parts WHERE PartID = @p0", Unused)))
+        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM Parts WHERE PartID = @p0", Used)))
+        Ui(Sub() U.Close())
+    End Sub
+
+    <Fact>
+    Public Sub TheUtilitySetsMinimumAndMaximumStock()
+        Dim P = NewPart("MINMAX-J25", "Inventory")
+        Dim U = Utility()
+        Ui(Sub()
+               U.MMOption0.Checked = True
+               U.MinBox.Text = "2"
+               U.MaxBox.Text = "2"
+               U.SetMinMaxBut.PerformClick()
+           End Sub)
+        Assert.Contains("Your minimum value is the same as or greater than your maximum value.", Seen.Last())
+        Ui(Sub()
+               U.MaxBox.Text = "6"
+               U.SetMinMaxBut.PerformClick()
+           End Sub)
+        Assert.Contains("Inventory items updated.", Seen.Last())
+        Assert.Equal("2|6", Scalar("SELECT CONCAT(MinimumStock, '|', MaximumStock) FROM Parts WHERE PartID = @p0", P))
+        Ui(Sub() U.Close())
+    End Sub
+
+    <Fact>
+    Public Sub APartsUpdateDownloadedFromTheServerIsImported()
+        Dim Offered = "/var/lib/automation-stubs/partsupdates/jobs25-update.adb"
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(Offered))
+        IO.File.Copy(IO.Path.Combine(Application.StartupPath, "partsupdate", "pub.adb"), Offered, True)
+        Using C As New System.Data.SQLite.SQLiteConnection("Data Source=" & Offered & ";Version=3;")
+            C.Open()
+            Using Cmd As New System.Data.SQLite.SQLiteCommand("INSERT INTO Categories (CategoryID, Category, AppliesTo) VALUES (7, 'Updates 25', 'Parts'); INSERT INTO Parts (PartID, Part, PartNumber, CategoryID, Cost, Price1) VALUES (1, 'Wiper blade 25', 'WB-J25', 7, 4.5, 12)", C)
+                Cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        Try
+            Dim U = Utility()
+            Ui(Sub() U.DownloadBut.PerformClick())
+            Dim L = Opened(Of FileListForm)()
+            Ui(Sub()
+                   L.FileList.SelectedItem = "jobs25-update.adb"
+                   L.OKBut.PerformClick()
+               End Sub)
+            Assert.True(Seen.Last().Contains("Parts update complete."), Seen.Last())
+            Assert.Equal("Wiper blade 25|Catalog|4.50|12.00|Updates 25", Scalar("SELECT CONCAT(Part, '|', PartType, '|', Cost, '|', Price1, '|', FullCategory) FROM Parts JOIN Categories ON Parts.CategoryID = Categories.CategoryID WHERE PartNumber = 'WB-J25'"))
+            Ui(Sub() U.Close())
+        Finally
+            IO.File.Delete(Offered)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheSpecialImportsMakeTheSuppliersParts()
+        Dim Files As New Dictionary(Of String, String) From {
+            {"ARB parts import", "PART NUMBER,DESCRIPTION,GROUP,GROUP DESCRIPTION,,UNIT,PER,DEALER,RRP/VIP,TRADE,STOCKIST,REGIONAL,REG DEALER,REG TRADE,REG STOCKIST,WT(kg),Barcode,code 1,code 2,code 3," & vbCrLf &
+                                 "ARB-J25,Bull Bar 25,G1,Bars 25,,EA,1,1,1,1,1,110,100,90,80,20,BC,,,,"},
+            {"Suzuki parts import", "SZ-J25".PadRight(15) & "Oil Seal 25".PadRight(36) & "".PadRight(10) & "00001995" & "00002990"},
+            {"TJM parts import", "ITEMNUMBER,Base Description,Part Group,Price Structure,Cost Price,Retail Price,Trade Price,Current Stock,Available Stock,Stock On Order,Stock On Pick,Minimum Stock,Maximum Stock,sbdesc,Barcode" & vbCrLf &
+                                 "TJM-J25,Snorkel 25,G,55,40,0,0,0,0,0,0,0,0,S,B"},
+            {"Ironman import", "PRODUCT DESCRIPTION,PRODUCT CODE,RRP,UNIT QTY,DEALER PRICE,TRADE PRICE" & vbCrLf & "Shock 25,IM-J25,100,1,60,70"},
+            {"Yokohama import", "Brand,Cat,YRC Part Code,Description 1,Description 2,,,,,,,,LSI,MSI,ESI,PCR,SUV,TBR,List Price,Cost Price" & vbCrLf &
+                                "YOKOHAMA,TYRES 25,A25,YK-J25,Tyre 25,,,,,,,,0,0,0,0,150,100,0,0"}}
+        Dim U = Utility()
+        For Each F In Files
+            Dim Name = IO.Path.Combine(IO.Path.GetTempPath(), "jobs25-" & F.Key.Replace(" ", "-") & ".csv")
+            IO.File.WriteAllText(Name, F.Value & vbCrLf)
+            Answer(AnswerFile(Name))
+            Ui(Sub()
+                   U.SpecialCombo.Text = F.Key
+                   U.SpecialBut.PerformClick()
+               End Sub)
+            Assert.True(Seen.Last().Contains("1 valid records found.") AndAlso Seen.Last().Contains("1 new parts records created."), F.Key & ": " & Seen.Last())
+            IO.File.Delete(Name)
+        Next
+        Dim Made = Function(PN As String) Scalar("SELECT CONCAT(Part, '|', PartType, '|', Cost, '|', Price1, '|', IFNULL(FullCategory, '')) FROM Parts LEFT JOIN Categories ON Parts.CategoryID = Categories.CategoryID WHERE PartNumber = @p0", PN)
+        Assert.Equal("Bull Bar 25|Catalog|88.00|110.00|Bars 25", Made("ARB-J25"))
+        Assert.Equal("Oil Seal 25|Catalog|19.95|29.90|Suzuki parts", Made("SZ-J25"))
+        Assert.Equal("Snorkel 25|Inventory|40.00|55.00|TJM Parts", Made("TJM-J25"))
+        Assert.Equal("Shock 25|Inventory|110.00|70.00|Ironman", Made("IM-J25"))
+        Assert.Equal("Tyre 25|Inventory|100.00|150.00|YOKOHAMA TYRES 25", Made("YK-J25"))
+        Assert.Equal("Parts - TJM Parts", Scalar("SELECT FullAccount FROM Accounts JOIN Parts ON Parts.AccountID = Accounts.AccountID WHERE PartNumber = 'TJM-J25'"))
+        Ui(Sub() U.Close())
+    End Sub
+
     ''' <summary>An answer for the open file dialog: types this path as the file name and opens it.</summary>
     Friend Shared Function AnswerFile(Path As String) As Func(Of Form, Boolean)
         Return Function(F)
