@@ -1,3 +1,4 @@
+
 <Collection("Program")>
 Public Class PartsTests
     <Fact>
@@ -272,6 +273,70 @@ Public Class PartsTests
         Assert.Equal("Tyre 25|Inventory|100.00|150.00|YOKOHAMA TYRES 25", Made("YK-J25"))
         Assert.Equal("Parts - TJM Parts", Scalar("SELECT FullAccount FROM Accounts JOIN Parts ON Parts.AccountID = Accounts.AccountID WHERE PartNumber = 'TJM-J25'"))
         Ui(Sub() U.Close())
+    End Sub
+
+    <Fact>
+    Public Sub ThePricingUtilitySetsPricesFromCostInOneCategory()
+        Execute("INSERT INTO Categories (Category, FullCategory, AppliesTo) VALUES ('Priced 25', 'Priced 25', 'Parts')")
+        Dim Cat = CInt(Scalar("SELECT MAX(CategoryID) FROM Categories"))
+        Dim Inside = NewPart("PRC1-J25", "Inventory", 0, 10D)
+        Dim Outside = NewPart("PRC2-J25", "Inventory", 0, 10D)
+        Execute("UPDATE Parts SET CategoryID = @p0 WHERE PartID = @p1", Cat, Inside)
+        Ui(Sub() MainOption("Pricing utility"))
+        Dim P = Opened(Of PricingForm)()
+        PickIn(Sub() P.ChangeCatBut.PerformClick(), Cat)
+        Ui(Sub()
+               P.ApplyParts.Checked = True
+               P.ApplyCat.Checked = True
+               P.AdjustCheck0.Checked = True
+               P.ThanWhat0.Text = "Cost price"
+               P.LessMore0.Text = "more than"
+               P.AmountBox0.Text = "50"
+               P.AdjustBut.PerformClick()
+           End Sub)
+        Assert.Contains("1 price fields updated.", Seen.Last())
+        Assert.Equal(15D, CDec(Scalar("SELECT Price1 FROM Parts WHERE PartID = @p0", Inside)))
+        Assert.Equal(20D, CDec(Scalar("SELECT Price1 FROM Parts WHERE PartID = @p0", Outside)))
+        Ui(Sub() P.Close())
+    End Sub
+
+    <Fact>
+    Public Sub AStockTakeIsCountedPrintedAndUpdatesTheInventory()
+        Execute("INSERT INTO Locations (Location) VALUES ('Counted shelf 25')")
+        Dim Loc = CInt(Scalar("SELECT MAX(LocationID) FROM Locations"))
+        Dim PID = NewPart("ST-J25", "Inventory", 5, 2D)
+        Execute("UPDATE Parts SET LocationID = @p0 WHERE PartID = @p1", Loc, PID)
+        Ui(Sub() MainOption("Stock take"))
+        Dim L = Opened(Of StockTakeForm)()
+        Ui(Sub() L.NewBut.PerformClick())
+        Dim N = Opened(Of NewStockTakeForm)()
+        Ui(Sub()
+               N.InventoryCheck.Checked = True
+               N.NoCatCheck.Checked = False
+               N.LocCatOpt2.Checked = True
+           End Sub)
+        PickMany(Sub() N.OKBut.PerformClick(), Loc)
+        Dim F = Opened(Of StockTakeDetailsForm)()
+        Assert.NotNull(F)
+        Assert.Equal({"ST-J25|5"}, ClientTests.GridTexts(F.STGrid).Select(Function(t) String.Join("|", t.Split("|"c)(3), t.Split("|"c)(6))))
+
+        Answer(Click("Yes"))
+        Ui(Sub() F.WorksheetBut.PerformClick())
+        Assert.Contains("ST-J25", ViewerText())
+        Assert.Contains("ST-J25", ReportPdf())
+        Assert.Equal("5", Staged("53_Worksheet").Rows.Cast(Of DataRow).First(Function(r) CStr(r("Item")) = "ST-J25")("OnHand").ToString())
+
+        Ui(Sub() F.STGrid.Cells(0, 7).Value = 7)
+        Answer(Click("Yes"))
+        Ui(Sub() F.UpdateBut.PerformClick())
+        Assert.Contains("Your Inventory has been updated successfully.", Seen.Last())
+        Assert.Equal("7|14.00", Scalar("SELECT CONCAT(Quantity, '|', TotalValue) FROM Parts WHERE PartID = @p0", PID))
+        Assert.Equal("2|4.00", Scalar("SELECT CONCAT(QDiff, '|', VDiff) FROM STInventory WHERE PartID = @p0", PID))
+        Assert.Equal(4D, CDec(Scalar("SELECT Variation FROM StockTakes JOIN STInventory ON StockTakes.StockTakeID = STInventory.StockTakeID WHERE PartID = @p0 AND EndDate <> 0", PID)))
+        Ui(Sub()
+               F.Close()
+               L.Close()
+           End Sub)
     End Sub
 
     ''' <summary>An answer for the open file dialog: types this path as the file name and opens it.</summary>
