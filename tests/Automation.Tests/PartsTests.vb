@@ -339,6 +339,140 @@ Public Class PartsTests
            End Sub)
     End Sub
 
+    ''' <summary>Opens the list of this menu item and clicks its New button.</summary>
+    Private Shared Function NewFromList(Of T As Form)(Item As String) As (List As PicklistForm, Details As T)
+        Ui(Sub() MainOption(Item))
+        Dim PL = Opened(Of PicklistForm)()
+        Ui(Sub() PL.NewBut.PerformClick())
+        Return (PL, Opened(Of T)())
+    End Function
+
+    <Fact>
+    Public Sub ANewSubCategoryWithAMarkupPricesItsParts()
+        Execute("INSERT INTO Categories (Category, FullCategory, AppliesTo) VALUES ('Engine 25', 'Engine 25', 'Parts')")
+        Dim Parent = CInt(Scalar("SELECT MAX(CategoryID) FROM Categories"))
+        Dim W = NewFromList(Of CategoryDetailsForm)("Categories")
+        Dim F = W.Details
+        Ui(Sub()
+               F.Category.Text = "Gaskets 25"
+               FindComboNumberValue(F.SubCombo, Parent)
+               F.MarkupCheck.Checked = True
+               FindComboNumberValue(F.MarkupDPCombo, 1)
+               FindComboNumberValue(F.MarkupLMCombo, 1)
+               FindComboNumberValue(F.MarkupTWCombo, 1)
+               F.MarkupAmt.Text = "20"
+               F.OKBut.PerformClick()
+           End Sub)
+        Dim Cat = CInt(Scalar("SELECT CategoryID FROM Categories WHERE Category = 'Gaskets 25' AND SubOfID = @p0 AND AppliesTo = 'Parts'", Parent))
+        Assert.Contains("Gaskets 25", CStr(Scalar("SELECT FullCategory FROM Categories WHERE CategoryID = @p0", Cat)))
+        Assert.Contains("Engine 25", CStr(Scalar("SELECT FullCategory FROM Categories WHERE CategoryID = @p0", Cat)))
+        Assert.Contains(Cat, ShownIDs(W.List))
+        Ui(Sub() W.List.Close())
+
+        Dim PID = NewPart("GSK-J25", "Inventory", 0, 50D)
+        Dim P = OpenPart(PID)
+        PickIn(Sub() P.ChangeCatBut.PerformClick(), Cat)
+        Ui(Sub() P.CalcMarkupBut.PerformClick())
+        Assert.Equal(60D, GetCurrency(Ui(Function() P.Price1.Text)))
+        Ui(Sub() P.OKBut.PerformClick())
+        Assert.Equal($"{Cat}|60.00", Scalar("SELECT CONCAT(CategoryID, '|', Price1) FROM Parts WHERE PartID = @p0", PID))
+    End Sub
+
+    <Fact>
+    Public Sub ANewStockLocationIsGivenToAPart()
+        Dim W = NewFromList(Of LocationDetailsForm)("Stock locations")
+        Ui(Sub()
+               W.Details.OKBut.PerformClick()
+           End Sub)
+        Assert.Contains("You must enter a value.", Seen.Last())
+        Ui(Sub()
+               W.Details.TheLocation.Text = "Mezzanine 25"
+               W.Details.OKBut.PerformClick()
+           End Sub)
+        Dim Loc = CInt(Scalar("SELECT LocationID FROM Locations WHERE Location = 'Mezzanine 25'"))
+        Assert.Contains(Loc, ShownIDs(W.List))
+        Ui(Sub() W.List.Close())
+        Dim PID = NewPart("LOC-J25")
+        Dim P = OpenPart(PID)
+        PickIn(Sub() P.SelectLocationBut.PerformClick(), Loc)
+        Assert.Equal("Mezzanine 25", Ui(Function() P.TheLocation.Text))
+        Ui(Sub() P.OKBut.PerformClick())
+        Assert.Equal(Loc, CInt(Scalar("SELECT LocationID FROM Parts WHERE PartID = @p0", PID)))
+    End Sub
+
+    <Fact>
+    Public Sub ANonChargeableItemIsSavedFromItsListAndReadBack()
+        Dim W = NewFromList(Of NCDetailsForm)("Non-chargeable items")
+        Ui(Sub()
+               W.Details.NC.Text = "Workshop cleaning 25"
+               W.Details.OKBut.PerformClick()
+           End Sub)
+        Dim ID = CInt(Scalar("SELECT NCID FROM NCs WHERE NC = 'Workshop cleaning 25' AND Hidden = 0"))
+        Assert.False(Ui(Function() W.Details.Visible))
+        Ui(Sub()
+               W.List.HighlightRecord(ID, False)
+               W.List.EditBut.PerformClick()
+           End Sub)
+        Dim F = Opened(Of NCDetailsForm)()
+        Assert.Equal("Workshop cleaning 25", Ui(Function() F.NC.Text))
+        Ui(Sub()
+               F.Close()
+               W.List.Close()
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FaultAndWorkDoneTextItemsAreSavedFromTheirLists()
+        For Each Item In {"Faults", "Work done"}
+            Dim W = NewFromList(Of TextItemForm)(Item)
+            Ui(Sub()
+                   W.Details.Title.Text = Item & " title 25"
+                   W.Details.Description.Text = Item & " described 25"
+                   W.Details.OKBut.PerformClick()
+               End Sub)
+            Dim ID = CInt(Scalar("SELECT TextItemID FROM TextItems WHERE Title = @p0 AND Class = @p1", Item & " title 25", If(Item = "Faults", "F", "W")))
+            Assert.Contains(Item & " described 25", CStr(Scalar("SELECT Description FROM TextItems WHERE TextItemID = @p0", ID)))
+            Assert.Contains(ID, ShownIDs(W.List))
+            Ui(Sub() W.List.Close())
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ANewServiceKeepsItsPartsAndWorkDoneItems()
+        Dim PID = NewPart("SRV-J25", "Inventory")
+        Execute("INSERT INTO TextItems (Class, Title, Description) VALUES ('W', 'Checked oil 25', 'Checked the oil')")
+        Dim WD = CInt(Scalar("SELECT MAX(TextItemID) FROM TextItems"))
+        Dim W = NewFromList(Of ServiceDetailsForm)("Services")
+        Dim F = W.Details
+        Ui(Sub()
+               F.Service.Text = "Oil change 25"
+               F.Code.Text = "OIL25"
+               F.Price1.Text = "99.00"
+           End Sub)
+        PickIn(Sub() F.ChangeAccountBut.PerformClick(), 9)
+        Answer(AnswerInput("2"))
+        Ui(Sub() F.ServiceTab.SelectedTab = F.PartsServiceTextTab)
+        PickMany(Sub() F.AddPartsBut.PerformClick(), PID)
+        Assert.Equal({"2|SRV-J25"}, ClientTests.GridTexts(F.PartsGrid).Select(Function(t) String.Join("|", t.Split("|"c).Skip(1).Take(2))))
+        PickMany(Sub() F.AddWDBut.PerformClick(), WD)
+        Ui(Sub() F.OKBut.PerformClick())
+        Dim SID = CInt(Scalar("SELECT ServiceID FROM Services WHERE Code = 'OIL25' AND Service = 'Oil change 25' AND AccountID = 9"))
+        Assert.Equal(2.0, CDbl(Scalar("SELECT Quantity FROM ServiceParts WHERE ServiceID = @p0 AND PartID = @p1", SID, PID)))
+        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM ServiceItems WHERE ServiceID = @p0 AND ItemType = 'W' AND ItemID = @p1", SID, WD)))
+        Assert.Contains(SID, ShownIDs(W.List))
+        Ui(Sub() W.List.Close())
+    End Sub
+
+    ''' <summary>An answer for the program's input box: types this text and clicks OK.</summary>
+    Friend Shared Function AnswerInput(Text As String) As Func(Of Form, Boolean)
+        Return Function(F)
+                   Dim Box = AllControls(F).OfType(Of TextBox).FirstOrDefault(Function(c) c.Visible AndAlso Not c.ReadOnly)
+                   If Box Is Nothing Then Return False
+                   Box.Text = Text
+                   Return Click("OK")(F)
+               End Function
+    End Function
+
     ''' <summary>An answer for the open file dialog: types this path as the file name and opens it.</summary>
     Friend Shared Function AnswerFile(Path As String) As Func(Of Form, Boolean)
         Return Function(F)
