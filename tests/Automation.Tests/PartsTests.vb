@@ -463,6 +463,68 @@ Public Class PartsTests
         Ui(Sub() W.List.Close())
     End Sub
 
+    <Fact>
+    Public Sub BarcodeScanningStaysLockedAndItsScanFindsThePartInTheList()
+        Dim PID = NewPart("SCAN-J25")
+        Execute("UPDATE Parts SET Barcode = 'BC-J25' WHERE PartID = @p0", PID)
+        Assert.False(Ui(Function() HaveModule1))
+        Execute("INSERT INTO Clients (ClientCompany, FullClientCompany) VALUES ('Scanner 25', 'Scanner 25')")
+        Execute("INSERT INTO Jobs (ClientID, JobType, OpenedDate) VALUES (@p0, 'Invoice', @p1)", CInt(Scalar("SELECT MAX(ClientID) FROM Clients")), GetMyDateFromDate(Date.Today))
+        Ui(Sub() DoJobCard(CInt(Scalar("SELECT MAX(JobID) FROM Jobs"))))
+        Dim J = Opened(Of JobCardForm)()
+        Ui(Sub() J.ScanBut.PerformClick())
+        Assert.Contains("This feature has not been unlocked.", Seen.Last())
+        Assert.Null(Opened(Of ScanForm)())
+        Ui(Sub() J.Close())
+
+        Ui(Sub() MainOption("Parts"))
+        Dim PL = Opened(Of PicklistForm)()
+        Assert.False(Ui(Function() PL.ScanBut.Visible))
+        ' The path the hidden Scan button guards: the scan window for this list.
+        Ui(Sub() GoToUniqueForm(GetType(ScanForm), False, PL.FormID))
+        Dim S = Opened(Of ScanForm)()
+        Ui(Sub()
+               S.ScanCode.Text = "BC-J25"
+               S.OKBut.PerformClick()
+           End Sub)
+        Assert.Equal("BC-J25: SCAN-J25 Part SCAN-J25", Ui(Function() S.ResultLabel.Text))
+        Assert.Equal(PID, Ui(Function() CInt(PL.TheGrid.CellValues(PL.TheGrid.CurRow.Index, 0))))
+        Ui(Sub()
+               S.ScanCode.Text = "NOPE-J25"
+               S.OKBut.PerformClick()
+           End Sub)
+        Assert.Equal("NOPE-J25: not found", Ui(Function() S.ResultLabel.Text))
+        Ui(Sub()
+               S.Close()
+               PL.Close()
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ARemoteStockEnquiryIsAnsweredWithTheQuantityOnHand()
+        NewPart("ENQ-J25", "Inventory", 6, 1D)
+        Const Here = "250251", There = "250252"
+        Execute("UPDATE Control SET SiteID = @p0, RemoteGroup = @p1", Here, There)
+        Ui(Sub()
+               SetIniVal("Remote", "Listen", "1")
+               GetControlVariables()
+           End Sub)
+        Try
+            Dim Org = Ui(Function() GetOrgID())
+            Dim Sent = Ui(Function() MyGetURL($"https://www.vendor.example/client/msg_send.asp?OrgID={Org}&FromSiteID={There}&ToSiteID={Here}&Subject=Parts%20Inquiry&Body=ENQ-J25"))
+            Assert.StartsWith("Ok", Sent)
+            Ui(Sub() CheckRemoteEnquiries())
+            Dim Replies = Ui(Function() MyGetURL($"https://www.vendor.example/client/msg_check.asp?OrgID={Org}&SiteID={There}"))
+            Assert.Contains($";{Sent.Substring(2)};{Here};Parts Inquiry Reply;6", Replies)
+        Finally
+            Execute("UPDATE Control SET SiteID = '', RemoteGroup = ''")
+            Ui(Sub()
+                   SetIniVal("Remote", "Listen", "0")
+                   GetControlVariables()
+               End Sub)
+        End Try
+    End Sub
+
     ''' <summary>An answer for the program's input box: types this text and clicks OK.</summary>
     Friend Shared Function AnswerInput(Text As String) As Func(Of Form, Boolean)
         Return Function(F)
