@@ -1,4 +1,3 @@
-
 <Collection("Program")>
 Public Class PartsTests
     <Fact>
@@ -504,6 +503,7 @@ Public Class PartsTests
     Public Sub ARemoteStockEnquiryIsAnsweredWithTheQuantityOnHand()
         NewPart("ENQ-J25", "Inventory", 6, 1D)
         Const Here = "250251", There = "250252"
+        Dim Was = {Scalar("SELECT SiteID FROM Control"), Scalar("SELECT RemoteGroup FROM Control"), Ui(Function() GetIniVal("Remote", "Listen"))}
         Execute("UPDATE Control SET SiteID = @p0, RemoteGroup = @p1", Here, There)
         Ui(Sub()
                SetIniVal("Remote", "Listen", "1")
@@ -517,9 +517,9 @@ Public Class PartsTests
             Dim Replies = Ui(Function() MyGetURL($"https://www.vendor.example/client/msg_check.asp?OrgID={Org}&SiteID={There}"))
             Assert.Contains($";{Sent.Substring(2)};{Here};Parts Inquiry Reply;6", Replies)
         Finally
-            Execute("UPDATE Control SET SiteID = '', RemoteGroup = ''")
+            Execute("UPDATE Control SET SiteID = @p0, RemoteGroup = @p1", Was(0), Was(1))
             Ui(Sub()
-                   SetIniVal("Remote", "Listen", "0")
+                   SetIniVal("Remote", "Listen", CStr(Was(2)))
                    GetControlVariables()
                End Sub)
         End Try
