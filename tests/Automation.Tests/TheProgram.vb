@@ -1,6 +1,7 @@
 Imports System.Threading
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+<Assembly: CloseWindowsAfterTest>
 
 ''' <summary>Every test class is in this collection, whose end stops the program's UI thread.</summary>
 <CollectionDefinition("Program")>
@@ -13,6 +14,17 @@ Public Class ProgramEnd
     Public Sub Dispose() Implements IDisposable.Dispose
         If Invoker IsNot Nothing Then Invoker.Invoke(Sub() Application.ExitThread())
         UiThread?.Join(10000)
+    End Sub
+End Class
+
+''' <summary>After each test, the windows it left open are closed as the program closes them (all but MainForm).</summary>
+<AttributeUsage(AttributeTargets.Assembly)>
+Public Class CloseWindowsAfterTestAttribute
+    Inherits Xunit.Sdk.BeforeAfterTestAttribute
+    Public Overrides Sub After(methodUnderTest As Reflection.MethodInfo)
+        If Invoker Is Nothing Then Exit Sub
+        Ui(Sub() UnloadAllForms())
+        ClearAnswers()
     End Sub
 End Class
 
@@ -74,6 +86,12 @@ Friend Module TheProgram
     Public Sub Answer(ParamArray A() As Func(Of Form, Boolean))
         SyncLock Answers
             Answers.AddRange(A)
+        End SyncLock
+    End Sub
+
+    Public Sub ClearAnswers()
+        SyncLock Answers
+            Answers.Clear()
         End SyncLock
     End Sub
 
