@@ -4,6 +4,8 @@
 set -uo pipefail
 cd "$(dirname "$0")/.."
 export MONO_IOMAP=all
+# The program writes and reads its dates as dd/MM/yy and its money in dollars: an Australian locale.
+export LANG=en_AU.UTF-8
 # A fresh database for each run; the tests run from their own folder, where the program and its
 # files are, with the runner copied beside them (Application.StartupPath is the runner's folder).
 bash scripts/db.sh --fresh
