@@ -4,8 +4,9 @@ Public Class SMDetailsForm
     End Sub
     Private Sub OKBut_Click(sender As Object, e As EventArgs) Handles OKBut.Click
         ' The dialog closes only when UpdateForm returns True; otherwise it stays open with the
-        ' entered values.
+        ' entered values. Once saved, closing does not ask about losing the changes.
         If UpdateForm(Me, False, False) Then
+            SaveOriginalValues()
             Close()
         End If
     End Sub
