@@ -385,7 +385,7 @@ Public Class ResultsForm
                 ClientID = GetInteger(ResultsGrid.CellValues(i, 0))
                 VehicleID = GetInteger(ResultsGrid.CellValues(i, 1))
                 SSS = ResultsGrid.CellValues(i, 11)
-                SST = ResultsGrid.CellValues(i, 12)
+                SST = GetDateStringFromMyDate(GetInteger(ResultsGrid.CellValues(i, 12)))
 
                 If CleanNum <> "" Then
                     ' Do the SMS
@@ -559,7 +559,7 @@ Public Class ResultsForm
                         ClientID = GetInteger(ResultsGrid.CellValues(i, 0))
                         VehicleID = GetInteger(ResultsGrid.CellValues(i, 1))
                         SSS = ResultsGrid.CellValues(i, 11)
-                        SST = ResultsGrid.CellValues(i, 12)
+                        SST = GetDateStringFromMyDate(GetInteger(ResultsGrid.CellValues(i, 12)))
                         If CleanNum <> "" Then
                             ' Do the SMS
                             If SendSingleSMS(ClientID, VehicleID, 0, 0, CleanNum, RB, RT, SSS, SST, True, False, False, False) Then
@@ -779,7 +779,7 @@ Public Class ResultsForm
                 ClientID = GetInteger(ResultsGrid.CellValues(i, 0))
                 VehicleID = GetInteger(ResultsGrid.CellValues(i, 1))
                 SSS = ResultsGrid.CellValues(i, 11)
-                SST = ResultsGrid.CellValues(i, 12)
+                SST = GetDateStringFromMyDate(GetInteger(ResultsGrid.CellValues(i, 12)))
 
                 CleanNum = ResultsGrid.CellValues(i, 8)
                 SME = ResultsGrid.CellValues(i, Col_ToName)

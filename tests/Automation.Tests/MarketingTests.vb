@@ -115,7 +115,7 @@ Public Class MarketingTests
     Public Sub BulkSMSGoesToTheGatewayAndIsLogged()
         Dim C = ClientDue("Mkt30b", "9302", "0411 300 002", "")
         Dim Tag = Guid.NewGuid.ToString("N")
-        Dim SMSID = Add("SMSs", "Title", "Due 30", "Message", "Hi <!--ClientFirstName-->, your <!--ServiceDue--> is due jobs30 " & Tag)
+        Dim SMSID = Add("SMSs", "Title", "Due 30", "Message", "Hi <!--ClientFirstName-->, your <!--ServiceDue--> is due on <!--ServiceDate--> jobs30 " & Tag)
         Execute("UPDATE Control SET SMS = 1")
         Ui(Sub() GetControlVariables())
         Try
@@ -127,8 +127,36 @@ Public Class MarketingTests
             Dim Sms = Found("/var/lib/automation-stubs/sms/sent", Tag)
             Assert.Single(Sms)
             Assert.Contains("Number: 0411300002", Sms(0))
-            Assert.Contains("Hi Mia, your Mkt30b service is due jobs30 " & Tag, Sms(0))
+            Assert.Contains("Hi Mia, your Mkt30b service is due on 15/06/31 jobs30 " & Tag, Sms(0))
             Assert.Equal("0411300002", CStr(Scalar("SELECT Mobile FROM SMSLog WHERE ClientID = @p0", C)))
+            Ui(Sub() R.Dispose())
+        Finally
+            Execute("UPDATE Control SET SMS = 0")
+            Ui(Sub() GetControlVariables())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BulkSMSLeavesOutClientsWhoseServiceCannotBeMerged()
+        Dim C = Add("Clients", "FirstName", "Ivo", "ClientCompany", "Mkt30i", "FullClientCompany", "Mkt30i Ivo", "PostCode", "9309", "Mobile", "0411300009")
+        Dim SMSID = Add("SMSs", "Title", "Due 30i", "Message", "Your <!--ServiceDue--> is due jobs30")
+        Execute("UPDATE Control SET SMS = 1")
+        Ui(Sub() GetControlVariables())
+        Try
+            ' Any client of the post code: a client with no vehicle has no service to merge.
+            Ui(Sub() MainOption("Marketing"))
+            Dim M = Opened(Of MarketingForm)()
+            Ui(Sub()
+                   M.PostCodes.Text = "9309"
+                   M.OKBut.PerformClick()
+               End Sub)
+            Dim R = Opened(Of ResultsForm)()
+            Ui(Sub() R.SMSBut.PerformClick())
+            Answer(Confirm())
+            Pick(SMSID)
+            Assert.Equal("0 SMS messages sent successfully." & vbCrLf & vbCrLf & "1 SMS messages failed to send." & vbCrLf & vbCrLf &
+                         "1 records were excluded due to merge fields that could not be resolved. | SMS results", Seen.Last())
+            Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM SMSLog WHERE ClientID = @p0", C)))
             Ui(Sub() R.Dispose())
         Finally
             Execute("UPDATE Control SET SMS = 0")
@@ -140,7 +168,7 @@ Public Class MarketingTests
     Public Sub BulkEmailGoesOutWithItsMergeFields()
         Dim Tag = Guid.NewGuid.ToString("N")
         Dim C = ClientDue("Mkt30c", "9303", "", "mia." & Tag & "@mkt30c.example")
-        Dim EmailID = Add("Emails", "Title", "Due jobs30", "Message", "Dear <!--ClientFirstName-->, your <!--VehicleRegistration--> is due for its <!--ServiceDue-->.")
+        Dim EmailID = Add("Emails", "Title", "Due jobs30", "Message", "Dear <!--ClientFirstName-->, your <!--VehicleRegistration--> is due for its <!--ServiceDue--> on <!--ServiceDate-->.")
         Dim R = Extract("9303")
         SiteEmail(Sub()
                       Ui(Sub() R.EmailBut.PerformClick())
@@ -151,7 +179,7 @@ Public Class MarketingTests
         Dim Mail = Found("/var/lib/automation-stubs/mail", Tag)
         Assert.Single(Mail)
         Assert.Contains("Subject: Due jobs30", Mail(0))
-        Assert.Contains("Dear Mia, your MKT30C is due for its Mkt30c service.", Mail(0))
+        Assert.Contains("Dear Mia, your MKT30C is due for its Mkt30c service on 15/06/31.", Mail(0))
         Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM Tasks WHERE LinkID = @p0 AND TaskType = 2", C)))
         Ui(Sub() R.Dispose())
     End Sub
