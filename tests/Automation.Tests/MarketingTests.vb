@@ -195,6 +195,12 @@ Public Class MarketingTests
         Using B As New Drawing.Bitmap(8, 8)
             B.Save(IO.Path.Combine(EE, "banner.jpg"), Drawing.Imaging.ImageFormat.Jpeg)
         End Using
+        ' Reminders recorded for this test's site by earlier runs (each run's database starts again at EEID 1).
+        If IO.Directory.Exists("/var/lib/automation-stubs/ee/sent") Then
+            For Each Old In IO.Directory.GetFiles("/var/lib/automation-stubs/ee/sent", "0-930030-*.txt")
+                IO.File.Delete(Old)
+            Next
+        End If
         Execute("UPDATE Control SET DBEnhancedEmails = 1, SiteID = '930030'")
         Try
             Dim R = Extract("9304")
@@ -208,6 +214,11 @@ Public Class MarketingTests
             Dim Mail = Found("/var/lib/automation-stubs/mail", Tag)
             Assert.Single(Mail)
             Assert.Contains("Subject: Friendly Service Reminder", Mail(0))
+            ' The HTML part is quoted-printable: soft line breaks and "=" as =3D.
+            Dim Html = Mail(0).Replace("=" & vbCrLf, "").Replace("=3D", "=")
+            Assert.Contains("Dear Mia, your MKT30D is due for its Mkt30d service on 15 June 2031.", Html)
+            Assert.Contains("https://www.reminders.example/ee/booking.asp?OrgID=0&SiteID=930030&EEID=" & EEID & """", Html)
+            Assert.Contains("Content-Type: image/jpeg", Mail(0), StringComparison.OrdinalIgnoreCase)
             Dim Sent = IO.Path.Combine("/var/lib/automation-stubs/ee/sent", "0-930030-" & EEID & ".txt")
             Assert.True(IO.File.Exists(Sent), Sent)
             Assert.Contains("An enhanced email service reminder was sent to this client.", CStr(Scalar("SELECT TaskNotes FROM Tasks WHERE LinkID = @p0 AND TaskType = 2", C)))
