@@ -34,6 +34,11 @@ Namespace Stimulsoft.Report.Dictionary
         Friend Sub Fill(db As StiSqlDatabase)
             Dim cols As String = If(Columns.Count = 0, "*", String.Join(",", Columns.Select(Function(c) "[" & c & "]")))
             Data = New DataTable(Name)
+            ' SQLite columns have no type: a column holds what each row stored (0 in one row, the
+            ' text of a decimal in the next), so the columns the template names take any value.
+            For Each c As String In Columns
+                Data.Columns.Add(c, GetType(Object))
+            Next
             Dim conn As New SQLiteConnection(db.ConnectionString)
             Try
                 conn.Open()
