@@ -194,7 +194,7 @@ Partial Module ReportModule
                         RSIncomeReport.Rows.Add(RD)
 
                     Case 10, 12
-                        Expenses += R("Amt")
+                        Expenses -= R("Amt")
 
                         Dim RD As DataRow = RSExpenseReport.NewRow
                         RD("Account") = R("FullAccount")
@@ -361,7 +361,7 @@ Partial Module ReportModule
                             ' Asset sums are negated so they show as positive, while liability and
                             ' equity sums keep their sign.
                             Balance = -R("Amt")
-                        Case "Accounts Payable", "Credit Card", "Other Current Liability", "Equity", "integer Term Liability"
+                        Case "Accounts Payable", "Credit Card", "Other Current Liability", "Equity", "Long Term Liability"
                             stGeneral = "LIABILITIES & EQUITY"
                             Balance = R("Amt")
                         Case Else
