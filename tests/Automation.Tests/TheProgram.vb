@@ -181,6 +181,13 @@ Friend Module ReportRuns
         Dim DT As New DataTable
         Using C As New System.Data.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Reports", "Reports.sqlite") & ";Version=3;")
             C.Open()
+            ' SQLite columns have no type (0 in one row, a decimal's text in the next): they are read as Object.
+            Using A As New System.Data.SQLite.SQLiteDataAdapter("SELECT * FROM [" & Table & "] LIMIT 0", C)
+                A.Fill(DT)
+            End Using
+            For Each Col As DataColumn In DT.Columns
+                Col.DataType = GetType(Object)
+            Next
             Using A As New System.Data.SQLite.SQLiteDataAdapter("SELECT * FROM [" & Table & "]", C)
                 A.Fill(DT)
             End Using
