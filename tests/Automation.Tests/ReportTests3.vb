@@ -1,0 +1,236 @@
+''' <summary>
+''' Reports, part 2 (ledger, bank, payroll, technicians, service, marketing, lists, other, graphs,
+''' online): each runs from the Reports menu with its criteria on rows of the local database and
+''' shows them in the viewer and in a PDF.
+''' </summary>
+<Collection("Program")>
+Public Class ReportTests3
+    ' The ledger rows: an invoice of a service line and a part line, its receipt banked by a
+    ' deposit, a supplier bill, a wages journal, a loan journal and a transfer, all on 15 February
+    ' 2012 and posted by the program's own routines.
+    Private Const Day As Integer = 20120215
+    Private Shared ClientID, VehicleID, TaxID, ServiceID, PartID, SupplierID, JobID, PaymentID, BillID, BankID, TillID, WagesID, LoanID, DepositID As Integer
+
+    Private Shared ReadOnly February As Action(Of ReportOptionsForm) = Sub(RO)
+                                                                          RO.StartDate.Text = "01/02/12"
+                                                                          RO.EndDate.Text = "29/02/12"
+                                                                      End Sub
+
+    ''' <summary>Inserts a row (column, value, column, value, ...) and returns its new ID.</summary>
+    Private Shared Function Add(Table As String, ParamArray CV() As Object) As Integer
+        Dim Cols = Enumerable.Range(0, CV.Length \ 2).Select(Function(i) CStr(CV(2 * i)))
+        Dim Ps = Enumerable.Range(0, CV.Length \ 2).Select(Function(i) "@p" & i)
+        Execute("INSERT INTO " & Table & " (" & String.Join(",", Cols) & ") VALUES (" & String.Join(",", Ps) & ")", Enumerable.Range(0, CV.Length \ 2).Select(Function(i) CV(2 * i + 1)).ToArray())
+        Return CInt(Scalar("SELECT LAST_INSERT_ID()"))
+    End Function
+
+    ''' <summary>A journal entry of these account, amount pairs, posted by the program.</summary>
+    Private Shared Function Journal(TheDay As Integer, Memo As String, ParamArray AccAmt() As Object) As Integer
+        Dim E = Add("Entries", "EntryDate", TheDay, "EntryMemo", Memo)
+        Dim Items As New List(Of EntryDataType)
+        For i = 0 To AccAmt.Length - 1 Step 2
+            Items.Add(New EntryDataType With {.AccountID = CInt(AccAmt(i)), .Amount = CDec(AccAmt(i + 1)), .OtherID = "0", .OtherType = ""})
+        Next
+        Assert.True(Ui(Function() TransactionEntry(E, Items)), "TransactionEntry: " & String.Join(vbLf, Seen))
+        Return E
+    End Function
+
+    Private Shared Function Row(DT As DataTable, Col As String, Value As String) As DataRow
+        Return DT.Rows.Cast(Of DataRow).First(Function(x) Convert.ToString(x(Col)) = Value)
+    End Function
+
+    Private Shared Sub Ledger()
+        If JobID <> 0 Then Exit Sub
+        Scalar("SELECT 1") ' the program is started, so its account IDs (Acc_...) are set
+        TaxID = Add("TaxCodes", "TaxCode", "T34", "Description", "Tax 34", "Rate", 0.1, "AccountID", Acc_TPG)
+        ClientID = Add("Clients", "FirstName", "Lee", "ClientCompany", "Gl34Co", "FullClientCompany", "Gl34Co Lee")
+        VehicleID = Add("Vehicles", "ClientID", ClientID, "Registration", "GL34", "Make", "Ford", "Model", "Falcon")
+        SupplierID = Add("Suppliers", "Supplier", "Sup34", "FullSupplier", "Sup34")
+        ServiceID = Add("Services", "Service", "Svc34 service", "Code", "S34", "AccountID", Acc_Labour, "TaxCodeID", TaxID, "Price1", 200)
+        PartID = Add("Parts", "Part", "Pad34", "PartNumber", "P34", "PartType", "Inventory", "AccountID", Acc_Parts, "COGSAccountID", Acc_COGS, "TaxCodeID", TaxID, "Quantity", 5, "TotalValue", 200, "Cost", 40, "Price1", 100)
+        JobID = Add("Jobs", "ClientID", ClientID, "VehicleID", VehicleID, "JobType", "Charge", "OpenedDate", Day, "ClosedDate", Day, "JobTotalEx", 300, "JobTaxAmt", 30, "JobTotalInc", 330)
+        Add("JobItems", "JobID", JobID, "ServiceID", ServiceID, "ServiceAmt", 200, "ServiceTax", 20, "TotalEx", 200, "TaxAmt", 20, "TotalInc", 220, "TaxCodeID", TaxID, "TaxRate", 0.1, "Qty", 1, "UnitPrice", 200, "Sequence", 1, "Main", 1)
+        Add("JobItems", "JobID", JobID, "ServiceID", ServiceID, "PartID", PartID, "Qty", 1, "UnitPrice", 100, "TotalEx", 100, "TaxAmt", 10, "TotalInc", 110, "TV", 40, "TaxCodeID", TaxID, "TaxRate", 0.1, "Sequence", 2)
+        Assert.True(Ui(Function() TransactionJob(JobID)), "TransactionJob: " & String.Join(vbLf, Seen))
+        PaymentID = Add("Payments", "ClientID", ClientID, "JobID", JobID, "PaymentDate", Day, "PaymentAmount", 110, "MediaTypeID", 1, "AccountID", Acc_UF, "Record", "Rcpt34")
+        Assert.True(Ui(Function() TransactionReceipt(PaymentID)), "TransactionReceipt: " & String.Join(vbLf, Seen))
+        BankID = Add("Accounts", "Account", "Bank34", "FullAccount", "Bank34", "AccountNo", "1-34", "AccountTypeID", 1)
+        TillID = Add("Accounts", "Account", "Till34", "FullAccount", "Till34", "AccountTypeID", 1)
+        DepositID = Add("Deposits", "AccountID", BankID, "FromAccountID", Acc_UF, "DepositDate", Day, "DepositAmount", 110, "DepositMemo", "Dep34")
+        Execute("UPDATE Payments SET DepositID = @p0 WHERE PaymentID = @p1", DepositID, PaymentID)
+        Assert.True(Ui(Function() TransactionDeposit(DepositID)), "TransactionDeposit: " & String.Join(vbLf, Seen))
+        BillID = Add("POs", "SupplierID", SupplierID, "POType", "B", "PODate", Day, "DueDate", Day + 10, "PORef", "Bill34", "POTotalEx", 80, "POTaxAmt", 8, "POTotalInc", 88)
+        Add("POItems", "POID", BillID, "PartID", PartID, "Qty", 2, "UnitPrice", 40, "TotalEx", 80, "TaxAmt", 8, "TotalInc", 88, "TaxCodeID", TaxID, "TaxRate", 0.1, "Received", 2)
+        Assert.True(Ui(Function() TransactionPO(BillID)), "TransactionPO: " & String.Join(vbLf, Seen))
+        ' Debits are stored negative, credits positive.
+        WagesID = Add("Accounts", "Account", "Wages34", "FullAccount", "Wages:Wages34", "AccountTypeID", 10, "SubOfID", Acc_Wages)
+        Journal(Day, "JE34 wages", WagesID, -70, BankID, 70)
+        LoanID = Add("Accounts", "Account", "Loan34", "FullAccount", "Loan34", "AccountTypeID", 14)
+        Journal(Day, "JE34 loan", BankID, -500, LoanID, 500)
+        Dim T = Add("Payments", "FromAccountID", BankID, "AccountID", TillID, "PaymentDate", Day, "PaymentAmount", 30, "Record", "Xfer34", "Comments", "Float34")
+        Assert.True(Ui(Function() TransactionTransfer(T)), "TransactionTransfer: " & String.Join(vbLf, Seen))
+    End Sub
+
+    ' ----- General ledger -----
+
+    Private Shared Function Kpi(DT As DataTable, Item As String) As DataRow
+        Return DT.Rows.Cast(Of DataRow).First(Function(x) CStr(x("Item")) = Item AndAlso CInt(x("Section")) = 6)
+    End Function
+
+    <Fact>
+    Public Sub ProfitAndLossTotalsIncomeCostsAndExpensesOfThePeriod()
+        Ledger()
+        ReportShows("Profit & loss", "25_ProfitLossIncome", "Labour", February)
+        Assert.Equal(200D, CDec(Row(Staged("25_ProfitLossIncome"), "Account", "Labour")("Amount")))
+        Assert.Equal(70D, CDec(Row(Staged("25_ProfitLossExpenses"), "Sub", "Wages34")("Amount")))
+        Assert.Equal(40D, CDec(Row(Staged("25_ProfitLossCOGS"), "Sub", "Cost Of Goods Sold")("Amount")))
+        ' The totals carry the signs of their lines: income 300, cost of goods 40, expenses 70.
+        Dim M = Staged("25_ProfitLossMain").Rows(0)
+        Assert.Equal(300D, CDec(M("TotalIncome")))
+        Assert.Equal(40D, CDec(M("COGS")))
+        Assert.Equal(70D, CDec(M("TotalExpenses")))
+    End Sub
+
+    <Fact>
+    Public Sub ProfitAndLossComparisonSetsThePeriodBesideTheYearBefore()
+        Ledger()
+        Dim DT = ReportShows("Profit & loss comparison", "94_ProfitLossIncome", "Labour", Sub(RO)
+                                                                                             RO.StartDate.Text = "01/02/13"
+                                                                                             RO.EndDate.Text = "28/02/13"
+                                                                                         End Sub)
+        Dim R = Row(DT, "Account", "Labour")
+        Assert.True(IsDBNull(R("Amount")))
+        Assert.Equal(200D, CDec(R("Amount2")))
+        Dim M = Staged("94_ProfitLossMain").Rows(0)
+        Assert.Equal("01/02/12 - 28/02/12", CStr(M("Period2")))
+        Assert.Equal(70D, CDec(M("TotalExpenses2")))
+        Dim N = Seen.Count
+        Assert.Null(RunReport("Profit & loss comparison", Sub(RO)
+                                                               RO.StartDate.Text = "01/02/12"
+                                                               RO.EndDate.Text = "01/02/13"
+                                                           End Sub))
+        Assert.Contains("This report must be run with a start and end date within a year of each other.", String.Join(vbLf, Seen.Skip(N)))
+    End Sub
+
+    <Fact>
+    Public Sub BalanceSheetShowsAssetsLiabilitiesAndTheYearsProfit()
+        Ledger()
+        Dim DT = ReportShows("Balance sheet", "26_Balance", "Bank34", Sub(RO) RO.TheDate.Text = "29/02/12")
+        ' 110 banked, 70 wages paid, 500 borrowed, 30 moved to the till.
+        Assert.Equal(510D, CDec(Row(DT, "Account", "Bank34")("Amount")))
+        Assert.Equal("ASSETS", CStr(Row(DT, "Account", "Bank34")("GeneralType")))
+        Dim L = Row(DT, "Account", "Loan34")
+        Assert.Equal("LIABILITIES & EQUITY", CStr(L("GeneralType")))
+        Assert.Equal(500D, CDec(L("Amount")))
+        Assert.Equal(190D, CDec(Row(DT, "Account", "Net Profit")("Amount")))
+    End Sub
+
+    <Fact>
+    Public Sub TrialBalanceSetsEachAccountOnItsSide()
+        Ledger()
+        Dim DT = ReportShows("Trial balance", "27_Trial", "Loan34", February)
+        Assert.Equal(500D, CDec(Row(DT, "Account", "Loan34")("Credit")))
+        Assert.Equal(510D, CDec(Row(DT, "Account", "Bank34")("Debit")))
+        Assert.Equal(DT.Rows.Cast(Of DataRow).Sum(Function(x) CDec(x("Debit"))), DT.Rows.Cast(Of DataRow).Sum(Function(x) CDec(x("Credit"))))
+    End Sub
+
+    <Fact>
+    Public Sub JournalsAndTransfersListTheEntriesAndTheTransfer()
+        Ledger()
+        Dim DT = ReportShows("Journals & transfers", "28_JournalTransfer", "JE34 wages", February)
+        Assert.Equal(70D, CDec(DT.Rows.Cast(Of DataRow).First(Function(x) CStr(x("Memo")) = "JE34 wages" AndAlso CStr(x("TransAccount")) = "Wages:Wages34")("Debit")))
+        Dim Xs = DT.Rows.Cast(Of DataRow).Where(Function(x) CStr(x("TransType")) = "Transfers").ToList()
+        Assert.Equal("Float34", CStr(Xs.First()("Memo")))
+        Assert.Equal(30D, CDec(Xs.First(Function(x) CStr(x("TransAccount")) = "Till34")("Debit")))
+    End Sub
+
+    <Fact>
+    Public Sub AccountantsReviewMergesEachPostingByAccount()
+        Ledger()
+        Dim DT = ReportShows("Accountant's review", "29_Journal", "Gl34Co", February)
+        ' The invoice's postings share its base; the client is named on its receivable.
+        Dim Base = DT.Rows.Cast(Of DataRow).First(Function(x) Convert.ToString(x("Who")).Contains("Gl34Co") AndAlso CStr(x("TransType")) = "Invoice")("BaseID")
+        Dim Inv = DT.Rows.Cast(Of DataRow).Where(Function(x) x("BaseID").Equals(Base)).ToList()
+        Assert.Equal(200D, CDec(Inv.First(Function(x) CStr(x("Account")) = "Labour")("Credit")))
+        Assert.Equal(330D, CDec(Inv.First(Function(x) CStr(x("Account")) = "Accounts Receivable")("Debit")))
+        Assert.Equal(40D, CDec(Inv.First(Function(x) CStr(x("Account")) = "Cost Of Goods Sold")("Debit")))
+    End Sub
+
+    <Fact>
+    Public Sub FinancialSummarySortsTheIncomeCostsAndBalances()
+        Ledger()
+        Dim R = ReportShows("Financial summary", "91_FinancialSummary", "29", February).Rows(0)
+        Assert.Equal(200D, CDec(R("Labour")))
+        Assert.Equal(100D, CDec(R("Parts")))
+        Assert.Equal(70D, CDec(R("Wages")))
+        Assert.Equal(40D, CDec(R("COGS")))
+        Assert.Equal(540D, CDec(R("Bank")))
+        Dim N = Seen.Count
+        Assert.Null(RunReport("Financial summary", Sub(RO)
+                                                        RO.StartDate.Text = ""
+                                                        RO.EndDate.Text = "29/02/12"
+                                                    End Sub))
+        Assert.Contains("This report cannot be run open ended. Please specify a starting and ending date.", String.Join(vbLf, Seen.Skip(N)))
+    End Sub
+
+    <Fact>
+    Public Sub KPIReportSplitsTheDirectCosts()
+        Ledger()
+        Dim DT = ReportShows("KPI report", "105_KPI", "Wages:Wages34", February)
+        Assert.Equal(2, CInt(Row(DT, "Item", "Wages:Wages34")("Section")))
+        Assert.Equal(190D, CDec(Row(DT, "Item", "Gross profit")("Amount")))
+        ' Section 6 sets the sales of labour, parts and other beside their costs.
+        Assert.Equal(70D, CDec(Kpi(DT, "Labour")("Amount3")))
+        Assert.Equal(200D, CDec(Kpi(DT, "Labour")("Amount")))
+        Assert.Equal(40D, CDec(Kpi(DT, "Parts")("Amount3")))
+    End Sub
+
+    <Fact>
+    Public Sub CostCalculationsSaveTheClassThatTheKPIReportAndFinancialSummaryRead()
+        ' Wages of their own, in March 2012, sorted as a parts cost.
+        Dim B = Add("Accounts", "Account", "BankCC34", "FullAccount", "BankCC34", "AccountTypeID", 1)
+        Dim W = Add("Accounts", "Account", "WagesCC34", "FullAccount", "Wages:WagesCC34", "AccountTypeID", 10, "SubOfID", Acc_Wages)
+        Journal(20120310, "JE34 cc", W, -60, B, 60)
+        RunReport("Cost calculations")
+        Dim F = Opened(Of CostCalcForm)()
+        Ui(Sub()
+               Dim G = AllControls(F).OfType(Of TenTec.Windows.iGridLib.iGrid).First()
+               Dim I = Enumerable.Range(0, G.Rows.Count).First(Function(x) CInt(G.Cells(x, 0).Value) = W)
+               Assert.Equal("Labour", CStr(G.Cells(I, 3).Value))
+               G.Cells(I, 3).Value = "Parts"
+               F.OKBut.PerformClick()
+           End Sub)
+        Assert.Equal(2, CInt(Scalar("SELECT CostClass FROM Accounts WHERE AccountID = @p0", W)))
+        Dim March As Action(Of ReportOptionsForm) = Sub(RO)
+                                                        RO.StartDate.Text = "01/03/12"
+                                                        RO.EndDate.Text = "31/03/12"
+                                                    End Sub
+        Dim K = ReportShows("KPI report", "105_KPI", "Wages:WagesCC34", March)
+        Assert.Equal(60D, CDec(Kpi(K, "Parts")("Amount3")))
+        Assert.Equal(0D, CDec(Kpi(K, "Labour")("Amount3")))
+        Dim S = ReportShows("Financial summary", "91_FinancialSummary", "31", March).Rows(0)
+        Assert.Equal(60D, CDec(S("COGS")))
+        Assert.Equal(0D, CDec(S("Wages")))
+    End Sub
+
+    ' ----- Bank -----
+
+    <Fact>
+    Public Sub BankTransactionDetailListsTheBankAccountsPostings()
+        Ledger()
+        Dim DT = ReportShows("Transaction detail", "30_TransAccount", "Bank34", February)
+        Dim Mine = DT.Rows.Cast(Of DataRow).Where(Function(x) CStr(x("Account")) = "Bank34").ToList()
+        Assert.Equal(110D, CDec(Mine.First(Function(x) CStr(x("TransType")) = "Deposit")("TransAmount")))
+        Assert.Equal(-30D, CDec(Mine.First(Function(x) CStr(x("TransType")) = "Transfer")("TransAmount")))
+    End Sub
+
+    <Fact>
+    Public Sub DepositDetailListsThePaymentsOfEachDeposit()
+        Ledger()
+        Dim DT = ReportShows("Deposit detail", "32_Deposit", "Bank34", February)
+        Dim R = Row(DT, "TransRef", "Rcpt34")
+        Assert.Equal("Gl34Co", CStr(R("Account")))
+        Assert.Equal(110D, CDec(R("Amount")))
+        Assert.Equal(110D, CDec(R("DepositAmount")))
+    End Sub
+End Class
