@@ -29,7 +29,7 @@ Partial Module ReportModule
                     ' characters instead.
                     If MX = -1 Then MX = 1000
                     ' Employees stores these three as ELastName, EFirstName and EGender, so the
-                    ' match and the string copy use the E-prefixed name.
+                    ' match and the copy use the E-prefixed name.
                     If LCase(FN) = "lastname" Or LCase(FN) = "firstname" Or LCase(FN) = "gender" Then FN1 = "E" & FN
 
                     ' Only report columns that have a matching Employees column are filled; the
@@ -50,7 +50,7 @@ Partial Module ReportModule
                         ElseIf FT = "String" Then
                             DR(FN) = Microsoft.VisualBasic.Left(DR1(FN1), MX)
                         Else
-                            DR(FN) = DR1(FN)
+                            DR(FN) = DR1(FN1)
                         End If
                     End If
                 Next
