@@ -35,6 +35,14 @@ Public Class ReportTests3
         Return E
     End Function
 
+    ''' <summary>Ticks these records in the picker that the button opens, as a user picks them.</summary>
+    Private Shared Sub Pick(Button As Button, ParamArray IDs() As Integer)
+        Button.PerformClick()
+        Dim PL = Application.OpenForms.OfType(Of PicklistForm).Last()
+        PL.LoadSelections(IDs.ToList())
+        PL.OKBut.PerformClick()
+    End Sub
+
     Private Shared Function Row(DT As DataTable, Col As String, Value As String) As DataRow
         Return DT.Rows.Cast(Of DataRow).First(Function(x) Convert.ToString(x(Col)) = Value)
     End Function
@@ -232,5 +240,187 @@ Public Class ReportTests3
         Assert.Equal("Gl34Co", CStr(R("Account")))
         Assert.Equal(110D, CDec(R("Amount")))
         Assert.Equal(110D, CDec(R("DepositAmount")))
+    End Sub
+    ' ----- Payroll -----
+
+    Private Shared EmployeeID, FundID, PayID As Integer
+
+    ''' <summary>An employee paid on 15 February 2012 for the first half of the month, with super to a fund.</summary>
+    Private Shared Sub Payroll()
+        If EmployeeID <> 0 Then Exit Sub
+        EmployeeID = Add("Employees", "EFirstName", "Kim", "ELastName", "Pay34", "TFN", "123456782", "DOB", 19800101, "Address", "1 Pay St", "Suburb", "Paytown", "State", "VIC", "PostCode", "3000",
+                         "EGender", "Female", "EmployeeNumber", "E34", "DH", "D", "CostPerHour", 30, "HolDays", 10, "SickDays", 5, "JoinedDate", 20100101)
+        FundID = Add("Funds", "EmployeeID", EmployeeID, "Fund", "Fund34", "ABN", "11 222 333 444", "USI", "USI34", "MemberNo", "M34", "JoinedDate", 20100101, "Method", "BPAY", "BPAYBiller", "1234")
+        Execute("UPDATE Employees SET EmployerFundID = @p0, EmployeeFundID = @p0 WHERE EmployeeID = @p1", FundID, EmployeeID)
+        Dim Media = Add("MediaTypes", "MediaType", "EFT34", "Payroll", 1)
+        PayID = Add("Payments", "EmployeeID", EmployeeID, "PaymentDate", Day, "PFromDate", 20120201, "PToDate", 20120214, "Gross", 1000, "Tax", 200, "PaymentAmount", 760, "Super", 95,
+                    "MediaTypeID", Media, "Record", "Pay34", "HolAcc", 1.5, "HolPaid", 1, "SickAcc", 0.5, "EmployerFundID", FundID, "EmployeeFundID", FundID)
+        Add("PayrollItems", "PaymentID", PayID, "PayTypeID", 1, "Quantity", 40, "Rate", 25, "Total", 1000)
+        Add("PayrollItems", "PaymentID", PayID, "PayTypeID", 23, "Total", 95)
+        Add("PayrollItems", "PaymentID", PayID, "PayTypeID", 24, "Total", 40)
+        Add("Times", "EmployeeID", EmployeeID, "TimeOn", New Date(2012, 2, 15, 8, 0, 0), "TimeOff", New Date(2012, 2, 15, 16, 30, 0), "CalcTime", 510)
+    End Sub
+
+    <Fact>
+    Public Sub PayrollSummaryAndDetailShowThePay()
+        Payroll()
+        Dim S = Row(ReportShows("Payroll summary", "34_PayrollSummary", "Pay34, Kim", February), "Employee", "Pay34, Kim")
+        Assert.Equal(1000D, CDec(S("Gross")))
+        Assert.Equal(760D, CDec(S("Net")))
+        Assert.Equal(95D, CDec(S("Super")))
+        Dim D = Row(ReportShows("Payroll detail", "35_PayrollDetail", "Pay34", February), "Ref", "Pay34")
+        Assert.Equal("EFT34", CStr(D("Media")))
+        Assert.Equal("15/02/12", CStr(D("PayDate")))
+        Assert.Equal(200D, CDec(D("Tax")))
+    End Sub
+
+    <Fact>
+    Public Sub PayrollTransactionSplitsThePayByType()
+        Payroll()
+        Dim R = Row(ReportShows("Payroll transaction", "87_PayrollTrans", "Pay34, Kim", February), "Employee", "Pay34, Kim")
+        Assert.Equal(1000D, CDec(R("Base")))
+        Assert.Equal(40D, CDec(R("VSuper")))
+        Assert.Equal("14/02/12", CStr(R("PTo")))
+    End Sub
+
+    <Fact>
+    Public Sub LeaveAllocationsOpenWithTheBalanceAndListThePay()
+        Payroll()
+        Dim DT = ReportShows("Holiday, sick, RDO and LSL allocations", "88_SickHoliday", "Pay34, Kim", February)
+        Dim Mine = DT.Rows.Cast(Of DataRow).Where(Function(x) CStr(x("Employee")) = "Pay34, Kim").ToList()
+        Dim Opening = Mine.First(Function(x) CStr(x("PTo")) = "Opening")
+        ' 10 days of holiday now, 0.5 of them gained in the period: 9.5 at its start.
+        Assert.Equal(9.5, CDbl(Opening("HolPlus")))
+        Assert.Equal(4.5, CDbl(Opening("SickPlus")))
+        Dim P = Mine.First(Function(x) CStr(x("PTo")) = "14/02/12")
+        Assert.Equal(1.5, CDbl(P("HolPlus")))
+        Assert.Equal(1.0, CDbl(P("HolMinus")))
+    End Sub
+
+    <Fact>
+    Public Sub PAYGPaymentSummariesPrintOnePerEmployee()
+        Payroll()
+        ' Each summary goes straight to the printer, and this machine has none ("No printers are
+        ' installed."): the staged summary is read back through the program's PDF route.
+        RunReport("PAYG payment summaries", Sub(RO)
+                                                February(RO)
+                                                Pick(RO.SelectEmployeesBut, EmployeeID)
+                                            End Sub)
+        Dim R = Staged("103_GroupCertificate").Rows(0)
+        Assert.Equal("Pay34", CStr(R("Surname")))
+        Assert.Equal("$1,000", CStr(R("Gross")))
+        Assert.Equal("$200", CStr(R("TTW")))
+        Assert.Equal("two", CStr(R("Hundreds")))
+        Assert.Contains("Pay34", ReportPdf())
+        ' With no pay in the period there is nothing to print.
+        Dim N = Seen.Count
+        RunReport("PAYG payment summaries", Sub(RO)
+                                                RO.StartDate.Text = "01/01/12"
+                                                RO.EndDate.Text = "31/01/12"
+                                                Pick(RO.SelectEmployeesBut, EmployeeID)
+                                            End Sub)
+        Assert.Contains("1 certificates were skipped as they had no activity for the period.", String.Join(vbLf, Seen.Skip(N)))
+    End Sub
+
+    <Fact>
+    Public Sub PAYGPaymentSummaryStatementCountsThePaidEmployees()
+        Payroll()
+        Dim R = ReportShows("PAYG payment summary statement", "115_PAYGPSS", "29/02/12", February).Rows(0)
+        Assert.Equal(1, CInt(R("Number")))
+        Assert.Equal(1000D, CDec(R("Gross")))
+        Assert.Equal(200D, CDec(R("TTW")))
+    End Sub
+
+    <Fact>
+    Public Sub SuperContributionReportSplitsEmployerAndEmployeeSuper()
+        Payroll()
+        Dim DT = ReportShows("Super contribution report", "113_Super", "Fund34", February)
+        Dim Er = Row(DT, "Type", "Employer guarantee")
+        Assert.Equal("Fund34", CStr(Er("Fund")))
+        Assert.Equal(95D, CDec(Er("Cont")))
+        Dim Ee = Row(DT, "Type", "Employee contribution")
+        Assert.Equal("Fund34", CStr(Ee("Fund")))
+        Assert.Equal(40D, CDec(Ee("Cont")))
+    End Sub
+
+    <Fact>
+    Public Sub EmployeeDetailsReportShowsTheEmployeeAndFunds()
+        Payroll()
+        Dim R = ReportShows("Employee details report", "114_EDetails", "Pay34", Sub(RO) RO.SpecificEmployeeID.Text = CStr(EmployeeID)).Rows(0)
+        Assert.Equal("Kim", CStr(R("FirstName")))
+        Assert.Contains("Fund34", CStr(R("Super1")))
+        Assert.Contains("M34", CStr(R("Super2")))
+    End Sub
+
+    <Fact>
+    Public Sub EmployeeTimeOnOffListsTheClockedTimes()
+        Payroll()
+        Dim R = Row(ReportShows("Employee time on/off", "135_Times", "Pay34, Kim", February), "Employee", "Pay34, Kim")
+        Assert.Equal("15/02/12 8:00AM", CStr(R("TimeOn")))
+        Assert.Equal(8.5, CDbl(R("CalcTime")))
+    End Sub
+
+    <Fact>
+    Public Sub EMPDUPEFileHoldsARecordForThePaidEmployee()
+        Payroll()
+        Dim F = IO.Path.Combine(Application.StartupPath, "EMPDUPE")
+        IO.File.Delete(F)
+        Dim N = Seen.Count
+        Assert.Null(RunReport("EMPDUPE data file", February))
+        Assert.Contains("EMPDUPE file for 1 employees written to: ", String.Join(vbLf, Seen.Skip(N)))
+        Dim Recs = IO.File.ReadAllLines(F)
+        Assert.All(Recs, Sub(x) Assert.Equal(628, x.Length))
+        Dim D = Recs.First(Function(x) x.StartsWith("628DINB"))
+        Assert.Contains("123456782" & "01011980" & "PAY34", D)
+        ' Tax and gross in whole dollars, zero filled.
+        Assert.Contains("00000000200" & "00000001000", D)
+    End Sub
+
+    <Fact>
+    Public Sub SAFFDataFileIsWrittenLoggedAndReported()
+        Payroll()
+        RunReport("SAFF data file")
+        Dim SF = Opened(Of SAFFForm)()
+        Dim N = Seen.Count
+        Ui(Sub() SF.NewBut.PerformClick())
+        Ui(Sub()
+               Dim RO = Opened(Of ReportOptionsForm)()
+               February(RO)
+               RO.OKBut.PerformClick()
+           End Sub)
+        Assert.Contains("SAFF file created.", String.Join(vbLf, Seen.Skip(N)))
+        Dim Log = CStr(Scalar("SELECT LogDetails FROM Log WHERE LogType = 'SAFF' ORDER BY LogID DESC LIMIT 1"))
+        Assert.Contains("Pay34, Kim, Fund34", Log)
+        Dim File = Log.Split({vbCrLf}, StringSplitOptions.None)(0).Replace("SAFF File: ", "")
+        Dim Line = IO.File.ReadAllLines(File.Replace("\", IO.Path.DirectorySeparatorChar)).First(Function(x) x.StartsWith("1,"))
+        Assert.Contains(",USI34,Fund34,", Line)
+        Assert.Contains(",Pay34,Kim,", Line)
+        ' The grid lists the new file first; its report shows the log.
+        Ui(Sub()
+               Assert.Contains("Fund34", CStr(SF.SAFFGrid.CellValues(0, 2)))
+               SF.SAFFGrid.SetCurCell(0, 1)
+               SF.ReportBut.PerformClick()
+           End Sub)
+        ' The viewer wraps the log's lines at the column's width.
+        Assert.Contains("Line 1: Pay34, Kim, Fund34", Text.RegularExpressions.Regex.Replace(ViewerText(), "\r?\n\s*", ""))
+        Ui(Sub() SF.Close())
+    End Sub
+
+    <Fact>
+    Public Sub SAFFDataFileIsNotWrittenForAFundWithoutUSI()
+        Dim E = Add("Employees", "EFirstName", "Ann", "ELastName", "NoUSI34")
+        Dim F = Add("Funds", "EmployeeID", E, "Fund", "FundNoUSI34", "ABN", "1")
+        Add("Payments", "EmployeeID", E, "PaymentDate", 20130315, "Gross", 100, "Super", 9, "EmployerFundID", F)
+        Dim N = Seen.Count
+        Ui(Sub() DoReport("SAFF", 1))
+        Ui(Sub()
+               Dim RO = Opened(Of ReportOptionsForm)()
+               RO.StartDate.Text = "01/03/13"
+               RO.EndDate.Text = "31/03/13"
+               RO.OKBut.PerformClick()
+           End Sub)
+        Dim Said = String.Join(vbLf, Seen.Skip(N))
+        Assert.Contains("No ABN and/or USI is specified for the super fund 'FundNoUSI34' for the employee NoUSI34, Ann. Cannot continue.", Said)
+        Assert.Contains("SAFF file was not created.", Said)
     End Sub
 End Class
