@@ -162,7 +162,7 @@ Partial Module ReportModule
 
         NewRow = Nothing
         DegASSIgn = ""
-        If Not HaveReportCriteria("TechHidden") Then
+        If Not HaveReportCriteria("TechsHidden") Then
             DegASSIgn = " AND Employees.Hidden = False"
         End If
 
