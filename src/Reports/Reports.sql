@@ -84,8 +84,8 @@ CREATE TABLE [36_TotalHours] (ID INTEGER PRIMARY KEY, [InvNo], [TechID], [TheDat
 CREATE TABLE [37_Incentive] (ID INTEGER PRIMARY KEY, [TheDate], [InvNo], [Client], [Rego], [Technician], [Hours], [Worth], [IPoint], [IValue]);
 CREATE TABLE [38_ChargedActual] (ID INTEGER PRIMARY KEY, [InvNo], [TechID], [TheDate], [Client], [Rego], [MakeModel], [Technician], [Charged], [Actual], [Clocked], [Allocated]);
 CREATE TABLE [39_Labour] (ID INTEGER PRIMARY KEY, [Technician], [TheDate], [Charged], [Worth], [Actual]);
-CREATE TABLE [40_ClientServices] (ID INTEGER PRIMARY KEY, [Rego], [MakeModel], [Job], [TheDate], [Odo]);
-CREATE TABLE [41_VehicleServices] (ID INTEGER PRIMARY KEY, [JobID], [ServiceID], [Service], [TheDate], [Odo]);
+CREATE TABLE [40_ClientServices] (ID INTEGER PRIMARY KEY, [Rego], [MakeModel], [Job], [TheDate], [Odo], [Parts], [Labour], [Tax], [COGS], [Other]);
+CREATE TABLE [41_VehicleServices] (ID INTEGER PRIMARY KEY, [JobID], [ServiceID], [Service], [TheDate], [Odo], [Parts], [Labour], [Tax], [COGS], [Other]);
 CREATE TABLE [42_ServicesDue] (ID INTEGER PRIMARY KEY, [Client], [Rego], [MakeModel], [Contact], [DueDate], [DueKms], [DueService]);
 CREATE TABLE [44_Estimates] (ID INTEGER PRIMARY KEY, [JID], [Client], [Rego], [Vehicle], [Contact], [Converted], [Cost], [Job]);
 CREATE TABLE [45_Demo] (ID INTEGER PRIMARY KEY);
