@@ -43,6 +43,11 @@ Public Class ReportTests3
         PL.OKBut.PerformClick()
     End Sub
 
+    Private Shared Sub PickEmployee(RO As ReportOptionsForm, ID As Integer)
+        RO.EmployeesSelected.Checked = True
+        Pick(RO.SelectEmployeesBut, ID)
+    End Sub
+
     Private Shared Function Row(DT As DataTable, Col As String, Value As String) As DataRow
         Return DT.Rows.Cast(Of DataRow).First(Function(x) Convert.ToString(x(Col)) = Value)
     End Function
@@ -304,7 +309,7 @@ Public Class ReportTests3
         ' installed."): the staged summary is read back through the program's PDF route.
         RunReport("PAYG payment summaries", Sub(RO)
                                                 February(RO)
-                                                Pick(RO.SelectEmployeesBut, EmployeeID)
+                                                PickEmployee(RO, EmployeeID)
                                             End Sub)
         Dim R = Staged("103_GroupCertificate").Rows(0)
         Assert.Equal("Pay34", CStr(R("Surname")))
@@ -317,7 +322,7 @@ Public Class ReportTests3
         RunReport("PAYG payment summaries", Sub(RO)
                                                 RO.StartDate.Text = "01/01/12"
                                                 RO.EndDate.Text = "31/01/12"
-                                                Pick(RO.SelectEmployeesBut, EmployeeID)
+                                                PickEmployee(RO, EmployeeID)
                                             End Sub)
         Assert.Contains("1 certificates were skipped as they had no activity for the period.", String.Join(vbLf, Seen.Skip(N)))
     End Sub
@@ -325,7 +330,10 @@ Public Class ReportTests3
     <Fact>
     Public Sub PAYGPaymentSummaryStatementCountsThePaidEmployees()
         Payroll()
-        Dim R = ReportShows("PAYG payment summary statement", "115_PAYGPSS", "29/02/12", February).Rows(0)
+        Dim R = ReportShows("PAYG payment summary statement", "115_PAYGPSS", "29/02/12", Sub(RO)
+                                                                                                 February(RO)
+                                                                                                 PickEmployee(RO, EmployeeID)
+                                                                                             End Sub).Rows(0)
         Assert.Equal(1, CInt(R("Number")))
         Assert.Equal(1000D, CDec(R("Gross")))
         Assert.Equal(200D, CDec(R("TTW")))
@@ -366,7 +374,10 @@ Public Class ReportTests3
         Dim F = IO.Path.Combine(Application.StartupPath, "EMPDUPE")
         IO.File.Delete(F)
         Dim N = Seen.Count
-        Assert.Null(RunReport("EMPDUPE data file", February))
+        Assert.Null(RunReport("EMPDUPE data file", Sub(RO)
+                                                        February(RO)
+                                                        PickEmployee(RO, EmployeeID)
+                                                    End Sub))
         Assert.Contains("EMPDUPE file for 1 employees written to: ", String.Join(vbLf, Seen.Skip(N)))
         Dim Recs = IO.File.ReadAllLines(F)
         Assert.All(Recs, Sub(x) Assert.Equal(628, x.Length))
@@ -422,5 +433,222 @@ Public Class ReportTests3
         Dim Said = String.Join(vbLf, Seen.Skip(N))
         Assert.Contains("No ABN and/or USI is specified for the super fund 'FundNoUSI34' for the employee NoUSI34, Ann. Cannot continue.", Said)
         Assert.Contains("SAFF file was not created.", Said)
+    End Sub
+
+    ' ----- Technician time -----
+
+    ' A technician's job closed on Monday 16 April 2012: labour allocated, clocked on the job and
+    ' on a non-chargeable item, worked on in the diary from 9 to 10, and paid that month.
+    Private Const TechDay As Integer = 20120416
+    Private Shared TechID, TechJobID, ToolsID As Integer
+
+    Private Shared ReadOnly April As Action(Of ReportOptionsForm) = Sub(RO)
+                                                                       RO.StartDate.Text = "01/04/12"
+                                                                       RO.EndDate.Text = "30/04/12"
+                                                                   End Sub
+
+    Private Shared Sub Technician()
+        If TechID <> 0 Then Exit Sub
+        Ledger()
+        TechID = Add("Employees", "EFirstName", "Joe", "ELastName", "Tech34", "IsTech", 1, "TechHours", 8, "Monday", 1, "Tuesday", 1, "Wednesday", 1, "Thursday", 1, "Friday", 1)
+        TechJobID = Add("Jobs", "ClientID", ClientID, "VehicleID", VehicleID, "JobType", "Charge", "OpenedDate", TechDay, "ClosedDate", TechDay)
+        Add("JobItems", "JobID", TechJobID, "ServiceID", ServiceID, "Est", 2.5, "Main", 1, "Sequence", 1)
+        Add("LabourAllocations", "JobID", TechJobID, "EmployeeID", TechID, "Charged", 2, "Actual", 1.5, "Worth", 110)
+        Add("Clocks", "JobID", TechJobID, "EmployeeID", TechID, "ClockOn", New Date(2012, 4, 16, 9, 0, 0), "ClockOff", New Date(2012, 4, 16, 10, 30, 0), "CalcTime", 90)
+        Dim NC = Add("NCs", "NC", "Cleaning34")
+        Add("Clocks", "JobID", -NC, "EmployeeID", TechID, "ClockOn", New Date(2012, 4, 16, 11, 0, 0), "ClockOff", New Date(2012, 4, 16, 11, 30, 0), "CalcTime", 30)
+        For T = 36 To 39
+            Add("TechTime2", "JobID", TechJobID, "EmployeeID", TechID, "TheDate", TechDay, "TheTime", T)
+        Next
+        ' He works 6 hours instead of 8 that day.
+        Add("TechTime3", "EmployeeID", TechID, "TheDate", TechDay, "Hours", 6)
+        Add("Payments", "EmployeeID", TechID, "PaymentDate", TechDay, "Gross", 900, "Super", 85, "PaymentAmount", 700)
+        ToolsID = Add("Accounts", "Account", "Tools34", "FullAccount", "Tools34", "AccountTypeID", 10)
+        Journal(TechDay, "JE34 tools", ToolsID, -50, BankID, 50)
+    End Sub
+
+    <Fact>
+    Public Sub HoursByJobSetsTheEstimateBesideTheHoursWorked()
+        Technician()
+        Dim R = Row(ReportShows("Hours by job", "36_TotalHours", "Tech34, Joe", Sub(RO)
+                                                                                  April(RO)
+                                                                                  RO.JobsClosed.Checked = True
+                                                                              End Sub), "InvNo", CStr(TechJobID))
+        Assert.Equal(2.5, CDbl(R("Estimated")))
+        Assert.Equal(2.0, CDbl(R("Charged")))
+        Assert.Equal(1.5, CDbl(R("Actual")))
+        Assert.Equal(1.5, CDbl(R("Clocked")))
+        Assert.Equal("16/04/12", CStr(R("TheDate")))
+    End Sub
+
+    <Fact>
+    Public Sub HoursByTechnicianAddsTheDiaryAllocation()
+        Technician()
+        Dim R = Row(ReportShows("Hours by technician", "38_ChargedActual", "Tech34, Joe", Sub(RO)
+                                                                                             April(RO)
+                                                                                             RO.TechsSelected.Checked = True
+                                                                                             Pick(RO.SelectTechsBut, TechID)
+                                                                                         End Sub), "InvNo", CStr(TechJobID))
+        Assert.Equal("Ford Falcon", CStr(R("MakeModel")))
+        Assert.Equal(1.0, CDbl(R("Allocated")))
+        Assert.Equal(1.5, CDbl(R("Clocked")))
+    End Sub
+
+    <Fact>
+    Public Sub IncentiveReportListsTheTechniciansJobsWithItsRates()
+        Technician()
+        Dim R = Row(ReportShows("Incentive report", "37_Incentive", "Tech34, Joe", Sub(RO)
+                                                                                      April(RO)
+                                                                                      RO.SpecificEmployeeID.Text = CStr(TechID)
+                                                                                      RO.HoursCharged.Checked = True
+                                                                                      RO.IncentivePoint.Text = "3"
+                                                                                      RO.IncentiveValue.Text = "20"
+                                                                                  End Sub), "InvNo", CStr(TechJobID))
+        Assert.Equal(2.0, CDbl(R("Hours")))
+        Assert.Equal(3.0, CDbl(R("IPoint")))
+        Assert.Equal(20D, CDec(R("IValue")))
+        Dim N = Seen.Count
+        Assert.Null(RunReport("Incentive report", Sub(RO)
+                                                       RO.SpecificEmployeeID.Text = CStr(TechID)
+                                                       RO.IncentivePoint.Text = "0"
+                                                   End Sub))
+        Assert.Contains("Invalid incentive point.", String.Join(vbLf, Seen.Skip(N)))
+    End Sub
+
+    <Fact>
+    Public Sub LabourAllocationTotalsEachTechniciansDay()
+        Technician()
+        Dim R = Row(ReportShows("Labour allocation", "39_Labour", "Tech34, Joe", April), "Technician", "Tech34, Joe")
+        Assert.Equal("16/04/12", CStr(R("TheDate")))
+        Assert.Equal(110.0, CDbl(R("Worth")))
+    End Sub
+
+    <Fact>
+    Public Sub WorksheetShowsTheDiaryTimesAndHiddenTechniciansOnlyWhenAsked()
+        Technician()
+        Dim H = Add("Employees", "EFirstName", "Hid", "ELastName", "Hidden34", "IsTech", 1, "Hidden", 1)
+        Add("TechTime2", "JobID", TechJobID, "EmployeeID", H, "TheDate", TechDay, "TheTime", 40)
+        Dim R = Row(ReportShows("Worksheet", "97_TechWorksheet", "Tech34, Joe", April), "Technician", "Tech34, Joe")
+        Assert.Equal(1.0, CDbl(R("Allocated")))
+        Assert.Equal("9:00AM - 10:00AM", CStr(R("Times")))
+        Assert.DoesNotContain(Staged("97_TechWorksheet").Rows.Cast(Of DataRow), Function(x) CStr(x("Technician")) = "Hidden34, Hid")
+        ReportShows("Worksheet", "97_TechWorksheet", "Hidden34, Hid", Sub(RO)
+                                                                         April(RO)
+                                                                         RO.TechsHidden.Checked = True
+                                                                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ProductivityReportSetsTheClockedTimeAgainstTheHoursAvailable()
+        Technician()
+        Dim DT = ReportShows("Productivity report", "99_Productivity", "Tech34, Joe", April)
+        Dim Mine = DT.Rows.Cast(Of DataRow).Where(Function(x) CStr(x("Technician")) = "Tech34, Joe").ToList()
+        ' 21 working days of 8 hours, one of them 6.
+        Assert.Equal(166.0, CDbl(Mine(0)("Avail")))
+        Assert.Equal(1.5, CDbl(Mine.First(Function(x) CStr(x("JobNo")) = "Job: " & TechJobID & "   Rego: GL34")("ChargeTime")))
+        Assert.Equal(0.5, CDbl(Mine.First(Function(x) CStr(x("JobNo")) = "Cleaning34")("NCTime")))
+        Dim N = Seen.Count
+        Assert.Null(RunReport("Productivity report", Sub(RO) RO.StartDate.Text = ""))
+        Assert.Contains("You must specify a starting and ending date for this report.", String.Join(vbLf, Seen.Skip(N)))
+    End Sub
+
+    <Fact>
+    Public Sub NonChargeableTimeReportTotalsEachItem()
+        Technician()
+        Dim DT = ReportShows("Non-chargeable time report", "111_NCTime", "Cleaning34", April)
+        Assert.Equal(0.5, CDbl(DT.Rows.Cast(Of DataRow).First(Function(x) CStr(x("Technician")) = "Tech34, Joe" AndAlso CStr(x("NC")) = "Cleaning34")("NCTime")))
+        Assert.Contains(DT.Rows.Cast(Of DataRow), Function(x) CStr(x("Technician")) = "ZZZZZ" AndAlso CStr(x("NC")) = "Cleaning34")
+    End Sub
+
+    <Fact>
+    Public Sub ClockedEstimatedTimeReportComparesTheJobsHours()
+        Technician()
+        Dim R = Row(ReportShows("Clocked/estimated time report", "120_ClockedEstimated", "GL34", April), "JobID", CStr(TechJobID))
+        Assert.Equal(2.5, CDbl(R("Estimated")))
+        Assert.Equal(1.5, CDbl(R("Clocked")))
+    End Sub
+
+    <Fact>
+    Public Sub EfficiencyReportSharesTheTickedCostsAmongTheTechnicians()
+        Technician()
+        ' The costs it shares are ticked in the technician costs of the cost calculations.
+        RunReport("Cost calculations")
+        Dim CC = Opened(Of CostCalcForm)()
+        Ui(Sub() CC.TechCostBut.PerformClick())
+        Dim TC = Opened(Of TechCostForm)()
+        ' The tick is the form's own cell click handler (the grid stand-in also ticks a check cell
+        ' on the mouse press, so a simulated mouse click would tick it twice).
+        Ui(Sub()
+               Dim I = Enumerable.Range(0, TC.TCGrid.Rows.Count).First(Function(x) CInt(TC.TCGrid.CellValues(x, 0)) = ToolsID)
+               Dim H = CType(GetType(TenTec.Windows.iGridLib.iGrid).GetField("CellClickEvent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(TC.TCGrid), [Delegate])
+               H.DynamicInvoke(TC.TCGrid, New TenTec.Windows.iGridLib.iGCellClickEventArgs With {.RowIndex = I, .ColIndex = 3})
+           End Sub)
+        Ui(Sub()
+               TC.OKBut.PerformClick()
+               CC.Close()
+           End Sub)
+        Dim DT = ReportShows("Efficiency/productivity report", "126_Efficiency", "Tech34, Joe", April)
+        Assert.Equal(ToolsID, CInt(Scalar("SELECT AccountID FROM TechCost")))
+        Dim Mine = DT.Rows.Cast(Of DataRow).Where(Function(x) CStr(x("Employee")) = "Tech34, Joe").ToList()
+        Dim W = Mine.First(Function(x) CStr(x("AccountName")) = "Wages")
+        Assert.Equal(900D, CDec(W("AccountValue")))
+        Assert.Equal(110D, CDec(W("Sales")))
+        Assert.Equal(166.0, CDbl(W("Avail")))
+        Assert.Equal(85D, CDec(Mine.First(Function(x) CStr(x("AccountName")) = "Super")("AccountValue")))
+        Assert.Equal(50D, CDec(Mine.First(Function(x) CStr(x("AccountName")) = "Tools34")("AccountValue")))
+        Assert.DoesNotContain(Mine, Function(x) CStr(x("AccountName")) = "Cost Of Goods Sold")
+    End Sub
+
+    ' ----- Service -----
+
+    <Fact>
+    Public Sub ClientServiceHistoryShowsTheJobsAndTheirAmounts()
+        Ledger()
+        Dim R = Row(ReportShows("Client service history", "40_ClientServices", "Svc34 service", Sub(RO)
+                                                                                                     February(RO)
+                                                                                                     RO.SpecificClientID.Text = CStr(ClientID)
+                                                                                                 End Sub), "Job", "Svc34 service")
+        Assert.Equal("GL34", CStr(R("Rego")))
+        Assert.Equal(200D, CDec(R("Labour")))
+        Assert.Equal(100D, CDec(R("Parts")))
+        Assert.Equal(40D, CDec(R("COGS")))
+    End Sub
+
+    <Fact>
+    Public Sub VehicleServiceReportShowsEachServiceOfTheVehicle()
+        Ledger()
+        Dim R = Row(ReportShows("Vehicle service report", "41_VehicleServices", "Svc34 service", Sub(RO)
+                                                                                                    February(RO)
+                                                                                                    RO.SpecificVehicleID.Text = CStr(VehicleID)
+                                                                                                End Sub), "JobID", CStr(JobID))
+        Assert.Equal(200D, CDec(R("Labour")))
+        Assert.Equal(100D, CDec(R("Parts")))
+        Assert.Equal(30D, CDec(R("Tax")))
+        Dim N = Seen.Count
+        Assert.Null(RunReport("Vehicle service report", Sub(RO) RO.SpecificVehicleID.Text = ""))
+        Assert.Contains("You have not chosen a vehicle.", String.Join(vbLf, Seen.Skip(N)))
+    End Sub
+
+    <Fact>
+    Public Sub ServicesDueListTheUnansweredRemindersAndRegoChecks()
+        Ledger()
+        Add("ServiceReminders", "ClientID", ClientID, "VehicleID", VehicleID, "ServiceID", ServiceID, "DateOn", 20120220, "OdoOn", 50000)
+        Dim V = Add("Vehicles", "ClientID", ClientID, "Registration", "RC34", "Make", "Kia", "Model", "Rio", "RegoCheckDate", 20120221)
+        Dim DT = ReportShows("Services due/no response", "42_ServicesDue", "Svc34 service", February)
+        Assert.Equal(50000, CInt(Row(DT, "DueService", "Svc34 service")("DueKms")))
+        Assert.Equal("21/02/12", CStr(Row(DT, "Rego", "RC34")("DueDate")))
+        Assert.Equal("Rego Check", CStr(Row(DT, "Rego", "RC34")("DueService")))
+    End Sub
+
+    <Fact>
+    Public Sub EstimationReportListsEachEstimatesServices()
+        Ledger()
+        Dim S2 = Add("Services", "Service", "Align34", "Code", "A34")
+        Dim E = Add("Jobs", "ClientID", ClientID, "VehicleID", VehicleID, "JobType", "Estimate", "OpenedDate", Day, "JobTotalInc", 440)
+        Add("JobItems", "JobID", E, "ServiceID", ServiceID, "Sequence", 1)
+        Add("JobItems", "JobID", E, "ServiceID", S2, "Sequence", 2)
+        Dim R = Row(ReportShows("Estimation report", "44_Estimates", "Align34", February), "JID", CStr(E))
+        Assert.Equal(440D, CDec(R("Cost")))
+        Assert.Equal({"Align34", "Svc34 service"}, CStr(R("Job")).Split({vbCrLf}, StringSplitOptions.None).OrderBy(Function(x) x))
     End Sub
 End Class
