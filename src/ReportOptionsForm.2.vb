@@ -901,9 +901,8 @@ Partial Public Class ReportOptionsForm
             If ClientCatsAll.Checked Then
                 Call InitSelectedClientCats()
             Else
-                ' SelectedCatIDs is the same list the categories group checks earlier. If both
-                ' groups are visible, they validate and reset one shared list.
-                If SelectedCatIDs.Count = 0 Then
+                ' SelectedCCats is the list ClientCatsBut fills and the client list reads.
+                If SelectedCCats.Count = 0 Then
                     Call MyMsgBox("You have not selected any client categories.", "Automation", False, "")
                     Return False
                 End If
