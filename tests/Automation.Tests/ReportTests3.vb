@@ -651,4 +651,340 @@ Public Class ReportTests3
         Assert.Equal(440D, CDec(R("Cost")))
         Assert.Equal({"Align34", "Svc34 service"}, CStr(R("Job")).Split({vbCrLf}, StringSplitOptions.None).OrderBy(Function(x) x))
     End Sub
+
+    ' ----- Marketing -----
+
+    <Fact>
+    Public Sub DemographicAnalysisCountsTheClientsAndVehiclesOfThePeriod()
+        Ledger()
+        Execute("UPDATE Clients SET MediaTV = 1, Suburb = 'Demotown34' WHERE ClientID = @p0", ClientID)
+        ReportShows("Demographic analysis", "DEM_CustomerSuburb", "Demotown34", February)
+        Dim S = Row(Staged("DEM_CustomerSuburb"), "Suburb", "Demotown34")
+        ' A share of the clients with a job closed in the period.
+        Dim Clients = CInt(Scalar("SELECT COUNT(DISTINCT ClientID) FROM Jobs WHERE ClosedDate >= 20120201 AND ClosedDate <= 20120229 AND JobType <> 'Estimate' AND JobType <> 'Rebuild'"))
+        Assert.Equal(1, CInt(S("Count")))
+        Assert.Equal(1.0 / Clients, CDbl(S("Percentage")), 6)
+        Assert.Equal(1, CInt(Row(Staged("DEM_CustomerMedia"), "Media", "TV")("Count")))
+        Assert.Equal(1, CInt(Row(Staged("DEM_VehicleMake"), "Make", "Ford")("Count")))
+    End Sub
+
+    <Fact>
+    Public Sub LoyaltyReportAndStatementShowThePointsEarnedAndRedeemed()
+        Dim C = Add("Clients", "FirstName", "Lou", "ClientCompany", "Loyal34", "LoyaltyStarted", 20120201)
+        Dim V = Add("Vehicles", "ClientID", C, "Registration", "LOY34", "Make", "Mazda", "Model", "2")
+        Dim S = Add("Services", "Service", "Loyal34 service")
+        Dim J = Add("Jobs", "ClientID", C, "VehicleID", V, "JobType", "Charge", "OpenedDate", Day, "ClosedDate", Day)
+        Add("JobItems", "JobID", J, "ServiceID", S, "Points", 30, "TotalInc", 300, "Sequence", 1)
+        Add("JobItems", "JobID", J, "ServiceID", S, "Points", -10, "TotalInc", -10, "Sequence", 2)
+        Dim R = Row(ReportShows("Loyalty report", "46_LoyaltyReport", "LOY34", February), "Rego", "LOY34")
+        Assert.Equal(30.0, CDbl(R("Accrued")))
+        Assert.Equal(10.0, CDbl(R("Redeemed")))
+        Assert.Equal("01/02/12", CStr(R("Started")))
+        Dim I = ReportShows("Loyalty statement", "47_LoyaltyStatementItems", "Loyal34 service", Sub(RO) RO.SpecificClientID.Text = CStr(C))
+        Assert.Equal(30.0, CDbl(I.Rows.Cast(Of DataRow).First(Function(x) Not IsDBNull(x("Accrued")))("Accrued")))
+        Assert.Equal(10.0, CDbl(I.Rows.Cast(Of DataRow).First(Function(x) Not IsDBNull(x("Redeemed")))("Redeemed")))
+        Assert.Contains("Loyal34", CStr(Staged("47_LoyaltyStatementMain").Rows(0)("ClientDetails")))
+    End Sub
+
+    <Fact>
+    Public Sub RSAClientListSplitsCurrentAndExpiredCover()
+        Dim C = Add("Clients", "FirstName", "Rae", "ClientCompany", "Rsa34")
+        Dim Today = CInt(Now.ToString("yyyyMMdd"))
+        Add("Vehicles", "ClientID", C, "Registration", "RSAC34", "RSANumber", "N-CUR34", "RSAFromDate", 20120101, "RSAToDate", Today + 10000)
+        Add("Vehicles", "ClientID", C, "Registration", "RSAX34", "RSANumber", "N-EXP34", "RSAFromDate", 20110101, "RSAToDate", 20120101)
+        Dim Cur = ReportShows("RSA client list", "48_RSA", "N-CUR34", Sub(RO)
+                                                                         RO.RSACurrent.Checked = True
+                                                                         RO.RSAExpired.Checked = False
+                                                                     End Sub)
+        Assert.DoesNotContain(Cur.Rows.Cast(Of DataRow), Function(x) CStr(x("RSANumber")) = "N-EXP34")
+        Dim Exp = ReportShows("RSA client list", "48_RSA", "N-EXP34", Sub(RO)
+                                                                         RO.RSACurrent.Checked = False
+                                                                         RO.RSAExpired.Checked = True
+                                                                     End Sub)
+        Assert.Equal("01/01/12", CStr(Row(Exp, "RSANumber", "N-EXP34")("ToDate")))
+        Assert.DoesNotContain(Exp.Rows.Cast(Of DataRow), Function(x) CStr(x("RSANumber")) = "N-CUR34")
+    End Sub
+
+    <Fact>
+    Public Sub ClientIntroReportCountsHowNewClientsHeardOfTheWorkshop()
+        Ledger()
+        Add("Clients", "ClientCompany", "Intro34", "Created", 20120210, "MediaRadio", 1)
+        Dim P = Add("Promotions", "Promotion", "Promo34", "Code", "PR34")
+        Add("Jobs", "ClientID", ClientID, "JobType", "Charge", "OpenedDate", Day, "ClosedDate", Day, "PromotionID", P)
+        Dim DT = ReportShows("Client intro report", "82_Intro", "PR34", February)
+        Assert.Equal(1, CInt(DT.Rows.Cast(Of DataRow).First(Function(x) CStr(x("Code")) = "Radio")("Cnt")))
+        Assert.Equal(1, CInt(Row(DT, "Code", "PR34")("Cnt")))
+        Assert.Equal("Promo34", CStr(Row(DT, "Code", "PR34")("Desc")))
+    End Sub
+
+    <Fact>
+    Public Sub MarketingResponseReportListsTheAnsweredReminders()
+        Ledger()
+        Dim S = Add("Services", "Service", "Answered34")
+        Add("ServiceReminders", "ClientID", ClientID, "VehicleID", VehicleID, "ServiceID", S, "DateOn", 20120222, "OdoOn", 60000, "Converted", 1)
+        Dim R = Row(ReportShows("Marketing response report", "42_ServicesDue", "Answered34", February), "DueService", "Answered34")
+        Assert.Equal("GL34", CStr(R("Rego")))
+        Assert.Equal("22/02/12", CStr(R("DueDate")))
+    End Sub
+
+    <Fact>
+    Public Sub MyAutoConnectCommsReportIsLockedAndBehindItsGateListsTheMessagesSent()
+        Assert.False(HaveModule4)
+        Dim N = Seen.Count
+        Assert.Null(RunReport("MyAutoConnect comms report"))
+        Assert.Contains("You do not have MyAutoConnect enabled.", String.Join(vbLf, Seen.Skip(N)))
+        Dim C = Add("Clients", "FirstName", "Max", "ClientCompany", "MyAC34", "PersonID", 3434)
+        Dim V = Add("Vehicles", "ClientID", C, "Registration", "MAC34", "Make", "Audi", "Model", "A3")
+        Dim M = Add("myac_comms", "commtype", 9, "toid", 3434, "vehicleid", V, "sent", New Date(2012, 2, 15, 10, 0, 0), "`read`", 1)
+        Add("myac_commitems", "commid", M, "itemname", "title", "itemvalue", "Ready34")
+        ' Behind the HaveModule4 gate: the criteria window as the report opens it (its OK goes back
+        ' through DoReport, which keeps the gate), then the report itself with those criteria.
+        Ui(Sub() DoMyACReport(1))
+        N = Seen.Count
+        Ui(Sub()
+               Dim RO = Opened(Of ReportOptionsForm)()
+               February(RO)
+               RO.MyAC_All.Checked = True
+               RO.OKBut.PerformClick()
+           End Sub)
+        Assert.Contains("You do not have MyAutoConnect enabled.", String.Join(vbLf, Seen.Skip(N)))
+        Ui(Sub() DoMyACReport(2))
+        Assert.Contains("Ready34", ViewerText())
+        Dim R = Row(Staged("132_MyAC"), "MsgTitle", "Ready34")
+        Assert.Equal("Work completed", CStr(R("MsgType")))
+        Assert.Equal("Yes", CStr(R("Read")))
+        Assert.Contains("MyAC34", CStr(R("Client")))
+        Assert.Contains("Ready34", ReportPdf())
+    End Sub
+
+    ' ----- Lists -----
+
+    <Fact>
+    Public Sub FaultsAndWorkDoneListsShowTheirTextItems()
+        Add("TextItems", "Class", "F", "Title", "Fault34", "Description", "Rattles at speed")
+        Add("TextItems", "Class", "W", "Title", "Work34", "Description", "Tightened the heat shield")
+        Assert.Equal("Rattles at speed", CStr(Row(ReportShows("Faults list", "49_Faults", "Fault34"), "Title", "Fault34")("Description")))
+        Assert.Equal("Tightened the heat shield", CStr(Row(ReportShows("Work done list", "50_WorkDone", "Work34"), "Title", "Work34")("Description")))
+    End Sub
+
+    <Fact>
+    Public Sub CategoriesListShowsEachCategory()
+        Add("Categories", "Category", "Cat34", "FullCategory", "Brakes:Cat34", "AppliesTo", "Parts")
+        Assert.Equal("Parts", CStr(Row(ReportShows("Categories list", "71_Categories", "Brakes:Cat34"), "Description", "Brakes:Cat34")("Grouping")))
+    End Sub
+
+    <Fact>
+    Public Sub ClientListGroupsTheClientsByCategory()
+        Dim Cat = Add("ClientCats", "Category", "Fleet34")
+        Add("Clients", "FirstName", "Cal", "ClientCompany", "List34", "ClientCatID", Cat, "Suburb", "Listville", "Mobile", "0400 034 034")
+        Dim R = Row(ReportShows("Client list", "90_ClientList", "List34", Sub(RO)
+                                                                             RO.ClientCatsSelected.Checked = True
+                                                                             Pick(RO.ClientCatsBut, Cat)
+                                                                         End Sub), "Group", "Fleet34")
+        Assert.Contains("List34", CStr(R("Client")))
+        Assert.Equal("0400 034 034", CStr(R("Mobile")))
+    End Sub
+
+    <Fact>
+    Public Sub AccountListShowsTheBalancesOrHidesThem()
+        Ledger()
+        Dim DT = ReportShows("Account list", "69_Accounts", "Bank34", Sub(RO) RO.AccountWithBalance.Checked = True)
+        Assert.Equal("Bank", CStr(Row(DT, "Account", "Bank34")("AccountType")))
+        Assert.Equal(CDec(Scalar("SELECT -CurrentBalance FROM Accounts WHERE AccountID = @p0", BankID)), CDec(Row(DT, "Account", "Bank34")("Balance")))
+        DT = ReportShows("Account list", "69_Accounts", "Bank34", Sub(RO)
+                                                                    RO.AccountWithBalance.Checked = False
+                                                                    RO.AccountHideBalance.Checked = True
+                                                                End Sub)
+        Assert.Equal(0D, CDec(Row(DT, "Account", "Bank34")("Balance")))
+    End Sub
+
+    <Fact>
+    Public Sub SupplierServiceAndOtherItemListsShowTheirRecords()
+        Ledger()
+        Execute("UPDATE Suppliers SET Suburb = 'Supville34' WHERE SupplierID = @p0", SupplierID)
+        Assert.Equal("Supville34", CStr(Row(ReportShows("Supplier list", "20_SupplierList", "Sup34"), "Supplier", "Sup34")("Suburb")))
+        ' Prices are shown with their tax.
+        Assert.Equal(220D, CDec(Row(ReportShows("Service list", "100_ServiceList", "Svc34 service"), "Service", "Svc34 service")("Price1")))
+        Add("Parts", "Part", "Other34", "PartType", "Other", "Cost", 10, "TaxCodeID", TaxID)
+        Assert.Equal(11D, CDec(Row(ReportShows("Other items list", "101_OtherList", "Other34"), "Description", "Other34")("Cost")))
+    End Sub
+
+    ' ----- Other -----
+
+    <Fact>
+    Public Sub NewClientBookingFormCarriesTheSiteDetails()
+        Dim R = ReportShows("New client/booking form", "72_Booking", Ui(Function() Sitename)).Rows(0)
+        Assert.Equal(Ui(Function() SiteABN), CStr(R("ABN")))
+    End Sub
+
+    <Fact>
+    Public Sub EmployeeBarcodesListTheTechniciansAndNonChargeableItems()
+        Technician()
+        Dim DT = ReportShows("Employee barcodes", "96_TechBarcodes", "Tech34, Joe", Sub(RO) RO.EmpTypesTechs.Checked = True)
+        Assert.Equal("*" & TechID.ToString("000000") & "*", CStr(Row(DT, "Technician", "Tech34, Joe")("Barcode")))
+        Assert.Equal("*" & (-CInt(Scalar("SELECT NCID FROM NCs WHERE NC = 'Cleaning34'"))).ToString("00000") & "*", CStr(Row(DT, "Technician", "Cleaning34")("Barcode")))
+        Assert.DoesNotContain(DT.Rows.Cast(Of DataRow), Function(x) CStr(x("Technician")) = "Pay34, Kim")
+    End Sub
+
+    <Fact>
+    Public Sub SMSLogListsTheMessagesOfThePeriod()
+        Ledger()
+        Add("SMSLog", "ClientID", ClientID, "SentDate", Day, "Mobile", "0400 111 034", "Message", "Your car is ready 34", "Messages", 1)
+        Dim R = Row(ReportShows("SMS log", "98_SMSLog", "Your car is ready 34", February), "Message", "Your car is ready 34")
+        Assert.Contains("Gl34Co", CStr(R("Who")))
+        Assert.Equal("15/02/12", CStr(R("SentDateText")))
+    End Sub
+
+    <Fact>
+    Public Sub LoanCarReportListsTheLoansOfThePeriod()
+        Ledger()
+        Dim L = Add("Vehicles", "Registration", "LOAN34", "Make", "Toyota", "Model", "Yaris", "Loan", 1)
+        Add("Loans", "ClientID", ClientID, "VehicleID", L, "StartDate", 20120210, "StartTime", 36, "StartOdo", 1000, "EndDate", 20120212, "EndTime", 68, "EndOdo", 1100)
+        Dim R = Row(ReportShows("Loan car report", "108_LoanCars", "LOAN34", February), "Registration", "LOAN34")
+        Assert.Equal("9:00AM", CStr(R("StartTime")))
+        Assert.Equal("5:00PM", CStr(R("EndTime")))
+        Assert.Equal(1100, CInt(R("EndOdo")))
+    End Sub
+
+    <Fact>
+    Public Sub BookingsListTheBookingsOfThePeriod()
+        Ledger()
+        Dim B = Add("Jobs", "ClientID", ClientID, "VehicleID", VehicleID, "JobType", "Booking", "OpenedDate", 20120220, "StartDate", 20120220, "StartTime", 40, "EndDate", 20120220, "EndTime", 44)
+        Add("JobItems", "JobID", B, "ServiceID", ServiceID, "Main", 1, "Sequence", 1)
+        Dim R = Row(ReportShows("Bookings", "73_Diary", "GL34", February), "JobNo", CStr(B))
+        Assert.Equal("Svc34 service", CStr(R("JobDesc")))
+        Assert.Equal("10:00AM", CStr(R("StartTime")))
+        Assert.Equal("20/02/12", CStr(R("Group")))
+    End Sub
+
+    <Fact>
+    Public Sub BouncedEmailsListTheClientsWhoseMailBounced()
+        Ledger()
+        Add("SReps", "LinkID", ClientID, "RepType", "Bounce", "RepValue", "bounce34@example.com", "SRepDT", New Date(2012, 2, 16, 9, 0, 0))
+        Assert.Equal("16/02/12", CStr(Row(ReportShows("Bounced emails", "134_Bounce", "bounce34@example.com", February), "Email", "bounce34@example.com")("TheDate")))
+    End Sub
+
+    <Fact>
+    Public Sub RoadworthyRegisterCountsAndListsTheCertificates()
+        Technician()
+        Add("JobPics", "JobID", JobID, "Folder", "RWC34", "Test1Date", 20120215, "Test1Status", 3, "RVE", 1, "EmployeeID", TechID)
+        ReportShows("Register of certificates of roadworthiness", "118_RoadworthyItems", "RWC34", February)
+        Dim R = Row(Staged("118_RoadworthyItems"), "Certificate", "RWC34")
+        Assert.Equal("Passed", CStr(R("Test1Status")))
+        Assert.Equal("GL34", CStr(R("RVE")))
+        Assert.Equal("Tech34, Joe", CStr(R("Technician")))
+        Assert.True(CInt(Staged("118_Roadworthy").Rows(0)("Num6")) >= 1)
+    End Sub
+
+    <Fact>
+    Public Sub LicensedVehicleTesterAuditIsReportedOnceEveryItemIsConfirmed()
+        Add("TextItems", "Class", "RW", "Title", "A34", "Description", "Brake tester calibrated 34")
+        Add("TextItems", "Class", "RW", "Title", "B34", "Description", "Certificates stored 34")
+        RunReport("Licensed vehicle tester audits")
+        Dim RF = Opened(Of RoadworthyForm)()
+        Ui(Sub() RF.NewBut.PerformClick())
+        Dim AF = Opened(Of AuditForm)()
+        Dim Tick = Sub(Text As String)
+                       Ui(Sub()
+                              Dim I = Enumerable.Range(0, AF.AuditGrid.Rows.Count).First(Function(x) CStr(AF.AuditGrid.CellValues(x, 1)) = Text)
+                              AF.AuditGrid.CellValues(I, 3) = "ok 34"
+                              Dim H = CType(GetType(TenTec.Windows.iGridLib.iGrid).GetField("CellClickEvent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(AF.AuditGrid), [Delegate])
+                              H.DynamicInvoke(AF.AuditGrid, New TenTec.Windows.iGridLib.iGCellClickEventArgs With {.RowIndex = I, .ColIndex = 2})
+                          End Sub)
+                   End Sub
+        Ui(Sub() AF.Auditor.Text = "Auditor34")
+        Tick("Brake tester calibrated 34")
+        Dim N = Seen.Count
+        Ui(Sub() AF.ReportBut.PerformClick())
+        Assert.Contains("You have not completed all items.", String.Join(vbLf, Seen.Skip(N)))
+        Tick("Certificates stored 34")
+        Ui(Sub() AF.ReportBut.PerformClick())
+        Dim V = ViewerText()
+        Assert.Contains("Brake tester calibrated 34", V)
+        Assert.Contains("Auditor34", V)
+        Assert.Contains("Certificates stored 34", ReportPdf())
+        Dim A = CInt(Scalar("SELECT AuditID FROM Audits WHERE Auditor = 'Auditor34'"))
+        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM AuditItems WHERE AuditID = @p0 AND AuditItemDone = 1", A)))
+        Ui(Sub()
+               AF.Close()
+               RF.Close()
+           End Sub)
+    End Sub
+
+    ' ----- Graphs -----
+
+    <Fact>
+    Public Sub IncomeAndExpensesGraphTotalsEachMonth()
+        Ledger()
+        Dim M = Row(ReportShows("Income & expenses", "51_IncomeExpenses", "Feb 12", February), "TheDate", "Feb 12")
+        Assert.Equal(300D, CDec(M("Income")))
+        Assert.Equal(70D, CDec(M("Expenses")))
+        Assert.Equal(200D, CDec(Row(Staged("51_Income"), "Account", "Labour")("Amount")))
+        Assert.Equal(70D, CDec(Row(Staged("51_Expenses"), "Account", "Wages34")("Amount")))
+        Dim N = Seen.Count
+        Assert.Null(RunReport("Income & expenses", Sub(RO)
+                                                        RO.StartDate.Text = "01/02/11"
+                                                        RO.EndDate.Text = "29/02/12"
+                                                    End Sub))
+        Assert.Contains("A 12 month period is the largest that can be specified for this report.", String.Join(vbLf, Seen.Skip(N)))
+    End Sub
+
+    <Fact>
+    Public Sub AYBManagementReportSpreadsTheYearFromTheChosenMonth()
+        Ledger()
+        Dim DT = ReportShows("AYB management report", "117_AYB", "Feb 12", Sub(RO) RO.TheDate.Text = "15/02/12")
+        Assert.Equal(12, DT.Rows.Count)
+        Dim R = Row(DT, "Period", "1")
+        Assert.Equal("Feb 12", CStr(R("PeriodString")))
+        Assert.Equal(1, CInt(R("Val4")))
+        Assert.Equal(330D, CDec(R("Val5")))
+        ' Labour 200, and the part's 100 less its cost of 40.
+        Assert.Equal(260D, CDec(R("Val3")))
+        Assert.Equal("Jan 13", CStr(Row(DT, "Period", "12")("PeriodString")))
+    End Sub
+
+    ' ----- Online -----
+
+    <Fact>
+    Public Sub SiteCommunicationsReportShowsWhatTheVendorSent()
+        ' The vendor's record of the site's communications, kept by its stand-in.
+        Dim F = IO.Path.Combine("/var/lib/automation-stubs/vendor/sitecomms", Ui(Function() GetOrgID(Organisation) & "-" & SiteID) & ".txt")
+        Dim Line = String.Join(vbTab, {"2012-02-15", "Service reminder", "Comms34", "Ms", "0299990034", "", "Subaru", "Forester", "SC34", "7", "2012-03-01", "Logbook", "", ""})
+        If Not IO.File.Exists(F) OrElse Not IO.File.ReadAllText(F).Contains("Comms34") Then IO.File.AppendAllText(F, Line & vbLf)
+        Dim R = Row(ReportShows("Site communications report", "Comms", "Comms34", February), "Rego", "SC34")
+        Assert.Equal("Ms Comms34", CStr(R("Client")))
+        Assert.Equal("Subaru Forester", CStr(R("MakeModel")))
+        Assert.Equal(7, CInt(R("LP")))
+        Assert.Equal("Logbook", CStr(R("NextServiceType")))
+    End Sub
+
+    ' ----- Fleet -----
+
+    <Fact>
+    Public Sub FleetReportIsBehindTheFleetModuleAndShowsEachScheduledService()
+        Assert.False(HaveModule2)
+        Dim N = Seen.Count
+        Ui(Sub() MainOption("Fleet management"))
+        Pump()
+        Assert.Contains("Fleet Management Module has not been unlocked.", String.Join(vbLf, Seen.Skip(N)))
+        Dim C = Add("Clients", "FirstName", "Flo", "ClientCompany", "Fleet34Co")
+        Dim V = Add("Vehicles", "ClientID", C, "Registration", "FLT34", "Make", "Isuzu", "Model", "D-Max", "Fleet", 1, "Odometer", 20000, "FleetStartOdo", 10000)
+        Dim S = Add("Services", "Service", "20,000 km service 34")
+        Add("ServiceSchedules", "VehicleID", V, "ServiceID", S, "ServiceOdo", 20000)
+        ' Behind the gate: the fleet window's own report button.
+        Ui(Sub() GoToUniqueForm(GetType(FleetManagementForm), False, 0))
+        Dim FM = Opened(Of FleetManagementForm)()
+        Ui(Sub() FM.ReportBut.PerformClick())
+        Ui(Sub()
+               Dim RO = Opened(Of ReportOptionsForm)()
+               RO.ServiceStatusDue.Checked = True
+               RO.OKBut.PerformClick()
+           End Sub)
+        Assert.Contains("FLT34", ViewerText())
+        Dim R = Row(Staged("60_FleetReport"), "Rego", "FLT34")
+        Assert.Equal("Due", CStr(R("Status")))
+        Assert.Equal(20000, CInt(R("Kilometers")))
+        Assert.Contains("FLT34", ReportPdf())
+        Ui(Sub() FM.Close())
+    End Sub
 End Class
