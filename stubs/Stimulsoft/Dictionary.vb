@@ -34,8 +34,8 @@ Namespace Stimulsoft.Report.Dictionary
         Friend Sub Fill(db As StiSqlDatabase)
             Dim cols As String = If(Columns.Count = 0, "*", String.Join(",", Columns.Select(Function(c) "[" & c & "]")))
             Data = New DataTable(Name)
-            ' SQLite columns have no type: a column holds what each row stored (0 in one row, the
-            ' text of a decimal in the next), so the columns the template names take any value.
+            ' The table's columns have no declared type, so each keeps what each row holds (0 in
+            ' one row and 42.5 in the next) instead of taking the type of the first value read.
             For Each c As String In Columns
                 Data.Columns.Add(c, GetType(Object))
             Next
