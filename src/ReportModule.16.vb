@@ -168,7 +168,7 @@ Partial Module ReportModule
             End If
             CleanupDT(DT2)
             UpdateReportDatabases()
-            Dim Options As ReportOptionsType = Nothing
+            Dim Options As New ReportOptionsType
             Options.PDFFile = PDFFile
             Options.PrintOnly = PrintOnly
             Options.BlankDesc = True
@@ -251,7 +251,7 @@ Partial Module ReportModule
             End If
             CleanupDT(DT)
             UpdateReportDatabases()
-            Dim Options As ReportOptionsType = Nothing
+            Dim Options As New ReportOptionsType
             Options.PDFFile = PDFFile
             Options.PrintOnly = PrintOnly
             Options.BlankDesc = True
