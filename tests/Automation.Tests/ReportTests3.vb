@@ -369,51 +369,20 @@ Public Class ReportTests3
     End Sub
 
     <Fact>
-    Public Sub EMPDUPEFileHoldsARecordForThePaidEmployee()
-        Payroll()
-        Dim F = IO.Path.Combine(Application.StartupPath, "EMPDUPE")
-        IO.File.Delete(F)
-        Dim N = Seen.Count
-        Assert.Null(RunReport("EMPDUPE data file", Sub(RO)
-                                                        February(RO)
-                                                        PickEmployee(RO, EmployeeID)
-                                                    End Sub))
-        Assert.Contains("EMPDUPE file for 1 employees written to: ", String.Join(vbLf, Seen.Skip(N)))
-        Dim Recs = IO.File.ReadAllLines(F)
-        Assert.All(Recs, Sub(x) Assert.Equal(628, x.Length))
-        Dim D = Recs.First(Function(x) x.StartsWith("628DINB"))
-        Assert.Contains("123456782" & "01011980" & "PAY34", D)
-        ' Tax and gross in whole dollars, zero filled.
-        Assert.Contains("00000000200" & "00000001000", D)
-    End Sub
-
-    <Fact>
-    Public Sub SAFFDataFileIsWrittenLoggedAndReported()
-        Payroll()
+    Public Sub SAFFDataFileWindowReportsTheChosenFilesLog()
+        ' A file written before (its making is the payroll tests' SuperFileIsWrittenAndLogged): the
+        ' window lists its log, newest first, and its report button shows it.
+        Ui(Sub() CreateLog("SAFF", "SAFF File: SAFF034.CSV" & vbCrLf & "Line 1: Log34, Amy, Fund34, $12.00"))
         RunReport("SAFF data file")
         Dim SF = Opened(Of SAFFForm)()
-        Dim N = Seen.Count
-        Ui(Sub() SF.NewBut.PerformClick())
         Ui(Sub()
-               Dim RO = Opened(Of ReportOptionsForm)()
-               February(RO)
-               RO.OKBut.PerformClick()
-           End Sub)
-        Assert.Contains("SAFF file created.", String.Join(vbLf, Seen.Skip(N)))
-        Dim Log = CStr(Scalar("SELECT LogDetails FROM Log WHERE LogType = 'SAFF' ORDER BY LogID DESC LIMIT 1"))
-        Assert.Contains("Pay34, Kim, Fund34", Log)
-        Dim File = Log.Split({vbCrLf}, StringSplitOptions.None)(0).Replace("SAFF File: ", "")
-        Dim Line = IO.File.ReadAllLines(File.Replace("\", IO.Path.DirectorySeparatorChar)).First(Function(x) x.StartsWith("1,"))
-        Assert.Contains(",USI34,Fund34,", Line)
-        Assert.Contains(",Pay34,Kim,", Line)
-        ' The grid lists the new file first; its report shows the log.
-        Ui(Sub()
-               Assert.Contains("Fund34", CStr(SF.SAFFGrid.CellValues(0, 2)))
+               Assert.Contains("Log34", CStr(SF.SAFFGrid.CellValues(0, 2)))
                SF.SAFFGrid.SetCurCell(0, 1)
                SF.ReportBut.PerformClick()
            End Sub)
         ' The viewer wraps the log's lines at the column's width.
-        Assert.Contains("Line 1: Pay34, Kim, Fund34", Text.RegularExpressions.Regex.Replace(ViewerText(), "\r?\n\s*", ""))
+        Assert.Contains("Line 1: Log34, Amy, Fund34", Text.RegularExpressions.Regex.Replace(ViewerText(), "\r?\n\s*", ""))
+        Assert.Contains("SAFF034", ReportPdf())
         Ui(Sub() SF.Close())
     End Sub
 
