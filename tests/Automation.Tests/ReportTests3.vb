@@ -956,4 +956,25 @@ Public Class ReportTests3
         Assert.Contains("FLT34", ReportPdf())
         Ui(Sub() FM.Close())
     End Sub
+
+    ' ----- No data -----
+
+    <Fact>
+    Public Sub ReportsOfAPeriodWithNoDataShowAnEmptyReportWithoutAMessage()
+        ' The code has no message for an empty period (PAYG payment summaries apart, which say how
+        ' many were skipped): the report shows its headings and no rows.
+        Dim Year1990 As Action(Of ReportOptionsForm) = Sub(RO)
+                                                           RO.StartDate.Text = "01/01/90"
+                                                           RO.EndDate.Text = "31/12/90"
+                                                       End Sub
+        For Each T In {({"Journals & transfers", "28_JournalTransfer"}), ({"Deposit detail", "32_Deposit"}), ({"Payroll summary", "34_PayrollSummary"}),
+                       ({"Hours by job", "36_TotalHours"}), ({"SMS log", "98_SMSLog"}), ({"Bookings", "73_Diary"})}
+            Dim N = Seen.Count
+            Dim V = RunReport(T(0), Year1990)
+            Assert.True(V IsNot Nothing, T(0))
+            Assert.Contains("For the period 01/01/90 to 31/12/90.", V)
+            Assert.Empty(Staged(T(1)).Rows)
+            Assert.Empty(Seen.Skip(N))
+        Next
+    End Sub
 End Class
