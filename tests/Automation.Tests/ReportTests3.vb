@@ -557,7 +557,7 @@ Public Class ReportTests3
                CC.Close()
            End Sub)
         Dim DT = ReportShows("Efficiency/productivity report", "126_Efficiency", "Tech34, Joe", April)
-        Assert.Equal(ToolsID, CInt(Scalar("SELECT AccountID FROM TechCost")))
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM TechCost WHERE AccountID = @p0", ToolsID)))
         Dim Mine = DT.Rows.Cast(Of DataRow).Where(Function(x) CStr(x("Employee")) = "Tech34, Joe").ToList()
         Dim W = Mine.First(Function(x) CStr(x("AccountName")) = "Wages")
         Assert.Equal(900D, CDec(W("AccountValue")))

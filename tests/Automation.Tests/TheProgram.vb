@@ -181,16 +181,12 @@ Friend Module ReportRuns
         Dim DT As New DataTable
         Using C As New System.Data.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Reports", "Reports.sqlite") & ";Version=3;")
             C.Open()
-            ' SQLite columns have no type (0 in one row, a decimal's text in the next): they are read as Object.
-            Using A As New System.Data.SQLite.SQLiteDataAdapter("SELECT * FROM [" & Table & "] LIMIT 0", C)
-                A.Fill(DT)
-            End Using
-            For Each Col As DataColumn In DT.Columns
-                Col.DataType = GetType(Object)
+            ' The columns come from an empty result first: untyped, they take numbers and text alike.
+            For Each Q In {" LIMIT 0", ""}
+                Using A As New System.Data.SQLite.SQLiteDataAdapter("SELECT * FROM [" & Table & "]" & Q, C)
+                    A.Fill(DT)
+                End Using
             Next
-            Using A As New System.Data.SQLite.SQLiteDataAdapter("SELECT * FROM [" & Table & "]", C)
-                A.Fill(DT)
-            End Using
         End Using
         Return DT
     End Function
