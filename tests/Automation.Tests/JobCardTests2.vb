@@ -5,6 +5,11 @@ Imports Automation.Tests.JobCardTests
 <Collection("Program")>
 Public Class JobCardTests2
 
+    ''' <summary>JobCardTests.Pick (ticks in a multi-select list); unqualified, the harness's single-select UserActions.Pick was found first.</summary>
+    Private Shared Sub Pick(ParamArray IDs() As Integer)
+        JobCardTests.Pick(IDs)
+    End Sub
+
     ''' <summary>A cash sale of this part, closed; its job number.</summary>
     Private Shared Function ClosedCashSale(PartID As Integer) As Integer
         Dim J = CashSaleWith(PartID)
