@@ -321,8 +321,10 @@ Public Class JobCardTests2
 
     <Fact>
     Public Sub PaymentIsTakenWhileClosingTheJob()
-        ' (Media type 3 is the program's credit card.)
-        Execute("INSERT INTO MediaTypes (MediaTypeID, MediaType, Receipt) VALUES (924, 'J24 Cash', 1)")
+        ' (Media type 3 is the program's credit card: a site's own, taken here unless another type has it. A fixed
+        ' high ID would push the next media types past the 0 to 20 that the default payment accounts hold.)
+        Execute("INSERT IGNORE INTO MediaTypes (MediaTypeID, MediaType, Receipt) VALUES (3, 'J24 Credit card', 1)")
+        Execute("INSERT INTO MediaTypes (MediaType, Receipt) VALUES ('J24 Cash', 1)")
         Dim CID = NewClient("J24 Paying Co")
         Dim PID = NewPart("J24-PAY", 50, 2)
         Ui(Sub() MainOption("Charge invoice"))
