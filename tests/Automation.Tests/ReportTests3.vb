@@ -48,6 +48,11 @@ Public Class ReportTests3
         Pick(RO.SelectEmployeesBut, ID)
     End Sub
 
+    ''' <summary>A month as the graphs and the AYB report name it ("MMM yy" in the program's culture: "Feb 12", or "Feb. 12" in Mono's en-AU).</summary>
+    Private Shared Function MonthText(Year As Integer, Month As Integer) As String
+        Return Ui(Function() New Date(Year, Month, 1).ToString("MMM yy"))
+    End Function
+
     Private Shared Function Row(DT As DataTable, Col As String, Value As String) As DataRow
         Return DT.Rows.Cast(Of DataRow).First(Function(x) Convert.ToString(x(Col)) = Value)
     End Function
@@ -885,7 +890,7 @@ Public Class ReportTests3
     <Fact>
     Public Sub IncomeAndExpensesGraphTotalsEachMonth()
         Ledger()
-        Dim M = Row(ReportShows("Income & expenses", "51_IncomeExpenses", "Feb 12", February), "TheDate", "Feb 12")
+        Dim M = Row(ReportShows("Income & expenses", "51_IncomeExpenses", MonthText(2012, 2), February), "TheDate", MonthText(2012, 2))
         Assert.Equal(300D, CDec(M("Income")))
         Assert.Equal(70D, CDec(M("Expenses")))
         Assert.Equal(200D, CDec(Row(Staged("51_Income"), "Account", "Labour")("Amount")))
@@ -901,15 +906,15 @@ Public Class ReportTests3
     <Fact>
     Public Sub AYBManagementReportSpreadsTheYearFromTheChosenMonth()
         Ledger()
-        Dim DT = ReportShows("AYB management report", "117_AYB", "Feb 12", Sub(RO) RO.TheDate.Text = "15/02/12")
+        Dim DT = ReportShows("AYB management report", "117_AYB", MonthText(2012, 2), Sub(RO) RO.TheDate.Text = "15/02/12")
         Assert.Equal(12, DT.Rows.Count)
         Dim R = Row(DT, "Period", "1")
-        Assert.Equal("Feb 12", CStr(R("PeriodString")))
+        Assert.Equal(MonthText(2012, 2), CStr(R("PeriodString")))
         Assert.Equal(1, CInt(R("Val4")))
         Assert.Equal(330D, CDec(R("Val5")))
         ' Labour 200, and the part's 100 less its cost of 40.
         Assert.Equal(260D, CDec(R("Val3")))
-        Assert.Equal("Jan 13", CStr(Row(DT, "Period", "12")("PeriodString")))
+        Assert.Equal(MonthText(2013, 1), CStr(Row(DT, "Period", "12")("PeriodString")))
     End Sub
 
     ' ----- Online -----
