@@ -208,7 +208,7 @@ Module MyInternetModule
                 .UseShellExecute = True
             })
         Catch ex As Exception
-            DisplayException(ex, "launching an URL", "", "LaunchURL")
+            DisplayException(ex, "launching an URL", URL, "LaunchURL")
         End Try
 
     End Sub
