@@ -42,7 +42,7 @@ Partial Public Class POForm
         CleanupDT(QRS)
 
         TaxCodeName = GetTaxCode(PIRS("TaxCodeID"), False)
-        ServiceName = GetService(PIRS("ServiceID"))
+        ServiceName = UtilModule.GetService(PIRS("ServiceID"))
 
         ' Columns past the table's width are display columns, filled by header text rather than by
         ' position.
