@@ -105,14 +105,10 @@ Partial Public Class JobCardForm : Inherits MyBaseFormClass
     ''' NotesMenu and NavMenu are not WithEvents, so no Handles clause can bind to their events.
     ''' Handlers must be attached with AddHandler, and a replacement menu needs them attached again.
     ''' </summary>
-    Private NotesMenu As ContextMenuStrip
-    Private NavMenu As ContextMenuStrip
+    Private NotesMenu As New ContextMenuStrip
+    Private NavMenu As New ContextMenuStrip
     Private TheAltPartID As Integer
-    ''' <summary>
-    ''' EzyParts is Nothing until a list is assigned, so calling Add or reading Count before then
-    ''' throws a NullReferenceException.
-    ''' </summary>
-    Private EzyParts As List(Of UtilModule.EzyItemDetailsType)
+    Private EzyParts As New List(Of UtilModule.EzyItemDetailsType)
     ''' <summary>
     ''' The spell checker is not WithEvents either, so its events reach code only through
     ''' AddHandler.
