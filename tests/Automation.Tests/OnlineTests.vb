@@ -266,7 +266,7 @@ Public Class OnlineTests
     End Function
 
     <Fact>
-    Public Sub MyACMessageToACustomerIsRefusedWithoutTheModuleAndWithoutTextAndSentWithIt()
+    Public Sub MyACMessageToACustomerIsRefusedWithoutTheModuleAndBehindItGetsJobPhotosAndIsSentOnlyWithText()
         Dim JobID = NewJob("MyACMsg31", "MSG31", 3101)
         Dim CID = CInt(Scalar("SELECT ClientID FROM Jobs WHERE JobID = @p0", JobID))
         ' From the client's window: with the module off no person is looked up for the client.
@@ -284,15 +284,40 @@ Public Class OnlineTests
                C.Close()
            End Sub)
         Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM myac_comms WHERE toid = 3101")))
+        ' Behind the gate: the job card's MyAC window, Message, with a photo of the job attached
+        ' from the job's files at the web app.
+        Dim Photo = "jobs31-" & Guid.NewGuid().ToString("N").Substring(0, 8) & ".jpg"
+        Using B As New Drawing.Bitmap(60, 40)
+            Drawing.Graphics.FromImage(B).Clear(Drawing.Color.OrangeRed)
+            B.Save(Path.Combine(StubDir("webapp", CStr(RemoteDBID), CStr(JobID)), Photo), Drawing.Imaging.ImageFormat.Jpeg)
+        End Using
+        Ui(Sub()
+               Dim F As New MyACMsgTypeForm With {.JobID = JobID, .JobType = "Invoice", .ClosedDate = "", .ClientID = CID, .PersonID = 3101}
+               F.PrepMe()
+               MyShowForm(F)
+               F.MessageBut.PerformClick()
+           End Sub)
+        M = Opened(Of MyACMessageForm)()
+        Assert.Equal(CStr(JobID), Ui(Function() M.JobID.Text))
+        Ui(Sub() M.AttachBut.PerformClick())
+        Dim T = Opened(Of ThumbForm)()
+        Assert.NotNull(T)
+        Dim Row = Ui(Function() Enumerable.Range(0, T.PicGrid.Rows.Count).First(Function(r) CStr(T.PicGrid.CellValues(r, 2)) = Photo))
+        GridMouse.ClickCell(T.PicGrid, Row, 4)
+        Ui(Sub() T.OKBut.PerformClick())
+        Assert.Equal("Attach (1)", Ui(Function() M.AttachBut.Text))
+        Assert.True(Ui(Function() M.HaveThisAttachment(Photo)))
+        Ui(Sub() M.Close())
         ' Behind the gate, the send that OK makes: a message with no text is not sent.
         Try
             MyACTemplate(MyACModule.MyAC_CommType.MCT_Message, "")
             Assert.False(Ui(Function() MyAC_CreateComm(MyACModule.MyAC_CommType.MCT_Message, CID, 3101, 0, JobID, 0, 0, "Hello31", "")))
             Assert.Contains("No body for MyAC Message communication.", Seen.Last())
             Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM myac_comms WHERE toid = 3101")))
-            Assert.True(Ui(Function() MyAC_CreateComm(MyACModule.MyAC_CommType.MCT_Message, CID, 3101, 0, JobID, 0, 0, "Hello31", "Your car is ready, <!--ClientFirstName-->.")))
+            Assert.True(Ui(Function() MyAC_CreateComm(MyACModule.MyAC_CommType.MCT_Message, CID, 3101, 0, JobID, 0, 0, "Hello31", "Your car is ready, <!--ClientFirstName-->.", 0, New List(Of String) From {Photo})))
             Dim CommID = CInt(Scalar("SELECT MAX(commid) FROM myac_comms WHERE toid = 3101 AND commtype = 1 AND jobid = @p0", JobID))
             Assert.Equal("Your car is ready, Mia.", CStr(Scalar("SELECT itemvalue FROM myac_commitems WHERE commid = @p0 AND itemname = 'Body'", CommID)))
+            Assert.Equal(Photo, CStr(Scalar("SELECT itemvalue FROM myac_commitems WHERE commid = @p0 AND itemname = 'Attachment'", CommID)))
             Assert.Equal(1, CInt(Scalar("SELECT notified FROM myac_comms WHERE commid = @p0", CommID)))
             Dim Push = Pushed(3101, CommID)
             Assert.NotNull(Push)
