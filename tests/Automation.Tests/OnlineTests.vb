@@ -302,9 +302,13 @@ Public Class OnlineTests
         Ui(Sub() M.AttachBut.PerformClick())
         Dim T = Opened(Of ThumbForm)()
         Assert.NotNull(T)
-        Dim Row = Ui(Function() Enumerable.Range(0, T.PicGrid.Rows.Count).First(Function(r) CStr(T.PicGrid.CellValues(r, 2)) = Photo))
-        GridMouse.ClickCell(T.PicGrid, Row, 4)
-        Ui(Sub() T.OKBut.PerformClick())
+        Try
+            Dim Row = Ui(Function() Enumerable.Range(0, T.PicGrid.Rows.Count).First(Function(r) CStr(T.PicGrid.CellValues(r, 2)) = Photo))
+            GridMouse.ClickCell(T.PicGrid, Row, 4)
+            Ui(Sub() T.OKBut.PerformClick())
+        Finally
+            File.Delete(Path.Combine(StubDir("webapp", CStr(RemoteDBID), CStr(JobID)), Photo))
+        End Try
         Assert.Equal("Attach (1)", Ui(Function() M.AttachBut.Text))
         Assert.True(Ui(Function() M.HaveThisAttachment(Photo)))
         Ui(Sub() M.Close())
