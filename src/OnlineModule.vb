@@ -10,7 +10,7 @@ Module OnlineModule
 
   Public Sub RefreshRequests()
     FormMessage(0, "Refresh requests", 0, 0)
-    MainForm.ShowTaskPic()
+    GetMainFormRef().ShowTaskPic()
   End Sub
 
   Public Function HaveUnreadOnlineRequests() As Boolean

@@ -1698,7 +1698,7 @@ Module TaskModule
 
         Dim DT As DataTable = Nothing
         Dim DTi As DataTable = Nothing
-        My.Forms.MainForm.ShowTaskPic()
+        GetMainFormRef().ShowTaskPic()
         Dim newmsg As Boolean = False
         ' This takes one unread message per call, oldest first. SQL_NO_CACHE stops MySQL serving a
         ' cached result for this polled query.
@@ -1775,7 +1775,7 @@ Module TaskModule
                                         Dim itemvalue As String = .Item("ItemValue")
                                         Select Case itemname
                                             Case "ClientID" : ClientID = GetInteger(itemvalue)
-                                            Case "VehicleID'" : VehicleID = GetInteger(itemvalue)
+                                            Case "VehicleID" : VehicleID = GetInteger(itemvalue)
                                             Case "JobID" : JobID = GetInteger(itemvalue)
                                             Case "Email" : Email = itemvalue
                                             Case "Message" : Message = itemvalue
