@@ -339,3 +339,15 @@ Friend Module UserActions
            End Sub)
     End Sub
 End Module
+
+''' <summary>When MainForm's timer last ran a background check.</summary>
+Friend Module CheckRuns
+    ''' <summary>The time the check of this name last ran (Date.MinValue while CheckDue's call waits).</summary>
+    Public Function LastRun(Name As String) As Date
+        Return Ui(Function()
+                      Dim M = Application.OpenForms.OfType(Of MainForm).First()
+                      Dim L = CType(GetType(MainForm).GetField("MyChecks", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M), List(Of MainForm.MyCheckClass))
+                      Return L.First(Function(c) c.CheckName = Name).LastActivated
+                  End Function)
+    End Function
+End Module
