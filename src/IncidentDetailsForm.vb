@@ -31,7 +31,8 @@ Public Class IncidentDetailsForm
             Case "Incident Update"
                 ' Updates for other incidents are ignored.
                 If GetInteger(id) = GetInteger(IncidentID.Text) Then
-                    DoIncident(GetInteger(IncidentID.Text))
+                    RefreshForm(Me)
+                    PrepMe()
                 End If
         End Select
     End Sub
