@@ -67,6 +67,7 @@ Public Class BackgroundCheckTests
         RunCheck("DateTime")
         Assert.True(PumpUntil(Function() D.Text.StartsWith("Diary - ") AndAlso D.Text.EndsWith(Now.ToString("dddd d MMMM yyyy"))), Ui(Function() D.Text))
     End Sub
+
     <Fact>
     Public Sub AutoLogoutKeepsAUserWhoUsedTheKeyboardWithinTheLogoutMinutes()
         ' The user presses a key (the X server's last input, which GetLastInputInfo reads).
