@@ -157,6 +157,32 @@ Public Class BackgroundCheckTests
     End Sub
 
     <Fact>
+    Public Sub SMSReplyFromAClientIsShownAndMadeATask()
+        Dim Mobile = "04" & ((Now.Ticks \ 7) Mod 100000000).ToString("00000000")
+        Dim CID = Add("Clients", "ClientCompany", "Replied32", "FullClientCompany", "Replied32", "Mobile", Mobile)
+        Dim Was = Scalar("SELECT SMS FROM Control")
+        Execute("UPDATE Control SET SMS = 1")
+        File.WriteAllText(Path.Combine(Stubs, "sms", "replies", "jobs32-" & Guid.NewGuid.ToString("N") & ".txt"), "+61" & Mobile.Substring(1) & vbLf & "Yes please book it in 32")
+        Try
+            WithSettings("3232", {"SMS", "Replies", "1"},
+                         Sub()
+                             RunCheck("SMS replies")
+                             Assert.True(PumpUntil(Function() Application.OpenForms.OfType(Of SMSRepliesForm).Any()), SeenText())
+                             Dim R = Opened(Of SMSRepliesForm)()
+                             Dim Rows = Ui(Function() Enumerable.Range(0, R.SMSGrid.Rows.Count).Select(Function(x) String.Join("|", Enumerable.Range(0, R.SMSGrid.Cols.Count).Select(Function(c) CStr(R.SMSGrid.CellValues(x, c))))).ToList())
+                             Assert.True(Rows.Any(Function(x) x.Contains("Replied32") AndAlso x.Contains("Yes please book it in 32")), String.Join(vbLf, Rows))
+                             Ui(Sub() R.Close())
+                         End Sub)
+        Finally
+            Execute("UPDATE Control SET SMS = @p0", Was)
+            Ui(Sub() GetControlVariables())
+        End Try
+        ' A reply from a client's mobile is a task for the client and a log row.
+        Assert.Equal("Yes please book it in 32", CStr(Scalar("SELECT TaskNotes FROM Tasks WHERE LinkID = @p0 AND TaskTitle = 'SMS Reply Received'", CID)))
+        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM SMSLog WHERE ClientID = @p0 AND IsReply", CID)))
+    End Sub
+
+    <Fact>
     Public Sub SMSDeliveryUpdateIsShownAgainstItsClient()
         Dim Mobile = "04" & (Now.Ticks Mod 100000000).ToString("00000000")
         Dim CID = Add("Clients", "ClientCompany", "Texted32", "FullClientCompany", "Texted32", "Mobile", Mobile)
