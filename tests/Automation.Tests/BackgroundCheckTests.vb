@@ -162,7 +162,7 @@ Public Class BackgroundCheckTests
         Dim CID = Add("Clients", "ClientCompany", "Replied32", "FullClientCompany", "Replied32", "Mobile", Mobile)
         Dim Was = Scalar("SELECT SMS FROM Control")
         Execute("UPDATE Control SET SMS = 1")
-        File.WriteAllText(Path.Combine(Stubs, "sms", "replies", "jobs32-" & Guid.NewGuid.ToString("N") & ".txt"), "+61" & Mobile.Substring(1) & vbLf & "Yes please book it in 32")
+        File.WriteAllText(Path.Combine(StubFolder("sms", "replies"), "jobs32-" & Guid.NewGuid.ToString("N") & ".txt"), "+61" & Mobile.Substring(1) & vbLf & "Yes please book it in 32")
         Try
             WithSettings("3232", {"SMS", "Replies", "1"},
                          Sub()
@@ -188,7 +188,7 @@ Public Class BackgroundCheckTests
         Dim CID = Add("Clients", "ClientCompany", "Texted32", "FullClientCompany", "Texted32", "Mobile", Mobile)
         Dim Was = Scalar("SELECT SMS FROM Control")
         Execute("UPDATE Control SET SMS = 1")
-        File.WriteAllText(Path.Combine(Stubs, "sms", "updates", "jobs32-" & Guid.NewGuid.ToString("N") & ".txt"), "+61" & Mobile.Substring(1) & vbLf & "Delivered" & vbLf & "201" & vbLf & "Your car is ready 32")
+        File.WriteAllText(Path.Combine(StubFolder("sms", "updates"), "jobs32-" & Guid.NewGuid.ToString("N") & ".txt"), "+61" & Mobile.Substring(1) & vbLf & "Delivered" & vbLf & "201" & vbLf & "Your car is ready 32")
         Try
             WithSettings("3232", {"SMS", "Replies", "1"},
                          Sub()

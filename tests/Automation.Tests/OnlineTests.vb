@@ -11,11 +11,6 @@ Imports System.Text.RegularExpressions
 <Collection("Program")>
 Public Class OnlineTests
 
-    ''' <summary>A folder of the stand-in servers' data (made when missing).</summary>
-    Private Shared Function StubDir(ParamArray Parts() As String) As String
-        Return Directory.CreateDirectory(Path.Combine({If(Environment.GetEnvironmentVariable("STUB_DATA"), "/var/lib/automation-stubs")}.Concat(Parts).ToArray)).FullName
-    End Function
-
     Private Shared Function MenuItems(Items As ToolStripItemCollection) As IEnumerable(Of ToolStripMenuItem)
         Return Items.OfType(Of ToolStripMenuItem).SelectMany(Function(i) {i}.Concat(MenuItems(i.DropDownItems)))
     End Function
@@ -121,7 +116,7 @@ Public Class OnlineTests
 
     ''' <summary>The lines of the stand-in's module request log that name this module.</summary>
     Private Shared Function ModuleRequests(What As String) As Integer
-        Dim F = Path.Combine(StubDir("cloud"), "requests.tsv")
+        Dim F = Path.Combine(StubFolder("cloud"), "requests.tsv")
         Return If(File.Exists(F), File.ReadAllLines(F).Count(Function(L) L.EndsWith(vbTab & What & vbTab & "requested")), 0)
     End Function
 
@@ -180,7 +175,7 @@ Public Class OnlineTests
         Dim DBName = Ui(Function() MySQLGetCurrentDatabaseName())
         Dim Name = DBName & "-jobs31-backup.sql"
         Dim Content = "-- backup of " & DBName & " " & Guid.NewGuid().ToString("N")
-        File.WriteAllText(Path.Combine(StubDir("backupcloud", DBName), Name), Content)
+        File.WriteAllText(Path.Combine(StubFolder("backupcloud", DBName), Name), Content)
         Dim Local = Path.Combine(Ui(Function() AppDotPath()), "Online backups", Name)
         If File.Exists(Local) Then File.Delete(Local)
         Menu("Online backups")
@@ -202,7 +197,7 @@ Public Class OnlineTests
     Public Sub AutoUpdateFindsTheProgramUpToDateAndReplacesNothing()
         Dim Download = Path.Combine(Ui(Function() AppDotPath()), "download")
         If Directory.Exists(Download) Then Directory.Delete(Download, True)
-        Dim Checks = Path.Combine(StubDir("cloud"), "versionchecks.tsv")
+        Dim Checks = Path.Combine(StubFolder("cloud"), "versionchecks.tsv")
         Dim DBName = Ui(Function() MySQLGetCurrentDatabaseName())
         Dim Before = If(File.Exists(Checks), File.ReadAllLines(Checks).Count(Function(L) L.Contains(vbTab & DBName & vbTab)), 0)
         ' Here the test runner is the entry assembly, whose version the program would take for its
@@ -261,7 +256,7 @@ Public Class OnlineTests
 
     ''' <summary>The push notification that the stand-in recorded for this comm, or Nothing.</summary>
     Private Shared Function Pushed(PersonID As Integer, CommID As Integer) As String
-        Return Directory.GetFiles(StubDir("notify", "myac"), "*.txt").Select(Function(f) File.ReadAllText(f)).
+        Return Directory.GetFiles(StubFolder("notify", "myac"), "*.txt").Select(Function(f) File.ReadAllText(f)).
             LastOrDefault(Function(t) t.Contains("ProfilePerson: " & RemoteDBID & "." & PersonID & vbLf) AndAlso t.Contains("CommID: " & CommID & vbLf))
     End Function
 
@@ -289,7 +284,7 @@ Public Class OnlineTests
         Dim Photo = "jobs31-" & Guid.NewGuid().ToString("N").Substring(0, 8) & ".jpg"
         Using B As New Drawing.Bitmap(60, 40)
             Drawing.Graphics.FromImage(B).Clear(Drawing.Color.OrangeRed)
-            B.Save(Path.Combine(StubDir("webapp", CStr(RemoteDBID), CStr(JobID)), Photo), Drawing.Imaging.ImageFormat.Jpeg)
+            B.Save(Path.Combine(StubFolder("webapp", CStr(RemoteDBID), CStr(JobID)), Photo), Drawing.Imaging.ImageFormat.Jpeg)
         End Using
         Ui(Sub()
                Dim F As New MyACMsgTypeForm With {.JobID = JobID, .JobType = "Invoice", .ClosedDate = "", .ClientID = CID, .PersonID = 3101}
@@ -307,7 +302,7 @@ Public Class OnlineTests
             GridMouse.ClickCell(T.PicGrid, Row, 4)
             Ui(Sub() T.OKBut.PerformClick())
         Finally
-            File.Delete(Path.Combine(StubDir("webapp", CStr(RemoteDBID), CStr(JobID)), Photo))
+            File.Delete(Path.Combine(StubFolder("webapp", CStr(RemoteDBID), CStr(JobID)), Photo))
         End Try
         Assert.Equal("Attach (1)", Ui(Function() M.AttachBut.Text))
         Assert.True(Ui(Function() M.HaveThisAttachment(Photo)))
@@ -364,7 +359,7 @@ Public Class OnlineTests
     <Fact>
     Public Sub MyACInvoiceIsNotOfferedWithoutTheModuleAndBehindItIsUploadedAndSent()
         Dim JobID = NewJob("MyACInv31", "INV31", 3103)
-        Dim Upload = Path.Combine(StubDir("myac-upload", CStr(RemoteDBID), CStr(JobID)), "Summary " & JobID & ".pdf")
+        Dim Upload = Path.Combine(StubFolder("myac-upload", CStr(RemoteDBID), CStr(JobID)), "Summary " & JobID & ".pdf")
         If File.Exists(Upload) Then File.Delete(Upload)
         Ui(Sub() DoJobCard(JobID))
         Dim J = Opened(Of JobCardForm)()
@@ -394,7 +389,7 @@ Public Class OnlineTests
 
     <Fact>
     Public Sub VehicleVisualsCatalogueIsListedPreviewedAndAnAnimationLinkedIntoTheJob()
-        Dim Catalog = Path.Combine(StubDir("vehiclevisuals"), "catalog.txt")
+        Dim Catalog = Path.Combine(StubFolder("vehiclevisuals"), "catalog.txt")
         For Each Line In {String.Join(vbTab, {"31000", "0", "0", "Brakes31", "brakes", "How brakes work"}),
                           String.Join(vbTab, {"31000", "31001", "0", "Pads31", "pads", "Brake pads wear down"})}
             If Not File.Exists(Catalog) OrElse Not File.ReadAllLines(Catalog).Contains(Line) Then File.AppendAllText(Catalog, Line & vbLf)
@@ -431,7 +426,7 @@ Public Class OnlineTests
                End Sub)
             Dim Link = Regex.Match(Ui(Function() J.WorkDone.Text), "https://au\.vehiclevisuals\.com/animation\.php\?id=(\d+)")
             Assert.True(Link.Success, Ui(Function() J.WorkDone.Text) & String.Join(vbLf, Seen))
-            Dim Made = File.ReadAllText(Path.Combine(StubDir("vehiclevisuals", "links"), Link.Groups(1).Value & ".txt"))
+            Dim Made = File.ReadAllText(Path.Combine(StubFolder("vehiclevisuals", "links"), Link.Groups(1).Value & ".txt"))
             Assert.Contains("PartID: 31001" & vbLf, Made)
             Assert.Contains("APIKey: key31" & vbLf, Made)
             Ui(Sub() J.Close())
@@ -459,7 +454,7 @@ Public Class OnlineTests
         End Using
         Dim Empty = Path.Combine(Path.GetTempPath(), "jobs31-empty.png")
         File.WriteAllBytes(Empty, {})
-        Dim Stored = Path.Combine(StubDir("sitestore", CStr(RemoteDBID)), Name)
+        Dim Stored = Path.Combine(StubFolder("sitestore", CStr(RemoteDBID)), Name)
         ' Site settings, Custom emails, the invoice email's editor, its Images.
         Ui(Sub() MainOption("Site settings"))
         Dim C = Opened(Of ControlForm)()
@@ -513,7 +508,7 @@ Public Class OnlineTests
     Public Sub RemoteSupportIsDownloadedFromTheVendorAndStartedOrElseTheAlternateSiteOpened()
         Dim Item = Ui(Function() MenuItems(GetMainFormRef().MainMenuStrip.Items).First(Function(i) i.Text.EndsWith(" QuickSupport")))
         Dim SystemDir = Path.Combine(Ui(Function() AppDotPath()), "System")
-        Dim Log = Path.Combine(StubDir(), "server.log")
+        Dim Log = Path.Combine(StubFolder(), "server.log")
         Dim Since = File.ReadAllLines(Log).Length
         ' The vendor holds no support program yet: the code turns to the alternate site.
         Assert.Matches("^https://get\.teamviewer\.com/", Launched(Sub() Item.PerformClick(), 1))
@@ -521,7 +516,7 @@ Public Class OnlineTests
         Assert.True(PumpUntil(Function() Not CurrentlyPerformingOperation()))
         ' The file it asked for, as the stand-in logged the request.
         Dim Asked = File.ReadAllLines(Log).Skip(Since).Select(Function(L) Regex.Match(L, " 404 GET https://[^/]+/client/([^/\s]+\.zip)$")).Last(Function(M) M.Success).Groups(1).Value
-        Dim Offered = Path.Combine(StubDir("support"), Asked)
+        Dim Offered = Path.Combine(StubFolder("support"), Asked)
         File.WriteAllBytes(Offered, Text.Encoding.ASCII.GetBytes("PK support program of jobs31 " & Guid.NewGuid().ToString("N")))
         Try
             ' Now it is downloaded into System\ and started from there.

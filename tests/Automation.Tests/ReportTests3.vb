@@ -922,7 +922,7 @@ Public Class ReportTests3
     <Fact>
     Public Sub SiteCommunicationsReportShowsWhatTheVendorSent()
         ' The vendor's record of the site's communications, kept by its stand-in.
-        Dim F = IO.Path.Combine("/var/lib/automation-stubs/vendor/sitecomms", Ui(Function() GetOrgID(Organisation) & "-" & SiteID) & ".txt")
+        Dim F = IO.Path.Combine(StubFolder("vendor", "sitecomms"), Ui(Function() GetOrgID(Organisation) & "-" & SiteID) & ".txt")
         Dim Line = String.Join(vbTab, {"2012-02-15", "Service reminder", "Comms34", "Ms", "0299990034", "", "Subaru", "Forester", "SC34", "7", "2012-03-01", "Logbook", "", ""})
         If Not IO.File.Exists(F) OrElse Not IO.File.ReadAllText(F).Contains("Comms34") Then IO.File.AppendAllText(F, Line & vbLf)
         Dim R = Row(ReportShows("Site communications report", "Comms", "Comms34", February), "Rego", "SC34")

@@ -373,11 +373,6 @@ Public Class SettingsTests
         End Try
     End Sub
 
-    ''' <summary>The stand-in server's folder of a service (scripts/server.sh's data folder).</summary>
-    Private Shared Function StubFolder(ParamArray Parts() As String) As String
-        Return Directory.CreateDirectory(Path.Combine({If(Environment.GetEnvironmentVariable("STUB_DATA"), "/var/lib/automation-stubs")}.Concat(Parts).ToArray)).FullName
-    End Function
-
     Private Shared Sub RunUtility(Code As String)
         Ui(Sub() MainOption("Online utility"))
         Dim O = Opened(Of OnlineUtilityForm)()

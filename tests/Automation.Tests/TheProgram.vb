@@ -140,6 +140,11 @@ Friend Module TheProgram
         Ui(Sub() Application.DoEvents())
     End Sub
 
+    ''' <summary>A folder of the stand-in server's data (scripts/server.sh), made when missing.</summary>
+    Public Function StubFolder(ParamArray Parts() As String) As String
+        Return IO.Directory.CreateDirectory(IO.Path.Combine({If(Environment.GetEnvironmentVariable("STUB_DATA"), "/var/lib/automation-stubs")}.Concat(Parts).ToArray)).FullName
+    End Function
+
     ''' <summary>One value from the database (parameters as @p0, @p1, ...).</summary>
     Public Function Scalar(SQL As String, ParamArray P() As Object) As Object
         Return Ui(Function()
