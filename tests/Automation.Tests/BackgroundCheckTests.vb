@@ -9,18 +9,6 @@ Imports System.IO
 Public Class BackgroundCheckTests
     Private Const Stubs As String = "/var/lib/automation-stubs"
 
-    Private Function SeenText() As String
-        Return String.Join(vbLf, Seen)
-    End Function
-
-    ''' <summary>Inserts a row (column, value, column, value, ...) and returns its new ID.</summary>
-    Private Shared Function Add(Table As String, ParamArray CV() As Object) As Integer
-        Dim Cols = Enumerable.Range(0, CV.Length \ 2).Select(Function(i) "`" & CStr(CV(2 * i)) & "`")
-        Dim Ps = Enumerable.Range(0, CV.Length \ 2).Select(Function(i) "@p" & i)
-        Execute("INSERT INTO " & Table & " (" & String.Join(",", Cols) & ") VALUES (" & String.Join(",", Ps) & ")", Enumerable.Range(0, CV.Length \ 2).Select(Function(i) CV(2 * i + 1)).ToArray())
-        Return CInt(Scalar("SELECT LAST_INSERT_ID()"))
-    End Function
-
     ''' <summary>
     ''' Makes the check due and lets the timer run it. The checks run one a tick in their list's
     ''' order, so just after the start, when all are due, a later one waits its turn a few seconds.
@@ -303,8 +291,7 @@ Public Class BackgroundCheckTests
         Dim C = Add("Clients", "ClientCompany", "Noded32", "FullClientCompany", "Noded32", "FirstName", "Ned", "Email", Addr)
         Dim V = Add("Vehicles", "ClientID", C, "Registration", "ND32")
         Dim J = Add("Jobs", "ClientID", C, "VehicleID", V, "JobType", "Job", "OpenedDate", GetMyDateFromDate(Date.Today))
-        Execute("UPDATE Control SET Email = 'office.jobs32@example.com'")
-        Ui(Sub() GetControlVariables())
+        SiteEmail("office.jobs32@example.com")
         Try
             AsCommsNode(Sub(Node)
                             ' A workstation asks the node to email the client about the vehicle.
@@ -328,8 +315,7 @@ Public Class BackgroundCheckTests
                             Execute("DELETE FROM IntMsgs WHERE IMID = @p0", K)
                         End Sub)
         Finally
-            Execute("UPDATE Control SET Email = ''")
-            Ui(Sub() GetControlVariables())
+            SiteEmail("")
         End Try
     End Sub
 
@@ -383,8 +369,7 @@ Public Class BackgroundCheckTests
 
     <Fact>
     Public Sub SupplierCreditIsRetrievedByTheTimer()
-        Execute("INSERT INTO Suppliers (Supplier, FullSupplier, Terms) VALUES ('NAPA32', 'NAPA32', '30 days')")
-        Dim Sup = CInt(Scalar("SELECT MAX(SupplierID) FROM Suppliers"))
+        Dim Sup = NewSupplier("NAPA32", "Terms", "30 days")
         Dim Gln = "CLN32-" & Date.Now.Ticks
         Dim Dir = Path.Combine(Stubs, "invoices", Gln)
         Directory.CreateDirectory(Dir)

@@ -11,11 +11,6 @@ Public Class ClientTests
         Ui(Sub() PL.Close())
     End Sub
 
-    ''' <summary>The IDs of the rows that the list shows (column 0 holds the record ID).</summary>
-    Private Function ShownIDs(PL As PicklistForm) As List(Of Integer)
-        Return Ui(Function() Enumerable.Range(0, PL.TheGrid.Rows.Count).Where(Function(r) PL.TheGrid.Rows(r).Visible).Select(Function(r) CInt(PL.TheGrid.CellValues(r, 0))).ToList())
-    End Function
-
     <Fact>
     Public Sub NewClientIsSavedByOKAndShowsInTheList()
         Ui(Sub() MainOption("Clients"))
@@ -61,11 +56,8 @@ Public Class ClientTests
            End Sub)
     End Sub
 
-    ''' <summary>A client row of this name; returns its ID.</summary>
-    Private Function NewClient(Name As String) As Integer
-        Execute("INSERT INTO Clients (ClientCompany, FullClientCompany, Address, Suburb, State, PostCode) VALUES (@p0, @p0, '9 Test Rd', 'Testville', 'NSW', '2999')", Name)
-        Return CInt(Scalar("SELECT MAX(ClientID) FROM Clients WHERE ClientCompany = @p0", Name))
-    End Function
+    ''' <summary>The address of the clients that these tests make.</summary>
+    Private Shared ReadOnly Addressed As Object() = {"Address", "9 Test Rd", "Suburb", "Testville", "State", "NSW", "PostCode", "2999"}
 
     ''' <summary>Opens the clients list narrowed to this name.</summary>
     Private Function ClientsList(Name As String) As PicklistForm
@@ -88,26 +80,9 @@ Public Class ClientTests
         Return F
     End Function
 
-    ''' <summary>A click then a double click with the left button in the middle of the cell, as the mouse gives them.</summary>
-    Friend Shared Sub DoubleClickCell(G As TenTec.Windows.iGridLib.iGrid, Row As Integer, Col As Integer)
-        Ui(Sub()
-               Dim R = G.Cells(Row, Col).GetBounds()
-               Dim E As New MouseEventArgs(MouseButtons.Left, 1, R.X + R.Width \ 2, R.Y + R.Height \ 2, 0)
-               For Each M In {"OnMouseDown", "OnMouseUp"}
-                   G.GetType().GetMethod(M, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(G, {E})
-               Next
-               Dim E2 As New MouseEventArgs(MouseButtons.Left, 2, E.X, E.Y, 0)
-               G.GetType().GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(G, {E2})
-           End Sub)
-    End Sub
-
-    Friend Shared Function GridTexts(G As TenTec.Windows.iGridLib.iGrid) As List(Of String)
-        Return Ui(Function() Enumerable.Range(0, G.Rows.Count).Select(Function(r) String.Join("|", Enumerable.Range(0, G.Cols.Count).Select(Function(c) CStr(If(G.CellValues(r, c), ""))))).ToList())
-    End Function
-
     <Fact>
     Public Sub AClientDoubleClickedInTheListOpensWithItsHistoryTasksReferralsAndDrivers()
-        Dim ID = NewClient("Tabbard22")
+        Dim ID = NewClient("Tabbard22", Addressed)
         Execute("INSERT INTO Jobs (ClientID, ClosedDate, JobType, JobTotalInc) VALUES (@p0, @p1, 'Invoice', 110)", ID, GetMyDateFromDate(Date.Today))
         Dim JobID = CInt(Scalar("SELECT MAX(JobID) FROM Jobs WHERE ClientID = @p0", ID))
         Execute("INSERT INTO JobItems (JobID, Main) VALUES (@p0, 1)", JobID)
@@ -141,7 +116,7 @@ Public Class ClientTests
 
     <Fact>
     Public Sub ATaskAddedFromTheClientWindowShowsInItsTasks()
-        Dim ID = NewClient("Tasker22")
+        Dim ID = NewClient("Tasker22", Addressed)
         Dim F = OpenClient(ID, "Tasker22")
         Ui(Sub()
                F.ClientTab.SelectedTab = F.TasksTab
@@ -160,7 +135,7 @@ Public Class ClientTests
 
     <Fact>
     Public Sub AClientChosenInTheListIsEditedAndDeleted()
-        Dim ID = NewClient("Editha22")
+        Dim ID = NewClient("Editha22", Addressed)
         Dim PL = ClientsList("Editha22")
         Ui(Sub()
                PL.HighlightRecord(ID, False)
@@ -184,7 +159,7 @@ Public Class ClientTests
 
     <Fact>
     Public Sub PreferredPaymentAndDiscountAreSetFromTheClientWindow()
-        Dim ID = NewClient("Payne22")
+        Dim ID = NewClient("Payne22", Addressed)
         Dim F = OpenClient(ID, "Payne22")
         Ui(Sub()
                F.ClientTab.SelectedTab = F.ProfileTab
@@ -213,7 +188,7 @@ Public Class ClientTests
 
     <Fact>
     Public Sub SetEmailKeepsTheClientsAddressesInEMS()
-        Dim ID = NewClient("Emsley22")
+        Dim ID = NewClient("Emsley22", Addressed)
         Dim F = OpenClient(ID, "Emsley22")
         Ui(Sub() F.SetEmailBut.PerformClick())
         Dim E = Opened(Of EMSDetailsForm)()
@@ -232,7 +207,7 @@ Public Class ClientTests
 
     <Fact>
     Public Sub ADriverAddedFromTheClientWindowShowsInItsDriversTab()
-        Dim ID = NewClient("Drivell22")
+        Dim ID = NewClient("Drivell22", Addressed)
         Dim F = OpenClient(ID, "Drivell22")
         Ui(Sub()
                F.ClientTab.SelectedTab = F.DriversTab
@@ -255,7 +230,7 @@ Public Class ClientTests
         IO.Directory.CreateDirectory(Dir)
         Dim Line = "22 Jobstwentytwo St, LOOKUPVILLE NSW 2922"
         If Not IO.File.Exists(Dir & "/addresses.txt") OrElse Not IO.File.ReadAllLines(Dir & "/addresses.txt").Contains(Line) Then IO.File.AppendAllText(Dir & "/addresses.txt", Line & vbLf)
-        Dim ID = NewClient("Lookup22")
+        Dim ID = NewClient("Lookup22", Addressed)
         Dim F = OpenClient(ID, "Lookup22")
         Ui(Sub()
                F.Address.Text = "22 Jobstwentytwo"
@@ -276,7 +251,7 @@ Public Class ClientTests
 
     <Fact>
     Public Sub GoogleMapsHandsTheAddressURLToTheBrowserLauncher()
-        Dim ID = NewClient("Mapper22")
+        Dim ID = NewClient("Mapper22", Addressed)
         Dim F = OpenClient(ID, "Mapper22")
         Dim Details As String = ""
         ' No browser here: the launcher's failure is shown with the URL that the code handed to it.

@@ -3,10 +3,8 @@ Imports TenTec.Windows.iGridLib
 <Collection("Program")>
 Public Class DiaryTests
     Private Function NewClientVehicle(Name As String, Rego As String, ByRef VehicleID As Integer) As Integer
-        Execute("INSERT INTO Clients (FirstName, ClientCompany, FullClientCompany) VALUES (@p0, @p1, @p2)", "Di", Name, Name & " Di")
-        Dim cid = CInt(Scalar("SELECT MAX(ClientID) FROM Clients"))
-        Execute("INSERT INTO Vehicles (ClientID, Registration, Make, Model) VALUES (@p0, @p1, 'Holden', 'Astra')", cid, Rego)
-        VehicleID = CInt(Scalar("SELECT MAX(VehicleID) FROM Vehicles"))
+        Dim cid = NewClient(Name, "FirstName", "Di", "FullClientCompany", Name & " Di")
+        VehicleID = NewVehicle(cid, Rego, "Make", "Holden", "Model", "Astra")
         Return cid
     End Function
 
@@ -27,33 +25,8 @@ Public Class DiaryTests
         Return D
     End Function
 
-    Private Sub Pick(B As Button, id As Integer, Optional Tick As Boolean = False)
-        Ui(Sub() B.PerformClick())
-        Dim PL = Opened(Of PicklistForm)()
-        Ui(Sub()
-               PL.HighlightRecord(id, Tick)
-               PL.OKBut.PerformClick()
-           End Sub)
-    End Sub
-
     Private Function GridIDs(G As iGrid) As List(Of Integer)
         Return Ui(Function() Enumerable.Range(0, G.Rows.Count).Select(Function(r) GetInteger(G.CellValues(r, 0))).ToList())
-    End Function
-
-    ''' <summary>The text of the open report viewer with this title (closing it), or Nothing.</summary>
-    Private Function ReportText(Title As String) As String
-        Pump()
-        Return Ui(Function()
-                      Dim F = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Text = Title AndAlso x.Controls.OfType(Of Stimulsoft.Report.Viewer.StiViewerControl).Any())
-                      If F Is Nothing Then Return Nothing
-                      Dim T = AllControls(F).OfType(Of TextBox).First().Text
-                      F.Close()
-                      Return T
-                  End Function)
-    End Function
-
-    Private Function SeenText() As String
-        Return String.Join(vbLf, Seen)
     End Function
 
     <Fact>
@@ -66,9 +39,9 @@ Public Class DiaryTests
         Ui(Sub() D.BookingBut.PerformClick())
         Dim B = Opened(Of BookingDetailsForm)()
         Assert.True(B IsNot Nothing, SeenText())
-        Pick(B.ChooseClientBut, cid)
-        Pick(B.ChooseVehicleBut, vid)
-        Pick(B.AddServiceBut, sid, True)
+        PickIn(B.ChooseClientBut, cid)
+        PickIn(B.ChooseVehicleBut, vid)
+        PickIn(B.AddServiceBut, sid)
         Ui(Sub() B.OKBut.PerformClick())
         Dim jid = CInt(Scalar("SELECT MAX(JobID) FROM Jobs WHERE VehicleID = @p0 AND JobType = 'Booking'", vid))
         Assert.Equal(sid, CInt(Scalar("SELECT ServiceID FROM JobItems WHERE JobID = @p0", jid)))
@@ -125,7 +98,7 @@ Public Class DiaryTests
         Ui(Sub() B.OKBut.PerformClick())
         Pump()
         Assert.Contains(Seen, Function(t) t.Contains("Please select a client."))
-        Pick(B.ChooseClientBut, cid)
+        PickIn(B.ChooseClientBut, cid)
         Seen.Clear()
         Ui(Sub() B.OKBut.PerformClick())
         Pump()
@@ -203,8 +176,8 @@ Public Class DiaryTests
         Ui(Sub() D.LoanCarBut.PerformClick())
         Dim L = Opened(Of LoanCarForm)()
         Assert.True(L IsNot Nothing, SeenText())
-        Pick(L.ChooseClientBut, cid)
-        Pick(L.ChooseVehicleBut, car)
+        PickIn(L.ChooseClientBut, cid)
+        PickIn(L.ChooseVehicleBut, car)
         Dim Today = Now.ToString("dd/MM/yy")
         Ui(Sub()
                L.StartDate.Text = Today
@@ -342,12 +315,6 @@ Public Class DiaryTests
         Ui(Sub() B.Close())
     End Sub
 
-    ''' <summary>A client with this email and mobile.</summary>
-    Private Function NewContact(Name As String, Email As String, Mobile As String) As Integer
-        Execute("INSERT INTO Clients (FirstName, ClientCompany, FullClientCompany, Email, Mobile) VALUES ('Di', @p0, @p0, @p1, @p2)", Name, Email, Mobile)
-        Return CInt(Scalar("SELECT MAX(ClientID) FROM Clients"))
-    End Function
-
     ''' <summary>
     ''' A new contact task from the diary's task view for this client, contacted by Method, then
     ''' completed with these notes; returns the TaskID.
@@ -357,7 +324,7 @@ Public Class DiaryTests
         DoubleClickCell(D.TaskGrid, Ui(Function() D.TaskGrid.Rows.Count - 1), 2)
         Dim T = Opened(Of TaskForm)()
         Assert.True(T IsNot Nothing, SeenText())
-        Pick(T.ChooseClientBut, cid)
+        PickIn(T.ChooseClientBut, cid)
         Ui(Sub()
                T.TaskTitle.Text = Title
                T.DueTime.Text = "9:00AM"
@@ -380,10 +347,9 @@ Public Class DiaryTests
     <Fact>
     Public Sub TaskForAClientIsCompletedFromTheDiaryAndEmailsTheClient()
         Dim Addr = "task." & Guid.NewGuid.ToString("N").Substring(0, 8) & ".jobs23@example.com"
-        Dim cid = NewContact("Emailed task client", Addr, "")
+        Dim cid = NewClient("Emailed task client", "FirstName", "Di", "Email", Addr)
         ' The site's own address, as set in the settings, sends the mail.
-        Execute("UPDATE Control SET Email = 'office.jobs23@example.com'")
-        Ui(Sub() GetControlVariables())
+        SiteEmail("office.jobs23@example.com")
         Try
             Dim D = Diary()
             Dim tid = CompleteContactTask(D, cid, "Call about the quote 23", "Email", "Your quote is ready")
@@ -395,15 +361,14 @@ Public Class DiaryTests
             Assert.Contains("Your quote is ready", Mail)
             Ui(Sub() MainOption("Jobs"))
         Finally
-            Execute("UPDATE Control SET Email = ''")
-            Ui(Sub() GetControlVariables())
+            SiteEmail("")
         End Try
     End Sub
 
     <Fact>
     Public Sub TaskForAClientIsCompletedBySMSThroughTheGateway()
         Dim Mobile = "04" & (Now.Ticks Mod 100000000).ToString("00000000")
-        Dim cid = NewContact("SMS task client", "", Mobile)
+        Dim cid = NewClient("SMS task client", "FirstName", "Di", "Mobile", Mobile)
         Execute("UPDATE Control SET SMS = 1")
         Ui(Sub() GetControlVariables())
         Try
@@ -552,7 +517,7 @@ Public Class DiaryTests
         Ui(Sub() MainOption("Local tasks"))
         DoubleClickCell(D.TaskGrid, Ui(Function() D.TaskGrid.Rows.Count - 1), 2)
         Dim K = Opened(Of TaskForm)()
-        Pick(K.ChooseChecklistBut, lid)
+        PickIn(K.ChooseChecklistBut, lid)
         Assert.Equal({"1 - Wash the car", "2 - Check tyres"}, Ui(Function() K.Checklist.Items.Cast(Of Object).Select(Function(i) i.ToString()).ToArray()))
         Ui(Sub() K.Close())
         Ui(Sub() MainOption("Jobs"))
@@ -583,7 +548,7 @@ Public Class DiaryTests
         Ui(Sub() DoServiceSchedule(V.FormID, vid))
         Dim S = Opened(Of ServiceScheduleForm)()
         Assert.True(S IsNot Nothing, SeenText())
-        Pick(S.NewBut, sid)
+        PickIn(S.NewBut, sid)
         Dim SF = Opened(Of ScheduleForm)()
         Ui(Sub()
                SF.Odo.Text = "20000"

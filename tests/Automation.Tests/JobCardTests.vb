@@ -4,38 +4,6 @@ Imports System.IO
 <Collection("Program")>
 Public Class JobCardTests
 
-    ''' <summary>A stock part the job card can sell: income and cost accounts, and its stock at cost.</summary>
-    Friend Shared Function NewPart(Number As String, Price As Decimal, Qty As Double, Optional Cost As Decimal = 8) As Integer
-        Execute("INSERT INTO Parts (Part, PartNumber, PartType, Price1, Cost, Quantity, TotalValue, TaxCodeID, AccountID, COGSAccountID) VALUES (@p0, @p1, 'Inventory', @p2, @p3, @p4, @p5, 1, 9, 12)",
-                Number & " filter", Number, Price, Cost, Qty, Cost * Qty)
-        Return CInt(Scalar("SELECT PartID FROM Parts WHERE PartNumber = @p0", Number))
-    End Function
-
-    Friend Shared Function NewClient(Name As String, Optional Email As String = "", Optional Mobile As String = "") As Integer
-        Execute("INSERT INTO Clients (FirstName, ClientCompany, FullClientCompany, Email, Mobile) VALUES (@p0, @p1, @p1, @p2, @p3)", "Pat", Name, Email, Mobile)
-        Return CInt(Scalar("SELECT MAX(ClientID) FROM Clients WHERE ClientCompany = @p0", Name))
-    End Function
-
-    ''' <summary>Picks the records in the open picklist as its user does: ticks them (or selects one) and clicks OK.</summary>
-    Friend Shared Sub Pick(ParamArray IDs() As Integer)
-        Dim PL = Opened(Of PicklistForm)()
-        Assert.True(PL IsNot Nothing, "no picklist; " & String.Join(vbLf, Seen))
-        Ui(Sub()
-               For Each id In IDs
-                   PL.HighlightRecord(id, PL.IsMulti)
-               Next
-               PL.OKBut.PerformClick()
-           End Sub)
-    End Sub
-
-    ''' <summary>The text of a PDF file as pdftotext (poppler-utils) reads it.</summary>
-    Friend Shared Function PdfText(File As String) As String
-        Dim P = Process.Start(New ProcessStartInfo("pdftotext", """" & File & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim T = P.StandardOutput.ReadToEnd()
-        P.WaitForExit()
-        Return T
-    End Function
-
     ''' <summary>Closes a window the test is done with, dropping what is unsaved on it.</summary>
     Friend Shared Sub Done(F As MyBaseFormClass)
         If F Is Nothing Then Exit Sub
@@ -45,11 +13,6 @@ Public Class JobCardTests
            End Sub)
     End Sub
 
-    Friend Shared Function NewVehicle(ClientID As Integer, Rego As String) As Integer
-        Execute("INSERT INTO Vehicles (ClientID, Registration) VALUES (@p0, @p1)", ClientID, Rego)
-        Return CInt(Scalar("SELECT MAX(VehicleID) FROM Vehicles WHERE Registration = @p0", Rego))
-    End Function
-
     ''' <summary>The job card that opened last: its type, client and vehicle.</summary>
     Private Shared Function NewCard() As String
         Dim J = Opened(Of JobCardForm)()
@@ -58,12 +21,6 @@ Public Class JobCardTests
         Done(J)
         Return R
     End Function
-
-    ''' <summary>The site's own email address, as site settings save it, without which nothing is emailed ("" clears it).</summary>
-    Friend Shared Sub SiteEmailSet(Optional Email As String = "workshop-jobs24@example.com")
-        Execute("UPDATE Control SET Email = @p0", Email)
-        Ui(Sub() GetControlVariables())
-    End Sub
 
     ''' <summary>The email that the SMTP stand-in received for this address.</summary>
     Friend Shared Function MailTo(Address As String) As String
@@ -98,7 +55,7 @@ Public Class JobCardTests
 
     <Fact>
     Public Sub CashSaleClosesWithItsRowsAndInvoice()
-        Dim PID = NewPart("J24-CASH", 22, 5)
+        Dim PID = NewPart("J24-CASH", Qty:=5, Cost:=8, Price:=22, Part:="J24-CASH filter", Units:="")
         Dim J = CashSaleWith(PID)
         Dim JID = Ui(Function() CInt(J.JobID.Text))
         Assert.True(JID > 0, String.Join(vbLf, Seen))
@@ -131,9 +88,9 @@ Public Class JobCardTests
 
     <Fact>
     Public Sub JobCardSavesItsItemsStockAndLedger()
-        Dim CID = NewClient("J24 Saved Co")
+        Dim CID = NewClient("J24 Saved Co", "FirstName", "Pat")
         Dim SID = NewService("J24SVC", 100)
-        Dim PID = NewPart("J24-SAVE", 30, 6)
+        Dim PID = NewPart("J24-SAVE", Qty:=6, Cost:=8, Price:=30, Part:="J24-SAVE filter", Units:="")
         Ui(Sub() MainOption("Charge invoice"))
         Pick(CID)
         Dim J = Opened(Of JobCardForm)()
@@ -177,7 +134,7 @@ Public Class JobCardTests
     Public Sub FaultsAndWorkDonePickedGoOnTheJob()
         Dim FID = NewTextItem("F", "J24 rattle", "Rattle from the rear left wheel")
         Dim WID = NewTextItem("W", "J24 bearing", "Replaced the rear left wheel bearing")
-        Dim CID = NewClient("J24 Faults Co")
+        Dim CID = NewClient("J24 Faults Co", "FirstName", "Pat")
         Ui(Sub() MainOption("Charge invoice"))
         Pick(CID)
         Dim J = Opened(Of JobCardForm)()
@@ -195,11 +152,9 @@ Public Class JobCardTests
 
     <Fact>
     Public Sub BuyInIsBilledToTheJob()
-        Execute("INSERT INTO Suppliers (Supplier, FullSupplier) VALUES ('J24 Parts Supply', 'J24 Parts Supply')")
-        Dim SupID = CInt(Scalar("SELECT MAX(SupplierID) FROM Suppliers WHERE Supplier = 'J24 Parts Supply'"))
-        Execute("INSERT INTO Parts (Part, PartNumber, PartType, Price1, Cost, TaxCodeID, AccountID, COGSAccountID) VALUES ('J24 windscreen', 'J24-BUY', 'Buy-In', 400, 250, 1, 9, 12)")
-        Dim PID = CInt(Scalar("SELECT PartID FROM Parts WHERE PartNumber = 'J24-BUY'"))
-        Dim CID = NewClient("J24 BuyIn Co")
+        Dim SupID = NewSupplier("J24 Parts Supply")
+        Dim PID = NewPart("J24-BUY", "Buy-In", Cost:=250, Price:=400, Part:="J24 windscreen", Units:="")
+        Dim CID = NewClient("J24 BuyIn Co", "FirstName", "Pat")
         Ui(Sub() MainOption("Charge invoice"))
         Pick(CID)
         Dim J = Opened(Of JobCardForm)()
@@ -222,10 +177,10 @@ Public Class JobCardTests
 
     <Fact>
     Public Sub EstimateIsEmailedAsAPdf()
-        SiteEmailSet()
+        SiteEmail("workshop-jobs24@example.com")
         Try
             Dim Address = "estimate-" & Guid.NewGuid().ToString("N") & "@jobs24.example"
-            Dim CID = NewClient("J24 Emailed Co", Address)
+            Dim CID = NewClient("J24 Emailed Co", "FirstName", "Pat", "Email", Address)
             Dim VID = NewVehicle(CID, "J24EML")
             Dim SID = NewService("J24EMAIL", 250)
             Ui(Sub() MainOption("Create estimate"))
@@ -248,7 +203,7 @@ Public Class JobCardTests
             ' The job is flagged as emailed.
             Assert.Equal(1, CInt(Scalar("SELECT EmailFlag FROM Jobs WHERE JobID = @p0", JID)))
         Finally
-            SiteEmailSet("")
+            SiteEmail("")
         End Try
     End Sub
 
@@ -259,7 +214,7 @@ Public Class JobCardTests
         Ui(Sub() GetControlVariables())
         Try
             Dim Mobile = "04" & (DateTime.Now.Ticks Mod 100000000).ToString("00000000")
-            Dim CID = NewClient("J24 Texted Co", "", Mobile)
+            Dim CID = NewClient("J24 Texted Co", "FirstName", "Pat", "Mobile", Mobile)
             Ui(Sub() MainOption("Charge invoice"))
             Pick(CID)
             Dim J = Opened(Of JobCardForm)()
@@ -285,7 +240,7 @@ Public Class JobCardTests
 
     <Fact>
     Public Sub BlockedClientGetsNoSale()
-        Dim CID = NewClient("J24 Blocked Co")
+        Dim CID = NewClient("J24 Blocked Co", "FirstName", "Pat")
         Execute("UPDATE Clients SET Blocked = 1 WHERE ClientID = @p0", CID)
         Dim Before = Seen.Count
         Ui(Sub() MainOption("Charge invoice"))
@@ -296,7 +251,7 @@ Public Class JobCardTests
 
     <Fact>
     Public Sub ClosingAJobWithNoLinesIsRefused()
-        Dim CID = NewClient("J24 Empty Co")
+        Dim CID = NewClient("J24 Empty Co", "FirstName", "Pat")
         Dim VID = NewVehicle(CID, "J24NIL")
         Answer(Click("OK"), Click("Client"))
         Ui(Sub() MainOption("Vehicle invoice"))
@@ -312,7 +267,7 @@ Public Class JobCardTests
 
     <Fact>
     Public Sub ClosedChargeInvoiceIsEmailedAndWrittenForThePos()
-        SiteEmailSet()
+        SiteEmail("workshop-jobs24@example.com")
         Try
             ' The POS interface on, writing to this folder (site settings).
             Dim PosDir = Path.Combine(Path.GetTempPath(), "jobs24-pos-" & Guid.NewGuid().ToString("N"))
@@ -322,8 +277,8 @@ Public Class JobCardTests
                    SetIniVal("POS", "Folder", PosDir & "\")
                End Sub)
             Dim Address = "invoice-" & Guid.NewGuid().ToString("N") & "@jobs24.example"
-            Dim CID = NewClient("J24 Invoiced Co", Address)
-            Dim PID = NewPart("J24-CLOSE", 50, 3)
+            Dim CID = NewClient("J24 Invoiced Co", "FirstName", "Pat", "Email", Address)
+            Dim PID = NewPart("J24-CLOSE", Qty:=3, Cost:=8, Price:=50, Part:="J24-CLOSE filter", Units:="")
             Ui(Sub() MainOption("Charge invoice"))
             Pick(CID)
             Dim J = Opened(Of JobCardForm)()
@@ -349,13 +304,13 @@ Public Class JobCardTests
             Assert.Single(Pos)
             Assert.StartsWith(Pad(JID.ToString, 10) & "1", File.ReadAllText(Pos(0)))
         Finally
-            SiteEmailSet("")
+            SiteEmail("")
         End Try
     End Sub
 
     <Fact>
     Public Sub ChargeInvoiceOpensForThePickedClient()
-        Dim CID = NewClient("J24 Charge Co")
+        Dim CID = NewClient("J24 Charge Co", "FirstName", "Pat")
         Ui(Sub() MainOption("Charge invoice"))
         Pick(CID)
         Assert.Equal("Charge|" & CID & "|0", NewCard())
@@ -363,7 +318,7 @@ Public Class JobCardTests
 
     <Fact>
     Public Sub VehicleInvoiceOpensForTheClientsVehicle()
-        Dim CID = NewClient("J24 Vehicle Co")
+        Dim CID = NewClient("J24 Vehicle Co", "FirstName", "Pat")
         Dim VID = NewVehicle(CID, "J24VEH")
         ' The note first, then the choice to start from the client.
         Answer(Click("OK"), Click("Client"))
@@ -375,7 +330,7 @@ Public Class JobCardTests
 
     <Fact>
     Public Sub EstimateOpensForThePickedClientAndVehicle()
-        Dim CID = NewClient("J24 Estimate Co")
+        Dim CID = NewClient("J24 Estimate Co", "FirstName", "Pat")
         Dim VID = NewVehicle(CID, "J24EST")
         Ui(Sub() MainOption("Create estimate"))
         Pick(CID)
@@ -385,7 +340,7 @@ Public Class JobCardTests
 
     <Fact>
     Public Sub ViewEstimatesListsTheEstimates()
-        Dim CID = NewClient("J24 Listed Estimate Co")
+        Dim CID = NewClient("J24 Listed Estimate Co", "FirstName", "Pat")
         Execute("INSERT INTO Jobs (JobType, ClientID, OpenedDate, JobTotalInc) VALUES ('Estimate', @p0, @p1, 330)", CID, CInt(Now.ToString("yyyyMMdd")))
         Ui(Sub() MainOption("View estimates"))
         Dim S = Opened(Of SalesForm)()
@@ -398,7 +353,7 @@ Public Class JobCardTests
 
     <Fact>
     Public Sub CreditMemoOpensForThePickedClient()
-        Dim CID = NewClient("J24 Credit Co")
+        Dim CID = NewClient("J24 Credit Co", "FirstName", "Pat")
         Ui(Sub() MainOption("Create credit memo"))
         Pick(CID)
         Assert.Equal("Credit|" & CID & "|0", NewCard())

@@ -5,11 +5,6 @@ Imports Automation.Tests.JobCardTests
 <Collection("Program")>
 Public Class JobCardTests2
 
-    ''' <summary>JobCardTests.Pick (ticks in a multi-select list); unqualified, the harness's single-select UserActions.Pick was found first.</summary>
-    Private Shared Sub Pick(ParamArray IDs() As Integer)
-        JobCardTests.Pick(IDs)
-    End Sub
-
     ''' <summary>A cash sale of this part, closed; its job number.</summary>
     Private Shared Function ClosedCashSale(PartID As Integer) As Integer
         Dim J = CashSaleWith(PartID)
@@ -57,9 +52,9 @@ Public Class JobCardTests2
 
     <Fact>
     Public Sub JobCardWorkOrderAndInvoicePrintToTheViewer()
-        Dim CID = NewClient("J24 Printed Co")
+        Dim CID = NewClient("J24 Printed Co", "FirstName", "Pat")
         Dim VID = NewVehicle(CID, "J24PRT")
-        Dim PID = NewPart("J24-PRINT", 60, 4)
+        Dim PID = NewPart("J24-PRINT", Qty:=4, Cost:=8, Price:=60, Part:="J24-PRINT filter", Units:="")
         Answer(Click("OK"), Click("Client"))
         Ui(Sub() MainOption("Vehicle invoice"))
         Pick(CID)
@@ -90,9 +85,9 @@ Public Class JobCardTests2
 
     <Fact>
     Public Sub JobIsCopiedAndAppendedToAnother()
-        Dim CID = NewClient("J24 Copied Co")
+        Dim CID = NewClient("J24 Copied Co", "FirstName", "Pat")
         Dim SID = NewService("J24COPY", 70)
-        Dim PID = NewPart("J24-COPY", 12, 5)
+        Dim PID = NewPart("J24-COPY", Qty:=5, Cost:=8, Price:=12, Part:="J24-COPY filter", Units:="")
         Ui(Sub() MainOption("Charge invoice"))
         Pick(CID)
         Dim A = Opened(Of JobCardForm)()
@@ -120,7 +115,7 @@ Public Class JobCardTests2
 
     ''' <summary>A new estimate for a new client and vehicle with this service on it; its job card.</summary>
     Private Shared Function EstimateWith(Name As String, SID As Integer) As JobCardForm
-        Dim CID = NewClient(Name)
+        Dim CID = NewClient(Name, "FirstName", "Pat")
         Dim VID = NewVehicle(CID, Left(Name.Replace(" ", ""), 10))
         Ui(Sub() MainOption("Create estimate"))
         Pick(CID)
@@ -148,16 +143,11 @@ Public Class JobCardTests2
         Done(B)
     End Sub
 
-    Friend Shared Function NewSupplier(Name As String) As Integer
-        Execute("INSERT INTO Suppliers (Supplier, FullSupplier) VALUES (@p0, @p0)", Name)
-        Return CInt(Scalar("SELECT MAX(SupplierID) FROM Suppliers WHERE Supplier = @p0", Name))
-    End Function
-
     <Fact>
     Public Sub PartsShortForAJobAreOrdered()
         Dim SupID = NewSupplier("J24 Order Supply")
-        Dim PID = NewPart("J24-ORDER", 35, 0)
-        Dim CID = NewClient("J24 Ordering Co")
+        Dim PID = NewPart("J24-ORDER", Qty:=0, Cost:=8, Price:=35, Part:="J24-ORDER filter", Units:="")
+        Dim CID = NewClient("J24 Ordering Co", "FirstName", "Pat")
         Ui(Sub() MainOption("Charge invoice"))
         Pick(CID)
         Dim J = Opened(Of JobCardForm)()
@@ -187,7 +177,7 @@ Public Class JobCardTests2
     Public Sub LabourIsAllocatedToATechnician()
         Dim EID = NewTech("Tess", "J24Allocated")
         Dim LabID = CInt(Scalar("SELECT ServiceID FROM Services WHERE Code = 'LAB'"))
-        Dim CID = NewClient("J24 Labour Co")
+        Dim CID = NewClient("J24 Labour Co", "FirstName", "Pat")
         Ui(Sub() MainOption("Charge invoice"))
         Pick(CID)
         Dim J = Opened(Of JobCardForm)()
@@ -210,7 +200,7 @@ Public Class JobCardTests2
     <Fact>
     Public Sub TechnicianClocksOnFromTheJob()
         Dim EID = NewTech("Tom", "J24Clocked")
-        Dim CID = NewClient("J24 Clock Co")
+        Dim CID = NewClient("J24 Clock Co", "FirstName", "Pat")
         Ui(Sub() MainOption("Charge invoice"))
         Pick(CID)
         Dim J = Opened(Of JobCardForm)()
@@ -232,7 +222,7 @@ Public Class JobCardTests2
 
     <Fact>
     Public Sub DiscountTakesItsAmountOffTheJob()
-        Dim PID = NewPart("J24-DISC", 100, 2)
+        Dim PID = NewPart("J24-DISC", Qty:=2, Cost:=8, Price:=100, Part:="J24-DISC filter", Units:="")
         Ui(Sub() MainOption("Cash sale"))
         Dim J = Opened(Of JobCardForm)()
         Ui(Sub() J.PartBut.PerformClick())
@@ -267,7 +257,7 @@ Public Class JobCardTests2
 
     <Fact>
     Public Sub TechNoteIsAddedToTheJob()
-        Dim CID = NewClient("J24 Noted Co")
+        Dim CID = NewClient("J24 Noted Co", "FirstName", "Pat")
         Ui(Sub() MainOption("Charge invoice"))
         Pick(CID)
         Dim J = Opened(Of JobCardForm)()
@@ -298,7 +288,7 @@ Public Class JobCardTests2
         Execute("INSERT INTO AAItems (TextItemID, Item) VALUES (@p0, 'Brakes'), (@p0, 'Lights')", TID)
         Dim SID = NewService("J24CHECK", 90)
         Execute("INSERT INTO ServiceItems (ServiceID, ItemID, ItemType) VALUES (@p0, @p1, 'A')", SID, TID)
-        Dim CID = NewClient("J24 Checked Co")
+        Dim CID = NewClient("J24 Checked Co", "FirstName", "Pat")
         Ui(Sub() MainOption("Charge invoice"))
         Pick(CID)
         Dim J = Opened(Of JobCardForm)()
@@ -325,8 +315,8 @@ Public Class JobCardTests2
         ' high ID would push the next media types past the 0 to 20 that the default payment accounts hold.)
         Execute("INSERT IGNORE INTO MediaTypes (MediaTypeID, MediaType, Receipt) VALUES (3, 'J24 Credit card', 1)")
         Execute("INSERT INTO MediaTypes (MediaType, Receipt) VALUES ('J24 Cash', 1)")
-        Dim CID = NewClient("J24 Paying Co")
-        Dim PID = NewPart("J24-PAY", 50, 2)
+        Dim CID = NewClient("J24 Paying Co", "FirstName", "Pat")
+        Dim PID = NewPart("J24-PAY", Qty:=2, Cost:=8, Price:=50, Part:="J24-PAY filter", Units:="")
         Ui(Sub() MainOption("Charge invoice"))
         Pick(CID)
         Dim J = Opened(Of JobCardForm)()
@@ -353,7 +343,7 @@ Public Class JobCardTests2
 
     <Fact>
     Public Sub ProfitReportShowsTheJobAndIsLogged()
-        Dim PID = NewPart("J24-PROFIT", 100, 2, 40)
+        Dim PID = NewPart("J24-PROFIT", Qty:=2, Cost:=40, Price:=100, Part:="J24-PROFIT filter", Units:="")
         Ui(Sub() MainOption("Cash sale"))
         Dim J = Opened(Of JobCardForm)()
         Ui(Sub() J.PartBut.PerformClick())
@@ -374,7 +364,7 @@ Public Class JobCardTests2
         Execute("UPDATE Control SET ProfitCheck = 1, ProfitCheckOpt = 2")
         Ui(Sub() GetControlVariables())
         Try
-            Dim PID = NewPart("J24-CHECKED", 80, 2)
+            Dim PID = NewPart("J24-CHECKED", Qty:=2, Cost:=8, Price:=80, Part:="J24-CHECKED filter", Units:="")
             Dim J = CashSaleWith(PID)
             Dim JID = Ui(Function() CInt(J.JobID.Text))
             ' The first close shows the profit report instead of the close window.
@@ -396,7 +386,7 @@ Public Class JobCardTests2
 
     <Fact>
     Public Sub SpellCheckReplacesAMisspeltWordWithTheChosenSuggestion()
-        Dim CID = NewClient("J24 Spelled Co")
+        Dim CID = NewClient("J24 Spelled Co", "FirstName", "Pat")
         Ui(Sub() MainOption("Charge invoice"))
         Pick(CID)
         Dim J = Opened(Of JobCardForm)()
@@ -419,7 +409,7 @@ Public Class JobCardTests2
 
     <Fact>
     Public Sub ScannedCodeAddsThePartBehindItsModule()
-        Dim PID = NewPart("J24-SCAN", 15, 4)
+        Dim PID = NewPart("J24-SCAN", Qty:=4, Cost:=8, Price:=15, Part:="J24-SCAN filter", Units:="")
         Execute("UPDATE Parts SET Barcode = 'J24SCAN001' WHERE PartID = @p0", PID)
         Ui(Sub() MainOption("Cash sale"))
         Dim J = Opened(Of JobCardForm)()
@@ -447,7 +437,7 @@ Public Class JobCardTests2
 
     <Fact>
     Public Sub JobFilesAreListedFromTheWebApp()
-        Dim CID = NewClient("J24 Photo Co")
+        Dim CID = NewClient("J24 Photo Co", "FirstName", "Pat")
         Ui(Sub() MainOption("Charge invoice"))
         Pick(CID)
         Dim J = Opened(Of JobCardForm)()
@@ -475,7 +465,7 @@ Public Class JobCardTests2
 
     <Fact>
     Public Sub DiagnosticSheetOfAJobIsSavedAndPrinted()
-        Dim CID = NewClient("J24 Diagnosed Co")
+        Dim CID = NewClient("J24 Diagnosed Co", "FirstName", "Pat")
         Dim VID = NewVehicle(CID, "J24DIAG")
         Answer(Click("OK"), Click("Client"))
         Ui(Sub() MainOption("Vehicle invoice"))
@@ -504,7 +494,7 @@ Public Class JobCardTests2
 
     <Fact>
     Public Sub ServiceInspectionOfTheJobOpens()
-        Dim CID = NewClient("J24 Inspected Co")
+        Dim CID = NewClient("J24 Inspected Co", "FirstName", "Pat")
         Dim VID = NewVehicle(CID, "J24SI")
         Answer(Click("OK"), Click("Client"))
         Ui(Sub() MainOption("Vehicle invoice"))
@@ -560,7 +550,7 @@ Public Class JobCardTests2
                GetControlVariables()
            End Sub)
         Try
-            Dim CID = NewClient("J24 Quoted Co")
+            Dim CID = NewClient("J24 Quoted Co", "FirstName", "Pat")
             Dim VID = NewVehicle(CID, "J24NAV")
             Answer(Click("OK"), Click("Client"))
             Ui(Sub() MainOption("Vehicle invoice"))
@@ -613,7 +603,7 @@ Public Class JobCardTests2
                GetControlVariables()
            End Sub)
         Try
-            Dim CID = NewClient("J24 Ezy Co")
+            Dim CID = NewClient("J24 Ezy Co", "FirstName", "Pat")
             Dim VID = NewVehicle(CID, "J24EZY")
             Answer(Click("OK"), Click("Client"))
             Ui(Sub() MainOption("Vehicle invoice"))
@@ -655,7 +645,7 @@ Public Class JobCardTests2
 
     <Fact>
     Public Sub ClosedJobIsReopenedThenDeleted()
-        Dim PID = NewPart("J24-REOPEN", 40, 3)
+        Dim PID = NewPart("J24-REOPEN", Qty:=3, Cost:=8, Price:=40, Part:="J24-REOPEN filter", Units:="")
         Dim JID = ClosedCashSale(PID)
         Assert.Equal(2.0, CDbl(Scalar("SELECT Quantity FROM Parts WHERE PartID = @p0", PID)))
 

@@ -18,8 +18,8 @@ Public Class LedgerTests
                F.Record.Text = "T28"
                F.OKBut.PerformClick()
            End Sub)
-        Assert.Equal(125.5D, Balance(A))
-        Assert.Equal(-125.5D, Balance(B))
+        Assert.Equal(125.5D, AccountBalance(A))
+        Assert.Equal(-125.5D, AccountBalance(B))
         Dim PID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE FromAccountID = @p0 AND AccountID = @p1", A, B))
         Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM Transactions WHERE TransLinkID = @p0 AND TransType = @p1", PID, CInt(TransactionType.TT_Transfer))))
 
@@ -28,7 +28,7 @@ Public Class LedgerTests
         Dim BF = Opened(Of BankingForm)()
         Ui(Sub() BF.ChooseAccountBut.PerformClick())
         Pick(B)
-        Dim Rows = GridText(BF.TransGrid)
+        Dim Rows = GridTexts(BF.TransGrid)
         Dim R = Rows.FindIndex(Function(x) x.Contains("|Transfer|T28|") AndAlso x.Contains("Transfer from jobs28"))
         Assert.True(R >= 0, String.Join(vbLf, Rows))
 
@@ -43,10 +43,10 @@ Public Class LedgerTests
                F2.PaymentAmount.Text = "100"
                F2.OKBut.PerformClick()
            End Sub)
-        Assert.Equal(100D, Balance(A))
-        Assert.Equal(-100D, Balance(B))
+        Assert.Equal(100D, AccountBalance(A))
+        Assert.Equal(-100D, AccountBalance(B))
         Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM Transactions WHERE TransLinkID = @p0 AND TransType = @p1", PID, CInt(TransactionType.TT_Transfer))))
-        Assert.Contains(GridText(BF.TransGrid), Function(x) x.Contains("|Transfer|T28|") AndAlso x.Contains("|100"))
+        Assert.Contains(GridTexts(BF.TransGrid), Function(x) x.Contains("|Transfer|T28|") AndAlso x.Contains("|100"))
         Ui(Sub() BF.Close())
     End Sub
 
@@ -75,19 +75,19 @@ Public Class LedgerTests
         Pump(200)
         Assert.Contains(Seen.Skip(n), Function(s) s.Contains("This journal entry does not balance"))
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Entries WHERE EntryMemo = 'Journal jobs28'")))
-        Assert.Equal(0D, Balance(Exp))
+        Assert.Equal(0D, AccountBalance(Exp))
 
         TypeInCell(F.EntryGrid, 1, 3, "80")
         Ui(Sub() F.OKBut.PerformClick())
         Dim EID = CInt(Scalar("SELECT EntryID FROM Entries WHERE EntryMemo = 'Journal jobs28'"))
-        Assert.Equal(-80D, Balance(Exp))
-        Assert.Equal(80D, Balance(Bank))
+        Assert.Equal(-80D, AccountBalance(Exp))
+        Assert.Equal(80D, AccountBalance(Bank))
         Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM Transactions WHERE TransLinkID = @p0 AND TransType = @p1", EID, CInt(TransactionType.TT_Entry))))
 
         ' The general ledger shows the entry, and its Edit opens the entry again.
         Ui(Sub() MainOption("General ledger"))
         Dim L = Opened(Of LedgerForm)()
-        Dim Rows = GridText(L.TransGrid)
+        Dim Rows = GridTexts(L.TransGrid)
         Dim R = Rows.FindIndex(Function(x) x.Contains("|Entry|" & EID & "|"))
         Assert.True(R >= 0, String.Join(vbLf, Rows.Take(5)))
         Assert.Contains(Rows, Function(x) x.Contains("Journal expense jobs28|80.00|0"))
@@ -107,7 +107,7 @@ Public Class LedgerTests
     Public Sub ReceivePaymentAllocatesItToWhatTheClientOwesAndTheReceiptsListShowsIt()
         Dim C = NewClient("Payer jobs28")
         Dim JEID = ClientDebit(C, 200D, "Owed jobs28")
-        Dim UF0 = Balance(Acc_UF)
+        Dim UF0 = AccountBalance(Acc_UF)
         Ui(Sub() MainOption("Receive payment"))
         Dim F = Opened(Of PaymentForm)()
         Assert.NotNull(F)
@@ -126,12 +126,12 @@ Public Class LedgerTests
         Assert.Equal(150D, CDec(Scalar("SELECT Paid FROM JEs WHERE JEID = @p0", JEID)))
         Assert.Equal(0D, CDec(Scalar("SELECT Remainder FROM Payments WHERE PaymentID = @p0", PID)))
         ' The money waits in Undeposited Funds; the client owes the other 50.
-        Assert.Equal(UF0 - 150D, Balance(Acc_UF))
+        Assert.Equal(UF0 - 150D, AccountBalance(Acc_UF))
         Assert.Equal(-50D, CDec(Scalar("SELECT CurrentBalance FROM Clients WHERE ClientID = @p0", C)))
 
         Ui(Sub() MainOption("Receipts"))
         Dim L = Opened(Of PayListForm)()
-        Assert.Contains(GridText(L.PayGrid), Function(r) r.Contains("Payer jobs28") AndAlso r.Contains("R28"))
+        Assert.Contains(GridTexts(L.PayGrid), Function(r) r.Contains("Payer jobs28") AndAlso r.Contains("R28"))
         Ui(Sub() L.Close())
     End Sub
 
@@ -141,14 +141,14 @@ Public Class LedgerTests
         Dim P1 = NewReceipt(C, 40D, "D28a")
         Dim P2 = NewReceipt(C, 60D, "D28b")
         Dim Bank = NewAccount("Deposit bank jobs28", "Bank")
-        Dim UF0 = Balance(Acc_UF)
+        Dim UF0 = AccountBalance(Acc_UF)
         Ui(Sub() MainOption("Make deposit"))
         Dim F = Opened(Of DepositForm)()
         Assert.NotNull(F)
         Ui(Sub() F.ChooseAccountBut.PerformClick())
         Pick(Bank)
         ' Tick the two payments (the grid's tick column is 1).
-        Dim Rows = GridText(F.PayGrid)
+        Dim Rows = GridTexts(F.PayGrid)
         For Each PID In {P1, P2}
             Dim R = Rows.FindIndex(Function(x) x.StartsWith(PID & "|"))
             Ui(Sub()
@@ -162,15 +162,15 @@ Public Class LedgerTests
         Dim DID = CInt(Scalar("SELECT DepositID FROM Deposits WHERE DepositMemo = 'Deposit jobs28'"))
         Assert.Equal(100D, CDec(Scalar("SELECT DepositAmount FROM Deposits WHERE DepositID = @p0", DID)))
         Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM Payments WHERE DepositID = @p0 AND AccountID = @p1", DID, Bank)))
-        Assert.Equal(-100D, Balance(Bank))
-        Assert.Equal(UF0 + 100D, Balance(Acc_UF))
+        Assert.Equal(-100D, AccountBalance(Bank))
+        Assert.Equal(UF0 + 100D, AccountBalance(Acc_UF))
 
         ' The banking window of the bank shows the deposit and the bank's balance.
         Ui(Sub() MainOption("Transactions"))
         Dim BF = Opened(Of BankingForm)()
         Ui(Sub() BF.ChooseAccountBut.PerformClick())
         Pick(Bank)
-        Assert.Contains(GridText(BF.TransGrid), Function(r) r.Contains("|Deposit|") AndAlso r.Contains("|100.00|"))
+        Assert.Contains(GridTexts(BF.TransGrid), Function(r) r.Contains("|Deposit|") AndAlso r.Contains("|100.00|"))
         Assert.Equal(Ui(Function() FormatCurrency(100D)), Ui(Function() BF.Balance.Text))
         ' Opened again, it starts on that bank, with the same balance.
         Ui(Sub() BF.Close())
@@ -183,20 +183,20 @@ Public Class LedgerTests
         ' The deposits list shows it; its Delete undoes the postings and releases the payments.
         Ui(Sub() MainOption("Deposits"))
         Dim L = Opened(Of DepositListForm)()
-        Dim LR = GridText(L.DepositGrid).FindIndex(Function(x) x.Contains("Deposit jobs28"))
+        Dim LR = GridTexts(L.DepositGrid).FindIndex(Function(x) x.Contains("Deposit jobs28"))
         Assert.True(LR >= 0)
         Answer(Click("Yes"))
         Ui(Sub()
                L.DepositGrid.SetCurRow(LR)
                L.DeleteBut.PerformClick()
            End Sub)
-        Assert.Equal(0D, Balance(Bank))
-        Assert.Equal(UF0, Balance(Acc_UF))
+        Assert.Equal(0D, AccountBalance(Bank))
+        Assert.Equal(UF0, AccountBalance(Acc_UF))
         Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM Payments WHERE PaymentID IN (@p0, @p1) AND DepositID = 0 AND AccountID = @p2", P1, P2, Acc_UF)))
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Transactions WHERE TransLinkID = @p0 AND TransType = @p1", DID, CInt(TransactionType.TT_Deposit))))
         ' The deleted deposit is gone from the list.
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Deposits WHERE DepositID = @p0", DID)))
-        Assert.DoesNotContain(GridText(L.DepositGrid), Function(x) x.Contains("Deposit jobs28"))
+        Assert.DoesNotContain(GridTexts(L.DepositGrid), Function(x) x.Contains("Deposit jobs28"))
         Ui(Sub() L.Close())
     End Sub
 
@@ -225,7 +225,7 @@ Public Class LedgerTests
         Dim Today = CInt(Date.Now.ToString("yyyyMMdd"))
         IntegrityFixes()
         Dim Before = CInt(Scalar("SELECT COUNT(*) FROM Transactions"))
-        Dim UF0 = Balance(Acc_UF), AR0 = Balance(Acc_AR), AP0 = Balance(Acc_AP), TP0 = Balance(Acc_TP), Lab0 = Balance(Acc_Labour)
+        Dim UF0 = AccountBalance(Acc_UF), AR0 = AccountBalance(Acc_AR), AP0 = AccountBalance(Acc_AP), TP0 = AccountBalance(Acc_TP), Lab0 = AccountBalance(Acc_Labour)
 
         ' Post: a journal the client owes, a receipt paying part of it, a deposit of that
         ' receipt, a transfer, a tax payment and a payment to a supplier.
@@ -247,13 +247,13 @@ Public Class LedgerTests
         Dim SID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE Record = 'Engine S jobs28'"))
         Assert.True(Ui(Function() TransactionBillPayment(SID)))
 
-        Assert.Equal(-120D + 50D + 30D + 25D, Balance(Bank))
-        Assert.Equal(AP0 - 25D, Balance(Acc_AP))
+        Assert.Equal(-120D + 50D + 30D + 25D, AccountBalance(Bank))
+        Assert.Equal(AP0 - 25D, AccountBalance(Acc_AP))
         Assert.Equal(-25D, CDec(Scalar("SELECT CurrentBalance FROM Suppliers WHERE SupplierID = @p0", S)))
-        Assert.Equal(-50D, Balance(Bank2))
-        Assert.Equal(UF0, Balance(Acc_UF))
-        Assert.Equal(AR0 - 300D + 120D, Balance(Acc_AR))
-        Assert.Equal(TP0 - 30D, Balance(Acc_TP))
+        Assert.Equal(-50D, AccountBalance(Bank2))
+        Assert.Equal(UF0, AccountBalance(Acc_UF))
+        Assert.Equal(AR0 - 300D + 120D, AccountBalance(Acc_AR))
+        Assert.Equal(TP0 - 30D, AccountBalance(Acc_TP))
         Assert.Equal(-180D, CDec(Scalar("SELECT CurrentBalance FROM Clients WHERE ClientID = @p0", C)))
         Assert.Equal("", IntegrityFixes())
 
@@ -267,7 +267,7 @@ Public Class LedgerTests
         Assert.True(Ui(Function() TransactionBillPaymentUndo(SID, True)))
         Assert.Equal("", IntegrityFixes())
         Assert.Equal(Before, CInt(Scalar("SELECT COUNT(*) FROM Transactions")))
-        Assert.Equal({UF0, AR0, AP0, TP0, Lab0, 0D, 0D}, {Balance(Acc_UF), Balance(Acc_AR), Balance(Acc_AP), Balance(Acc_TP), Balance(Acc_Labour), Balance(Bank), Balance(Bank2)})
+        Assert.Equal({UF0, AR0, AP0, TP0, Lab0, 0D, 0D}, {AccountBalance(Acc_UF), AccountBalance(Acc_AR), AccountBalance(Acc_AP), AccountBalance(Acc_TP), AccountBalance(Acc_Labour), AccountBalance(Bank), AccountBalance(Bank2)})
         Assert.Equal(0D, CDec(Scalar("SELECT CurrentBalance FROM Suppliers WHERE SupplierID = @p0", S)))
         Assert.Equal(0D, CDec(Scalar("SELECT CurrentBalance FROM Clients WHERE ClientID = @p0", C)))
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM PayAlloc WHERE PaymentID IN (@p0, @p1)", PID, BID)))
@@ -291,7 +291,7 @@ Public Class LedgerTests
         Ui(Sub() F.OKBut.PerformClick())
         Pump(200)
         Dim AID = CInt(Scalar("SELECT AccountID FROM Accounts WHERE Account = 'Hoist jobs28'"))
-        Assert.Equal(-1000D, Balance(AID))
+        Assert.Equal(-1000D, AccountBalance(AID))
         Assert.Equal(1000D, CDec(Scalar("SELECT SUM(TransAmount) FROM Transactions WHERE TransAccID = @p0 AND BaseID IN (SELECT BaseID FROM Transactions WHERE TransAccID = @p1)", Acc_OBalE, AID)))
         Dim E = Opened(Of EquipmentDetailsForm)()
         Assert.True(E IsNot Nothing, String.Join(vbLf, Seen))
@@ -313,7 +313,7 @@ Public Class LedgerTests
         Ui(Sub() F2.LedgerBut.PerformClick())
         Dim L = Opened(Of LedgerForm)()
         Pump(1300)
-        Dim Rows = GridText(L.TransGrid)
+        Dim Rows = GridTexts(L.TransGrid)
         Assert.True(Rows.Count > 0 AndAlso Rows.All(Function(x) x.Contains("Hoist jobs28")), String.Join(vbLf, Rows))
         Ui(Sub()
                L.Close()
@@ -341,7 +341,7 @@ Public Class LedgerTests
                L.RestrictRef.Checked = True
            End Sub)
         Pump(1300)
-        Dim Rows = GridText(L.TransGrid)
+        Dim Rows = GridTexts(L.TransGrid)
         Assert.True(Rows.Count = 2 AndAlso Rows(0).Contains("|Receipt|LG28|"), String.Join(vbLf, Rows))
 
         ' Edit opens the receipt the posting came from.
@@ -368,39 +368,6 @@ End Class
 
 ''' <summary>The ledger tests' own data: accounts, clients and postings made for a test, and what the windows show.</summary>
 Public MustInherit Class LedgerTestData
-    ''' <summary>A new account of the named type (AccountTypes), with a name unique to the test.</summary>
-    Protected Shared Function NewAccount(Name As String, AccType As String) As Integer
-        Dim TypeID = CInt(Scalar("SELECT AccountTypeID FROM AccountTypes WHERE AccountType = @p0", AccType))
-        Execute("INSERT INTO Accounts (Account, FullAccount, AccountTypeID) VALUES (@p0, @p0, @p1)", Name, TypeID)
-        Return CInt(Scalar("SELECT AccountID FROM Accounts WHERE Account = @p0", Name))
-    End Function
-
-    Protected Shared Function Balance(AccountID As Integer) As Decimal
-        Return CDec(Scalar("SELECT CurrentBalance FROM Accounts WHERE AccountID = @p0", AccountID))
-    End Function
-
-    ''' <summary>The text of every cell of a grid, row by row.</summary>
-    Protected Shared Function GridText(G As TenTec.Windows.iGridLib.iGrid) As List(Of String)
-        Return Ui(Function() Enumerable.Range(0, G.Rows.Count).Select(Function(r) String.Join("|", Enumerable.Range(0, G.Cols.Count).Select(Function(c) Convert.ToString(G.CellValues(r, c))))).ToList())
-    End Function
-
-    Protected Shared Function NewClient(Name As String) As Integer
-        Execute("INSERT INTO Clients (FirstName, ClientCompany, FullClientCompany) VALUES ('', @p0, @p0)", Name)
-        Return CInt(Scalar("SELECT ClientID FROM Clients WHERE ClientCompany = @p0", Name))
-    End Function
-
-    ''' <summary>The text of the open report window with this title (closing it), or Nothing.</summary>
-    Protected Shared Function ReportText(Title As String) As String
-        Pump()
-        Return Ui(Function()
-                      Dim F = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Text = Title AndAlso x.Controls.OfType(Of Stimulsoft.Report.Viewer.StiViewerControl).Any())
-                      If F Is Nothing Then Return Nothing
-                      Dim T = AllControls(F).OfType(Of TextBox).First().Text
-                      F.Close()
-                      Return T
-                  End Function)
-    End Function
-
     ''' <summary>
     ''' A receipt into Undeposited Funds, with part of it allocated to a journal the client owes,
     ''' saved and posted as the program's TransactionReceipt posts it. Returns the PaymentID.

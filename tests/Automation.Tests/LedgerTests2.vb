@@ -29,7 +29,7 @@ Public Class LedgerTests2
             Ui(Sub() F.ImportBut.PerformClick())
             Pump(200)
             Assert.Contains(Seen.Skip(n), Function(s) s.Contains("3 records processed.") AndAlso s.Contains("2 records with good matches.") AndAlso s.Contains("1 records with no match."))
-            Assert.Equal(2, GridText(F.TransGrid).Where(Function(r) r.EndsWith("|True")).Count())
+            Assert.Equal(2, GridTexts(F.TransGrid).Where(Function(r) r.EndsWith("|True")).Count())
 
             ' Bank charges of 5 and interest of 2, each its own entry, ticked as they are made.
             Ui(Sub() F.ChooseChargesAccount.PerformClick())
@@ -44,9 +44,9 @@ Public Class LedgerTests2
                    F.EarningsAmount.Text = "2"
                    F.CreateEarnBut.PerformClick()
                End Sub)
-            Assert.Equal(-5D, Balance(Fees))
-            Assert.Equal(2D, Balance(Interest))
-            Assert.Equal(4, GridText(F.TransGrid).Where(Function(r) r.EndsWith("|True")).Count())
+            Assert.Equal(-5D, AccountBalance(Fees))
+            Assert.Equal(2D, AccountBalance(Interest))
+            Assert.Equal(4, GridTexts(F.TransGrid).Where(Function(r) r.EndsWith("|True")).Count())
 
             ' 200 - 50 - 5 + 2 leaves nothing to adjust; Print saves the reconciliation and reports it.
             Ui(Sub()
@@ -84,7 +84,7 @@ Public Class LedgerTests2
         Ui(Sub() MainOption("Reconciliations"))
         Dim L = Opened(Of ReconcileListForm)()
         Try
-            Dim Rows = GridText(L.RecGrid)
+            Dim Rows = GridTexts(L.RecGrid)
             Dim Row = Function(RID As Integer) Rows.FindIndex(Function(x) x.StartsWith(RID & "|"))
             Assert.True(Row(RIDs(0)) >= 0 AndAlso Row(RIDs(1)) >= 0, String.Join(vbLf, Rows))
 
@@ -111,7 +111,7 @@ Public Class LedgerTests2
             Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Transactions WHERE ReconcileID = @p0", RIDs(1))))
             Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM Transactions WHERE ReconcileID = @p0", RIDs(0))))
             Pump(1200)
-            Assert.DoesNotContain(GridText(L.RecGrid), Function(x) x.StartsWith(RIDs(1) & "|"))
+            Assert.DoesNotContain(GridTexts(L.RecGrid), Function(x) x.StartsWith(RIDs(1) & "|"))
         Finally
             Ui(Sub() L.Close())
         End Try
@@ -119,8 +119,7 @@ Public Class LedgerTests2
 
     <Fact>
     Public Sub BillPaymentsListExportsTheTickedPaymentsToABankFileAndPrints()
-        Execute("INSERT INTO Suppliers (Supplier, FullSupplier, BankBSB, BankAccountNumber, BankAccountName) VALUES ('Payee jobs28', 'Payee jobs28', '062-000', '12345678', 'PAYEE JOBS28')")
-        Dim S = CInt(Scalar("SELECT SupplierID FROM Suppliers WHERE Supplier = 'Payee jobs28'"))
+        Dim S = NewSupplier("Payee jobs28", "BankBSB", "062-000", "BankAccountNumber", "12345678", "BankAccountName", "PAYEE JOBS28")
         Dim Bank = NewAccount("Bill pay bank jobs28", "Bank")
         Execute("INSERT INTO Payments (SupplierID, AccountID, MediaTypeID, PaymentDate, PaymentAmount, Remainder, Record) VALUES (@p0, @p1, 1, @p2, 123.45, 123.45, 'ABA28')", S, Bank, CInt(Date.Now.ToString("yyyyMMdd")))
         Dim PID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE Record = 'ABA28'"))
@@ -129,7 +128,7 @@ Public Class LedgerTests2
         Ui(Sub() MainOption("Bill payments"))
         Dim L = Opened(Of BillPayListForm)()
         Try
-            Dim R = GridText(L.BillGrid).FindIndex(Function(x) x.StartsWith(PID & "|"))
+            Dim R = GridTexts(L.BillGrid).FindIndex(Function(x) x.StartsWith(PID & "|"))
             Assert.True(R >= 0)
             ClickCell(L.BillGrid, R, Ui(Function() L.BillGrid.Cols.Count - 1))
             Dim FileName = IO.Path.Combine(IO.Path.GetTempPath(), "jobs28-" & Guid.NewGuid().ToString("N") & ".aba")
@@ -167,10 +166,10 @@ Public Class LedgerTests2
                    F.YearCombo.Text = "2028"
                    F.MonthCombo.Text = "January"
                End Sub)
-            Dim R = GridText(F.BudgetGrid).FindIndex(Function(x) x.StartsWith(Exp & "|"))
+            Dim R = GridTexts(F.BudgetGrid).FindIndex(Function(x) x.StartsWith(Exp & "|"))
             TypeInCell(F.BudgetGrid, R, 2, "500")
             Assert.Equal(500D, CDec(Scalar("SELECT Budget FROM Budget WHERE AccountID = @p0 AND Month = 20280101", Exp)))
-            Dim Rows = GridText(F.BudgetGrid)
+            Dim Rows = GridTexts(F.BudgetGrid)
             Dim TotalExp = Rows.First(Function(x) x.StartsWith("-2|Total Expenses|"))
             Assert.StartsWith("-2|Total Expenses|500", TotalExp)
 
@@ -199,7 +198,7 @@ Public Class LedgerTests2
             Ui(Sub() RO.TechCostBut.PerformClick())
             Dim F = Opened(Of TechCostForm)()
             Assert.NotNull(F)
-            Dim R = GridText(F.TCGrid).FindIndex(Function(x) x.StartsWith(Tools & "|"))
+            Dim R = GridTexts(F.TCGrid).FindIndex(Function(x) x.StartsWith(Tools & "|"))
             Assert.True(R >= 0)
             ClickCell(F.TCGrid, R, 3)
             Ui(Sub() F.OKBut.PerformClick())
@@ -208,7 +207,7 @@ Public Class LedgerTests2
             ' Opened again, the account comes ticked; unticking it takes it out.
             Ui(Sub() RO.TechCostBut.PerformClick())
             F = Opened(Of TechCostForm)()
-            Assert.EndsWith("|True", GridText(F.TCGrid)(R))
+            Assert.EndsWith("|True", GridTexts(F.TCGrid)(R))
             ClickCell(F.TCGrid, R, 3)
             Ui(Sub() F.OKBut.PerformClick())
             Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM TechCost WHERE AccountID = @p0", Tools)))
@@ -245,7 +244,7 @@ Public Class LedgerTests2
             Ui(Sub() E.OKBut.PerformClick())
             Assert.Equal(4, CInt(Scalar("SELECT Frequency FROM Equipment WHERE EquipmentID = @p0", EID)))
 
-            Dim Rows = GridText(L.EquipGrid)
+            Dim Rows = GridTexts(L.EquipGrid)
             Dim R = Rows.FindIndex(Function(x) x.StartsWith(EID & "|Compressor jobs28|"))
             Assert.True(R >= 0 AndAlso Rows(R).EndsWith("|Yes") AndAlso Rows(R).Contains(Due.ToString("dd/MM/yy")), String.Join(vbLf, Rows))
 
@@ -278,7 +277,7 @@ Public Class LedgerTests2
         Try
             ' The unpaid invoices list shows what is still owing.
             Ui(Sub() S.TypeCombo.Text = "Unpaid invoices")
-            Dim Rows = GridText(S.SalesGrid)
+            Dim Rows = GridTexts(S.SalesGrid)
             Assert.Contains(Rows, Function(x) x.StartsWith(Inv & "|") AndAlso x.Contains("|Invoice|Sales client jobs28|") AndAlso x.EndsWith("|110.00|40.00|70.00"))
             Assert.DoesNotContain(Rows, Function(x) x.StartsWith(Est & "|"))
 
@@ -286,7 +285,7 @@ Public Class LedgerTests2
             Ui(Sub() MainOption("View estimates"))
             Assert.Same(S, Opened(Of SalesForm)())
             Assert.Equal("Estimates - All", Ui(Function() S.TypeCombo.Text))
-            Rows = GridText(S.SalesGrid)
+            Rows = GridTexts(S.SalesGrid)
             Dim R = Rows.FindIndex(Function(x) x.StartsWith(Est & "|") AndAlso x.Contains("|Estimate|"))
             Assert.True(R >= 0, String.Join(vbLf, Rows))
             Assert.DoesNotContain(Rows, Function(x) x.StartsWith(Inv & "|"))

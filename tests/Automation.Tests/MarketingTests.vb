@@ -5,14 +5,6 @@
 ''' </summary>
 <Collection("Program")>
 Public Class MarketingTests
-    ''' <summary>Inserts a row (column, value, column, value, ...) and returns its new ID.</summary>
-    Private Shared Function Add(Table As String, ParamArray CV() As Object) As Integer
-        Dim Cols = Enumerable.Range(0, CV.Length \ 2).Select(Function(i) CStr(CV(2 * i)))
-        Dim Ps = Enumerable.Range(0, CV.Length \ 2).Select(Function(i) "@p" & i)
-        Execute("INSERT INTO " & Table & " (" & String.Join(",", Cols) & ") VALUES (" & String.Join(",", Ps) & ")", Enumerable.Range(0, CV.Length \ 2).Select(Function(i) CV(2 * i + 1)).ToArray())
-        Return CInt(Scalar("SELECT LAST_INSERT_ID()"))
-    End Function
-
     ''' <summary>An answer that fills the date range window and clicks its OK.</summary>
     Private Shared Function Range(FromDate As String, ToDate As String) As Func(Of Form, Boolean)
         Return Function(F)
@@ -85,29 +77,18 @@ Public Class MarketingTests
                End Function
     End Function
 
-    ''' <summary>Picks this record in the picklist that the last button opened.</summary>
-    Private Shared Sub Pick(ID As Integer)
-        Dim PL = Opened(Of PicklistForm)()
-        Ui(Sub()
-               PL.HighlightRecord(ID, False)
-               PL.OKBut.PerformClick()
-           End Sub)
-    End Sub
-
     ''' <summary>The text of the files in this stand-in folder that contain Text.</summary>
     Private Shared Function Found(Folder As String, Text As String) As List(Of String)
         Return IO.Directory.GetFiles(Folder).Select(Function(f) IO.File.ReadAllText(f)).Where(Function(t) t.Contains(Text)).ToList()
     End Function
 
     ''' <summary>Runs the code with the site's own address set in the settings, which sends the mail.</summary>
-    Private Shared Sub SiteEmail(A As Action)
-        Execute("UPDATE Control SET Email = 'office.jobs30@example.com'")
-        Ui(Sub() GetControlVariables())
+    Private Shared Sub WithSiteEmail(A As Action)
+        SiteEmail("office.jobs30@example.com")
         Try
             A()
         Finally
-            Execute("UPDATE Control SET Email = ''")
-            Ui(Sub() GetControlVariables())
+            SiteEmail("")
         End Try
     End Sub
 
@@ -170,7 +151,7 @@ Public Class MarketingTests
         Dim C = ClientDue("Mkt30c", "9303", "", "mia." & Tag & "@mkt30c.example")
         Dim EmailID = Add("Emails", "Title", "Due jobs30", "Message", "Dear <!--ClientFirstName-->, your <!--VehicleRegistration--> is due for its <!--ServiceDue--> on <!--ServiceDate-->.")
         Dim R = Extract("9303")
-        SiteEmail(Sub()
+        WithSiteEmail(Sub()
                       Ui(Sub() R.EmailBut.PerformClick())
                       Answer(Confirm())
                       Pick(EmailID)
@@ -204,7 +185,7 @@ Public Class MarketingTests
         Execute("UPDATE Control SET DBEnhancedEmails = 1, SiteID = '930030'")
         Try
             Dim R = Extract("9304")
-            SiteEmail(Sub()
+            WithSiteEmail(Sub()
                           Answer(Confirm())
                           Ui(Sub() R.EnhancedEmailBut.PerformClick())
                       End Sub)
@@ -355,24 +336,16 @@ Public Class MarketingTests
         Ui(Sub() R.Dispose())
     End Sub
 
-    ''' <summary>Opens a new record from the list of this main menu item.</summary>
-    Private Shared Function NewFromList(Of T As Form)(Item As String) As T
-        Ui(Sub() MainOption(Item))
-        Dim PL = Opened(Of PicklistForm)()
-        Ui(Sub() PL.NewBut.PerformClick())
-        Return Opened(Of T)()
-    End Function
-
     <Fact>
     Public Sub SMSAndEmailTemplatesAreSavedFromTheirLists()
-        Dim S = NewFromList(Of SMSDetailsForm)("SMS message templates")
+        Dim S = NewFromList(Of SMSDetailsForm)("SMS message templates").Details
         Ui(Sub()
                S.Title.Text = "Ready 30"
                S.Message.Text = "Your car is ready jobs30"
                S.OKBut.PerformClick()
            End Sub)
         Assert.Equal("Your car is ready jobs30", CStr(Scalar("SELECT Message FROM SMSs WHERE Title = 'Ready 30'")))
-        Dim E = NewFromList(Of EmailDetailsForm)("Email message templates")
+        Dim E = NewFromList(Of EmailDetailsForm)("Email message templates").Details
         Ui(Sub()
                E.Title.Text = "Welcome 30"
                E.Message.Text = "Dear <!--ClientFirstName-->, welcome jobs30"
@@ -384,7 +357,7 @@ Public Class MarketingTests
 
     <Fact>
     Public Sub AnSMSTemplateWithNoMessageIsRefused()
-        Dim S = NewFromList(Of SMSDetailsForm)("SMS message templates")
+        Dim S = NewFromList(Of SMSDetailsForm)("SMS message templates").Details
         Ui(Sub()
                S.Title.Text = "Empty 30"
                S.OKBut.PerformClick()
@@ -400,7 +373,7 @@ Public Class MarketingTests
 
     <Fact>
     Public Sub SpellCheckOfAnSMSTemplateReplacesAMisspeltWord()
-        Dim S = NewFromList(Of SMSDetailsForm)("SMS message templates")
+        Dim S = NewFromList(Of SMSDetailsForm)("SMS message templates").Details
         Dim Offered As New List(Of String)
         Answer(Function(F)
                    Dim L = AllControls(F).OfType(Of ListBox).FirstOrDefault()
@@ -423,7 +396,7 @@ Public Class MarketingTests
 
     <Fact>
     Public Sub PromotionIsSavedFromItsList()
-        Dim P = NewFromList(Of PromotionDetailsForm)("Promotions")
+        Dim P = NewFromList(Of PromotionDetailsForm)("Promotions").Details
         Ui(Sub()
                P.Promotion.Text = "Winter 30"
                P.Code.Text = "W30"
@@ -475,7 +448,7 @@ Public Class MarketingTests
                    B.OKBut.PerformClick()
                    Return True
                End Function)
-        SiteEmail(Sub() Ui(Sub() DisplayException(New Exception("Disk full jobs30 " & Tag), "while testing")))
+        WithSiteEmail(Sub() Ui(Sub() DisplayException(New Exception("Disk full jobs30 " & Tag), "while testing")))
         Assert.Equal("Error report sent.", Label)
         Dim Mail = Found("/var/lib/automation-stubs/mail", Tag)
         Assert.Single(Mail)

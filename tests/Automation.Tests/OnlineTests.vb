@@ -11,21 +11,6 @@ Imports System.Text.RegularExpressions
 <Collection("Program")>
 Public Class OnlineTests
 
-    Private Shared Function MenuItems(Items As ToolStripItemCollection) As IEnumerable(Of ToolStripMenuItem)
-        Return Items.OfType(Of ToolStripMenuItem).SelectMany(Function(i) {i}.Concat(MenuItems(i.DropDownItems)))
-    End Function
-
-    ''' <summary>The main menu's item with this text.</summary>
-    Private Shared Function MenuItem(Title As String) As ToolStripMenuItem
-        Return Ui(Function() MenuItems(GetMainFormRef().MainMenuStrip.Items).First(Function(i) i.Text = Title))
-    End Function
-
-    ''' <summary>Clicks the main menu's item with this text, as the user does.</summary>
-    Private Shared Sub Menu(Title As String)
-        Dim Item = MenuItem(Title)
-        Ui(Sub() Item.PerformClick())
-    End Sub
-
     ''' <summary>
     ''' Runs the action and returns the URL that the code handed to the browser launcher: there is
     ''' no browser here, so the launcher's failure is reported with that URL (after the first WindowsBefore
@@ -160,7 +145,7 @@ Public Class OnlineTests
                        ({"Vehicle visuals website", "http://au.vehiclevisuals.com"}),
                        ({"Automation help", "https://www.vendor.example/help%204.html"}),
                        ({"Online job card help", "https://cloud.vendor.example/jobcard/help.php"}),
-                       ({"Online booking form && reports help", "https://cloud.vendor.example/booking/help.php"}),
+                       ({"Online booking form & reports help", "https://cloud.vendor.example/booking/help.php"}),
                        ({"MyAutoConnect help", "http://www.vendor.example/OnlineHelp/MyAC"}),
                        ({"Single Touch Payroll (STP) help", "https://www.vendor.example/V4help/PS/index.htm"})}
             Dim Item = MenuItem(P(0))
@@ -213,18 +198,6 @@ Public Class OnlineTests
         Assert.True(Said.Any(Function(m) m.Contains("You already have the latest version of Automation Client (" & Version & ").")), String.Join(vbLf, Said))
         Assert.Equal(Before + 1, File.ReadAllLines(Checks).Count(Function(L) L.Contains(vbTab & DBName & vbTab)))
         Assert.False(Directory.Exists(Download) AndAlso Directory.GetFiles(Download).Any())
-    End Sub
-
-    ''' <summary>Clicks a button as the user does: first its tab is brought to the front.</summary>
-    Private Shared Sub Press(B As Button)
-        Ui(Sub()
-               Dim C As Control = B
-               While C IsNot Nothing
-                   If TypeOf C Is TabPage Then DirectCast(C.Parent, TabControl).SelectedTab = DirectCast(C, TabPage)
-                   C = C.Parent
-               End While
-               B.PerformClick()
-           End Sub)
     End Sub
 
     ''' <summary>A client with a vehicle and an open job; the client has this MyAutoConnect person. Returns the job's ID.</summary>
@@ -435,14 +408,6 @@ Public Class OnlineTests
             Ui(Sub() GetControlVariables())
         End Try
     End Sub
-
-    ''' <summary>Answers the file dialog: types the file's full name and clicks Open.</summary>
-    Private Shared Function ChooseFile(FileName As String) As Func(Of Form, Boolean)
-        Return Function(F)
-                   AllControls(F).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
-                   Return Click("Open")(F)
-               End Function
-    End Function
 
     <Fact>
     Public Sub SitePicturesForEnhancedEmailsAreUploadedListedInsertedAndRemoved()

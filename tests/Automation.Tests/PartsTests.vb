@@ -13,7 +13,7 @@ Public Class PartsTests
                F.Cost.Text = "10.00"
                F.Price1.Text = "22.00"
            End Sub)
-        PickIn(Sub() F.SelectAccountBut.PerformClick(), 9)
+        PickIn(F.SelectAccountBut, 9)
         Dim N = Seen.Count
         Ui(Sub() F.OKBut.PerformClick())
         Assert.True(Seen.Count = N, String.Join(vbLf, Seen.Skip(N)))
@@ -21,11 +21,6 @@ Public Class PartsTests
         Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM Parts WHERE PartNumber = 'OF-J25' AND PartType = 'Inventory'")))
         Ui(Sub() PL.Close())
     End Sub
-
-    ''' <summary>The IDs of the rows that the list shows (column 0 holds the record ID).</summary>
-    Friend Shared Function ShownIDs(PL As PicklistForm) As List(Of Integer)
-        Return Ui(Function() Enumerable.Range(0, PL.TheGrid.Rows.Count).Where(Function(r) PL.TheGrid.Rows(r).Visible).Select(Function(r) CInt(PL.TheGrid.CellValues(r, 0))).ToList())
-    End Function
 
     <Fact>
     Public Sub TheBuyInsListShowsBuyInsAndTheOtherItemsListMakesOtherItems()
@@ -43,7 +38,7 @@ Public Class PartsTests
         Dim F = Opened(Of PartDetailsForm)()
         Assert.Equal("Other", Ui(Function() F.PartType.Text))
         Ui(Sub() F.Part.Text = "Freight 25")
-        PickIn(Sub() F.SelectAccountBut.PerformClick(), 12)
+        PickIn(F.SelectAccountBut, 12)
         Ui(Sub() F.OKBut.PerformClick())
         Dim ID = CInt(Scalar("SELECT PartID FROM Parts WHERE Part = 'Freight 25' AND PartType = 'Other' AND AccountID = 12"))
         Assert.Contains(ID, ShownIDs(PL))
@@ -57,14 +52,14 @@ Public Class PartsTests
         Dim Full = NewPart("FULL-J25", "Inventory", 9, 5D)
         Ui(Sub() MainOption("Inventory"))
         Dim L = Opened(Of InvListForm)()
-        Dim IDs = Function() ClientTests.GridTexts(L.PickGrid).Select(Function(t) CInt(t.Split("|"c)(0))).ToList()
+        Dim IDs = Function() GridTexts(L.PickGrid).Select(Function(t) CInt(t.Split("|"c)(0))).ToList()
         Assert.Contains(Full, IDs())
         Ui(Sub() L.TypeCombo.SelectedIndex = 1)
         Pump(1500)
         Assert.Contains(Low, IDs())
         Assert.DoesNotContain(Full, IDs())
         Dim Row = IDs().IndexOf(Low)
-        ClientTests.DoubleClickCell(L.PickGrid, Row, 3)
+        DoubleClickCell(L.PickGrid, Row, 3)
         Dim F = Opened(Of PartDetailsForm)()
         Assert.Equal(Low.ToString, Ui(Function() F.PartID.Text))
         Ui(Sub()
@@ -93,23 +88,11 @@ Public Class PartsTests
         Execute("DELETE FROM Parts WHERE PartID = @p0", PID)
         Execute("DELETE FROM Categories WHERE CategoryID = @p0", Cat)
         Execute("DELETE FROM Locations WHERE LocationID = @p0", Loc)
-        Answer(AnswerFile(File))
+        Answer(ChooseFile(File))
         Ui(Sub() U.ImportBut.PerformClick())
         Assert.True(Seen.Last().Contains("Parts update complete."), Seen.Last())
         Assert.Equal("Part EXP-J25|Catalog|7.50|B25|Filters 25|Shelf 25", Scalar("SELECT CONCAT(Part, '|', PartType, '|', Cost, '|', Barcode, '|', FullCategory, '|', Location) FROM (Parts JOIN Categories ON Parts.CategoryID = Categories.CategoryID) JOIN Locations ON Parts.LocationID = Locations.LocationID WHERE PartNumber = 'EXP-J25'"))
         Ui(Sub() U.Close())
-    End Sub
-
-    ''' <summary>Clicks a window's choose button and ticks these parts in the list it opens, then Select.</summary>
-    Friend Shared Sub PickMany(ChooseClick As Action, ParamArray IDs() As Integer)
-        Ui(ChooseClick)
-        Dim PL = Opened(Of PicklistForm)()
-        Ui(Sub()
-               For Each ID In IDs
-                   PL.HighlightRecord(ID, True)
-               Next
-               PL.OKBut.PerformClick()
-           End Sub)
     End Sub
 
     Private Shared Function Utility() As InvUtilForm
@@ -127,7 +110,7 @@ Public Class PartsTests
         Execute("UPDATE Parts SET CategoryID = @p0 WHERE PartID IN (@p1, @p2)", Cat, Unused, Used)
         Execute("INSERT INTO JobItems (JobID, PartID, Qty) VALUES (0, @p0, 1)", Used)
         Dim U = Utility()
-        PickIn(Sub() U.ChooseCatBut.PerformClick(), Cat)
+        PickIn(U.ChooseCatBut, Cat)
         Ui(Sub()
                U.ApplyCat.Checked = True
                U.DeleteUnused.Checked = True
@@ -151,11 +134,11 @@ Public Class PartsTests
         Dim A = NewPart("ASG1-J25", "Catalog")
         Dim B = NewPart("ASG2-J25", "Inventory")
         Dim U = Utility()
-        PickIn(Sub() U.AssignBut.PerformClick(), Cat)
-        PickMany(Sub() Return, A, B)
+        PickIn(U.AssignBut, Cat)
+        Pick(A, B)
         Assert.Contains("Category has been assigned to the selected parts.", Seen.Last())
-        PickIn(Sub() U.AssignLocBut.PerformClick(), Loc)
-        PickMany(Sub() Return, A)
+        PickIn(U.AssignLocBut, Loc)
+        Pick(A)
         Assert.Contains("Location has been assigned to the selected parts.", Seen.Last())
         Assert.Equal($"{Cat}|{Loc}", Scalar("SELECT CONCAT(CategoryID, '|', LocationID) FROM Parts WHERE PartID = @p0", A))
         Assert.Equal($"{Cat}|0", Scalar("SELECT CONCAT(CategoryID, '|', LocationID) FROM Parts WHERE PartID = @p0", B))
@@ -172,22 +155,22 @@ Public Class PartsTests
         Execute("INSERT INTO POItems (POID, PartID, Qty) VALUES (0, @p0, 1)", Used)
         Dim U = Utility()
         Answer(Click("Yes"))
-        PickMany(Sub() U.ConvertInvBut.PerformClick(), A, Stocked)
+        PickIn(U.ConvertInvBut, A, Stocked)
         Assert.Contains("1 parts were converted." & vbCrLf & "1 parts were not converted (perhaps they were already inventory).", Seen.Last())
         Assert.Equal("Inventory", Scalar("SELECT PartType FROM Parts WHERE PartID = @p0", A))
         Answer(Click("Yes"))
-        PickMany(Sub() U.ConvertBuyBut.PerformClick(), B)
+        PickIn(U.ConvertBuyBut, B)
         Assert.Contains("The selected parts have been converted.", Seen.Last())
         Assert.Equal("Buy-In", Scalar("SELECT PartType FROM Parts WHERE PartID = @p0", B))
 
         Answer(Click("Yes"))
-        PickMany(Sub() U.RemoveBut.PerformClick(), A, Stocked)
+        PickIn(U.RemoveBut, A, Stocked)
         Assert.Contains("1 parts were hidden." & vbCrLf & "1 parts were not hidden due to having a non-zero quantity or value.", Seen.Last())
         Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM Parts WHERE PartID IN (@p0, @p1) AND Hidden <> 0", A, Stocked)))
         Assert.NotEqual(0L, CLng(Scalar("SELECT Hidden FROM Parts WHERE PartID = @p0", A)))
 
         Answer(Click("Yes"))
-        PickMany(Sub() U.DeleteBut.PerformClick(), Unused, Used)
+        PickIn(U.DeleteBut, Unused, Used)
         Assert.Contains("1 parts were deleted." & vbCrLf & "1 parts were not deleted (referenced in the system).", Seen.Last())
         Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM Parts WHERE PartID = @p0", Unused)))
         Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM Parts WHERE PartID = @p0", Used)))
@@ -256,7 +239,7 @@ Public Class PartsTests
         For Each F In Files
             Dim Name = IO.Path.Combine(IO.Path.GetTempPath(), "jobs25-" & F.Key.Replace(" ", "-") & ".csv")
             IO.File.WriteAllText(Name, F.Value & vbCrLf)
-            Answer(AnswerFile(Name))
+            Answer(ChooseFile(Name))
             Ui(Sub()
                    U.SpecialCombo.Text = F.Key
                    U.SpecialBut.PerformClick()
@@ -283,7 +266,7 @@ Public Class PartsTests
         Execute("UPDATE Parts SET CategoryID = @p0 WHERE PartID = @p1", Cat, Inside)
         Ui(Sub() MainOption("Pricing utility"))
         Dim P = Opened(Of PricingForm)()
-        PickIn(Sub() P.ChangeCatBut.PerformClick(), Cat)
+        PickIn(P.ChangeCatBut, Cat)
         Ui(Sub()
                P.ApplyParts.Checked = True
                P.ApplyCat.Checked = True
@@ -314,10 +297,10 @@ Public Class PartsTests
                N.NoCatCheck.Checked = False
                N.LocCatOpt2.Checked = True
            End Sub)
-        PickMany(Sub() N.OKBut.PerformClick(), Loc)
+        PickIn(N.OKBut, Loc)
         Dim F = Opened(Of StockTakeDetailsForm)()
         Assert.NotNull(F)
-        Assert.Equal({"ST-J25|5"}, ClientTests.GridTexts(F.STGrid).Select(Function(t) String.Join("|", t.Split("|"c)(3), t.Split("|"c)(6))))
+        Assert.Equal({"ST-J25|5"}, GridTexts(F.STGrid).Select(Function(t) String.Join("|", t.Split("|"c)(3), t.Split("|"c)(6))))
 
         Answer(Click("Yes"))
         Ui(Sub() F.WorksheetBut.PerformClick())
@@ -337,14 +320,6 @@ Public Class PartsTests
                L.Close()
            End Sub)
     End Sub
-
-    ''' <summary>Opens the list of this menu item and clicks its New button.</summary>
-    Private Shared Function NewFromList(Of T As Form)(Item As String) As (List As PicklistForm, Details As T)
-        Ui(Sub() MainOption(Item))
-        Dim PL = Opened(Of PicklistForm)()
-        Ui(Sub() PL.NewBut.PerformClick())
-        Return (PL, Opened(Of T)())
-    End Function
 
     <Fact>
     Public Sub ANewSubCategoryWithAMarkupPricesItsParts()
@@ -370,7 +345,7 @@ Public Class PartsTests
 
         Dim PID = NewPart("GSK-J25", "Inventory", 0, 50D)
         Dim P = OpenPart(PID)
-        PickIn(Sub() P.ChangeCatBut.PerformClick(), Cat)
+        PickIn(P.ChangeCatBut, Cat)
         Ui(Sub() P.CalcMarkupBut.PerformClick())
         Assert.Equal(60D, GetCurrency(Ui(Function() P.Price1.Text)))
         Ui(Sub() P.OKBut.PerformClick())
@@ -393,7 +368,7 @@ Public Class PartsTests
         Ui(Sub() W.List.Close())
         Dim PID = NewPart("LOC-J25")
         Dim P = OpenPart(PID)
-        PickIn(Sub() P.SelectLocationBut.PerformClick(), Loc)
+        PickIn(P.SelectLocationBut, Loc)
         Assert.Equal("Mezzanine 25", Ui(Function() P.TheLocation.Text))
         Ui(Sub() P.OKBut.PerformClick())
         Assert.Equal(Loc, CInt(Scalar("SELECT LocationID FROM Parts WHERE PartID = @p0", PID)))
@@ -448,12 +423,12 @@ Public Class PartsTests
                F.Code.Text = "OIL25"
                F.Price1.Text = "99.00"
            End Sub)
-        PickIn(Sub() F.ChangeAccountBut.PerformClick(), 9)
+        PickIn(F.ChangeAccountBut, 9)
         Answer(AnswerInput("2"))
         Ui(Sub() F.ServiceTab.SelectedTab = F.PartsServiceTextTab)
-        PickMany(Sub() F.AddPartsBut.PerformClick(), PID)
-        Assert.Equal({"2|SRV-J25"}, ClientTests.GridTexts(F.PartsGrid).Select(Function(t) String.Join("|", t.Split("|"c).Skip(1).Take(2))))
-        PickMany(Sub() F.AddWDBut.PerformClick(), WD)
+        PickIn(F.AddPartsBut, PID)
+        Assert.Equal({"2|SRV-J25"}, GridTexts(F.PartsGrid).Select(Function(t) String.Join("|", t.Split("|"c).Skip(1).Take(2))))
+        PickIn(F.AddWDBut, WD)
         Ui(Sub() F.OKBut.PerformClick())
         Dim SID = CInt(Scalar("SELECT ServiceID FROM Services WHERE Code = 'OIL25' AND Service = 'Oil change 25' AND AccountID = 9"))
         Assert.Equal(2.0, CDbl(Scalar("SELECT Quantity FROM ServiceParts WHERE ServiceID = @p0 AND PartID = @p1", SID, PID)))
@@ -467,8 +442,7 @@ Public Class PartsTests
         Dim PID = NewPart("SCAN-J25")
         Execute("UPDATE Parts SET Barcode = 'BC-J25' WHERE PartID = @p0", PID)
         Assert.False(Ui(Function() HaveModule1))
-        Execute("INSERT INTO Clients (ClientCompany, FullClientCompany) VALUES ('Scanner 25', 'Scanner 25')")
-        Execute("INSERT INTO Jobs (ClientID, JobType, OpenedDate) VALUES (@p0, 'Invoice', @p1)", CInt(Scalar("SELECT MAX(ClientID) FROM Clients")), GetMyDateFromDate(Date.Today))
+        Execute("INSERT INTO Jobs (ClientID, JobType, OpenedDate) VALUES (@p0, 'Invoice', @p1)", NewClient("Scanner 25"), GetMyDateFromDate(Date.Today))
         Ui(Sub() DoJobCard(CInt(Scalar("SELECT MAX(JobID) FROM Jobs"))))
         Dim J = Opened(Of JobCardForm)()
         Ui(Sub() J.ScanBut.PerformClick())
@@ -525,33 +499,6 @@ Public Class PartsTests
         End Try
     End Sub
 
-    ''' <summary>An answer for the program's input box: types this text and clicks OK.</summary>
-    Friend Shared Function AnswerInput(Text As String) As Func(Of Form, Boolean)
-        Return Function(F)
-                   Dim Box = AllControls(F).OfType(Of TextBox).FirstOrDefault(Function(c) c.Visible AndAlso Not c.ReadOnly)
-                   If Box Is Nothing Then Return False
-                   Box.Text = Text
-                   Return Click("OK")(F)
-               End Function
-    End Function
-
-    ''' <summary>An answer for the open file dialog: types this path as the file name and opens it.</summary>
-    Friend Shared Function AnswerFile(Path As String) As Func(Of Form, Boolean)
-        Return Function(F)
-                   Dim Name = AllControls(F).OfType(Of ComboBox).FirstOrDefault(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
-                   If Name Is Nothing Then Return False
-                   Name.Text = Path
-                   Return Click("Open")(F)
-               End Function
-    End Function
-
-    ''' <summary>A part row of this type and number; returns its ID.</summary>
-    Friend Shared Function NewPart(PartNumber As String, Optional PartType As String = "Inventory", Optional Qty As Double = 0, Optional Cost As Decimal = 0) As Integer
-        Execute("INSERT INTO Parts (Part, PartNumber, PartType, Quantity, Cost, TotalValue, Price1, TaxCodeID, AccountID, COGSAccountID, Units) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, 1, 9, 12, 'each')",
-                "Part " & PartNumber, PartNumber, PartType, Qty, Cost, Cost * CDec(Qty), Cost * 2)
-        Return CInt(Scalar("SELECT MAX(PartID) FROM Parts WHERE PartNumber = @p0", PartNumber))
-    End Function
-
     ''' <summary>Opens the part from the parts list as its user does: search, choose, Edit.</summary>
     Friend Shared Function OpenPart(ID As Integer, Optional Mode As String = "Parts") As PartDetailsForm
         Ui(Sub() MainOption(Mode))
@@ -585,13 +532,13 @@ Public Class PartsTests
 
         Dim F = OpenPart(PID)
         Ui(Sub() F.PartTab.SelectedTab = F.PurchasingTab)
-        Assert.Equal({"REF-B25|Histo Supplies 25|5"}, ClientTests.GridTexts(F.PurchaseGrid).Select(Function(t) String.Join("|", t.Split("|"c).Skip(2).Take(3))))
+        Assert.Equal({"REF-B25|Histo Supplies 25|5"}, GridTexts(F.PurchaseGrid).Select(Function(t) String.Join("|", t.Split("|"c).Skip(2).Take(3))))
         Ui(Sub() F.PartTab.SelectedTab = F.OrdersTab)
-        Assert.Equal({"REF-P25|Histo Supplies 25|3"}, ClientTests.GridTexts(F.OrderGrid).Select(Function(t) String.Join("|", t.Split("|"c).Skip(2).Take(3))))
+        Assert.Equal({"REF-P25|Histo Supplies 25|3"}, GridTexts(F.OrderGrid).Select(Function(t) String.Join("|", t.Split("|"c).Skip(2).Take(3))))
         Ui(Sub() F.PartTab.SelectedTab = F.SalesTab)
-        Assert.Equal({Sold.ToString}, ClientTests.GridTexts(F.LastSalesGrid).Select(Function(t) t.Split("|"c)(0)))
+        Assert.Equal({Sold.ToString}, GridTexts(F.LastSalesGrid).Select(Function(t) t.Split("|"c)(0)))
         Ui(Sub() F.PartTab.SelectedTab = F.AllocationsTab)
-        Assert.Equal({Open.ToString}, ClientTests.GridTexts(F.AllocGrid).Select(Function(t) t.Split("|"c)(0)))
+        Assert.Equal({Open.ToString}, GridTexts(F.AllocGrid).Select(Function(t) t.Split("|"c)(0)))
         Ui(Sub() F.Close())
     End Sub
 
@@ -613,9 +560,9 @@ Public Class PartsTests
         Assert.Equal("8", Ui(Function() F.ShowQuantity.Text))
 
         Ui(Sub() F.PartTab.SelectedTab = F.AdjustmentsTab)
-        Assert.Single(ClientTests.GridTexts(F.AdjGrid), Function(t) t.Contains("Tester - Found three"))
+        Assert.Single(GridTexts(F.AdjGrid), Function(t) t.Contains("Tester - Found three"))
         Answer(Click("Yes"))
-        ClientTests.DoubleClickCell(F.AdjGrid, 0, 2)
+        DoubleClickCell(F.AdjGrid, 0, 2)
         Assert.Equal("5|20.00", Scalar("SELECT CONCAT(Quantity, '|', TotalValue) FROM Parts WHERE PartID = @p0", PID))
         Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM Adjustments WHERE PartID = @p0", PID)))
         Ui(Sub() F.Close())
@@ -655,14 +602,14 @@ Public Class PartsTests
                F.PartNumber.Text = "RB-J25"
                PL.Close()
            End Sub)
-        PickIn(Sub() F.SelectAccountBut.PerformClick(), 9)
+        PickIn(F.SelectAccountBut, 9)
         Ui(Sub() F.AddPartBut.PerformClick())
         Dim Pick = Opened(Of PicklistForm)()
         Ui(Sub()
                Pick.HighlightRecord(Comp, True)
                Pick.OKBut.PerformClick()
            End Sub)
-        Assert.Contains(ClientTests.GridTexts(F.RebuildGrid), Function(t) t.Contains("COMP-J25"))
+        Assert.Contains(GridTexts(F.RebuildGrid), Function(t) t.Contains("COMP-J25"))
         Answer(Click("Yes"))
         Ui(Sub() F.CloseBut.PerformClick())
         Dim RB = CInt(Scalar("SELECT PartID FROM Parts WHERE PartNumber = 'RB-J25' AND PartType = 'Rebuild'"))
@@ -687,15 +634,5 @@ Public Class PartsTests
         Assert.Equal(100D, GetCurrency(Ui(Function() F.Price1.Text)))
         Ui(Sub() F.OKBut.PerformClick())
         Assert.Equal(100D, CDec(Scalar("SELECT Price1 FROM Parts WHERE PartID = @p0", PID)))
-    End Sub
-
-    ''' <summary>Clicks a window's choose button and picks this record in the list it opens, as its user does.</summary>
-    Friend Shared Sub PickIn(ChooseClick As Action, ID As Integer)
-        Ui(ChooseClick)
-        Dim PL = Opened(Of PicklistForm)()
-        Ui(Sub()
-               PL.HighlightRecord(ID, False)
-               PL.OKBut.PerformClick()
-           End Sub)
     End Sub
 End Class

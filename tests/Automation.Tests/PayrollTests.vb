@@ -30,29 +30,6 @@ Public Class PayrollTests
         Return CInt(M)
     End Function
 
-    ''' <summary>Chooses the record in the last open picklist, as a user selects its row and clicks Select.</summary>
-    Friend Shared Sub Pick(id As Integer)
-        Dim PL = Opened(Of PicklistForm)()
-        Assert.NotNull(PL)
-        Ui(Sub()
-               PL.HighlightRecord(id, False)
-               PL.OKBut.PerformClick()
-           End Sub)
-    End Sub
-
-    ''' <summary>Enters a value in a grid cell as a user does: the cell's editor opens, takes the text (or, in a list, the item with that text) and commits.</summary>
-    Friend Shared Sub EnterInCell(G As TenTec.Windows.iGridLib.iGrid, r As Integer, c As Integer, Text As String)
-        Ui(Sub()
-               G.SetCurCell(r, c)
-               Dim Flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-               G.GetType().GetMethod("StartEdit", Flags).Invoke(G, {G.Rows(r), G.Cols(c), Nothing, False})
-               Dim Ed = CType(G.GetType().GetField("_editor", Flags).GetValue(G), Control)
-               Dim CB = TryCast(Ed, ComboBox)
-               If CB IsNot Nothing AndAlso CB.DropDownStyle = ComboBoxStyle.DropDownList Then CB.SelectedIndex = CB.Items.IndexOf(Text) Else Ed.Text = Text
-               G.CommitEditCurCell()
-           End Sub)
-    End Sub
-
     ''' <summary>A new pay from the payroll list: employee, account, media and period chosen as a user does.</summary>
     Friend Shared Function NewPay(EID As Integer, FromDate As String) As PayrollForm
         Dim MT = PayrollMedia()
@@ -106,8 +83,7 @@ Public Class PayrollTests
         Dim Addr = "slip." & Guid.NewGuid.ToString("N").Substring(0, 8) & ".jobs29@example.com"
         Dim EID = NewEmployee("Slipper", 20, 25D, Addr)
         ' The site's own address, as set in the settings.
-        Execute("UPDATE Control SET Email = @p0", "office.jobs29@example.com")
-        Ui(Sub() GetControlVariables())
+        SiteEmail("office.jobs29@example.com")
         Dim P = NewPay(EID, "01/08/24")
         Ui(Sub() P.EmailBut.PerformClick())
         Dim PID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE EmployeeID = @p0", EID))

@@ -8,23 +8,13 @@ Public Class PrintTests
     Private Const Day As Integer = 20120515
     Private Shared ClientID, VehicleID, ServiceID, PartID, JobID, TechID As Integer
 
-    ''' <summary>Inserts a row (column, value, column, value, ...) and returns its new ID.</summary>
-    Private Shared Function Add(Table As String, ParamArray CV() As Object) As Integer
-        Dim Cols = Enumerable.Range(0, CV.Length \ 2).Select(Function(i) CStr(CV(2 * i)))
-        Dim Ps = Enumerable.Range(0, CV.Length \ 2).Select(Function(i) "@p" & i)
-        Execute("INSERT INTO " & Table & " (" & String.Join(",", Cols) & ") VALUES (" & String.Join(",", Ps) & ")", Enumerable.Range(0, CV.Length \ 2).Select(Function(i) CV(2 * i + 1)).ToArray())
-        Return CInt(Scalar("SELECT LAST_INSERT_ID()"))
-    End Function
-
     ''' <summary>Runs the print with a new PDF file's name and returns the PDF's text (pdftotext).</summary>
     Private Shared Function Pdf(Print As Action(Of String)) As String
         Dim F = IO.Path.Combine(IO.Path.GetTempPath(), "print-" & Guid.NewGuid().ToString("N") & ".pdf")
         Dim N = Seen.Count
         Ui(Sub() Print(F))
         Assert.True(IO.File.Exists(F), "No PDF: " & String.Join(vbLf, Seen.Skip(N)))
-        Dim P = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("pdftotext", "-layout """ & F & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim T = P.StandardOutput.ReadToEnd()
-        P.WaitForExit()
+        Dim T = PdfText(F, True)
         IO.File.Delete(F)
         Return T
     End Function
@@ -68,16 +58,6 @@ Public Class PrintTests
         Ui(Sub()
                Change(P)
                P.OKBut.PerformClick()
-           End Sub)
-    End Sub
-
-    ''' <summary>Picks this record in the single picker that the button opens.</summary>
-    Private Shared Sub PickOne(B As Button, ID As Integer)
-        Ui(Sub() B.PerformClick())
-        Dim PL = Opened(Of PicklistForm)()
-        Ui(Sub()
-               PL.HighlightRecord(ID, False)
-               PL.OKBut.PerformClick()
            End Sub)
     End Sub
 
@@ -156,7 +136,7 @@ Public Class PrintTests
         Add("ChecklistItems", "ChecklistID", L, "Sequence", 2, "Item", "Polish34")
         Ui(Sub() DoForm(PickMode.PM_Tasks, 0))
         Dim K = Opened(Of TaskForm)()
-        PickOne(K.ChooseChecklistBut, L)
+        PickIn(K.ChooseChecklistBut, L)
         ' The checklist goes straight to the printer, and this machine has none: what it staged
         ' is read back through the program's PDF route.
         ' Its print button shows once the task is being completed.

@@ -6,39 +6,13 @@ Public Class PurchasingTests
         Execute("UPDATE TaxCodes SET AccountID = @p0 WHERE TaxCodeID = 1 AND AccountID = 0", Ui(Function() Acc_TPG))
     End Sub
 
-    Private Shared Function NewSupplier(Name As String) As Integer
-        Execute("INSERT INTO Suppliers (Supplier, FullSupplier, Email, Terms) VALUES (@p0, @p0, @p1, '30 days')", Name, "orders@example.com")
-        Return CInt(Scalar("SELECT MAX(SupplierID) FROM Suppliers"))
-    End Function
-
-    Private Shared Function NewPart(Name As String, Cost As Decimal) As Integer
-        Execute("INSERT INTO Parts (Part, PartNumber, PartType, Cost, Price1, TaxCodeID, AccountID, COGSAccountID) VALUES (@p0, @p0, 'Inventory', @p1, @p1, 1, 9, 12)", Name, Cost)
-        Return CInt(Scalar("SELECT MAX(PartID) FROM Parts"))
-    End Function
-
-    Private Shared Function NewBank(Name As String) As Integer
-        Execute("INSERT INTO Accounts (Account, FullAccount, AccountTypeID) VALUES (@p0, @p0, 1)", Name)
-        Return CInt(Scalar("SELECT MAX(AccountID) FROM Accounts"))
-    End Function
+    ''' <summary>What the suppliers of these tests are made with: an email address for orders and their terms.</summary>
+    Private Shared ReadOnly Ordering As Object() = {"Email", "orders@example.com", "Terms", "30 days"}
 
     Private Shared Function NewBillMedia(Name As String) As Integer
         Execute("INSERT INTO MediaTypes (MediaType, BillPayment) VALUES (@p0, 1)", Name)
         Return CInt(Scalar("SELECT MAX(MediaTypeID) FROM MediaTypes"))
     End Function
-
-    Private Shared Function Why() As String
-        Return String.Join(vbLf, Seen) & " | forms: " & String.Join(",", Ui(Function() Application.OpenForms.Cast(Of Form).Select(Function(f) f.Name).ToList()))
-    End Function
-
-    ''' <summary>Picks these rows in the pick list that is open now, as a user ticks or selects them.</summary>
-    Private Shared Sub Pick(ParamArray IDs() As Integer)
-        Dim PL = Opened(Of PicklistForm)()
-        Assert.True(PL IsNot Nothing, "No pick list: " & Why())
-        Ui(Sub()
-               If PL.IsMulti Then PL.LoadSelections(IDs.ToList()) Else PL.HighlightRecord(IDs(0), False)
-               PL.OKBut.PerformClick()
-           End Sub)
-    End Sub
 
     ''' <summary>
     ''' Fills the POForm that a menu option opened as a user does: the supplier from its pick list,
@@ -79,21 +53,10 @@ Public Class PurchasingTests
         Return CDec(Scalar("SELECT CurrentBalance FROM Suppliers WHERE SupplierID = @p0", ID))
     End Function
 
-    ''' <summary>A double click with the left button in the middle of the cell, as the mouse gives it.</summary>
-    Private Shared Sub DoubleClickCell(G As TenTec.Windows.iGridLib.iGrid, Row As Integer, Col As Integer)
-        Ui(Sub()
-               Dim B = G.Cells(Row, Col).GetBounds()
-               Dim E As New MouseEventArgs(MouseButtons.Left, 1, B.X + B.Width \ 2, B.Y + B.Height \ 2, 0)
-               For Each M In {"OnMouseDown", "OnMouseUp", "OnMouseDown", "OnMouseDoubleClick", "OnMouseUp"}
-                   GetType(Control).GetMethod(M, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(G, {E})
-               Next
-           End Sub)
-    End Sub
-
     <Fact>
     Public Sub PurchaseOrderForTwoPartsIsSavedAndReceivedAsABill()
-        Dim Sup = NewSupplier("Order Supplier")
-        Dim P1 = NewPart("ORDPART1", 10D), P2 = NewPart("ORDPART2", 20D)
+        Dim Sup = NewSupplier("Order Supplier", Ordering)
+        Dim P1 = NewPart("ORDPART1", Cost:=10D, Price:=10D, Part:="ORDPART1", Units:=""), P2 = NewPart("ORDPART2", Cost:=20D, Price:=20D, Part:="ORDPART2", Units:="")
         Dim POID = SaveNew("Create purchase order", Sup, "ORD-26", P1, P2)
         Assert.Equal("P", Scalar("SELECT POType FROM POs WHERE POID = @p0", POID))
         Assert.Equal(33D, CDec(Scalar("SELECT POTotalInc FROM POs WHERE POID = @p0", POID)))
@@ -121,7 +84,7 @@ Public Class PurchasingTests
 
     <Fact>
     Public Sub PurchaseOrderWithNoSupplierIsRefused()
-        Dim P1 = NewPart("NOSUPPART", 5D)
+        Dim P1 = NewPart("NOSUPPART", Cost:=5D, Price:=5D, Part:="NOSUPPART", Units:="")
         Ui(Sub() MainOption("Create purchase order"))
         Dim PL = Opened(Of PicklistForm)()
         Ui(Sub() PL.CancelBut.PerformClick())
@@ -141,8 +104,8 @@ Public Class PurchasingTests
 
     <Fact>
     Public Sub BillRaisesStockAndSupplierBalanceAndACreditLowersThem()
-        Dim Sup = NewSupplier("Bill Supplier")
-        Dim P1 = NewPart("BILLPART1", 10D), P2 = NewPart("BILLPART2", 20D)
+        Dim Sup = NewSupplier("Bill Supplier", Ordering)
+        Dim P1 = NewPart("BILLPART1", Cost:=10D, Price:=10D, Part:="BILLPART1", Units:=""), P2 = NewPart("BILLPART2", Cost:=20D, Price:=20D, Part:="BILLPART2", Units:="")
         SaveNew("Enter bill / receive items", Sup, "BILL-26", P1, P2)
         Assert.Equal(1.0, CDbl(Scalar("SELECT Quantity FROM Parts WHERE PartID = @p0", P2)))
         Assert.Equal(33D, SupplierBalance(Sup))
@@ -155,9 +118,9 @@ Public Class PurchasingTests
 
     <Fact>
     Public Sub BillIsPaidThroughItsPaymentButton()
-        Dim Sup = NewSupplier("Paid Supplier")
-        Dim Bank = NewBank("Jobs26 Cheque"), Media = NewBillMedia("Jobs26 EFT")
-        Dim Bill = SaveNew("Enter bill / receive items", Sup, "PAY-26", NewPart("PAYPART", 50D))
+        Dim Sup = NewSupplier("Paid Supplier", Ordering)
+        Dim Bank = NewAccount("Jobs26 Cheque", "Bank"), Media = NewBillMedia("Jobs26 EFT")
+        Dim Bill = SaveNew("Enter bill / receive items", Sup, "PAY-26", NewPart("PAYPART", Cost:=50D, Price:=50D, Part:="PAYPART", Units:=""))
         Ui(Sub() DoBill(Bill))
         Dim F = Opened(Of POForm)()
         Ui(Sub() F.PaymentBut.PerformClick())
@@ -171,10 +134,10 @@ Public Class PurchasingTests
 
     <Fact>
     Public Sub PayBillsPaysOneBillInFullAndOneInPart()
-        Dim Sup = NewSupplier("Two Bills Supplier")
-        Dim Bank = NewBank("Jobs26 Savings"), Media = NewBillMedia("Jobs26 Card")
-        Dim B1 = SaveNew("Enter bill / receive items", Sup, "TWO-1", NewPart("TWOPART1", 100D))
-        Dim B2 = SaveNew("Enter bill / receive items", Sup, "TWO-2", NewPart("TWOPART2", 200D))
+        Dim Sup = NewSupplier("Two Bills Supplier", Ordering)
+        Dim Bank = NewAccount("Jobs26 Savings", "Bank"), Media = NewBillMedia("Jobs26 Card")
+        Dim B1 = SaveNew("Enter bill / receive items", Sup, "TWO-1", NewPart("TWOPART1", Cost:=100D, Price:=100D, Part:="TWOPART1", Units:=""))
+        Dim B2 = SaveNew("Enter bill / receive items", Sup, "TWO-2", NewPart("TWOPART2", Cost:=200D, Price:=200D, Part:="TWOPART2", Units:=""))
         Ui(Sub() MainOption("Pay bills"))
         Dim F = Opened(Of BillPaymentForm)()
         Ui(Sub() F.ChooseSupplierBut.PerformClick())
@@ -207,9 +170,9 @@ Public Class PurchasingTests
     Public Sub PurchaseOrderIsPrintedAndEmailedToTheSupplier()
         Execute("UPDATE Control SET Email = 'workshop@example.com', TradingName = 'Jobs26 Motors'")
         Ui(Sub() GetControlVariables())
-        Dim Sup = NewSupplier("Mail Supplier")
+        Dim Sup = NewSupplier("Mail Supplier", Ordering)
         Execute("UPDATE Suppliers SET Email = 'po-jobs26@example.com' WHERE SupplierID = @p0", Sup)
-        Dim POID = SaveNew("Create purchase order", Sup, "MAIL-26", NewPart("MAILPART", 12D))
+        Dim POID = SaveNew("Create purchase order", Sup, "MAIL-26", NewPart("MAILPART", Cost:=12D, Price:=12D, Part:="MAILPART", Units:=""))
         Ui(Sub() DoPurchaseOrder(POID))
         Dim F = Opened(Of POForm)()
         Seen.Clear()
@@ -240,8 +203,8 @@ Public Class PurchasingTests
         IO.Directory.CreateDirectory(Dir & "/sessions")
         Dim Account = "JOBS26" & vbTab & "jobs26" & vbTab & "portal26"
         If Not IO.File.Exists(Dir & "/accounts.txt") OrElse Not IO.File.ReadAllLines(Dir & "/accounts.txt").Contains(Account) Then IO.File.AppendAllText(Dir & "/accounts.txt", Account & vbLf)
-        Dim Sup = NewSupplier("Repco26")
-        Dim Part = NewPart("NAVPART", 15D)
+        Dim Sup = NewSupplier("Repco26", Ordering)
+        Dim Part = NewPart("NAVPART", Cost:=15D, Price:=15D, Part:="NAVPART", Units:="")
         Execute("UPDATE Parts SET SKU = 'SKU26NAV' WHERE PartID = @p0", Part)
         ' The site's Navigator settings, as the settings window keeps them.
         Ui(Sub()
@@ -288,8 +251,8 @@ Public Class PurchasingTests
 
     <Fact>
     Public Sub PurchasingListOpensPaysLocatesAndRemovesCompletedOrders()
-        Dim Sup = NewSupplier("Listed Supplier")
-        Dim Part = NewPart("LISTPART", 8D)
+        Dim Sup = NewSupplier("Listed Supplier", Ordering)
+        Dim Part = NewPart("LISTPART", Cost:=8D, Price:=8D, Part:="LISTPART", Units:="")
         Dim Order = SaveNew("Create purchase order", Sup, "LIST-PO", Part)
         Dim Bill = SaveNew("Enter bill / receive items", Sup, "LIST-BILL", Part)
         Ui(Sub() MainOption("Purchasing"))
@@ -341,7 +304,7 @@ Public Class PurchasingTests
 
     <Fact>
     Public Sub SupplierInvoicesOnlineBecomeBillsAndADuplicateIsAskedAbout()
-        Dim Sup = NewSupplier("Online26 Parts")
+        Dim Sup = NewSupplier("Online26 Parts", Ordering)
         Dim Gln = "GLN26-" & Date.Now.Ticks
         Dim Dir = "/var/lib/automation-stubs/invoices/" & Gln
         IO.Directory.CreateDirectory(Dir)
@@ -385,11 +348,11 @@ Public Class PurchasingTests
 
     <Fact>
     Public Sub CapricornStatementIsMatchedToItsBillAndPaid()
-        Dim Cap = NewSupplier("Capricorn26")
-        Dim Member = NewSupplier("Member26 Spares")
+        Dim Cap = NewSupplier("Capricorn26", Ordering)
+        Dim Member = NewSupplier("Member26 Spares", Ordering)
         Execute("UPDATE Suppliers SET SubOfID = @p0, CapNo = '2626' WHERE SupplierID = @p1", Cap, Member)
-        Dim Bank = NewBank("Jobs26 Cap Account"), Media = NewBillMedia("Jobs26 Cap EFT")
-        Dim Bill = SaveNew("Enter bill / receive items", Member, "CAP26-1", NewPart("CAPPART", 25D))
+        Dim Bank = NewAccount("Jobs26 Cap Account", "Bank"), Media = NewBillMedia("Jobs26 Cap EFT")
+        Dim Bill = SaveNew("Enter bill / receive items", Member, "CAP26-1", NewPart("CAPPART", Cost:=25D, Price:=25D, Part:="CAPPART", Units:=""))
         Dim Statement = IO.Path.Combine(IO.Path.GetTempPath(), "jobs26-capricorn.csv")
         IO.File.WriteAllLines(Statement, {"Payables Supplier Statement,,", ",Statement," & Date.Today.ToString("dd/MM/yyyy") & ",,,,",
                                           "77001," & Date.Today.ToString("dd/MM/yyyy") & ",SUP,0002626,MEM26,CAP26-1,27.50",
@@ -423,8 +386,8 @@ Public Class PurchasingTests
 
     <Fact>
     Public Sub OrderRequestFromTheOnlineJobCardBecomesAPurchaseOrder()
-        Dim Sup = NewSupplier("Requested26 Supplier")
-        Dim Part = NewPart("REQPART", 9D)
+        Dim Sup = NewSupplier("Requested26 Supplier", Ordering)
+        Dim Part = NewPart("REQPART", Cost:=9D, Price:=9D, Part:="REQPART", Units:="")
         ' This machine is the comms node, which alone shows the online requests.
         Dim Node = Ui(Function() GetAutomationClientName())
         Execute("DELETE FROM NodeSettings WHERE SettingName = 'NodeName'")
@@ -463,16 +426,16 @@ Public Class PurchasingTests
 
     <Fact>
     Public Sub RecurringBillAndJournalDueTodayAreCopiedOnce()
-        Dim Sup = NewSupplier("Rent Supplier")
+        Dim Sup = NewSupplier("Rent Supplier", Ordering)
         Dim Today = Date.Now.ToString("dd/MM/yy")
         Dim Bill = SaveNew("Enter bill / receive items", Sup, "REC-26", Sub(F)
                                                                           F.RepeatCheck.Checked = True
                                                                           F.RepeatCombo.SelectedIndex = 3
                                                                           F.RepeatDate.Text = Today
-                                                                      End Sub, NewPart("RENTPART", 100D))
+                                                                      End Sub, NewPart("RENTPART", Cost:=100D, Price:=100D, Part:="RENTPART", Units:=""))
         Assert.Equal(4, CInt(Scalar("SELECT `Repeat` FROM POs WHERE POID = @p0", Bill)))
         ' A monthly journal moving 40.00 from cash to a bank account, due today as well.
-        Dim Bank = NewBank("Jobs26 Recurring Bank")
+        Dim Bank = NewAccount("Jobs26 Recurring Bank", "Bank")
         Ui(Sub() DoJournalEntry(0))
         Dim J = Opened(Of JournalEntryForm)()
         Ui(Sub()

@@ -4,18 +4,6 @@
 ''' </summary>
 <Collection("Program")>
 Public Class RegisterTests
-    Private Function SeenText() As String
-        Return String.Join(vbLf, Seen)
-    End Function
-
-    ''' <summary>Inserts a row (column, value, column, value, ...) and returns its new ID.</summary>
-    Private Shared Function Add(Table As String, ParamArray CV() As Object) As Integer
-        Dim Cols = Enumerable.Range(0, CV.Length \ 2).Select(Function(i) CStr(CV(2 * i)))
-        Dim Ps = Enumerable.Range(0, CV.Length \ 2).Select(Function(i) "@p" & i)
-        Execute("INSERT INTO " & Table & " (" & String.Join(",", Cols) & ") VALUES (" & String.Join(",", Ps) & ")", Enumerable.Range(0, CV.Length \ 2).Select(Function(i) CV(2 * i + 1)).ToArray())
-        Return CInt(Scalar("SELECT LAST_INSERT_ID()"))
-    End Function
-
     ''' <summary>The register, opened from the menu.</summary>
     Private Function Register() As IncidentListForm
         Ui(Sub() MainOption("Incident register"))

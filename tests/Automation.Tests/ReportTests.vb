@@ -15,14 +15,6 @@ Public Class ReportTests
                                                                        RO.EndDate.Text = "31/03/25"
                                                                    End Sub
 
-    ''' <summary>Inserts a row (column, value, column, value, ...) and returns its new ID.</summary>
-    Private Shared Function Add(Table As String, ParamArray CV() As Object) As Integer
-        Dim Cols = Enumerable.Range(0, CV.Length \ 2).Select(Function(i) CStr(CV(2 * i)))
-        Dim Ps = Enumerable.Range(0, CV.Length \ 2).Select(Function(i) "@p" & i)
-        Execute("INSERT INTO " & Table & " (" & String.Join(",", Cols) & ") VALUES (" & String.Join(",", Ps) & ")", Enumerable.Range(0, CV.Length \ 2).Select(Function(i) CV(2 * i + 1)).ToArray())
-        Return CInt(Scalar("SELECT LAST_INSERT_ID()"))
-    End Function
-
     Private Shared Sub Data()
         If JobID <> 0 Then Exit Sub
         CatID = Add("Categories", "Category", "Cat33", "FullCategory", "Cat33")

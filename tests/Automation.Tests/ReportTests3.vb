@@ -16,14 +16,6 @@ Public Class ReportTests3
                                                                           RO.EndDate.Text = "29/02/12"
                                                                       End Sub
 
-    ''' <summary>Inserts a row (column, value, column, value, ...) and returns its new ID.</summary>
-    Private Shared Function Add(Table As String, ParamArray CV() As Object) As Integer
-        Dim Cols = Enumerable.Range(0, CV.Length \ 2).Select(Function(i) CStr(CV(2 * i)))
-        Dim Ps = Enumerable.Range(0, CV.Length \ 2).Select(Function(i) "@p" & i)
-        Execute("INSERT INTO " & Table & " (" & String.Join(",", Cols) & ") VALUES (" & String.Join(",", Ps) & ")", Enumerable.Range(0, CV.Length \ 2).Select(Function(i) CV(2 * i + 1)).ToArray())
-        Return CInt(Scalar("SELECT LAST_INSERT_ID()"))
-    End Function
-
     ''' <summary>A journal entry of these account, amount pairs, posted by the program.</summary>
     Private Shared Function Journal(TheDay As Integer, Memo As String, ParamArray AccAmt() As Object) As Integer
         Dim E = Add("Entries", "EntryDate", TheDay, "EntryMemo", Memo)
@@ -35,17 +27,9 @@ Public Class ReportTests3
         Return E
     End Function
 
-    ''' <summary>Ticks these records in the picker that the button opens, as a user picks them.</summary>
-    Private Shared Sub Pick(Button As Button, ParamArray IDs() As Integer)
-        Button.PerformClick()
-        Dim PL = Application.OpenForms.OfType(Of PicklistForm).Last()
-        PL.LoadSelections(IDs.ToList())
-        PL.OKBut.PerformClick()
-    End Sub
-
     Private Shared Sub PickEmployee(RO As ReportOptionsForm, ID As Integer)
         RO.EmployeesSelected.Checked = True
-        Pick(RO.SelectEmployeesBut, ID)
+        PickIn(RO.SelectEmployeesBut, ID)
     End Sub
 
     ''' <summary>A month as the graphs and the AYB report name it ("MMM yy" in the program's culture: "Feb 12", or "Feb. 12" in Mono's en-AU).</summary>
@@ -461,7 +445,7 @@ Public Class ReportTests3
         Dim R = Row(ReportShows("Hours by technician", "38_ChargedActual", "Tech34, Joe", Sub(RO)
                                                                                              April(RO)
                                                                                              RO.TechsSelected.Checked = True
-                                                                                             Pick(RO.SelectTechsBut, TechID)
+                                                                                             PickIn(RO.SelectTechsBut, TechID)
                                                                                          End Sub), "InvNo", CStr(TechJobID))
         Assert.Equal("Ford Falcon", CStr(R("MakeModel")))
         Assert.Equal(1.0, CDbl(R("Allocated")))
@@ -709,7 +693,7 @@ Public Class ReportTests3
         Assert.Contains("You do not have MyAutoConnect enabled.", String.Join(vbLf, Seen.Skip(N)))
         Dim C = Add("Clients", "FirstName", "Max", "ClientCompany", "MyAC34", "PersonID", 3434)
         Dim V = Add("Vehicles", "ClientID", C, "Registration", "MAC34", "Make", "Audi", "Model", "A3")
-        Dim M = Add("myac_comms", "commtype", 9, "toid", 3434, "vehicleid", V, "sent", New Date(2012, 2, 15, 10, 0, 0), "`read`", 1)
+        Dim M = Add("myac_comms", "commtype", 9, "toid", 3434, "vehicleid", V, "sent", New Date(2012, 2, 15, 10, 0, 0), "read", 1)
         Add("myac_commitems", "commid", M, "itemname", "title", "itemvalue", "Ready34")
         ' Behind the HaveModule4 gate: the criteria window as the report opens it (its OK goes back
         ' through DoReport, which keeps the gate), then the report itself with those criteria.
@@ -753,7 +737,7 @@ Public Class ReportTests3
         Add("Clients", "FirstName", "Cal", "ClientCompany", "List34", "ClientCatID", Cat, "Suburb", "Listville", "Mobile", "0400 034 034")
         Dim R = Row(ReportShows("Client list", "90_ClientList", "List34", Sub(RO)
                                                                              RO.ClientCatsSelected.Checked = True
-                                                                             Pick(RO.ClientCatsBut, Cat)
+                                                                             PickIn(RO.ClientCatsBut, Cat)
                                                                          End Sub), "Group", "Fleet34")
         Assert.Contains("List34", CStr(R("Client")))
         Assert.Equal("0400 034 034", CStr(R("Mobile")))

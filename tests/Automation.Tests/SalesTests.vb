@@ -7,14 +7,6 @@ Imports System.Runtime.InteropServices
 <Collection("Program")>
 Public Class SalesTests
 
-    ''' <summary>Inserts a row (column, value, column, value, ...) and returns its new ID.</summary>
-    Private Shared Function Add(Table As String, ParamArray CV() As Object) As Integer
-        Dim Cols = Enumerable.Range(0, CV.Length \ 2).Select(Function(i) CStr(CV(2 * i)))
-        Dim Ps = Enumerable.Range(0, CV.Length \ 2).Select(Function(i) "@p" & i)
-        Execute("INSERT INTO " & Table & " (" & String.Join(",", Cols) & ") VALUES (" & String.Join(",", Ps) & ")", Enumerable.Range(0, CV.Length \ 2).Select(Function(i) CV(2 * i + 1)).ToArray())
-        Return CInt(Scalar("SELECT LAST_INSERT_ID()"))
-    End Function
-
     Private Shared ReadOnly Today As Integer = CInt(Date.Today.ToString("yyyyMMdd"))
 
     ''' <summary>A client with a closed invoice of 110 posted to the ledger; returns (client, job).</summary>
@@ -37,26 +29,13 @@ Public Class SalesTests
         Return CDec(Scalar("SELECT CurrentBalance FROM Clients WHERE ClientID = @p0", ClientID))
     End Function
 
-    Private Shared Function AccountBalance(AccountID As Integer) As Decimal
-        Return CDec(Scalar("SELECT CurrentBalance FROM Accounts WHERE AccountID = @p0", AccountID))
-    End Function
-
-    ''' <summary>Chooses the client in the picker that the window's button opened.</summary>
-    Private Shared Sub PickClient(ID As Integer)
-        Dim PL = Opened(Of PicklistForm)()
-        Ui(Sub()
-               PL.HighlightRecord(ID, False)
-               PL.OKBut.PerformClick()
-           End Sub)
-    End Sub
-
     ''' <summary>Opens "Receive payment" and fills in the client, amount and media.</summary>
     Private Shared Function NewPayment(ClientID As Integer, Amount As String, MediaID As Integer) As PaymentForm
         Ui(Sub() MainOption("Receive payment"))
         Dim F = Opened(Of PaymentForm)()
         Assert.NotNull(F)
         Ui(Sub() F.ChooseClientBut.PerformClick())
-        PickClient(ClientID)
+        Pick(ClientID)
         Ui(Sub()
                F.PaymentAmount.Text = Amount
                FindComboNumberValue(F.Media, MediaID)
@@ -106,14 +85,14 @@ Public Class SalesTests
         Dim F = Opened(Of SalesForm)()
         Assert.NotNull(F)
         Ui(Sub() F.TypeCombo.Text = "Unpaid invoices")
-        Dim Rows = ClientTests.GridTexts(F.SalesGrid)
+        Dim Rows = GridTexts(F.SalesGrid)
         Assert.Contains(Rows, Function(r) r.StartsWith(X.Job & "|") AndAlso r.Contains("Seller27"))
         Assert.DoesNotContain(Rows, Function(r) r.StartsWith(Est & "|"))
 
         Ui(Sub() MainOption("View estimates"))
         Assert.Same(F, Opened(Of SalesForm)())
         Assert.Equal("Estimates - All", Ui(Function() F.TypeCombo.Text))
-        Rows = ClientTests.GridTexts(F.SalesGrid)
+        Rows = GridTexts(F.SalesGrid)
         Assert.Contains(Rows, Function(r) r.StartsWith(Est & "|") AndAlso r.Contains("Estimate"))
 
         Ui(Sub()
@@ -156,13 +135,13 @@ Public Class SalesTests
         Dim L = Opened(Of PayListForm)()
         Assert.NotNull(L)
         Ui(Sub() L.SelectClientBut.PerformClick())
-        PickClient(ClientID)
+        Pick(ClientID)
         Ui(Sub() L.RestrictClient.Checked = True)
         Return L
     End Function
 
     Private Shared Function PayRows(L As PayListForm) As List(Of String)
-        Return ClientTests.GridTexts(L.PayGrid)
+        Return GridTexts(L.PayGrid)
     End Function
 
     <Fact>
@@ -294,8 +273,7 @@ Public Class SalesTests
         Dim Name = "Mailed27x" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim X = ClientOwing(Name)
         Dim SiteMail = CStr(Scalar("SELECT Email FROM Control"))
-        Execute("UPDATE Control SET Email = 'office@jobs27.example'")
-        Ui(Sub() GetControlVariables())
+        SiteEmail("office@jobs27.example")
         Try
             Dim E = SelectiveStatements(X.Client)
             Dim N = Seen.Count
@@ -307,8 +285,7 @@ Public Class SalesTests
             Assert.Single(Mail)
             Assert.Contains("filename=""Statement for " & Name & ".pdf""", Mail(0))
         Finally
-            Execute("UPDATE Control SET Email = @p0", SiteMail)
-            Ui(Sub() GetControlVariables())
+            SiteEmail(SiteMail)
         End Try
     End Sub
 
@@ -336,17 +313,6 @@ Public Class SalesTests
         Assert.Equal(5.5D, CDec(Scalar("SELECT JobTotalInc FROM Jobs WHERE JobID = @p0", J)))
         Assert.NotEqual(0, CInt(Scalar("SELECT ClosedDate FROM Jobs WHERE JobID = @p0", J)))
         Assert.Equal(-5.5D, Balance(C))
-    End Sub
-
-    ''' <summary>A click with the left button in the middle of the cell, as the mouse gives it.</summary>
-    Private Shared Sub ClickCell(G As TenTec.Windows.iGridLib.iGrid, Row As Integer, Col As Integer)
-        Ui(Sub()
-               Dim R = G.Cells(Row, Col).GetBounds()
-               Dim E As New MouseEventArgs(MouseButtons.Left, 1, R.X + R.Width \ 2, R.Y + R.Height \ 2, 0)
-               For Each M In {"OnMouseDown", "OnMouseUp"}
-                   G.GetType().GetMethod(M, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(G, {E})
-               Next
-           End Sub)
     End Sub
 
     <Fact>

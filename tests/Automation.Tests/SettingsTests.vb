@@ -11,28 +11,6 @@ Public Class SettingsTests
         Return C
     End Function
 
-    ''' <summary>Clicks a button as the user does: first its tab is brought to the front.</summary>
-    Private Shared Sub Press(B As Button)
-        Ui(Sub()
-               Dim C As Control = B
-               While C IsNot Nothing
-                   If TypeOf C Is TabPage Then DirectCast(C.Parent, TabControl).SelectedTab = DirectCast(C, TabPage)
-                   C = C.Parent
-               End While
-               B.PerformClick()
-           End Sub)
-    End Sub
-
-    ''' <summary>Chooses the record with this ID in the picker that the last click opened.</summary>
-    Private Shared Sub Pick(ID As Integer)
-        Dim P = Opened(Of PicklistForm)()
-        Assert.NotNull(P)
-        Ui(Sub()
-               P.HighlightRecord(ID, False)
-               P.OKBut.PerformClick()
-           End Sub)
-    End Sub
-
     <Fact>
     Public Sub SiteSettingsAreSavedAndReadBack()
         Execute("UPDATE Control SET TradingName = @p0", "Jobs21 Before")
@@ -290,14 +268,9 @@ Public Class SettingsTests
         End Try
     End Sub
 
-    Private Shared Function NewClient(Name As String, Optional Terms As String = "") As Integer
-        Execute("INSERT INTO Clients (FirstName, ClientCompany, FullClientCompany, PaymentTerms) VALUES (@p0, @p0, @p0, @p1)", Name, Terms)
-        Return CInt(Scalar("SELECT MAX(ClientID) FROM Clients WHERE ClientCompany = @p0", Name))
-    End Function
-
     <Fact>
     Public Sub IntegrityCheckRecalculatesTheBalances()
-        Dim ID As Integer = NewClient("Jobs21 Integrity")
+        Dim ID As Integer = NewClient("Jobs21 Integrity", "FirstName", "Jobs21 Integrity")
         Execute("UPDATE Clients SET CurrentBalance = 99 WHERE ClientID = @p0", ID)
         Execute("INSERT INTO BBF (ClientID, BBF) VALUES (@p0, 40)", ID)
         UpToTheRestart(Sub() MainOption("Integrity check"))
@@ -306,8 +279,8 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub UpdateListsFlagsUnusedClientsAsInactive()
-        Dim Used As Integer = NewClient("Jobs21 Used")
-        Dim Unused As Integer = NewClient("Jobs21 Unused")
+        Dim Used As Integer = NewClient("Jobs21 Used", "FirstName", "Jobs21 Used")
+        Dim Unused As Integer = NewClient("Jobs21 Unused", "FirstName", "Jobs21 Unused")
         Execute("INSERT INTO Payments (ClientID, PaymentDate, PaymentAmount) VALUES (@p0, @p1, 5)", Used, CInt(Date.Today.ToString("yyyyMMdd")))
         Dim WasHidden = CStr(Scalar("SELECT IFNULL(GROUP_CONCAT(ClientID), '0') FROM Clients WHERE Hidden <> 0"))
         Try
@@ -333,8 +306,8 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub ResetClientAccountNumbersNumbersThemByTheirTerms()
-        Dim Cash As Integer = NewClient("Jobs21 Cash", "")
-        Dim Account As Integer = NewClient("Jobs21 Account", "30 days")
+        Dim Cash As Integer = NewClient("Jobs21 Cash", "FirstName", "Jobs21 Cash")
+        Dim Account As Integer = NewClient("Jobs21 Account", "FirstName", "Jobs21 Account", "PaymentTerms", "30 days")
         Answer(Click("Yes"))
         Ui(Sub() MainOption("Reset client account numbers"))
         Assert.Equal(Cash.ToString, Scalar("SELECT AccountNumber FROM Clients WHERE ClientID = @p0", Cash))
@@ -386,7 +359,7 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub OnlineUtilityRunsItsScript()
-        Dim ID As Integer = NewClient("Jobs21 Utility")
+        Dim ID As Integer = NewClient("Jobs21 Utility", "FirstName", "Jobs21 Utility")
         Dim Code As String = "jobs21-" & Guid.NewGuid.ToString("N")
         Dim Script As String = Path.Combine(StubFolder("utility"), Code & ".txt")
         File.WriteAllText(Script, "UPDATE Clients SET Comments = 'not run' WHERE ClientID = " & ID & vbLf & "START" & vbLf &
@@ -404,14 +377,6 @@ Public Class SettingsTests
         End Try
     End Sub
 
-    ''' <summary>An answer that types into the window's text box and clicks OK.</summary>
-    Private Shared Function Typed(Text As String) As Func(Of Form, Boolean)
-        Return Function(F)
-                   AllControls(F).OfType(Of TextBox).First(Function(t) t.Visible).Text = Text
-                   Return Click("OK")(F)
-               End Function
-    End Function
-
     <Fact>
     Public Sub TransactionResetIsReachedThroughTheOnlineUtility()
         Dim Code As String = "jobs21-" & Guid.NewGuid.ToString("N")
@@ -422,12 +387,12 @@ Public Class SettingsTests
         Execute("INSERT INTO Payments (PaymentDate, PaymentAmount, Comments) VALUES (20240101, 21, @p0)", "Jobs21 reset")
         Try
             ' A wrong security code resets nothing.
-            Answer(Typed("not a code"))
+            Answer(AnswerInput("not a code"))
             RunUtility(Code)
             Assert.Contains(Seen, Function(s) s.Contains("Invalid security code."))
             Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM Payments WHERE Comments = @p0", "Jobs21 reset")))
 
-            Answer(Typed(Secret),
+            Answer(AnswerInput(Secret),
                    Function(F)
                        ' The reset window's OK asks first: the click runs once this answer has returned.
                        Dim T = DirectCast(F, TransResetForm)

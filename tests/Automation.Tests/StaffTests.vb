@@ -17,11 +17,11 @@ Public Class StaffTests
                E.EmployeeTab.SelectedTab = E.BankingTab
                E.SuperAccBut.PerformClick()
            End Sub)
-        PayrollTests.Pick(Ui(Function() Acc_Wages))
+        Pick(Ui(Function() Acc_Wages))
         Ui(Sub() E.EmployeeTab.SelectedTab = E.PayrollTab)
-        PayrollTests.EnterInCell(E.PayGrid, 0, 1, "Ordinary hours")
-        PayrollTests.EnterInCell(E.PayGrid, 0, 4, "38")
-        PayrollTests.EnterInCell(E.PayGrid, 0, 5, "30")
+        TypeInCell(E.PayGrid, 0, 1, "Ordinary hours")
+        TypeInCell(E.PayGrid, 0, 4, "38")
+        TypeInCell(E.PayGrid, 0, 5, "30")
         Ui(Sub() E.SuperPercent.Text = "11.5")
         Ui(Sub() E.CalcTaxBut.PerformClick())
         Dim Tax As Decimal = Ui(Function() CalcPAYG(1140D, "Weekly"))
@@ -269,7 +269,7 @@ Public Class StaffTests
                E.EmployeeTab.SelectedTab = E.BankingTab
                E.SuperAccBut.PerformClick()
            End Sub)
-        PayrollTests.Pick(Ui(Function() Acc_Wages))
+        Pick(Ui(Function() Acc_Wages))
         Dim Before = Seen.Count
         Ui(Sub() E.OKBut.PerformClick())
         Assert.Equal("123 456 789", CStr(Scalar("SELECT TFN FROM Employees WHERE ELastName = @p0", "Taxless")))

@@ -1,19 +1,6 @@
 <Collection("Program")>
 Public Class SupplierTests
 
-    Private Shared Function NewSupplier(Name As String) As Integer
-        Execute("INSERT INTO Suppliers (Supplier, FullSupplier, Code, Terms) VALUES (@p0, @p0, 'S26', '30 days')", Name)
-        Return CInt(Scalar("SELECT MAX(SupplierID) FROM Suppliers"))
-    End Function
-
-    Private Shared Function Why() As String
-        Return String.Join(vbLf, Seen) & " | forms: " & String.Join(",", Ui(Function() Application.OpenForms.Cast(Of Form).Select(Function(f) f.Name).ToList()))
-    End Function
-
-    Private Shared Function GridTexts(G As TenTec.Windows.iGridLib.iGrid) As List(Of String)
-        Return Ui(Function() Enumerable.Range(0, G.Rows.Count).Select(Function(r) String.Join("|", Enumerable.Range(0, G.Cols.Count).Select(Function(c) CStr(If(G.CellValues(r, c), ""))))).ToList())
-    End Function
-
     <Fact>
     Public Sub SupplierIsAddedFromTheListAndOpensItsHistory()
         Ui(Sub() MainOption("Suppliers"))
@@ -68,7 +55,7 @@ Public Class SupplierTests
 
     <Fact>
     Public Sub TasksAndNotesOfASupplierShowInItsTasksTab()
-        Dim ID = NewSupplier("Tasked26")
+        Dim ID = NewSupplier("Tasked26", "Code", "S26", "Terms", "30 days")
         Ui(Sub() DoSupplierDetails(ID))
         Dim F = Opened(Of SupplierDetailsForm)()
         Ui(Sub() F.TaskBut.PerformClick())
@@ -95,7 +82,7 @@ Public Class SupplierTests
 
     <Fact>
     Public Sub SetPhoneKeepsTheSuppliersNumbersInEMS()
-        Dim ID = NewSupplier("Phoned26")
+        Dim ID = NewSupplier("Phoned26", "Code", "S26", "Terms", "30 days")
         Ui(Sub() DoSupplierDetails(ID))
         Dim F = Opened(Of SupplierDetailsForm)()
         Ui(Sub() F.SetPhoneBut.PerformClick())
@@ -118,7 +105,7 @@ Public Class SupplierTests
         IO.Directory.CreateDirectory(Dir)
         Dim Line = "26 Jobstwentysix Rd, SIXVILLE VIC 3026"
         If Not IO.File.Exists(Dir & "/addresses.txt") OrElse Not IO.File.ReadAllLines(Dir & "/addresses.txt").Contains(Line) Then IO.File.AppendAllText(Dir & "/addresses.txt", Line & vbLf)
-        Dim ID = NewSupplier("Located26")
+        Dim ID = NewSupplier("Located26", "Code", "S26", "Terms", "30 days")
         Ui(Sub() DoSupplierDetails(ID))
         Dim F = Opened(Of SupplierDetailsForm)()
         Ui(Sub()

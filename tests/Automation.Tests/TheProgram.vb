@@ -173,10 +173,7 @@ Friend Module ReportRuns
     Public Function RunReport(Title As String, Optional Fill As Action(Of ReportOptionsForm) = Nothing) As String
         Do While ViewerText() IsNot Nothing
         Loop
-        Ui(Sub()
-               Dim Item = MenuItems(GetMainFormRef().MainMenuStrip.Items).First(Function(i) i.Text.Replace("&&", "&") = Title)
-               Item.PerformClick()
-           End Sub)
+        Menu(Title)
         Dim RO = Opened(Of ReportOptionsForm)()
         If RO IsNot Nothing AndAlso Ui(Function() RO.Visible) Then
             Ui(Sub()
@@ -187,8 +184,31 @@ Friend Module ReportRuns
         Return ViewerText()
     End Function
 
-    Private Function MenuItems(Items As ToolStripItemCollection) As IEnumerable(Of ToolStripMenuItem)
+    Public Function MenuItems(Items As ToolStripItemCollection) As IEnumerable(Of ToolStripMenuItem)
         Return Items.OfType(Of ToolStripMenuItem).SelectMany(Function(i) {i}.Concat(MenuItems(i.DropDownItems)))
+    End Function
+
+    ''' <summary>The main menu's item with this text (as the user reads it: "&" for "&&").</summary>
+    Public Function MenuItem(Title As String) As ToolStripMenuItem
+        Return Ui(Function() MenuItems(GetMainFormRef().MainMenuStrip.Items).First(Function(i) i.Text.Replace("&&", "&") = Title))
+    End Function
+
+    ''' <summary>Clicks the main menu's item with this text, as the user does.</summary>
+    Public Sub Menu(Title As String)
+        Dim Item = MenuItem(Title)
+        Ui(Sub() Item.PerformClick())
+    End Sub
+
+    ''' <summary>The text of the open report window with this title (closing it), or Nothing.</summary>
+    Public Function ReportText(Title As String) As String
+        Pump()
+        Return Ui(Function()
+                      Dim F = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Text = Title AndAlso x.Controls.OfType(Of Stimulsoft.Report.Viewer.StiViewerControl).Any())
+                      If F Is Nothing Then Return Nothing
+                      Dim T = AllControls(F).OfType(Of TextBox).First().Text
+                      F.Close()
+                      Return T
+                  End Function)
     End Function
 
     ''' <summary>The text of the open report viewer (closed after), or Nothing.</summary>
@@ -238,10 +258,16 @@ Friend Module ReportRuns
     Public Function ReportPdf() As String
         Dim F = IO.Path.Combine(IO.Path.GetTempPath(), "report-" & Guid.NewGuid().ToString("N") & ".pdf")
         Assert.True(Ui(Function() ShowReport(New ReportOptionsType With {.PDFFile = F}, True)), "ShowReport to PDF failed: " & String.Join(vbLf, Seen))
-        Dim P = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("pdftotext", "-layout """ & F & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim T = PdfText(F, True)
+        IO.File.Delete(F)
+        Return T
+    End Function
+
+    ''' <summary>The text of a PDF file as pdftotext (poppler-utils) reads it, in its layout or not.</summary>
+    Public Function PdfText(File As String, Optional Layout As Boolean = False) As String
+        Dim P = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("pdftotext", If(Layout, "-layout ", "") & """" & File & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Dim T = P.StandardOutput.ReadToEnd()
         P.WaitForExit()
-        IO.File.Delete(F)
         Return T
     End Function
 End Module
@@ -301,24 +327,66 @@ End Module
 
 ''' <summary>What a user does in a picklist and in a grid: pick a record, type into a cell, click a cell's "..." button.</summary>
 Friend Module UserActions
-    ''' <summary>In the last picklist opened, selects the record with this ID and clicks Select.</summary>
-    Public Sub Pick(id As Integer)
+    ''' <summary>In the last picklist opened, picks these records as its user does: ticks them in a multi-select list (or selects the one) and clicks Select.</summary>
+    Public Sub Pick(ParamArray IDs() As Integer)
         Dim PL = Opened(Of PicklistForm)()
-        If PL Is Nothing Then Throw New Exception("No picklist open")
+        Assert.True(PL IsNot Nothing, "No picklist open: " & Why())
         Ui(Sub()
-               PL.HighlightRecord(id, False)
+               For Each id In IDs
+                   PL.HighlightRecord(id, PL.IsMulti)
+               Next
                PL.OKBut.PerformClick()
            End Sub)
     End Sub
 
-    ''' <summary>Types text into a grid cell and ends the edit (as Enter does), so the grid's commit events run.</summary>
+    ''' <summary>Clicks a window's choose button and picks these records in the list it opens.</summary>
+    Public Sub PickIn(B As Button, ParamArray IDs() As Integer)
+        Ui(Sub() B.PerformClick())
+        Pick(IDs)
+    End Sub
+
+    ''' <summary>Opens the list of this main menu item and clicks its New button.</summary>
+    Public Function NewFromList(Of T As Form)(Item As String) As (List As PicklistForm, Details As T)
+        Ui(Sub() MainOption(Item))
+        Dim PL = Opened(Of PicklistForm)()
+        Ui(Sub() PL.NewBut.PerformClick())
+        Return (PL, Opened(Of T)())
+    End Function
+
+    ''' <summary>Clicks a button as the user does: first its tab is brought to the front.</summary>
+    Public Sub Press(B As Button)
+        Ui(Sub()
+               Dim C As Control = B
+               While C IsNot Nothing
+                   If TypeOf C Is TabPage Then DirectCast(C.Parent, TabControl).SelectedTab = DirectCast(C, TabPage)
+                   C = C.Parent
+               End While
+               B.PerformClick()
+           End Sub)
+    End Sub
+
+    ''' <summary>Enters a value in a grid cell as a user does: the cell's editor opens, takes the text (or, in a list, the item with that text) and commits (as Enter does), so the grid's commit events run.</summary>
     Public Sub TypeInCell(G As TenTec.Windows.iGridLib.iGrid, r As Integer, c As Integer, Text As String)
         Ui(Sub()
                G.SetCurCell(r, c)
-               G.GetType().GetMethod("StartEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(G, {G.Rows(r), G.Cols(c), Text, False})
+               Dim Flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+               G.GetType().GetMethod("StartEdit", Flags).Invoke(G, {G.Rows(r), G.Cols(c), Nothing, False})
+               Dim Ed = CType(G.GetType().GetField("_editor", Flags).GetValue(G), Control)
+               Dim CB = TryCast(Ed, ComboBox)
+               If CB IsNot Nothing AndAlso CB.DropDownStyle = ComboBoxStyle.DropDownList Then CB.SelectedIndex = CB.Items.IndexOf(Text) Else Ed.Text = Text
                G.CommitEditCurCell()
            End Sub)
     End Sub
+
+    ''' <summary>An answer for the program's input box: types this text and clicks OK.</summary>
+    Public Function AnswerInput(Text As String) As Func(Of Form, Boolean)
+        Return Function(F)
+                   Dim Box = AllControls(F).OfType(Of TextBox).FirstOrDefault(Function(c) c.Visible AndAlso Not c.ReadOnly)
+                   If Box Is Nothing Then Return False
+                   Box.Text = Text
+                   Return Click("OK")(F)
+               End Function
+    End Function
 
     ''' <summary>An answer for a file dialog: types this path as the file name and accepts.</summary>
     Public Function ChooseFile(Path As String) As Func(Of Form, Boolean)
@@ -354,5 +422,27 @@ Friend Module CheckRuns
                       Dim L = CType(GetType(MainForm).GetField("MyChecks", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M), List(Of MainForm.MyCheckClass))
                       Return L.First(Function(c) c.CheckName = Name).LastActivated
                   End Function)
+    End Function
+End Module
+
+''' <summary>What the program shows: the modal windows' texts, the open windows, a grid's cells, a list's rows.</summary>
+Friend Module WhatIsShown
+    Public Function SeenText() As String
+        Return String.Join(vbLf, Seen)
+    End Function
+
+    ''' <summary>The modal windows' texts and the names of the open windows, for a failed assertion.</summary>
+    Public Function Why() As String
+        Return SeenText() & " | forms: " & String.Join(",", Ui(Function() Application.OpenForms.Cast(Of Form).Select(Function(f) f.Name).ToList()))
+    End Function
+
+    ''' <summary>The text of every cell of a grid, row by row ("|" between cells).</summary>
+    Public Function GridTexts(G As TenTec.Windows.iGridLib.iGrid) As List(Of String)
+        Return Ui(Function() Enumerable.Range(0, G.Rows.Count).Select(Function(r) String.Join("|", Enumerable.Range(0, G.Cols.Count).Select(Function(c) Convert.ToString(G.CellValues(r, c))))).ToList())
+    End Function
+
+    ''' <summary>The IDs of the rows that the list shows (column 0 holds the record ID).</summary>
+    Public Function ShownIDs(PL As PicklistForm) As List(Of Integer)
+        Return Ui(Function() Enumerable.Range(0, PL.TheGrid.Rows.Count).Where(Function(r) PL.TheGrid.Rows(r).Visible).Select(Function(r) CInt(PL.TheGrid.CellValues(r, 0))).ToList())
     End Function
 End Module

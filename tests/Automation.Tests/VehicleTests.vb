@@ -1,13 +1,8 @@
 <Collection("Program")>
 Public Class VehicleTests
-    ''' <summary>A client and a vehicle of its own; returns the vehicle's ID.</summary>
-    Private Function NewVehicle(Rego As String, More As String, ParamArray Values() As Object) As Integer
-        Execute("INSERT INTO Clients (ClientCompany, FullClientCompany, Mobile) VALUES (@p0, @p0, '0400 000 222')", "Owner of " & Rego)
-        Dim CID = CInt(Scalar("SELECT MAX(ClientID) FROM Clients WHERE ClientCompany = @p0", "Owner of " & Rego))
-        Execute("INSERT INTO Vehicles (ClientID, Registration, Make, Model) VALUES (@p0, @p1, 'Holden', 'Astra')", CID, Rego)
-        Dim VID = CInt(Scalar("SELECT MAX(VehicleID) FROM Vehicles WHERE Registration = @p0", Rego))
-        If More <> "" Then Execute("UPDATE Vehicles SET " & More & " WHERE VehicleID = " & VID, Values)
-        Return VID
+    ''' <summary>A client and a vehicle of its own, with these other columns and values; returns the vehicle's ID.</summary>
+    Private Function OwnedVehicle(Rego As String, ParamArray More() As Object) As Integer
+        Return NewVehicle(NewClient("Owner of " & Rego, "Mobile", "0400 000 222"), Rego, New Object() {"Make", "Holden", "Model", "Astra"}.Concat(More).ToArray())
     End Function
 
     Private Function ClientOf(VID As Integer) As Integer
@@ -39,8 +34,7 @@ Public Class VehicleTests
 
     <Fact>
     Public Sub AVehicleAddedFromTheClientsVehiclesShowsInTheirList()
-        Execute("INSERT INTO Clients (ClientCompany, FullClientCompany) VALUES ('Carrow22', 'Carrow22')")
-        Dim CID = CInt(Scalar("SELECT MAX(ClientID) FROM Clients WHERE ClientCompany = 'Carrow22'"))
+        Dim CID = NewClient("Carrow22")
         Ui(Sub() MainOption("Clients"))
         Dim Clients = Opened(Of PicklistForm)()
         Ui(Sub()
@@ -71,7 +65,7 @@ Public Class VehicleTests
 
     <Fact>
     Public Sub AVehicleWithoutARegistrationIsRefused()
-        Dim VID = NewVehicle("JOB22B", "")
+        Dim VID = OwnedVehicle("JOB22B")
         Dim F = OpenVehicle(VID)
         Ui(Sub()
                F.Registration.Text = ""
@@ -84,7 +78,7 @@ Public Class VehicleTests
 
     <Fact>
     Public Sub ACommentAddedToAVehicleShowsInItsComments()
-        Dim VID = NewVehicle("JOB22C", "")
+        Dim VID = OwnedVehicle("JOB22C")
         Dim F = OpenVehicle(VID)
         Ui(Sub()
                F.VehicleTab.SelectedTab = F.CommentsTab
@@ -97,16 +91,15 @@ Public Class VehicleTests
            End Sub)
         Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM Comments WHERE LinkType = 'Vehicle' AND LinkID = @p0 AND Comment = 'Rattle in the dash, jobs22'", VID)))
         Assert.Equal(1, CInt(Scalar("SELECT HaveComments FROM Vehicles WHERE VehicleID = @p0", VID)))
-        Assert.Contains(ClientTests.GridTexts(F.CommentGrid), Function(t) t.Contains("Comment|Rattle in the dash, jobs22"))
+        Assert.Contains(GridTexts(F.CommentGrid), Function(t) t.Contains("Comment|Rattle in the dash, jobs22"))
         Ui(Sub() F.Close())
     End Sub
 
     <Fact>
     Public Sub HistoryIsTransferredToTheClientPickedFromTheList()
-        Dim VID = NewVehicle("JOB22D", "")
+        Dim VID = OwnedVehicle("JOB22D")
         Dim JobID = NewJob(VID, 100, 100)
-        Execute("INSERT INTO Clients (ClientCompany, FullClientCompany) VALUES ('Newowner22', 'Newowner22')")
-        Dim NewCID = CInt(Scalar("SELECT MAX(ClientID) FROM Clients WHERE ClientCompany = 'Newowner22'"))
+        Dim NewCID = NewClient("Newowner22")
         Dim F = OpenVehicle(VID)
         Ui(Sub() F.TransHistBut.PerformClick())
         Dim H = Opened(Of HistTransForm)()
@@ -127,7 +120,7 @@ Public Class VehicleTests
 
     <Fact>
     Public Sub HistoryWithAnUnpaidJobIsNotTransferred()
-        Dim VID = NewVehicle("JOB22E", "")
+        Dim VID = OwnedVehicle("JOB22E")
         Dim JobID = NewJob(VID, 100, 40)
         Dim F = OpenVehicle(VID)
         Ui(Sub() F.TransHistBut.PerformClick())
@@ -138,7 +131,7 @@ Public Class VehicleTests
 
     <Fact>
     Public Sub OdometerEnteredOnAJobCardUpdatesTheVehicle()
-        Dim VID = NewVehicle("JOB22F", "Odometer = 1000")
+        Dim VID = OwnedVehicle("JOB22F", "Odometer", 1000)
         Execute("INSERT INTO Jobs (ClientID, VehicleID, JobType, VehicleOdo) VALUES (@p0, @p1, 'Invoice', 1000)", ClientOf(VID), VID)
         Dim JobID = CInt(Scalar("SELECT MAX(JobID) FROM Jobs WHERE VehicleID = @p0", VID))
         Dim F = OpenVehicle(VID)
@@ -160,7 +153,7 @@ Public Class VehicleTests
 
     <Fact>
     Public Sub AnRSAIssuedForAVehiclePrintsItsCertificate()
-        Dim VID = NewVehicle("JOB22G", "RSANumber = 'RSA22', RSAFirstDate = 20250305, RSAFromDate = 20260305, RSAToDate = 20270305")
+        Dim VID = OwnedVehicle("JOB22G", "RSANumber", "RSA22", "RSAFirstDate", 20250305, "RSAFromDate", 20260305, "RSAToDate", 20270305)
         NewJob(VID, 50, 50)
         Dim F = OpenVehicle(VID)
         Ui(Sub()
@@ -180,7 +173,7 @@ Public Class VehicleTests
 
     <Fact>
     Public Sub RSAIsRefusedForAVehicleWithoutRSADetails()
-        Dim VID = NewVehicle("JOB22H", "")
+        Dim VID = OwnedVehicle("JOB22H")
         Dim F = OpenVehicle(VID)
         Ui(Sub()
                F.VehicleTab.SelectedTab = F.ServicingTab
@@ -193,7 +186,7 @@ Public Class VehicleTests
 
     <Fact>
     Public Sub ADriverSMSReachesTheGatewayAndIsLogged()
-        Dim VID = NewVehicle("JOB22I", "Driver = 'Sam Driver', DriverContact = '0412 222 022'")
+        Dim VID = OwnedVehicle("JOB22I", "Driver", "Sam Driver", "DriverContact", "0412 222 022")
         Execute("UPDATE Control SET SMS = True")
         Ui(Sub() GetControlVariables())
         Try
@@ -211,7 +204,7 @@ Public Class VehicleTests
                End Sub)
             Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM SMSLog WHERE VehicleID = @p0 AND Mobile = '0412222022' AND Message = @p1", VID, Text)))
             Assert.Single(IO.Directory.GetFiles("/var/lib/automation-stubs/sms/sent"), Function(p) IO.File.ReadAllText(p).Contains(Text))
-            Assert.Contains(ClientTests.GridTexts(F.DriverSMSGrid), Function(t) t.EndsWith(Text))
+            Assert.Contains(GridTexts(F.DriverSMSGrid), Function(t) t.EndsWith(Text))
             Ui(Sub() F.Close())
         Finally
             Execute("UPDATE Control SET SMS = False")
@@ -221,7 +214,7 @@ Public Class VehicleTests
 
     <Fact>
     Public Sub ADriverWithoutAMobileGetsNoSMS()
-        Dim VID = NewVehicle("JOB22J", "Driver = 'No Phone'")
+        Dim VID = OwnedVehicle("JOB22J", "Driver", "No Phone")
         Dim F = OpenVehicle(VID)
         Ui(Sub()
                F.VehicleTab.SelectedTab = F.DriverTab
@@ -245,10 +238,10 @@ Public Class VehicleTests
            End Sub)
         Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM MakeModel WHERE Make = 'Jobsmobile22' AND Model = 'Twentytwo'")))
         Ui(Sub() PL.SearchText.Text = "Jobsmobile22")
-        Assert.Single(ClientTests.GridTexts(PL.TheGrid), Function(t) t.Contains("Jobsmobile22"))
+        Assert.Single(GridTexts(PL.TheGrid), Function(t) t.Contains("Jobsmobile22"))
         Ui(Sub() PL.Close())
 
-        Dim F = OpenVehicle(NewVehicle("JOB22K", ""))
+        Dim F = OpenVehicle(OwnedVehicle("JOB22K"))
         Ui(Sub() F.Make.Text = "Jobsmobile22")
         Assert.Contains("Jobsmobile22", Ui(Function() F.Make.Items.Cast(Of Object).Select(Function(i) CStr(i)).ToList()))
         Ui(Sub()
@@ -263,7 +256,7 @@ Public Class VehicleTests
         Ui(Sub() MainOption("Fleet management"))
         Assert.Contains("Fleet Management Module has not been unlocked.", Seen.Last())
         Assert.Null(Opened(Of FleetManagementForm)())
-        Dim VID = NewVehicle("JOB22L", "")
+        Dim VID = OwnedVehicle("JOB22L")
         Dim F = OpenVehicle(VID)
         Assert.False(Ui(Function() F.Fleet.Enabled Or F.ServiceScheduleBut.Enabled))
         ' The engine hours go to the vehicle only through the service schedule (the module's button),
