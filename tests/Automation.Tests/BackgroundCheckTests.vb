@@ -89,16 +89,8 @@ Public Class BackgroundCheckTests
 
     <Fact>
     Public Sub ActiveFormsShowWhichRecordAnotherWorkstationAlsoHasOpen()
-        Dim C = Add("Clients", "ClientCompany", "Shared32", "FullClientCompany", "Shared32")
-        Ui(Sub() MainOption("Clients"))
-        Dim PL = Opened(Of PicklistForm)()
-        Ui(Sub()
-               PL.SearchText.Text = "Shared32"
-               PL.HighlightRecord(C, False)
-               PL.EditBut.PerformClick()
-               PL.Close()
-           End Sub)
-        Dim F = Opened(Of ClientDetailsForm)()
+        Dim C = NewClient("Shared32")
+        Dim F = OpenFromList(Of ClientDetailsForm)("Clients", C, "Shared32")
         Dim Label = Ui(Function() GetMainFormRef().FormListPanel.Controls.Cast(Of Control).First(Function(p) GetInteger(p.Tag) = F.FormID).Controls.OfType(Of Label).First())
         Dim Tip = Function() Ui(Function() CType(GetType(MainModule).GetField("FormUsersTip", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), ToolTip).GetToolTip(Label))
         ' This workstation's own access is recorded; another workstation opens the same client.
@@ -139,15 +131,14 @@ Public Class BackgroundCheckTests
                              Assert.Single(Directory.GetFiles(Path.Combine(Dir, "done"), "*-a.txt"))
                          End Sub)
         Finally
-            Execute("UPDATE Control SET DBSiteMessages = @p0", Was)
-            Ui(Sub() GetControlVariables())
+            SetSiteSettings("DBSiteMessages", Was)
         End Try
     End Sub
 
     <Fact>
     Public Sub SMSReplyFromAClientIsShownAndMadeATask()
         Dim Mobile = "04" & ((Now.Ticks \ 7) Mod 100000000).ToString("00000000")
-        Dim CID = Add("Clients", "ClientCompany", "Replied32", "FullClientCompany", "Replied32", "Mobile", Mobile)
+        Dim CID = NewClient("Replied32", "Mobile", Mobile)
         Dim Was = Scalar("SELECT SMS FROM Control")
         Execute("UPDATE Control SET SMS = 1")
         File.WriteAllText(Path.Combine(StubFolder("sms", "replies"), "jobs32-" & Guid.NewGuid.ToString("N") & ".txt"), "+61" & Mobile.Substring(1) & vbLf & "Yes please book it in 32")
@@ -162,8 +153,7 @@ Public Class BackgroundCheckTests
                              Ui(Sub() R.Close())
                          End Sub)
         Finally
-            Execute("UPDATE Control SET SMS = @p0", Was)
-            Ui(Sub() GetControlVariables())
+            SetSiteSettings("SMS", Was)
         End Try
         ' A reply from a client's mobile is a task for the client and a log row.
         Assert.Equal("Yes please book it in 32", CStr(Scalar("SELECT TaskNotes FROM Tasks WHERE LinkID = @p0 AND TaskTitle = 'SMS Reply Received'", CID)))
@@ -173,7 +163,7 @@ Public Class BackgroundCheckTests
     <Fact>
     Public Sub SMSDeliveryUpdateIsShownAgainstItsClient()
         Dim Mobile = "04" & (Now.Ticks Mod 100000000).ToString("00000000")
-        Dim CID = Add("Clients", "ClientCompany", "Texted32", "FullClientCompany", "Texted32", "Mobile", Mobile)
+        Dim CID = NewClient("Texted32", "Mobile", Mobile)
         Dim Was = Scalar("SELECT SMS FROM Control")
         Execute("UPDATE Control SET SMS = 1")
         File.WriteAllText(Path.Combine(StubFolder("sms", "updates"), "jobs32-" & Guid.NewGuid.ToString("N") & ".txt"), "+61" & Mobile.Substring(1) & vbLf & "Delivered" & vbLf & "201" & vbLf & "Your car is ready 32")
@@ -189,8 +179,7 @@ Public Class BackgroundCheckTests
                              Ui(Sub() R.Close())
                          End Sub)
         Finally
-            Execute("UPDATE Control SET SMS = @p0", Was)
-            Ui(Sub() GetControlVariables())
+            SetSiteSettings("SMS", Was)
         End Try
         ' A delivery update makes no task and no log row.
         Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM SMSLog WHERE ClientID = @p0", CID)))
@@ -226,8 +215,8 @@ Public Class BackgroundCheckTests
     <Fact>
     Public Sub EnhancedEmailBookingResponseOpensABookingForItsClient()
         Dim Site = OwnSite()
-        Dim C = Add("Clients", "ClientCompany", "Responder32", "FullClientCompany", "Responder32", "FirstName", "Rae", "Mobile", "0400 032 032")
-        Dim V = Add("Vehicles", "ClientID", C, "Registration", "EE32", "Make", "Subaru", "Model", "Forester")
+        Dim C = NewClient("Responder32", "FirstName", "Rae", "Mobile", "0400 032 032")
+        Dim V = NewVehicle(C, "EE32", "Make", "Subaru", "Model", "Forester")
         Dim S = Add("Services", "Service", "Logbook 32", "Code", "LB32")
         Dim EE = Add("EEs", "ClientID", C, "VehicleID", V, "ServiceID", S, "SentDate", GetMyDateFromDate(Date.Today.AddDays(-3)))
         Dim Day = Date.Today.AddDays(5)
@@ -263,8 +252,7 @@ Public Class BackgroundCheckTests
                              Assert.Equal(GetMyDateFromDate(Day), CInt(Scalar("SELECT StartDate FROM Jobs WHERE VehicleID = @p0 AND ClientID = @p1", V, C)))
                          End Sub)
         Finally
-            Execute("UPDATE Control SET DBEnhancedEmails = @p0", Was)
-            Ui(Sub() GetControlVariables())
+            SetSiteSettings("DBEnhancedEmails", Was)
             File.Delete(Response)
         End Try
     End Sub
@@ -288,10 +276,10 @@ Public Class BackgroundCheckTests
     <Fact>
     Public Sub CommsNodeSendsTheEmailAskedForAndShowsARequestToCloseAJob()
         Dim Addr = "node." & Guid.NewGuid.ToString("N").Substring(0, 8) & ".jobs32@example.com"
-        Dim C = Add("Clients", "ClientCompany", "Noded32", "FullClientCompany", "Noded32", "FirstName", "Ned", "Email", Addr)
-        Dim V = Add("Vehicles", "ClientID", C, "Registration", "ND32")
+        Dim C = NewClient("Noded32", "FirstName", "Ned", "Email", Addr)
+        Dim V = NewVehicle(C, "ND32")
         Dim J = Add("Jobs", "ClientID", C, "VehicleID", V, "JobType", "Job", "OpenedDate", GetMyDateFromDate(Date.Today))
-        SiteEmail("office.jobs32@example.com")
+        SetSiteSettings("Email", "office.jobs32@example.com")
         Try
             AsCommsNode(Sub(Node)
                             ' A workstation asks the node to email the client about the vehicle.
@@ -300,7 +288,7 @@ Public Class BackgroundCheckTests
                                 Add("IntMsgItems", "IMID", M, "ItemName", Item(0), "ItemValue", Item(1))
                             Next
                             RunCheck("Node")
-                            Dim Mail = Directory.GetFiles(Path.Combine(Stubs, "mail"), "*.eml").Select(Function(f) File.ReadAllText(f)).FirstOrDefault(Function(t) t.Contains(Addr))
+                            Dim Mail = Found(StubFolder("mail"), Addr).FirstOrDefault()
                             Assert.True(Mail IsNot Nothing, SeenText())
                             Assert.Contains("Your Subaru is ready 32", Mail)
                             Assert.Equal("Email|Message from " & Ui(Function() Sitename), CStr(Scalar("SELECT CONCAT(Method, '|', TaskTitle) FROM Tasks WHERE LinkID = @p0 AND TaskType = 2 AND ItemType = 1 AND TaskNotes LIKE 'Your Subaru is ready 32%'", C)))
@@ -315,14 +303,14 @@ Public Class BackgroundCheckTests
                             Execute("DELETE FROM IntMsgs WHERE IMID = @p0", K)
                         End Sub)
         Finally
-            SiteEmail("")
+            SetSiteSettings("Email", "")
         End Try
     End Sub
 
     <Fact>
     Public Sub MyAutoConnectSyncStaysBehindItsModule()
-        Dim C = Add("Clients", "ClientCompany", "AppUser32", "FullClientCompany", "AppUser32")
-        Add("Vehicles", "ClientID", C, "Registration", "APP32")
+        Dim C = NewClient("AppUser32")
+        NewVehicle(C, "APP32")
         Add("myac_persons", "clientid", C, "personid", 3232)
         Dim R = Add("myac_comms", "commtype", 22, "fromid", 3232, "toid", 0, "read", 0)
         Add("myac_commitems", "commid", R, "itemname", "personid", "itemvalue", "3232")
@@ -361,7 +349,7 @@ Public Class BackgroundCheckTests
         Ui(Sub() PL.SearchText.Text = "Elsewhere32")
         Dim Shown = Function() Enumerable.Range(0, PL.TheGrid.Rows.Count).Any(Function(r) PL.TheGrid.Rows(r).Visible AndAlso CStr(PL.TheGrid.CellValues(r, 1)).Contains("Elsewhere32"))
         ' Another workstation adds a client and records the change, as RecordChange does.
-        Dim C = Add("Clients", "ClientCompany", "Elsewhere32", "FullClientCompany", "Elsewhere32")
+        Dim C = NewClient("Elsewhere32")
         Add("Changes", "Mode", CInt(PickMode.PM_Clients), "ID", C, "Action", 1, "MID", "Front32", "User", "Sue32")
         Assert.True(Enumerable.Range(0, 3).Any(Function(i) PumpUntil(Shown)), SeenText())
         Ui(Sub() PL.Close())
@@ -412,8 +400,7 @@ Public Class BackgroundCheckTests
                              Assert.Contains($";{Sent.Substring(2)};{Here};Parts Inquiry Reply;0", Replies)
                          End Sub)
         Finally
-            Execute("UPDATE Control SET RemoteGroup = @p0", WasGroup)
-            Ui(Sub() GetControlVariables())
+            SetSiteSettings("RemoteGroup", WasGroup)
         End Try
     End Sub
 End Class

@@ -69,13 +69,7 @@ Public Class ClientTests
 
     ''' <summary>Opens the client from the clients list as its user does: search, choose, Edit.</summary>
     Private Function OpenClient(ID As Integer, Name As String) As ClientDetailsForm
-        Dim PL = ClientsList(Name)
-        Ui(Sub()
-               PL.HighlightRecord(ID, False)
-               PL.EditBut.PerformClick()
-               PL.Close()
-           End Sub)
-        Dim F = Opened(Of ClientDetailsForm)()
+        Dim F = OpenFromList(Of ClientDetailsForm)("Clients", ID, Name)
         Assert.Equal(ID.ToString, Ui(Function() F.ClientID.Text))
         Return F
     End Function
@@ -137,10 +131,7 @@ Public Class ClientTests
     Public Sub AClientChosenInTheListIsEditedAndDeleted()
         Dim ID = NewClient("Editha22", Addressed)
         Dim PL = ClientsList("Editha22")
-        Ui(Sub()
-               PL.HighlightRecord(ID, False)
-               PL.EditBut.PerformClick()
-           End Sub)
+        EditRecord(PL, ID)
         Dim F = Opened(Of ClientDetailsForm)()
         Ui(Sub()
                F.WorkPhone.Text = "02 5555 2222"
@@ -226,10 +217,8 @@ Public Class ClientTests
 
     <Fact>
     Public Sub LookupPlacesTheAddressThatTheAddressServiceFinds()
-        Dim Dir = "/var/lib/automation-stubs/addressify"
-        IO.Directory.CreateDirectory(Dir)
         Dim Line = "22 Jobstwentytwo St, LOOKUPVILLE NSW 2922"
-        If Not IO.File.Exists(Dir & "/addresses.txt") OrElse Not IO.File.ReadAllLines(Dir & "/addresses.txt").Contains(Line) Then IO.File.AppendAllText(Dir & "/addresses.txt", Line & vbLf)
+        KnownAddress(Line)
         Dim ID = NewClient("Lookup22", Addressed)
         Dim F = OpenClient(ID, "Lookup22")
         Ui(Sub()
@@ -241,10 +230,8 @@ Public Class ClientTests
            End Sub)
         Dim LB = Ui(Function() AllControls(F).OfType(Of ListBox).Single())
         Assert.Equal({Line}, Ui(Function() LB.Items.Cast(Of String).ToArray()))
-        Ui(Sub()
-               LB.SelectedIndex = 0
-               GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(LB, {EventArgs.Empty})
-           End Sub)
+        Ui(Sub() LB.SelectedIndex = 0)
+        DoubleClick(LB)
         Assert.Equal({"22 Jobstwentytwo St", "LOOKUPVILLE", "NSW", "2922"}, Ui(Function() {F.Address.Text, F.Suburb.Text, F.State.Text, F.PostCode.Text}))
         Ui(Sub() F.Close())
     End Sub

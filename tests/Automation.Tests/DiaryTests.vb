@@ -255,29 +255,16 @@ Public Class DiaryTests
         Dim cid = NewClientVehicle("Stepwise", "SB23", vid)
         Execute("INSERT INTO Services (Service, EstHours) VALUES ('Step service 23', 2)")
         Dim sid = CInt(Scalar("SELECT MAX(ServiceID) FROM Services"))
-        Execute("UPDATE Control SET StepByStep = 1")
-        Ui(Sub() GetControlVariables())
+        SetSiteSettings("StepByStep", 1)
         Try
             Dim D = Diary()
             Ui(Sub() D.BookingBut.PerformClick())
             Ui(Sub() Opened(Of DoubleChoiceForm)().Button2.PerformClick())      ' existing client
             Ui(Sub() Opened(Of PicklistForm)().CancelBut.PerformClick())        ' no promotion
             Ui(Sub() Opened(Of DoubleChoiceForm)().Button1.PerformClick())      ' by client
-            Dim PL = Opened(Of PicklistForm)()
-            Ui(Sub()
-                   PL.HighlightRecord(cid, False)
-                   PL.OKBut.PerformClick()
-               End Sub)
-            PL = Opened(Of PicklistForm)()
-            Ui(Sub()
-                   PL.HighlightRecord(vid, False)
-                   PL.OKBut.PerformClick()
-               End Sub)
-            PL = Opened(Of PicklistForm)()
-            Ui(Sub()
-                   PL.HighlightRecord(sid, True)
-                   PL.OKBut.PerformClick()
-               End Sub)
+            Pick(cid)
+            Pick(vid)
+            Pick(sid)
             Dim M = Opened(Of StepFormMaster)()
             Ui(Sub()
                    M.WorkDone.Text = "Noise from the front"
@@ -294,8 +281,7 @@ Public Class DiaryTests
             Assert.Equal(jid, Ui(Function() GetInteger(B.JobID.Text)))
             Ui(Sub() B.Close())
         Finally
-            Execute("UPDATE Control SET StepByStep = 0")
-            Ui(Sub() GetControlVariables())
+            SetSiteSettings("StepByStep", 0)
         End Try
     End Sub
 
@@ -349,19 +335,19 @@ Public Class DiaryTests
         Dim Addr = "task." & Guid.NewGuid.ToString("N").Substring(0, 8) & ".jobs23@example.com"
         Dim cid = NewClient("Emailed task client", "FirstName", "Di", "Email", Addr)
         ' The site's own address, as set in the settings, sends the mail.
-        SiteEmail("office.jobs23@example.com")
+        SetSiteSettings("Email", "office.jobs23@example.com")
         Try
             Dim D = Diary()
             Dim tid = CompleteContactTask(D, cid, "Call about the quote 23", "Email", "Your quote is ready")
             Assert.Equal(2, CInt(Scalar("SELECT Status FROM Tasks WHERE TaskID = @p0", tid)))
             Assert.True(1 = CInt(Scalar("SELECT Sent FROM Tasks WHERE TaskID = @p0", tid)), SeenText())
             Assert.Contains(Seen, Function(t) t.Contains("Email sent."))
-            Dim Mail = IO.Directory.GetFiles("/var/lib/automation-stubs/mail", "*.eml").Select(Function(f) IO.File.ReadAllText(f)).FirstOrDefault(Function(t) t.Contains(Addr))
+            Dim Mail = Found(StubFolder("mail"), Addr).FirstOrDefault()
             Assert.NotNull(Mail)
             Assert.Contains("Your quote is ready", Mail)
             Ui(Sub() MainOption("Jobs"))
         Finally
-            SiteEmail("")
+            SetSiteSettings("Email", "")
         End Try
     End Sub
 
@@ -369,21 +355,19 @@ Public Class DiaryTests
     Public Sub TaskForAClientIsCompletedBySMSThroughTheGateway()
         Dim Mobile = "04" & (Now.Ticks Mod 100000000).ToString("00000000")
         Dim cid = NewClient("SMS task client", "FirstName", "Di", "Mobile", Mobile)
-        Execute("UPDATE Control SET SMS = 1")
-        Ui(Sub() GetControlVariables())
+        SetSiteSettings("SMS", 1)
         Try
             Dim D = Diary()
             Dim Note = "Car ready jobs23 " & Guid.NewGuid.ToString("N")
             Dim tid = CompleteContactTask(D, cid, "Text when ready 23", "SMS", Note)
             Assert.Equal(1, CInt(Scalar("SELECT Sent FROM Tasks WHERE TaskID = @p0", tid)))
             Assert.Equal(Mobile, CStr(Scalar("SELECT Mobile FROM SMSLog WHERE ClientID = @p0", cid)))
-            Dim Sms = IO.Directory.GetFiles("/var/lib/automation-stubs/sms/sent").Select(Function(f) IO.File.ReadAllText(f)).FirstOrDefault(Function(t) t.Contains(Note))
+            Dim Sms = Found(StubFolder("sms", "sent"), Note).FirstOrDefault()
             Assert.NotNull(Sms)
             Assert.Contains(Mobile, Sms)
             Ui(Sub() MainOption("Jobs"))
         Finally
-            Execute("UPDATE Control SET SMS = 0")
-            Ui(Sub() GetControlVariables())
+            SetSiteSettings("SMS", 0)
         End Try
     End Sub
 
@@ -454,10 +438,7 @@ Public Class DiaryTests
         Dim cid = NewClientVehicle("Noted", "NT23", vid)
         Ui(Sub() MainOption("Clients"))
         Dim PL = Opened(Of PicklistForm)()
-        Ui(Sub()
-               PL.HighlightRecord(cid, False)
-               PL.EditBut.PerformClick()
-           End Sub)
+        EditRecord(PL, cid)
         Dim C = Opened(Of ClientDetailsForm)()
         Assert.True(C IsNot Nothing, SeenText())
         Ui(Sub() C.NoteBut.PerformClick())
@@ -538,10 +519,7 @@ Public Class DiaryTests
         Assert.Contains(Seen, Function(t) t.Contains("Fleet Management Module has not been unlocked."))
         Ui(Sub() MainOption("Vehicles"))
         Dim PL = Opened(Of PicklistForm)()
-        Ui(Sub()
-               PL.HighlightRecord(vid, False)
-               PL.EditBut.PerformClick()
-           End Sub)
+        EditRecord(PL, vid)
         Dim V = Opened(Of VehicleDetailsForm)()
         Assert.False(Ui(Function() V.ServiceScheduleBut.Enabled))
         ' Behind the gate: the schedule as its buttons open it.

@@ -24,10 +24,9 @@ Public Class JobCardTests
 
     ''' <summary>The email that the SMTP stand-in received for this address.</summary>
     Friend Shared Function MailTo(Address As String) As String
-        Dim Dir = "/var/lib/automation-stubs/mail"
         For i = 1 To 50
-            Dim Found = IO.Directory.GetFiles(Dir, "*.eml").Select(Function(f) File.ReadAllText(f)).FirstOrDefault(Function(t) t.Contains(Address))
-            If Found IsNot Nothing Then Return Found
+            Dim Mail = Found(StubFolder("mail"), Address).FirstOrDefault()
+            If Mail IsNot Nothing Then Return Mail
             Pump(100)
         Next
         Return ""
@@ -177,7 +176,7 @@ Public Class JobCardTests
 
     <Fact>
     Public Sub EstimateIsEmailedAsAPdf()
-        SiteEmail("workshop-jobs24@example.com")
+        SetSiteSettings("Email", "workshop-jobs24@example.com")
         Try
             Dim Address = "estimate-" & Guid.NewGuid().ToString("N") & "@jobs24.example"
             Dim CID = NewClient("J24 Emailed Co", "FirstName", "Pat", "Email", Address)
@@ -203,15 +202,14 @@ Public Class JobCardTests
             ' The job is flagged as emailed.
             Assert.Equal(1, CInt(Scalar("SELECT EmailFlag FROM Jobs WHERE JobID = @p0", JID)))
         Finally
-            SiteEmail("")
+            SetSiteSettings("Email", "")
         End Try
     End Sub
 
     <Fact>
     Public Sub SmsFromAJobReachesTheGatewayAndIsLogged()
         ' SMS turned on in site settings (and off again after).
-        Execute("UPDATE Control SET SMS = 1")
-        Ui(Sub() GetControlVariables())
+        SetSiteSettings("SMS", 1)
         Try
             Dim Mobile = "04" & (DateTime.Now.Ticks Mod 100000000).ToString("00000000")
             Dim CID = NewClient("J24 Texted Co", "FirstName", "Pat", "Mobile", Mobile)
@@ -230,11 +228,10 @@ Public Class JobCardTests
             Done(J)
             Assert.Contains("SMS sent.", String.Join(vbLf, Seen.Skip(Before)))
             Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM SMSLog WHERE ClientID = @p0 AND Mobile = @p1", CID, Mobile)))
-            Dim Sent = IO.Directory.GetFiles("/var/lib/automation-stubs/sms/sent").Select(Function(f) File.ReadAllText(f)).Where(Function(t) t.Contains("Your car is ready, jobs24 " & Mobile))
+            Dim Sent = Found(StubFolder("sms", "sent"), "Your car is ready, jobs24 " & Mobile)
             Assert.Single(Sent)
         Finally
-            Execute("UPDATE Control SET SMS = 0")
-            Ui(Sub() GetControlVariables())
+            SetSiteSettings("SMS", 0)
         End Try
     End Sub
 
@@ -267,7 +264,7 @@ Public Class JobCardTests
 
     <Fact>
     Public Sub ClosedChargeInvoiceIsEmailedAndWrittenForThePos()
-        SiteEmail("workshop-jobs24@example.com")
+        SetSiteSettings("Email", "workshop-jobs24@example.com")
         Try
             ' The POS interface on, writing to this folder (site settings).
             Dim PosDir = Path.Combine(Path.GetTempPath(), "jobs24-pos-" & Guid.NewGuid().ToString("N"))
@@ -304,7 +301,7 @@ Public Class JobCardTests
             Assert.Single(Pos)
             Assert.StartsWith(Pad(JID.ToString, 10) & "1", File.ReadAllText(Pos(0)))
         Finally
-            SiteEmail("")
+            SetSiteSettings("Email", "")
         End Try
     End Sub
 

@@ -361,8 +361,7 @@ Public Class JobCardTests2
 
     <Fact>
     Public Sub ProfitCheckStopsACloseUntilTheReportIsSeen()
-        Execute("UPDATE Control SET ProfitCheck = 1, ProfitCheckOpt = 2")
-        Ui(Sub() GetControlVariables())
+        SetSiteSettings("ProfitCheck", 1, "ProfitCheckOpt", 2)
         Try
             Dim PID = NewPart("J24-CHECKED", Qty:=2, Cost:=8, Price:=80, Part:="J24-CHECKED filter", Units:="")
             Dim J = CashSaleWith(PID)
@@ -379,8 +378,7 @@ Public Class JobCardTests2
             Done(C)
             Done(J)
         Finally
-            Execute("UPDATE Control SET ProfitCheck = 0")
-            Ui(Sub() GetControlVariables())
+            SetSiteSettings("ProfitCheck", 0)
         End Try
     End Sub
 

@@ -304,10 +304,7 @@ Public Class LedgerTests
 
         ' Opened again from the list, the account shows its opening balance and its Ledger button
         ' lists the account's postings.
-        Ui(Sub()
-               PL.HighlightRecord(AID, False)
-               PL.EditBut.PerformClick()
-           End Sub)
+        EditRecord(PL, AID)
         Dim F2 = Opened(Of AccountDetailsForm)()
         Assert.Equal(1000D, Ui(Function() GetCurrency(F2.CBBox.Text)))
         Ui(Sub() F2.LedgerBut.PerformClick())

@@ -25,7 +25,7 @@ Public Class MarketingTests
     ''' </summary>
     Private Shared Function ClientDue(Tag As String, PostCode As String, Mobile As String, Email As String) As Integer
         Dim C = Add("Clients", "FirstName", "Mia", "ClientCompany", Tag, "FullClientCompany", Tag & " Mia", "PostCode", PostCode, "Mobile", Mobile, "Email", Email)
-        Dim V = Add("Vehicles", "ClientID", C, "Registration", Tag.ToUpper(), "Make", "Mazda", "Model", "3")
+        Dim V = NewVehicle(C, Tag.ToUpper(), "Make", "Mazda", "Model", "3")
         Dim S = Add("Services", "Service", Tag & " service", "Code", Tag)
         Add("ServiceReminders", "ClientID", C, "VehicleID", V, "ServiceID", S, "DateOn", 20310615, "OdoOn", 90000)
         Return C
@@ -77,18 +77,13 @@ Public Class MarketingTests
                End Function
     End Function
 
-    ''' <summary>The text of the files in this stand-in folder that contain Text.</summary>
-    Private Shared Function Found(Folder As String, Text As String) As List(Of String)
-        Return IO.Directory.GetFiles(Folder).Select(Function(f) IO.File.ReadAllText(f)).Where(Function(t) t.Contains(Text)).ToList()
-    End Function
-
     ''' <summary>Runs the code with the site's own address set in the settings, which sends the mail.</summary>
     Private Shared Sub WithSiteEmail(A As Action)
-        SiteEmail("office.jobs30@example.com")
+        SetSiteSettings("Email", "office.jobs30@example.com")
         Try
             A()
         Finally
-            SiteEmail("")
+            SetSiteSettings("Email", "")
         End Try
     End Sub
 
@@ -97,23 +92,21 @@ Public Class MarketingTests
         Dim C = ClientDue("Mkt30b", "9302", "0411 300 002", "")
         Dim Tag = Guid.NewGuid.ToString("N")
         Dim SMSID = Add("SMSs", "Title", "Due 30", "Message", "Hi <!--ClientFirstName-->, your <!--ServiceDue--> is due on <!--ServiceDate--> jobs30 " & Tag)
-        Execute("UPDATE Control SET SMS = 1")
-        Ui(Sub() GetControlVariables())
+        SetSiteSettings("SMS", 1)
         Try
             Dim R = Extract("9302")
             Ui(Sub() R.SMSBut.PerformClick())
             Answer(Confirm())
             Pick(SMSID)
             Assert.Contains("1 SMS messages sent successfully.", Seen.Last())
-            Dim Sms = Found("/var/lib/automation-stubs/sms/sent", Tag)
+            Dim Sms = Found(StubFolder("sms", "sent"), Tag)
             Assert.Single(Sms)
             Assert.Contains("Number: 0411300002", Sms(0))
             Assert.Contains("Hi Mia, your Mkt30b service is due on 15/06/31 jobs30 " & Tag, Sms(0))
             Assert.Equal("0411300002", CStr(Scalar("SELECT Mobile FROM SMSLog WHERE ClientID = @p0", C)))
             Ui(Sub() R.Dispose())
         Finally
-            Execute("UPDATE Control SET SMS = 0")
-            Ui(Sub() GetControlVariables())
+            SetSiteSettings("SMS", 0)
         End Try
     End Sub
 
@@ -121,8 +114,7 @@ Public Class MarketingTests
     Public Sub BulkSMSLeavesOutClientsWhoseServiceCannotBeMerged()
         Dim C = Add("Clients", "FirstName", "Ivo", "ClientCompany", "Mkt30i", "FullClientCompany", "Mkt30i Ivo", "PostCode", "9309", "Mobile", "0411300009")
         Dim SMSID = Add("SMSs", "Title", "Due 30i", "Message", "Your <!--ServiceDue--> is due jobs30")
-        Execute("UPDATE Control SET SMS = 1")
-        Ui(Sub() GetControlVariables())
+        SetSiteSettings("SMS", 1)
         Try
             ' Any client of the post code: a client with no vehicle has no service to merge.
             Ui(Sub() MainOption("Marketing"))
@@ -140,8 +132,7 @@ Public Class MarketingTests
             Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM SMSLog WHERE ClientID = @p0", C)))
             Ui(Sub() R.Dispose())
         Finally
-            Execute("UPDATE Control SET SMS = 0")
-            Ui(Sub() GetControlVariables())
+            SetSiteSettings("SMS", 0)
         End Try
     End Sub
 
@@ -157,7 +148,7 @@ Public Class MarketingTests
                       Pick(EmailID)
                   End Sub)
         Assert.True(Seen.Last().StartsWith("1 emails sent successfully."), Seen.Last())
-        Dim Mail = Found("/var/lib/automation-stubs/mail", Tag)
+        Dim Mail = Found(StubFolder("mail"), Tag)
         Assert.Single(Mail)
         Assert.Contains("Subject: Due jobs30", Mail(0))
         Assert.Contains("Dear Mia, your MKT30C is due for its Mkt30c service on 15/06/31.", Mail(0))
@@ -192,7 +183,7 @@ Public Class MarketingTests
             Assert.True(Seen.Last().StartsWith("1 emails sent successfully."), Seen.Last())
             Dim EEID = CInt(Scalar("SELECT EEID FROM EEs WHERE ClientID = @p0", C))
             Assert.Equal(CInt(Now.ToString("yyyyMMdd")), CInt(Scalar("SELECT SentDate FROM EEs WHERE EEID = @p0", EEID)))
-            Dim Mail = Found("/var/lib/automation-stubs/mail", Tag)
+            Dim Mail = Found(StubFolder("mail"), Tag)
             Assert.Single(Mail)
             Assert.Contains("Subject: Friendly Service Reminder", Mail(0))
             ' The HTML part is quoted-printable: soft line breaks and "=" as =3D.
@@ -205,8 +196,7 @@ Public Class MarketingTests
             Assert.Contains("An enhanced email service reminder was sent to this client.", CStr(Scalar("SELECT TaskNotes FROM Tasks WHERE LinkID = @p0 AND TaskType = 2", C)))
             Ui(Sub() R.Dispose())
         Finally
-            Execute("UPDATE Control SET DBEnhancedEmails = 0, SiteID = ''")
-            Ui(Sub() GetControlVariables())
+            SetSiteSettings("DBEnhancedEmails", 0, "SiteID", "")
             IO.Directory.Delete(EE, True)
         End Try
     End Sub
@@ -232,8 +222,7 @@ Public Class MarketingTests
         Dim Tag = Guid.NewGuid.ToString("N")
         Dim C = ClientDue("Mkt30f", "9306", "0411300006", "")
         Execute("UPDATE Clients SET ReferBalance = 50 WHERE ClientID = @p0", C)
-        Execute("UPDATE Control SET SMS = 1")
-        Ui(Sub() GetControlVariables())
+        SetSiteSettings("SMS", 1)
         Try
             Ui(Sub() MainOption("Marketing"))
             Dim M = Opened(Of MarketingForm)()
@@ -256,14 +245,13 @@ Public Class MarketingTests
                    F.OKBut.PerformClick()
                End Sub)
             Assert.True(Seen.Last().Contains("1 SMS messages sent successfully."), String.Join(vbLf, Seen))
-            Assert.Single(Found("/var/lib/automation-stubs/sms/sent", Tag))
+            Assert.Single(Found(StubFolder("sms", "sent"), Tag))
             Dim RewardID = CInt(Scalar("SELECT RewardID FROM Rewards WHERE RewardTitle = 'Thanks 30'"))
             Assert.Equal(40D, CDec(Scalar("SELECT ReferAmount FROM Refers WHERE ClientID = @p0 AND RewardID = @p1", C, RewardID)))
             Assert.Equal(10D, CDec(Scalar("SELECT ReferBalance FROM Clients WHERE ClientID = @p0", C)))
             Ui(Sub() R.Dispose())
         Finally
-            Execute("UPDATE Control SET SMS = 0")
-            Ui(Sub() GetControlVariables())
+            SetSiteSettings("SMS", 0)
         End Try
     End Sub
 
@@ -415,10 +403,7 @@ Public Class MarketingTests
         Ui(Sub() MainOption("Site messages"))
         Dim PL = Opened(Of PicklistForm)()
         Assert.False(Ui(Function() PL.NewBut.Enabled))
-        Ui(Sub()
-               PL.HighlightRecord(ID, False)
-               PL.EditBut.PerformClick()
-           End Sub)
+        EditRecord(PL, ID)
         Dim F = Opened(Of SMDetailsForm)()
         Assert.Equal("Office closed jobs30", Ui(Function() F.SM.Text))
         Dim N = Seen.Count
@@ -450,7 +435,7 @@ Public Class MarketingTests
                End Function)
         WithSiteEmail(Sub() Ui(Sub() DisplayException(New Exception("Disk full jobs30 " & Tag), "while testing")))
         Assert.Equal("Error report sent.", Label)
-        Dim Mail = Found("/var/lib/automation-stubs/mail", Tag)
+        Dim Mail = Found(StubFolder("mail"), Tag)
         Assert.Single(Mail)
         Assert.Contains("To: support@vendor.example", Mail(0))
         Assert.Contains("Subject: V4 error report", Mail(0))

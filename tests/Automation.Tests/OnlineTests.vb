@@ -202,13 +202,10 @@ Public Class OnlineTests
 
     ''' <summary>A client with a vehicle and an open job; the client has this MyAutoConnect person. Returns the job's ID.</summary>
     Private Shared Function NewJob(Name As String, Rego As String, PersonID As Integer) As Integer
-        Execute("INSERT INTO Clients (ClientCompany, FullClientCompany, FirstName, PersonID) VALUES (@p0, @p0, 'Mia', @p1)", Name, PersonID)
-        Dim CID = CInt(Scalar("SELECT MAX(ClientID) FROM Clients WHERE ClientCompany = @p0", Name))
+        Dim CID = NewClient(Name, "FirstName", "Mia", "PersonID", PersonID)
         If PersonID <> 0 Then Execute("INSERT INTO myac_persons (clientid, personid) VALUES (@p0, @p1)", CID, PersonID)
-        Execute("INSERT INTO Vehicles (ClientID, Registration, Make, Model) VALUES (@p0, @p1, 'Mazda', '3')", CID, Rego)
-        Dim VID = CInt(Scalar("SELECT MAX(VehicleID) FROM Vehicles WHERE Registration = @p0", Rego))
-        Execute("INSERT INTO Jobs (ClientID, VehicleID, JobType) VALUES (@p0, @p1, 'Invoice')", CID, VID)
-        Return CInt(Scalar("SELECT MAX(JobID) FROM Jobs WHERE VehicleID = @p0", VID))
+        Dim VID = NewVehicle(CID, Rego, "Make", "Mazda", "Model", "3")
+        Return Add("Jobs", "ClientID", CID, "VehicleID", VID, "JobType", "Invoice")
     End Function
 
     ''' <summary>
@@ -375,8 +372,7 @@ Public Class OnlineTests
         Assert.Contains("Unable to obtain Vehicle Visuals catalog: error: no API key given", Seen.Last())
         Assert.Null(Opened(Of VVForm)())
         Try
-            Execute("UPDATE Control SET VVKey = 'key31'")
-            Ui(Sub() GetControlVariables())
+            SetSiteSettings("VVKey", "key31")
             Menu("Vehicle visuals animations")
             Dim V = Opened(Of VVForm)()
             Assert.NotNull(V)
@@ -404,8 +400,7 @@ Public Class OnlineTests
             Assert.Contains("APIKey: key31" & vbLf, Made)
             Ui(Sub() J.Close())
         Finally
-            Execute("UPDATE Control SET VVKey = ''")
-            Ui(Sub() GetControlVariables())
+            SetSiteSettings("VVKey", "")
         End Try
     End Sub
 

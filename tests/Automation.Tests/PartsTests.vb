@@ -383,10 +383,7 @@ Public Class PartsTests
            End Sub)
         Dim ID = CInt(Scalar("SELECT NCID FROM NCs WHERE NC = 'Workshop cleaning 25' AND Hidden = 0"))
         Assert.False(Ui(Function() W.Details.Visible))
-        Ui(Sub()
-               W.List.HighlightRecord(ID, False)
-               W.List.EditBut.PerformClick()
-           End Sub)
+        EditRecord(W.List, ID)
         Dim F = Opened(Of NCDetailsForm)()
         Assert.Equal("Workshop cleaning 25", Ui(Function() F.NC.Text))
         Ui(Sub()
@@ -501,14 +498,7 @@ Public Class PartsTests
 
     ''' <summary>Opens the part from the parts list as its user does: search, choose, Edit.</summary>
     Friend Shared Function OpenPart(ID As Integer, Optional Mode As String = "Parts") As PartDetailsForm
-        Ui(Sub() MainOption(Mode))
-        Dim PL = Opened(Of PicklistForm)()
-        Ui(Sub()
-               PL.HighlightRecord(ID, False)
-               PL.EditBut.PerformClick()
-               PL.Close()
-           End Sub)
-        Dim F = Opened(Of PartDetailsForm)()
+        Dim F = OpenFromList(Of PartDetailsForm)(Mode, ID)
         Assert.Equal(ID.ToString, Ui(Function() F.PartID.Text))
         Return F
     End Function
@@ -603,12 +593,7 @@ Public Class PartsTests
                PL.Close()
            End Sub)
         PickIn(F.SelectAccountBut, 9)
-        Ui(Sub() F.AddPartBut.PerformClick())
-        Dim Pick = Opened(Of PicklistForm)()
-        Ui(Sub()
-               Pick.HighlightRecord(Comp, True)
-               Pick.OKBut.PerformClick()
-           End Sub)
+        PickIn(F.AddPartBut, Comp)
         Assert.Contains(GridTexts(F.RebuildGrid), Function(t) t.Contains("COMP-J25"))
         Answer(Click("Yes"))
         Ui(Sub() F.CloseBut.PerformClick())

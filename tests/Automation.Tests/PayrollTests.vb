@@ -83,12 +83,12 @@ Public Class PayrollTests
         Dim Addr = "slip." & Guid.NewGuid.ToString("N").Substring(0, 8) & ".jobs29@example.com"
         Dim EID = NewEmployee("Slipper", 20, 25D, Addr)
         ' The site's own address, as set in the settings.
-        SiteEmail("office.jobs29@example.com")
+        SetSiteSettings("Email", "office.jobs29@example.com")
         Dim P = NewPay(EID, "01/08/24")
         Ui(Sub() P.EmailBut.PerformClick())
         Dim PID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE EmployeeID = @p0", EID))
         Assert.NotEqual(0, CInt(Scalar("SELECT SentDate FROM Payments WHERE PaymentID = @p0", PID)))
-        Dim Mail = IO.Directory.GetFiles("/var/lib/automation-stubs/mail", "*.eml").Select(Function(f) IO.File.ReadAllText(f)).FirstOrDefault(Function(t) t.Contains(Addr))
+        Dim Mail = Found(StubFolder("mail"), Addr).FirstOrDefault()
         Assert.NotNull(Mail)
         Assert.Contains("application/pdf", Mail)
         Ui(Sub() P.PrintBut.PerformClick())
@@ -258,13 +258,8 @@ Public Class PayrollTests
         Ui(Sub()
                RO.DateCombo.Text = "All dates"
                RO.EmployeesSelected.Checked = True
-               RO.SelectEmployeesBut.PerformClick()
            End Sub)
-        Dim PL = Opened(Of PicklistForm)()
-        Ui(Sub()
-               PL.HighlightRecord(EID, True)
-               PL.OKBut.PerformClick()
-           End Sub)
+        PickIn(RO.SelectEmployeesBut, EID)
         Return RO
     End Function
 
@@ -329,7 +324,7 @@ Public Class PayrollTests
                    B.Text = "1.5"
                    Return False
                End Function)
-        Ui(Sub() GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(P.HDTP, {EventArgs.Empty}))
+        DoubleClick(P.HDTP)
         Assert.Equal("1.500", Ui(Function() P.HDTP.Text))
         Assert.Equal(Drawing.Color.Red, Ui(Function() P.HDTP.ForeColor))
         Ui(Sub() P.OKBut.PerformClick())

@@ -43,7 +43,7 @@ Public Class PrintTests
     Private Shared Sub Data()
         If ClientID <> 0 Then Exit Sub
         ClientID = Add("Clients", "FirstName", "Pat", "ClientCompany", "Print34Co", "FullClientCompany", "Print34Co Pat", "Address", "4 Print St", "Suburb", "Printville", "State", "NSW", "PostCode", "2034")
-        VehicleID = Add("Vehicles", "ClientID", ClientID, "Registration", "PRN34", "Make", "Volvo", "Model", "XC60", "Year", "2010", "VINNumber", "vin34")
+        VehicleID = NewVehicle(ClientID, "PRN34", "Make", "Volvo", "Model", "XC60", "Year", "2010", "VINNumber", "vin34")
         ServiceID = Add("Services", "Service", "Print34 service", "Code", "PS34", "TaxCodeID", 1, "Price1", 100)
         PartID = Add("Parts", "Part", "Wiper34", "PartNumber", "W34", "PartType", "Inventory", "TaxCodeID", 1, "Cost", 20, "Price1", 50)
         TechID = Add("Employees", "EFirstName", "Ted", "ELastName", "PrintTech34", "IsTech", 1, "CostPerHour", 40, "DH", "Hours")

@@ -168,8 +168,7 @@ Public Class PurchasingTests
 
     <Fact>
     Public Sub PurchaseOrderIsPrintedAndEmailedToTheSupplier()
-        Execute("UPDATE Control SET Email = 'workshop@example.com', TradingName = 'Jobs26 Motors'")
-        Ui(Sub() GetControlVariables())
+        SetSiteSettings("Email", "workshop@example.com", "TradingName", "Jobs26 Motors")
         Dim Sup = NewSupplier("Mail Supplier", Ordering)
         Execute("UPDATE Suppliers SET Email = 'po-jobs26@example.com' WHERE SupplierID = @p0", Sup)
         Dim POID = SaveNew("Create purchase order", Sup, "MAIL-26", NewPart("MAILPART", Cost:=12D, Price:=12D, Part:="MAILPART", Units:=""))
@@ -180,7 +179,7 @@ Public Class PurchasingTests
         Ui(Sub() F.EmailBut.PerformClick())
         Pump()
         Assert.Contains("Purchase order emailed successfully. | Automation", Seen)
-        Dim Mail = IO.Directory.GetFiles("/var/lib/automation-stubs/mail").Select(Function(m) IO.File.ReadAllText(m)).FirstOrDefault(Function(t) t.Contains("po-jobs26@example.com") AndAlso t.Contains("MAIL-26"))
+        Dim Mail = Found(StubFolder("mail"), "po-jobs26@example.com").FirstOrDefault(Function(t) t.Contains("MAIL-26"))
         Assert.True(Mail IsNot Nothing, Why())
         Assert.Contains("application/pdf", Mail)
         Assert.Equal(1, CInt(Scalar("SELECT Sent FROM POs WHERE POID = @p0", POID)))
@@ -357,8 +356,7 @@ Public Class PurchasingTests
         IO.File.WriteAllLines(Statement, {"Payables Supplier Statement,,", ",Statement," & Date.Today.ToString("dd/MM/yyyy") & ",,,,",
                                           "77001," & Date.Today.ToString("dd/MM/yyyy") & ",SUP,0002626,MEM26,CAP26-1,27.50",
                                           "77002," & Date.Today.ToString("dd/MM/yyyy") & ",SUP,0009999,OTHER,X1,10.00"})
-        Execute("UPDATE Control SET CapSupplierID = @p0", Cap)
-        Ui(Sub() GetControlVariables())
+        SetSiteSettings("CapSupplierID", Cap)
         Try
             Ui(Sub() DoCapricorn(Statement))
             Dim C = Opened(Of CapForm)()
@@ -379,8 +377,7 @@ Public Class PurchasingTests
             Assert.Equal(27.5D, CDec(Scalar("SELECT Paid FROM POs WHERE POID = @p0", Bill)))
             Ui(Sub() C.Close())
         Finally
-            Execute("UPDATE Control SET CapSupplierID = 0")
-            Ui(Sub() GetControlVariables())
+            SetSiteSettings("CapSupplierID", 0)
         End Try
     End Sub
 

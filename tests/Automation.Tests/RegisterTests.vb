@@ -145,19 +145,11 @@ Public Class RegisterTests
 
     <Fact>
     Public Sub ServiceReminderIsAddedFromTheVehicleAndSetsItsNextServiceDue()
-        Dim C = Add("Clients", "ClientCompany", "Reminded32", "FullClientCompany", "Reminded32")
-        Dim V = Add("Vehicles", "ClientID", C, "Registration", "SR32", "Make", "Toyota", "Model", "Corolla", "Odometer", 45000)
+        Dim C = NewClient("Reminded32")
+        Dim V = NewVehicle(C, "SR32", "Make", "Toyota", "Model", "Corolla", "Odometer", 45000)
         Dim S = Add("Services", "Service", "Major service 32", "Code", "MS32")
         ' The vehicle, from the vehicles list as its user opens it.
-        Ui(Sub() MainOption("Vehicles"))
-        Dim PL = Opened(Of PicklistForm)()
-        Ui(Sub()
-               PL.SearchText.Text = "SR32"
-               PL.HighlightRecord(V, False)
-               PL.EditBut.PerformClick()
-               PL.Close()
-           End Sub)
-        Dim F = Opened(Of VehicleDetailsForm)()
+        Dim F = OpenFromList(Of VehicleDetailsForm)("Vehicles", V, "SR32")
         Ui(Sub()
                F.VehicleTab.SelectedTab = F.ServicingTab
                F.ServiceRemindersBut.PerformClick()
@@ -165,12 +157,7 @@ Public Class RegisterTests
         Dim SRs = Opened(Of ServiceRemindersForm)()
         Assert.True(SRs IsNot Nothing, SeenText())
         ' Add: the service is chosen and its reminder proposed 10000 km and 6 months on.
-        Ui(Sub() SRs.AddSRBut.PerformClick())
-        Dim Services = Opened(Of PicklistForm)()
-        Ui(Sub()
-               Services.HighlightRecord(S, True)
-               Services.OKBut.PerformClick()
-           End Sub)
+        PickIn(SRs.AddSRBut, S)
         Dim SR = Opened(Of ServiceReminderForm)()
         Assert.True(SR IsNot Nothing, SeenText())
         Dim Due = Date.Today.AddMonths(6)

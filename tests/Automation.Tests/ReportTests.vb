@@ -20,9 +20,9 @@ Public Class ReportTests
         CatID = Add("Categories", "Category", "Cat33", "FullCategory", "Cat33")
         TaxID = Add("TaxCodes", "TaxCode", "T33", "Description", "Tax 33", "Rate", 0.1, "AccountID", Acc_TPG)
         ClientID = Add("Clients", "FirstName", "Zoe", "ClientCompany", "Rpt33Co", "FullClientCompany", "Rpt33Co Zoe", "PaymentTerms", "30 days")
-        VehicleID = Add("Vehicles", "ClientID", ClientID, "Registration", "RPT33", "Make", "Holden", "Model", "Astra")
+        VehicleID = NewVehicle(ClientID, "RPT33", "Make", "Holden", "Model", "Astra")
         SourceID = Add("Sources", "Source", "Src33")
-        SupplierID = Add("Suppliers", "Supplier", "Sup33", "FullSupplier", "Sup33")
+        SupplierID = NewSupplier("Sup33")
         PromotionID = Add("Promotions", "Promotion", "Promo33", "Code", "PR33")
         ServiceID = Add("Services", "Service", "Svc33 tune", "Code", "S33", "AccountID", Acc_Labour, "TaxCodeID", TaxID, "CategoryID", CatID, "Price1", 100)
         PartID = Add("Parts", "Part", "Filter33", "PartNumber", "P33", "PartType", "Inventory", "AccountID", Acc_Parts, "COGSAccountID", Acc_COGS, "TaxCodeID", TaxID, "CategoryID", CatID,
@@ -324,7 +324,7 @@ Public Class ReportTests
     Public Sub PurchasesByAllocationShowTheJobAPartWasBoughtFor()
         ' A part bought on a bill for a job of its own (its own client, supplier, service and part).
         Data()
-        Dim S = Add("Suppliers", "Supplier", "SupAlloc33", "FullSupplier", "SupAlloc33")
+        Dim S = NewSupplier("SupAlloc33")
         Dim P = Add("Parts", "Part", "PartAlloc33", "PartNumber", "PA33", "PartType", "Catalog", "TaxCodeID", TaxID)
         Dim Sv = Add("Services", "Service", "SvcAlloc33", "Code", "SA33")
         Dim J = Add("Jobs", "ClientID", Add("Clients", "ClientCompany", "CliAlloc33"), "JobType", "Charge", "OpenedDate", Day + 10, "ClosedDate", Day + 10, "JobTotalInc", 33)
@@ -492,7 +492,7 @@ Public Class ReportTests
 
     <Fact>
     Public Sub TaxRemittanceShowsThePaymentAndItsTaxAccount()
-        Dim P = Add("Payments", "POID", -2, "SupplierID", Add("Suppliers", "Supplier", "ATO33", "FullSupplier", "ATO33"), "AccountID", Acc_COH, "PaymentDate", Day, "PaymentAmount", 20, "MediaTypeID", 1, "Record", "Rem33")
+        Dim P = Add("Payments", "POID", -2, "SupplierID", NewSupplier("ATO33"), "AccountID", Acc_COH, "PaymentDate", Day, "PaymentAmount", 20, "MediaTypeID", 1, "Record", "Rem33")
         Add("PayAlloc", "PaymentID", P, "AccountID", Acc_TPG, "Amount", 20)
         Assert.True(Ui(Function() TransactionBillPayment(P)))
         Dim DT = ReportShows("Tax remittance", "110_TaxRemittance", "Rem33", March)

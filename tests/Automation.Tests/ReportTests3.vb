@@ -46,8 +46,8 @@ Public Class ReportTests3
         Scalar("SELECT 1") ' the program is started, so its account IDs (Acc_...) are set
         TaxID = Add("TaxCodes", "TaxCode", "T34", "Description", "Tax 34", "Rate", 0.1, "AccountID", Acc_TPG)
         ClientID = Add("Clients", "FirstName", "Lee", "ClientCompany", "Gl34Co", "FullClientCompany", "Gl34Co Lee")
-        VehicleID = Add("Vehicles", "ClientID", ClientID, "Registration", "GL34", "Make", "Ford", "Model", "Falcon")
-        SupplierID = Add("Suppliers", "Supplier", "Sup34", "FullSupplier", "Sup34")
+        VehicleID = NewVehicle(ClientID, "GL34", "Make", "Ford", "Model", "Falcon")
+        SupplierID = NewSupplier("Sup34")
         ServiceID = Add("Services", "Service", "Svc34 service", "Code", "S34", "AccountID", Acc_Labour, "TaxCodeID", TaxID, "Price1", 200)
         PartID = Add("Parts", "Part", "Pad34", "PartNumber", "P34", "PartType", "Inventory", "AccountID", Acc_Parts, "COGSAccountID", Acc_COGS, "TaxCodeID", TaxID, "Quantity", 5, "TotalValue", 200, "Cost", 40, "Price1", 100)
         JobID = Add("Jobs", "ClientID", ClientID, "VehicleID", VehicleID, "JobType", "Charge", "OpenedDate", Day, "ClosedDate", Day, "JobTotalEx", 300, "JobTaxAmt", 30, "JobTotalInc", 330)
@@ -591,7 +591,7 @@ Public Class ReportTests3
     Public Sub ServicesDueListTheUnansweredRemindersAndRegoChecks()
         Ledger()
         Add("ServiceReminders", "ClientID", ClientID, "VehicleID", VehicleID, "ServiceID", ServiceID, "DateOn", 20120220, "OdoOn", 50000)
-        Dim V = Add("Vehicles", "ClientID", ClientID, "Registration", "RC34", "Make", "Kia", "Model", "Rio", "RegoCheckDate", 20120221)
+        Dim V = NewVehicle(ClientID, "RC34", "Make", "Kia", "Model", "Rio", "RegoCheckDate", 20120221)
         Dim DT = ReportShows("Services due/no response", "42_ServicesDue", "Svc34 service", February)
         Assert.Equal(50000, CInt(Row(DT, "DueService", "Svc34 service")("DueKms")))
         Assert.Equal("21/02/12", CStr(Row(DT, "Rego", "RC34")("DueDate")))
@@ -629,7 +629,7 @@ Public Class ReportTests3
     <Fact>
     Public Sub LoyaltyReportAndStatementShowThePointsEarnedAndRedeemed()
         Dim C = Add("Clients", "FirstName", "Lou", "ClientCompany", "Loyal34", "LoyaltyStarted", 20120201)
-        Dim V = Add("Vehicles", "ClientID", C, "Registration", "LOY34", "Make", "Mazda", "Model", "2")
+        Dim V = NewVehicle(C, "LOY34", "Make", "Mazda", "Model", "2")
         Dim S = Add("Services", "Service", "Loyal34 service")
         Dim J = Add("Jobs", "ClientID", C, "VehicleID", V, "JobType", "Charge", "OpenedDate", Day, "ClosedDate", Day)
         Add("JobItems", "JobID", J, "ServiceID", S, "Points", 30, "TotalInc", 300, "Sequence", 1)
@@ -648,8 +648,8 @@ Public Class ReportTests3
     Public Sub RSAClientListSplitsCurrentAndExpiredCover()
         Dim C = Add("Clients", "FirstName", "Rae", "ClientCompany", "Rsa34")
         Dim Today = CInt(Now.ToString("yyyyMMdd"))
-        Add("Vehicles", "ClientID", C, "Registration", "RSAC34", "RSANumber", "N-CUR34", "RSAFromDate", 20120101, "RSAToDate", Today + 10000)
-        Add("Vehicles", "ClientID", C, "Registration", "RSAX34", "RSANumber", "N-EXP34", "RSAFromDate", 20110101, "RSAToDate", 20120101)
+        NewVehicle(C, "RSAC34", "RSANumber", "N-CUR34", "RSAFromDate", 20120101, "RSAToDate", Today + 10000)
+        NewVehicle(C, "RSAX34", "RSANumber", "N-EXP34", "RSAFromDate", 20110101, "RSAToDate", 20120101)
         Dim Cur = ReportShows("RSA client list", "48_RSA", "N-CUR34", Sub(RO)
                                                                          RO.RSACurrent.Checked = True
                                                                          RO.RSAExpired.Checked = False
@@ -692,7 +692,7 @@ Public Class ReportTests3
         Assert.Null(RunReport("MyAutoConnect comms report"))
         Assert.Contains("You do not have MyAutoConnect enabled.", String.Join(vbLf, Seen.Skip(N)))
         Dim C = Add("Clients", "FirstName", "Max", "ClientCompany", "MyAC34", "PersonID", 3434)
-        Dim V = Add("Vehicles", "ClientID", C, "Registration", "MAC34", "Make", "Audi", "Model", "A3")
+        Dim V = NewVehicle(C, "MAC34", "Make", "Audi", "Model", "A3")
         Dim M = Add("myac_comms", "commtype", 9, "toid", 3434, "vehicleid", V, "sent", New Date(2012, 2, 15, 10, 0, 0), "read", 1)
         Add("myac_commitems", "commid", M, "itemname", "title", "itemvalue", "Ready34")
         ' Behind the HaveModule4 gate: the criteria window as the report opens it (its OK goes back
@@ -926,7 +926,7 @@ Public Class ReportTests3
         Pump()
         Assert.Contains("Fleet Management Module has not been unlocked.", String.Join(vbLf, Seen.Skip(N)))
         Dim C = Add("Clients", "FirstName", "Flo", "ClientCompany", "Fleet34Co")
-        Dim V = Add("Vehicles", "ClientID", C, "Registration", "FLT34", "Make", "Isuzu", "Model", "D-Max", "Fleet", 1, "Odometer", 20000, "FleetStartOdo", 10000)
+        Dim V = NewVehicle(C, "FLT34", "Make", "Isuzu", "Model", "D-Max", "Fleet", 1, "Odometer", 20000, "FleetStartOdo", 10000)
         Dim S = Add("Services", "Service", "20,000 km service 34")
         Add("ServiceSchedules", "VehicleID", V, "ServiceID", S, "ServiceOdo", 20000)
         ' Behind the gate: the fleet window's own report button.

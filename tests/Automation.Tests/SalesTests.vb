@@ -11,7 +11,7 @@ Public Class SalesTests
 
     ''' <summary>A client with a closed invoice of 110 posted to the ledger; returns (client, job).</summary>
     Private Shared Function ClientOwing(Name As String) As (Client As Integer, Job As Integer)
-        Dim C = Add("Clients", "ClientCompany", Name, "FullClientCompany", Name, "Email", LCase(Name) & "@jobs27.example")
+        Dim C = NewClient(Name, "Email", LCase(Name) & "@jobs27.example")
         Dim J = Add("Jobs", "ClientID", C, "JobType", "Charge", "OpenedDate", Today, "ClosedDate", Today, "JobTotalEx", 100, "JobTaxAmt", 10, "JobTotalInc", 110)
         Dim T = Add("TaxCodes", "TaxCode", Left(Name, 6), "Description", Name & " tax", "Rate", 0.1, "AccountID", Acc_TPG)
         Dim S = Add("Services", "Service", Name & " service", "AccountID", Acc_Labour, "TaxCodeID", T, "Price1", 100)
@@ -217,12 +217,8 @@ Public Class SalesTests
                D.PayGrid.Cells(r, 1).Value = True
                D.ChooseAccountBut.PerformClick()
            End Sub)
-        Dim PL = Opened(Of PicklistForm)()
-        Ui(Sub()
-               PL.HighlightRecord(Bank, False)
-               PL.OKBut.PerformClick()
-               D.OKBut.PerformClick()
-           End Sub)
+        Pick(Bank)
+        Ui(Sub() D.OKBut.PerformClick())
         Assert.True(CInt(Scalar("SELECT DepositID FROM Payments WHERE PaymentID = @p0", P)) > 0, String.Join(vbLf, Seen))
         Assert.Contains(PayRows(L), Function(r) r.Contains("Bank27") AndAlso r.Contains("Cash On Hand"))
         Ui(Sub() L.Close())
@@ -233,11 +229,7 @@ Public Class SalesTests
         Ui(Sub() MainOption("Create statements"))
         Dim DC = Opened(Of DoubleChoiceForm)()
         Ui(Sub() DC.Button2.PerformClick())
-        Dim PL = Opened(Of PicklistForm)()
-        Ui(Sub()
-               PL.HighlightRecord(ClientID, True)
-               PL.OKBut.PerformClick()
-           End Sub)
+        Pick(ClientID)
         Dim E = Opened(Of ESRForm)()
         Assert.NotNull(E)
         Return E
@@ -273,7 +265,7 @@ Public Class SalesTests
         Dim Name = "Mailed27x" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim X = ClientOwing(Name)
         Dim SiteMail = CStr(Scalar("SELECT Email FROM Control"))
-        SiteEmail("office@jobs27.example")
+        SetSiteSettings("Email", "office@jobs27.example")
         Try
             Dim E = SelectiveStatements(X.Client)
             Dim N = Seen.Count
@@ -281,11 +273,11 @@ Public Class SalesTests
             Ui(Sub() E.EmailBut.PerformClick())
             Assert.Contains("1 statements successfully emailed.", String.Join(vbLf, Seen.Skip(N)))
             Assert.False(Ui(Function() E.Visible))
-            Dim Mail = IO.Directory.GetFiles("/var/lib/automation-stubs/mail").Select(Function(f) IO.File.ReadAllText(f)).Where(Function(t) t.Contains(LCase(Name) & "@jobs27.example")).ToList()
+            Dim Mail = Found(StubFolder("mail"), LCase(Name) & "@jobs27.example")
             Assert.Single(Mail)
             Assert.Contains("filename=""Statement for " & Name & ".pdf""", Mail(0))
         Finally
-            SiteEmail(SiteMail)
+            SetSiteSettings("Email", SiteMail)
         End Try
     End Sub
 
@@ -293,7 +285,7 @@ Public Class SalesTests
     Public Sub AccountKeepingFeesAreChargedToTheirClients()
         ' The fee line takes tax code 1 (GST), whose account the user sets in Tax codes.
         Execute("UPDATE TaxCodes SET AccountID = @p0 WHERE TaxCodeID = 1 AND AccountID = 0", Acc_TPG)
-        Dim C = Add("Clients", "ClientCompany", "Keeper27", "FullClientCompany", "Keeper27", "AKF", 1)
+        Dim C = NewClient("Keeper27", "AKF", 1)
         Ui(Sub() MainOption("Process account keeping fees"))
         Dim F = Opened(Of AKFForm)()
         Assert.NotNull(F)
@@ -317,7 +309,7 @@ Public Class SalesTests
 
     <Fact>
     Public Sub ClientsTickedInTheExportListAreMarkedForExport()
-        Dim C = Add("Clients", "ClientCompany", "Exporter27", "FullClientCompany", "Exporter27", "Email", "exporter27@jobs27.example")
+        Dim C = NewClient("Exporter27", "Email", "exporter27@jobs27.example")
         Ui(Sub() MainOption("Clients to export"))
         Dim F = Opened(Of EmailExportForm)()
         Dim Row = Ui(Function() Enumerable.Range(0, F.ClientGrid.Rows.Count).First(Function(i) CInt(F.ClientGrid.CellValues(i, 0)) = C))

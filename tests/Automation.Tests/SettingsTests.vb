@@ -73,8 +73,7 @@ Public Class SettingsTests
             Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Payments WHERE PaymentAmount = 21.21")))
             Ui(Sub() T.Close())
         Finally
-            Execute("UPDATE Control SET LockDate = 0")
-            Ui(Sub() GetControlVariables())
+            SetSiteSettings("LockDate", 0)
         End Try
     End Sub
 
@@ -204,8 +203,7 @@ Public Class SettingsTests
             Assert.Equal(1, CInt(Scalar("SELECT SMSAlpha FROM Control")))
         Finally
             File.Delete(Pending)
-            Execute("UPDATE Control SET SMS = 0, SMSAlpha = 0, SiteID = ''")
-            Ui(Sub() GetControlVariables())
+            SetSiteSettings("SMS", 0, "SMSAlpha", 0, "SiteID", "")
         End Try
     End Sub
 

@@ -22,10 +22,7 @@ Public Class SupplierTests
         Assert.Contains(GridTexts(PL.TheGrid), Function(t) t.Contains("Brakes26 Wholesale"))
 
         ' History: the purchasing list of this supplier's bills.
-        Ui(Sub()
-               PL.HighlightRecord(CInt(ID), False)
-               PL.EditBut.PerformClick()
-           End Sub)
+        EditRecord(PL, CInt(ID))
         F = Opened(Of SupplierDetailsForm)()
         Ui(Sub() F.HistBut.PerformClick())
         Dim L = Opened(Of POListForm)()
@@ -101,10 +98,8 @@ Public Class SupplierTests
 
     <Fact>
     Public Sub LookupPlacesTheAddressAndMapsHandsItToTheBrowser()
-        Dim Dir = "/var/lib/automation-stubs/addressify"
-        IO.Directory.CreateDirectory(Dir)
         Dim Line = "26 Jobstwentysix Rd, SIXVILLE VIC 3026"
-        If Not IO.File.Exists(Dir & "/addresses.txt") OrElse Not IO.File.ReadAllLines(Dir & "/addresses.txt").Contains(Line) Then IO.File.AppendAllText(Dir & "/addresses.txt", Line & vbLf)
+        KnownAddress(Line)
         Dim ID = NewSupplier("Located26", "Code", "S26", "Terms", "30 days")
         Ui(Sub() DoSupplierDetails(ID))
         Dim F = Opened(Of SupplierDetailsForm)()
@@ -114,10 +109,8 @@ Public Class SupplierTests
            End Sub)
         Dim LB = Ui(Function() AllControls(F).OfType(Of ListBox).Single())
         Assert.Equal({Line}, Ui(Function() LB.Items.Cast(Of String).ToArray()))
-        Ui(Sub()
-               LB.SelectedIndex = 0
-               GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(LB, {EventArgs.Empty})
-           End Sub)
+        Ui(Sub() LB.SelectedIndex = 0)
+        DoubleClick(LB)
         Assert.Equal({"26 Jobstwentysix Rd", "SIXVILLE", "VIC", "3026"}, Ui(Function() {F.Address.Text, F.Suburb.Text, F.State.Text, F.PostCode.Text}))
 
         ' No browser here: the launcher's failure is shown with the URL that the code handed to it.

@@ -42,9 +42,17 @@ Friend Module TestData
         Return CDec(Scalar("SELECT CurrentBalance FROM Accounts WHERE AccountID = @p0", AccountID))
     End Function
 
-    ''' <summary>The site's own email address, as site settings save it, without which nothing is emailed ("" clears it).</summary>
-    Public Sub SiteEmail(Email As String)
-        Execute("UPDATE Control SET Email = @p0", Email)
+    ''' <summary>Sets these site settings (columns of Control: column, value, ...), as site settings save them, and has the program read them again.</summary>
+    Public Sub SetSiteSettings(ParamArray CV() As Object)
+        Execute("UPDATE Control SET " & String.Join(", ", Enumerable.Range(0, CV.Length \ 2).Select(Function(i) CStr(CV(2 * i)) & " = @p" & i)), Enumerable.Range(0, CV.Length \ 2).Select(Function(i) CV(2 * i + 1)).ToArray())
         Ui(Sub() GetControlVariables())
+    End Sub
+
+    ''' <summary>
+    ''' Puts this address in the address service stand-in's book, once.
+    ''' </summary>
+    Public Sub KnownAddress(Line As String)
+        Dim Book = IO.Path.Combine(StubFolder("addressify"), "addresses.txt")
+        If Not IO.File.Exists(Book) OrElse Not IO.File.ReadAllLines(Book).Contains(Line) Then IO.File.AppendAllText(Book, Line & vbLf)
     End Sub
 End Module

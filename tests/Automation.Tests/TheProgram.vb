@@ -345,6 +345,24 @@ Friend Module UserActions
         Pick(IDs)
     End Sub
 
+    ''' <summary>In the list, chooses the record with this ID and clicks Edit.</summary>
+    Public Sub EditRecord(PL As PicklistForm, ID As Integer)
+        Ui(Sub()
+               PL.HighlightRecord(ID, False)
+               PL.EditBut.PerformClick()
+           End Sub)
+    End Sub
+
+    ''' <summary>Opens the record from the list of this main menu item as its user does: search (when given), choose, Edit; the list is closed.</summary>
+    Public Function OpenFromList(Of T As Form)(Item As String, ID As Integer, Optional Search As String = Nothing) As T
+        Ui(Sub() MainOption(Item))
+        Dim PL = Opened(Of PicklistForm)()
+        If Search IsNot Nothing Then Ui(Sub() PL.SearchText.Text = Search)
+        EditRecord(PL, ID)
+        Ui(Sub() PL.Close())
+        Return Opened(Of T)()
+    End Function
+
     ''' <summary>Opens the list of this main menu item and clicks its New button.</summary>
     Public Function NewFromList(Of T As Form)(Item As String) As (List As PicklistForm, Details As T)
         Ui(Sub() MainOption(Item))
@@ -376,6 +394,11 @@ Friend Module UserActions
                If CB IsNot Nothing AndAlso CB.DropDownStyle = ComboBoxStyle.DropDownList Then CB.SelectedIndex = CB.Items.IndexOf(Text) Else Ed.Text = Text
                G.CommitEditCurCell()
            End Sub)
+    End Sub
+
+    ''' <summary>Double-clicks a control (e.g. takes the chosen item of a list box).</summary>
+    Public Sub DoubleClick(C As Control)
+        Ui(Sub() GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(C, {EventArgs.Empty}))
     End Sub
 
     ''' <summary>An answer for the program's input box: types this text and clicks OK.</summary>
@@ -439,6 +462,11 @@ Friend Module WhatIsShown
     ''' <summary>The text of every cell of a grid, row by row ("|" between cells).</summary>
     Public Function GridTexts(G As TenTec.Windows.iGridLib.iGrid) As List(Of String)
         Return Ui(Function() Enumerable.Range(0, G.Rows.Count).Select(Function(r) String.Join("|", Enumerable.Range(0, G.Cols.Count).Select(Function(c) Convert.ToString(G.CellValues(r, c))))).ToList())
+    End Function
+
+    ''' <summary>The text of the files in this stand-in folder that contain Text.</summary>
+    Public Function Found(Folder As String, Text As String) As List(Of String)
+        Return IO.Directory.GetFiles(Folder).Select(Function(f) IO.File.ReadAllText(f)).Where(Function(t) t.Contains(Text)).ToList()
     End Function
 
     ''' <summary>The IDs of the rows that the list shows (column 0 holds the record ID).</summary>

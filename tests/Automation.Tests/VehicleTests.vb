@@ -19,15 +19,7 @@ Public Class VehicleTests
 
     ''' <summary>Opens the vehicle from the vehicles list as its user does: search, choose, Edit.</summary>
     Private Function OpenVehicle(VID As Integer) As VehicleDetailsForm
-        Ui(Sub() MainOption("Vehicles"))
-        Dim PL = Opened(Of PicklistForm)()
-        Ui(Sub()
-               PL.SearchText.Text = CStr(Scalar("SELECT Registration FROM Vehicles WHERE VehicleID = @p0", VID))
-               PL.HighlightRecord(VID, False)
-               PL.EditBut.PerformClick()
-               PL.Close()
-           End Sub)
-        Dim F = Opened(Of VehicleDetailsForm)()
+        Dim F = OpenFromList(Of VehicleDetailsForm)("Vehicles", VID, CStr(Scalar("SELECT Registration FROM Vehicles WHERE VehicleID = @p0", VID)))
         Assert.Equal(VID.ToString, Ui(Function() F.VehicleID.Text))
         Return F
     End Function
@@ -104,12 +96,8 @@ Public Class VehicleTests
         Ui(Sub() F.TransHistBut.PerformClick())
         Dim H = Opened(Of HistTransForm)()
         Ui(Sub() H.SelectClientBut.PerformClick())
-        Dim PL = Opened(Of PicklistForm)()
-        Ui(Sub()
-               PL.SearchText.Text = "Newowner22"
-               PL.HighlightRecord(NewCID, False)
-               PL.OKBut.PerformClick()
-           End Sub)
+        Ui(Sub() Opened(Of PicklistForm)().SearchText.Text = "Newowner22")
+        Pick(NewCID)
         Assert.Equal(NewCID.ToString, Ui(Function() H.ClientID.Text))
         Answer(Click("Yes"))
         Ui(Sub() H.OKBut.PerformClick())
@@ -141,7 +129,7 @@ Public Class VehicleTests
                    CType(M, MyInputForm).TheInputBox.Text = "2222"
                    Return False
                End Function)
-        Ui(Sub() GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(J.VehicleSecondLine, {EventArgs.Empty}))
+        DoubleClick(J.VehicleSecondLine)
         Assert.Equal(2222, CInt(Scalar("SELECT Odometer FROM Vehicles WHERE VehicleID = @p0", VID)))
         Assert.Equal(2222, CInt(Scalar("SELECT VehicleOdo FROM Jobs WHERE JobID = @p0", JobID)))
         Assert.Equal("2222", Ui(Function() F.Odometer.Text))
@@ -187,8 +175,7 @@ Public Class VehicleTests
     <Fact>
     Public Sub ADriverSMSReachesTheGatewayAndIsLogged()
         Dim VID = OwnedVehicle("JOB22I", "Driver", "Sam Driver", "DriverContact", "0412 222 022")
-        Execute("UPDATE Control SET SMS = True")
-        Ui(Sub() GetControlVariables())
+        SetSiteSettings("SMS", True)
         Try
             Dim F = OpenVehicle(VID)
             Ui(Sub()
@@ -203,12 +190,11 @@ Public Class VehicleTests
                    S.OKBut.PerformClick()
                End Sub)
             Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM SMSLog WHERE VehicleID = @p0 AND Mobile = '0412222022' AND Message = @p1", VID, Text)))
-            Assert.Single(IO.Directory.GetFiles("/var/lib/automation-stubs/sms/sent"), Function(p) IO.File.ReadAllText(p).Contains(Text))
+            Assert.Single(Found(StubFolder("sms", "sent"), Text))
             Assert.Contains(GridTexts(F.DriverSMSGrid), Function(t) t.EndsWith(Text))
             Ui(Sub() F.Close())
         Finally
-            Execute("UPDATE Control SET SMS = False")
-            Ui(Sub() GetControlVariables())
+            SetSiteSettings("SMS", False)
         End Try
     End Sub
 
