@@ -26,24 +26,14 @@ Public Class BackgroundCheckTests
     ''' <summary>Runs the code with Control.SiteID and the INI settings given (section, key, value, ...), then puts them back.</summary>
     Private Shared Sub WithSettings(Site As String, Ini As String(), A As Action)
         Dim WasSite = Scalar("SELECT SiteID FROM Control")
-        Dim Was = Enumerable.Range(0, Ini.Length \ 3).Select(Function(i) Ui(Function() GetIniVal(Ini(3 * i), Ini(3 * i + 1)))).ToList()
+        Dim Was = Enumerable.Range(0, Ini.Length \ 3).SelectMany(Function(i) {Ini(3 * i), Ini(3 * i + 1), Ui(Function() GetIniVal(Ini(3 * i), Ini(3 * i + 1)))}).ToArray()
         Execute("UPDATE Control SET SiteID = @p0", Site)
-        Ui(Sub()
-               For i = 0 To Ini.Length \ 3 - 1
-                   SetIniVal(Ini(3 * i), Ini(3 * i + 1), Ini(3 * i + 2))
-               Next
-               GetControlVariables()
-           End Sub)
+        SetIniSettings(Ini)
         Try
             A()
         Finally
             Execute("UPDATE Control SET SiteID = @p0", WasSite)
-            Ui(Sub()
-                   For i = 0 To Ini.Length \ 3 - 1
-                       SetIniVal(Ini(3 * i), Ini(3 * i + 1), Was(i))
-                   Next
-                   GetControlVariables()
-               End Sub)
+            SetIniSettings(Was)
         End Try
     End Sub
 
@@ -364,10 +354,7 @@ Public Class BackgroundCheckTests
         File.WriteAllText(Path.Combine(Dir, "N32-7.txt"), "Type: C" & vbLf & "Date: " & Date.Today.ToString("yyyy-MM-dd") & vbLf & vbLf & "RET32-1" & vbTab & "Returned core" & vbTab & "1" & vbTab & "40.00" & vbTab & "0" & vbLf)
         Dim Was = {Scalar("SELECT DBCID FROM Control"), Scalar("SELECT CLN FROM Control"), Scalar("SELECT COVSupplierID FROM Control"), Ui(Function() GetIniVal("CID", "CID"))}
         Execute("UPDATE Control SET DBCID = 1, CLN = @p0, COVSupplierID = @p1", Gln, Sup)
-        Ui(Sub()
-               SetIniVal("CID", "CID", "1")
-               GetControlVariables()
-           End Sub)
+        SetIniSettings("CID", "CID", "1")
         Try
             Dim N = Seen.Count
             RunCheck("Invoice retrieval")
@@ -377,10 +364,7 @@ Public Class BackgroundCheckTests
             Assert.True(File.Exists(Path.Combine(Dir, "got", "N32-7.txt")))
         Finally
             Execute("UPDATE Control SET DBCID = @p0, CLN = @p1, COVSupplierID = @p2", Was(0), Was(1), Was(2))
-            Ui(Sub()
-                   SetIniVal("CID", "CID", CStr(Was(3)))
-                   GetControlVariables()
-               End Sub)
+            SetIniSettings("CID", "CID", CStr(Was(3)))
         End Try
     End Sub
 

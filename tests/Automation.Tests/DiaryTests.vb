@@ -397,10 +397,7 @@ Public Class DiaryTests
             "FirstName: Rita", "Mobile: 0411000023", "Registration: RB" & Id, "Make: Mazda", "Model: 3", "Service: Remote requested service",
             "WorkDone: Brakes squeal", "StartDate: " & Day.ToString("yyyy-MM-dd"), "StartTime: 09:00", "EndDate: " & Day.ToString("yyyy-MM-dd"), "EndTime: 11:00"}) & vbLf)
         Execute("UPDATE Control SET SiteID = @p0", Site)
-        Ui(Sub()
-               SetIniVal("Remote", "Bookings", "1")
-               GetControlVariables()
-           End Sub)
+        SetIniSettings("Remote", "Bookings", "1")
         Try
             CheckDue("Remote bookings")
             Assert.True(PumpUntil(Function() Application.OpenForms.OfType(Of RemoteBookingForm).Any()), SeenText())
@@ -423,10 +420,7 @@ Public Class DiaryTests
             Assert.Equal("Remoteson", CStr(Scalar("SELECT ClientCompany FROM Clients JOIN Jobs ON Jobs.ClientID = Clients.ClientID WHERE JobID = @p0", jid)))
             Assert.Contains("Status: Accepted", IO.File.ReadAllText(IO.Path.Combine(Folder, Id & ".txt")))
         Finally
-            Ui(Sub()
-                   SetIniVal("Remote", "Bookings", "0")
-                   GetControlVariables()
-               End Sub)
+            SetIniSettings("Remote", "Bookings", "0")
             Execute("UPDATE Control SET SiteID = ''")
             IO.File.Delete(IO.Path.Combine(Folder, Id & ".txt"))
         End Try

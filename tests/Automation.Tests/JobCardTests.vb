@@ -41,13 +41,20 @@ Public Class JobCardTests
         Return PdfText(Pdf)
     End Function
 
+    ''' <summary>A new job card from this main menu item, its client (and vehicle) picked as its user picks them.</summary>
+    Friend Shared Function NewJobCard(MenuOption As String, ParamArray Picks() As Integer) As JobCardForm
+        Ui(Sub() MainOption(MenuOption))
+        For Each ID In Picks
+            Pick(ID)
+        Next
+        Return Opened(Of JobCardForm)()
+    End Function
+
     ''' <summary>A new cash sale with this part on it, saved; its job card.</summary>
     Friend Shared Function CashSaleWith(PartID As Integer) As JobCardForm
-        Ui(Sub() MainOption("Cash sale"))
-        Dim J = Opened(Of JobCardForm)()
+        Dim J = NewJobCard("Cash sale")
         Assert.True(J IsNot Nothing, String.Join(vbLf, Seen))
-        Ui(Sub() J.PartBut.PerformClick())
-        Pick(PartID)
+        PickIn(J.PartBut, PartID)
         Ui(Sub() J.SaveBut.PerformClick())
         Return J
     End Function
@@ -90,11 +97,8 @@ Public Class JobCardTests
         Dim CID = NewClient("J24 Saved Co", "FirstName", "Pat")
         Dim SID = NewService("J24SVC", 100)
         Dim PID = NewPart("J24-SAVE", Qty:=6, Cost:=8, Price:=30, Part:="J24-SAVE filter", Units:="")
-        Ui(Sub() MainOption("Charge invoice"))
-        Pick(CID)
-        Dim J = Opened(Of JobCardForm)()
-        Ui(Sub() J.ServiceBut.PerformClick())
-        Pick(SID)
+        Dim J = NewJobCard("Charge invoice", CID)
+        PickIn(J.ServiceBut, SID)
         ' The user clicks the service's line, then adds the part to it.
         Ui(Sub()
                J.JobGrid.SetCurRow(Enumerable.Range(0, J.JobGrid.Rows.Count).First(Function(r) CStr(J.JobGrid.CellValues(r, "Item")) = "J24SVC"))
@@ -134,13 +138,9 @@ Public Class JobCardTests
         Dim FID = NewTextItem("F", "J24 rattle", "Rattle from the rear left wheel")
         Dim WID = NewTextItem("W", "J24 bearing", "Replaced the rear left wheel bearing")
         Dim CID = NewClient("J24 Faults Co", "FirstName", "Pat")
-        Ui(Sub() MainOption("Charge invoice"))
-        Pick(CID)
-        Dim J = Opened(Of JobCardForm)()
-        Ui(Sub() J.FaultsBut.PerformClick())
-        Pick(FID)
-        Ui(Sub() J.WorkBut.PerformClick())
-        Pick(WID)
+        Dim J = NewJobCard("Charge invoice", CID)
+        PickIn(J.FaultsBut, FID)
+        PickIn(J.WorkBut, WID)
         Ui(Sub() J.SaveBut.PerformClick())
         Dim JID = Ui(Function() CInt(J.JobID.Text))
         Done(J)
@@ -154,15 +154,11 @@ Public Class JobCardTests
         Dim SupID = NewSupplier("J24 Parts Supply")
         Dim PID = NewPart("J24-BUY", "Buy-In", Cost:=250, Price:=400, Part:="J24 windscreen", Units:="")
         Dim CID = NewClient("J24 BuyIn Co", "FirstName", "Pat")
-        Ui(Sub() MainOption("Charge invoice"))
-        Pick(CID)
-        Dim J = Opened(Of JobCardForm)()
-        Ui(Sub() J.BuyInBut.PerformClick())
-        Pick(SupID)
+        Dim J = NewJobCard("Charge invoice", CID)
+        PickIn(J.BuyInBut, SupID)
         Dim B = Opened(Of POForm)()
         Assert.True(B IsNot Nothing, String.Join(vbLf, Seen))
-        Ui(Sub() B.AddBuyInBut.PerformClick())
-        Pick(PID)
+        PickIn(B.AddBuyInBut, PID)
         Ui(Sub()
                B.PORef.Text = "J24-INV-1"
                B.OKBut.PerformClick()
@@ -182,12 +178,8 @@ Public Class JobCardTests
             Dim CID = NewClient("J24 Emailed Co", "FirstName", "Pat", "Email", Address)
             Dim VID = NewVehicle(CID, "J24EML")
             Dim SID = NewService("J24EMAIL", 250)
-            Ui(Sub() MainOption("Create estimate"))
-            Pick(CID)
-            Pick(VID)
-            Dim J = Opened(Of JobCardForm)()
-            Ui(Sub() J.ServiceBut.PerformClick())
-            Pick(SID)
+            Dim J = NewJobCard("Create estimate", CID, VID)
+            PickIn(J.ServiceBut, SID)
             Dim Before = Seen.Count
             Answer(Click("OK"))
             Ui(Sub() J.EmailBut.PerformClick())
@@ -213,9 +205,7 @@ Public Class JobCardTests
         Try
             Dim Mobile = "04" & (DateTime.Now.Ticks Mod 100000000).ToString("00000000")
             Dim CID = NewClient("J24 Texted Co", "FirstName", "Pat", "Mobile", Mobile)
-            Ui(Sub() MainOption("Charge invoice"))
-            Pick(CID)
-            Dim J = Opened(Of JobCardForm)()
+            Dim J = NewJobCard("Charge invoice", CID)
             Ui(Sub() J.SMSBut.PerformClick())
             Dim S = Opened(Of SendSMSForm)()
             Assert.True(S IsNot Nothing, String.Join(vbLf, Seen))
@@ -251,10 +241,7 @@ Public Class JobCardTests
         Dim CID = NewClient("J24 Empty Co", "FirstName", "Pat")
         Dim VID = NewVehicle(CID, "J24NIL")
         Answer(Click("OK"), Click("Client"))
-        Ui(Sub() MainOption("Vehicle invoice"))
-        Pick(CID)
-        Pick(VID)
-        Dim J = Opened(Of JobCardForm)()
+        Dim J = NewJobCard("Vehicle invoice", CID, VID)
         Dim Before = Seen.Count
         Ui(Sub() J.CloseJobBut.PerformClick())
         Assert.Contains("There is nothing on this job!", String.Join(vbLf, Seen.Skip(Before)))
@@ -276,11 +263,8 @@ Public Class JobCardTests
             Dim Address = "invoice-" & Guid.NewGuid().ToString("N") & "@jobs24.example"
             Dim CID = NewClient("J24 Invoiced Co", "FirstName", "Pat", "Email", Address)
             Dim PID = NewPart("J24-CLOSE", Qty:=3, Cost:=8, Price:=50, Part:="J24-CLOSE filter", Units:="")
-            Ui(Sub() MainOption("Charge invoice"))
-            Pick(CID)
-            Dim J = Opened(Of JobCardForm)()
-            Ui(Sub() J.PartBut.PerformClick())
-            Pick(PID)
+            Dim J = NewJobCard("Charge invoice", CID)
+            PickIn(J.PartBut, PID)
             Ui(Sub() J.CloseJobBut.PerformClick())
             Dim C = Opened(Of JobCloseForm)()
             Dim JID = Ui(Function() CInt(C.JobID.Text))

@@ -56,15 +56,10 @@ Public Class JobCardTests2
         Dim VID = NewVehicle(CID, "J24PRT")
         Dim PID = NewPart("J24-PRINT", Qty:=4, Cost:=8, Price:=60, Part:="J24-PRINT filter", Units:="")
         Answer(Click("OK"), Click("Client"))
-        Ui(Sub() MainOption("Vehicle invoice"))
-        Pick(CID)
-        Pick(VID)
-        Dim J = Opened(Of JobCardForm)()
+        Dim J = NewJobCard("Vehicle invoice", CID, VID)
         Dim SID = NewService("J24PRTSVC", 80)
-        Ui(Sub() J.ServiceBut.PerformClick())
-        Pick(SID)
-        Ui(Sub() J.PartBut.PerformClick())
-        Pick(PID)
+        PickIn(J.ServiceBut, SID)
+        PickIn(J.PartBut, PID)
 
         Dim Card = PrintShown(J, "PrintJobCardBut")
         Assert.StartsWith("Job card", Card)
@@ -88,11 +83,8 @@ Public Class JobCardTests2
         Dim CID = NewClient("J24 Copied Co", "FirstName", "Pat")
         Dim SID = NewService("J24COPY", 70)
         Dim PID = NewPart("J24-COPY", Qty:=5, Cost:=8, Price:=12, Part:="J24-COPY filter", Units:="")
-        Ui(Sub() MainOption("Charge invoice"))
-        Pick(CID)
-        Dim A = Opened(Of JobCardForm)()
-        Ui(Sub() A.ServiceBut.PerformClick())
-        Pick(SID)
+        Dim A = NewJobCard("Charge invoice", CID)
+        PickIn(A.ServiceBut, SID)
         Ui(Sub()
                A.JobGrid.SetCurRow(1)
                A.PartBut.PerformClick()
@@ -101,8 +93,7 @@ Public Class JobCardTests2
         Ui(Sub() A.CopyBut.PerformClick())
         Done(A)
 
-        Ui(Sub() MainOption("Cash sale"))
-        Dim B = Opened(Of JobCardForm)()
+        Dim B = NewJobCard("Cash sale")
         ' Append (the first choice), to the cash sale's own line.
         Answer(Click("Convert"))
         Ui(Sub() B.PasteBut.PerformClick())
@@ -117,12 +108,8 @@ Public Class JobCardTests2
     Private Shared Function EstimateWith(Name As String, SID As Integer) As JobCardForm
         Dim CID = NewClient(Name, "FirstName", "Pat")
         Dim VID = NewVehicle(CID, Left(Name.Replace(" ", ""), 10))
-        Ui(Sub() MainOption("Create estimate"))
-        Pick(CID)
-        Pick(VID)
-        Dim E = Opened(Of JobCardForm)()
-        Ui(Sub() E.ServiceBut.PerformClick())
-        Pick(SID)
+        Dim E = NewJobCard("Create estimate", CID, VID)
+        PickIn(E.ServiceBut, SID)
         Return E
     End Function
 
@@ -148,13 +135,9 @@ Public Class JobCardTests2
         Dim SupID = NewSupplier("J24 Order Supply")
         Dim PID = NewPart("J24-ORDER", Qty:=0, Cost:=8, Price:=35, Part:="J24-ORDER filter", Units:="")
         Dim CID = NewClient("J24 Ordering Co", "FirstName", "Pat")
-        Ui(Sub() MainOption("Charge invoice"))
-        Pick(CID)
-        Dim J = Opened(Of JobCardForm)()
-        Ui(Sub() J.PartBut.PerformClick())
-        Pick(PID)
-        Ui(Sub() J.OrderBut.PerformClick())
-        Pick(SupID)
+        Dim J = NewJobCard("Charge invoice", CID)
+        PickIn(J.PartBut, PID)
+        PickIn(J.OrderBut, SupID)
         Dim O = Opened(Of POForm)()
         Assert.True(O IsNot Nothing, String.Join(vbLf, Seen))
         Ui(Sub()
@@ -178,11 +161,8 @@ Public Class JobCardTests2
         Dim EID = NewTech("Tess", "J24Allocated")
         Dim LabID = CInt(Scalar("SELECT ServiceID FROM Services WHERE Code = 'LAB'"))
         Dim CID = NewClient("J24 Labour Co", "FirstName", "Pat")
-        Ui(Sub() MainOption("Charge invoice"))
-        Pick(CID)
-        Dim J = Opened(Of JobCardForm)()
-        Ui(Sub() J.ServiceBut.PerformClick())
-        Pick(LabID)
+        Dim J = NewJobCard("Charge invoice", CID)
+        PickIn(J.ServiceBut, LabID)
         Ui(Sub() J.LabourBut.PerformClick())
         Dim L = Opened(Of LabourAllocationForm)()
         Assert.True(L IsNot Nothing, String.Join(vbLf, Seen))
@@ -201,9 +181,7 @@ Public Class JobCardTests2
     Public Sub TechnicianClocksOnFromTheJob()
         Dim EID = NewTech("Tom", "J24Clocked")
         Dim CID = NewClient("J24 Clock Co", "FirstName", "Pat")
-        Ui(Sub() MainOption("Charge invoice"))
-        Pick(CID)
-        Dim J = Opened(Of JobCardForm)()
+        Dim J = NewJobCard("Charge invoice", CID)
         Ui(Sub() J.SaveBut.PerformClick())
         Dim JID = Ui(Function() CInt(J.JobID.Text))
         Ui(Sub()
@@ -223,10 +201,8 @@ Public Class JobCardTests2
     <Fact>
     Public Sub DiscountTakesItsAmountOffTheJob()
         Dim PID = NewPart("J24-DISC", Qty:=2, Cost:=8, Price:=100, Part:="J24-DISC filter", Units:="")
-        Ui(Sub() MainOption("Cash sale"))
-        Dim J = Opened(Of JobCardForm)()
-        Ui(Sub() J.PartBut.PerformClick())
-        Pick(PID)
+        Dim J = NewJobCard("Cash sale")
+        PickIn(J.PartBut, PID)
         Ui(Sub() J.DiscountBut.PerformClick())
         ' The user types the discount's total into its line.
         Ui(Sub()
@@ -258,9 +234,7 @@ Public Class JobCardTests2
     <Fact>
     Public Sub TechNoteIsAddedToTheJob()
         Dim CID = NewClient("J24 Noted Co", "FirstName", "Pat")
-        Ui(Sub() MainOption("Charge invoice"))
-        Pick(CID)
-        Dim J = Opened(Of JobCardForm)()
+        Dim J = NewJobCard("Charge invoice", CID)
         Ui(Sub() J.SaveBut.PerformClick())
         Dim JID = Ui(Function() CInt(J.JobID.Text))
         Ui(Sub() J.NoteBut.PerformClick())
@@ -289,11 +263,8 @@ Public Class JobCardTests2
         Dim SID = NewService("J24CHECK", 90)
         Execute("INSERT INTO ServiceItems (ServiceID, ItemID, ItemType) VALUES (@p0, @p1, 'A')", SID, TID)
         Dim CID = NewClient("J24 Checked Co", "FirstName", "Pat")
-        Ui(Sub() MainOption("Charge invoice"))
-        Pick(CID)
-        Dim J = Opened(Of JobCardForm)()
-        Ui(Sub() J.ServiceBut.PerformClick())
-        Pick(SID)
+        Dim J = NewJobCard("Charge invoice", CID)
+        PickIn(J.ServiceBut, SID)
         Ui(Sub() J.ChecklistsBut.PerformClick())
         Dim A = Opened(Of AttachmentShowForm)()
         Assert.True(A IsNot Nothing, String.Join(vbLf, Seen))
@@ -317,11 +288,8 @@ Public Class JobCardTests2
         Execute("INSERT INTO MediaTypes (MediaType, Receipt) VALUES ('J24 Cash', 1)")
         Dim CID = NewClient("J24 Paying Co", "FirstName", "Pat")
         Dim PID = NewPart("J24-PAY", Qty:=2, Cost:=8, Price:=50, Part:="J24-PAY filter", Units:="")
-        Ui(Sub() MainOption("Charge invoice"))
-        Pick(CID)
-        Dim J = Opened(Of JobCardForm)()
-        Ui(Sub() J.PartBut.PerformClick())
-        Pick(PID)
+        Dim J = NewJobCard("Charge invoice", CID)
+        PickIn(J.PartBut, PID)
         Ui(Sub() J.CloseJobBut.PerformClick())
         Dim C = Opened(Of JobCloseForm)()
         Dim JID = Ui(Function() CInt(C.JobID.Text))
@@ -344,10 +312,8 @@ Public Class JobCardTests2
     <Fact>
     Public Sub ProfitReportShowsTheJobAndIsLogged()
         Dim PID = NewPart("J24-PROFIT", Qty:=2, Cost:=40, Price:=100, Part:="J24-PROFIT filter", Units:="")
-        Ui(Sub() MainOption("Cash sale"))
-        Dim J = Opened(Of JobCardForm)()
-        Ui(Sub() J.PartBut.PerformClick())
-        Pick(PID)
+        Dim J = NewJobCard("Cash sale")
+        PickIn(J.PartBut, PID)
         ' No wages taken into account.
         Answer(Click("No"))
         Ui(Sub() J.ReportBut.PerformClick())
@@ -385,9 +351,7 @@ Public Class JobCardTests2
     <Fact>
     Public Sub SpellCheckReplacesAMisspeltWordWithTheChosenSuggestion()
         Dim CID = NewClient("J24 Spelled Co", "FirstName", "Pat")
-        Ui(Sub() MainOption("Charge invoice"))
-        Pick(CID)
-        Dim J = Opened(Of JobCardForm)()
+        Dim J = NewJobCard("Charge invoice", CID)
         Ui(Sub() J.WorkDone.Text = "Replaced the brkae pads")
         Dim Marked As String = Nothing
         ' The checker marks the unknown word; the user picks "brake" from its suggestions and clicks Change.
@@ -409,8 +373,7 @@ Public Class JobCardTests2
     Public Sub ScannedCodeAddsThePartBehindItsModule()
         Dim PID = NewPart("J24-SCAN", Qty:=4, Cost:=8, Price:=15, Part:="J24-SCAN filter", Units:="")
         Execute("UPDATE Parts SET Barcode = 'J24SCAN001' WHERE PartID = @p0", PID)
-        Ui(Sub() MainOption("Cash sale"))
-        Dim J = Opened(Of JobCardForm)()
+        Dim J = NewJobCard("Cash sale")
         ' Module 1 is off: the scan button gives the code's own answer.
         Dim Before = Seen.Count
         Ui(Sub() J.ScanBut.PerformClick())
@@ -436,9 +399,7 @@ Public Class JobCardTests2
     <Fact>
     Public Sub JobFilesAreListedFromTheWebApp()
         Dim CID = NewClient("J24 Photo Co", "FirstName", "Pat")
-        Ui(Sub() MainOption("Charge invoice"))
-        Pick(CID)
-        Dim J = Opened(Of JobCardForm)()
+        Dim J = NewJobCard("Charge invoice", CID)
         Ui(Sub() J.SaveBut.PerformClick())
         Dim JID = Ui(Function() CInt(J.JobID.Text))
         ' A file the user added to the job through the web app (the site's online ID is 0: the
@@ -466,10 +427,7 @@ Public Class JobCardTests2
         Dim CID = NewClient("J24 Diagnosed Co", "FirstName", "Pat")
         Dim VID = NewVehicle(CID, "J24DIAG")
         Answer(Click("OK"), Click("Client"))
-        Ui(Sub() MainOption("Vehicle invoice"))
-        Pick(CID)
-        Pick(VID)
-        Dim J = Opened(Of JobCardForm)()
+        Dim J = NewJobCard("Vehicle invoice", CID, VID)
         Ui(Sub() J.SaveBut.PerformClick())
         Dim JID = Ui(Function() CInt(J.JobID.Text))
         Done(J)
@@ -495,10 +453,7 @@ Public Class JobCardTests2
         Dim CID = NewClient("J24 Inspected Co", "FirstName", "Pat")
         Dim VID = NewVehicle(CID, "J24SI")
         Answer(Click("OK"), Click("Client"))
-        Ui(Sub() MainOption("Vehicle invoice"))
-        Pick(CID)
-        Pick(VID)
-        Dim J = Opened(Of JobCardForm)()
+        Dim J = NewJobCard("Vehicle invoice", CID, VID)
         Ui(Sub() J.SaveBut.PerformClick())
         Dim JID = Ui(Function() CInt(J.JobID.Text))
         ' Inspections go through Navigator or PRO link: with both off in the INI the button is not shown.
@@ -507,10 +462,7 @@ Public Class JobCardTests2
         ' An inspection on the job (as a Navigator link leaves it), with Navigator on.
         Execute("INSERT INTO Inspections (InspectionName, FurtherNotes) VALUES ('J24 logbook 60000', 'Rear tyres at 3mm')")
         Execute("UPDATE Jobs SET InspectionID = (SELECT MAX(InspectionID) FROM Inspections) WHERE JobID = @p0", JID)
-        Ui(Sub()
-               SetIniVal("Navigator", "NavEnable", "1")
-               GetControlVariables()
-           End Sub)
+        SetIniSettings("Navigator", "NavEnable", "1")
         Try
             Ui(Sub() DoJobCard(JID))
             Dim J2 = Opened(Of JobCardForm)()
@@ -521,10 +473,7 @@ Public Class JobCardTests2
             Done(I)
             Done(J2)
         Finally
-            Ui(Sub()
-                   SetIniVal("Navigator", "NavEnable", "0")
-                   GetControlVariables()
-               End Sub)
+            SetIniSettings("Navigator", "NavEnable", "0")
         End Try
     End Sub
 
@@ -540,21 +489,12 @@ Public Class JobCardTests2
         Dim Dir = "/var/lib/automation-stubs/navlink"
         Directory.CreateDirectory(Dir)
         StubLine(Path.Combine(Dir, "accounts.txt"), "J24SITE" & vbTab & "jobs24" & vbTab & "pw-jobs24")
-        Ui(Sub()
-               SetIniVal("Navigator", "NavEnable", "1")
-               SetIniVal("Navigator", "NavSitecode", "J24SITE")
-               SetIniVal("Navigator", "NavUsername", "jobs24")
-               SetIniVal("Navigator", "NavPassword", "pw-jobs24")
-               GetControlVariables()
-           End Sub)
+        SetIniSettings("Navigator", "NavEnable", "1", "Navigator", "NavSitecode", "J24SITE", "Navigator", "NavUsername", "jobs24", "Navigator", "NavPassword", "pw-jobs24")
         Try
             Dim CID = NewClient("J24 Quoted Co", "FirstName", "Pat")
             Dim VID = NewVehicle(CID, "J24NAV")
             Answer(Click("OK"), Click("Client"))
-            Ui(Sub() MainOption("Vehicle invoice"))
-            Pick(CID)
-            Pick(VID)
-            Dim J = Opened(Of JobCardForm)()
+            Dim J = NewJobCard("Vehicle invoice", CID, VID)
             Ui(Sub() J.NavBut.PerformClick())
             ' The user picks a part in the portal (in the browser), which posts it back to the portal.
             Dim Session = Directory.GetFiles(Path.Combine(Dir, "sessions")).Select(Function(f) New With {.F = f, .T = File.ReadAllText(f)}).
@@ -578,10 +518,7 @@ Public Class JobCardTests2
             Assert.Contains("J24-NAV-PAD", Lines)
             Assert.Equal("Brake pad set|J24NAVSKU1", CStr(Scalar("SELECT CONCAT_WS('|', Part, SKU) FROM Parts WHERE PartNumber = 'J24-NAV-PAD'")))
         Finally
-            Ui(Sub()
-                   SetIniVal("Navigator", "NavEnable", "0")
-                   GetControlVariables()
-               End Sub)
+            SetIniSettings("Navigator", "NavEnable", "0")
         End Try
     End Sub
 
@@ -593,21 +530,12 @@ Public Class JobCardTests2
         StubLine(Path.Combine(Dir, "accounts.txt"), "J24EZY" & vbTab & "J24TERM")
         StubLine(Path.Combine(Dir, "catalogue.txt"), String.Join(vbTab, "J24EZYSKU", "J24-EZY-FILTER", "Oil filter jobs24", "Filters", "Ryco", "", "EA", "8.00", "15.00"))
         ' EzyParts turned on, with its settings, as site settings save them.
-        Ui(Sub()
-               SetIniVal("EzyParts", "EzySitecode", "J24EZY")
-               SetIniVal("EzyParts", "EzyServer", "ezyparts.example")
-               SetIniVal("EzyParts", "EzyTerminalID", "")
-               SetIniVal("EzyParts", "EzyEnable", "1")
-               GetControlVariables()
-           End Sub)
+        SetIniSettings("EzyParts", "EzySitecode", "J24EZY", "EzyParts", "EzyServer", "ezyparts.example", "EzyParts", "EzyTerminalID", "", "EzyParts", "EzyEnable", "1")
         Try
             Dim CID = NewClient("J24 Ezy Co", "FirstName", "Pat")
             Dim VID = NewVehicle(CID, "J24EZY")
             Answer(Click("OK"), Click("Client"))
-            Ui(Sub() MainOption("Vehicle invoice"))
-            Pick(CID)
-            Pick(VID)
-            Dim J = Opened(Of JobCardForm)()
+            Dim J = NewJobCard("Vehicle invoice", CID, VID)
             ' Incomplete settings are refused with the code's own message.
             Dim Before = Seen.Count
             Ui(Sub() J.EzyBut.PerformClick())
@@ -634,10 +562,7 @@ Public Class JobCardTests2
             Assert.Contains("J24-EZY-FILTER", Lines)
             Assert.Equal("Oil filter jobs24", CStr(Scalar("SELECT Part FROM Parts WHERE PartNumber = 'J24-EZY-FILTER'")))
         Finally
-            Ui(Sub()
-                   SetIniVal("EzyParts", "EzyEnable", "0")
-                   GetControlVariables()
-               End Sub)
+            SetIniSettings("EzyParts", "EzyEnable", "0")
         End Try
     End Sub
 

@@ -9,10 +9,8 @@ Public Class LedgerTests
         Ui(Sub() MainOption("Transfer funds"))
         Dim F = Opened(Of TransferForm)()
         Assert.NotNull(F)
-        Ui(Sub() F.ChooseFromBut.PerformClick())
-        Pick(A)
-        Ui(Sub() F.ChooseToBut.PerformClick())
-        Pick(B)
+        PickIn(F.ChooseFromBut, A)
+        PickIn(F.ChooseToBut, B)
         Ui(Sub()
                F.PaymentAmount.Text = "125.50"
                F.Record.Text = "T28"
@@ -26,8 +24,7 @@ Public Class LedgerTests
         ' The banking window of the receiving account lists the transfer as money in.
         Ui(Sub() MainOption("Transactions"))
         Dim BF = Opened(Of BankingForm)()
-        Ui(Sub() BF.ChooseAccountBut.PerformClick())
-        Pick(B)
+        PickIn(BF.ChooseAccountBut, B)
         Dim Rows = GridTexts(BF.TransGrid)
         Dim R = Rows.FindIndex(Function(x) x.Contains("|Transfer|T28|") AndAlso x.Contains("Transfer from jobs28"))
         Assert.True(R >= 0, String.Join(vbLf, Rows))
@@ -111,8 +108,7 @@ Public Class LedgerTests
         Ui(Sub() MainOption("Receive payment"))
         Dim F = Opened(Of PaymentForm)()
         Assert.NotNull(F)
-        Ui(Sub() F.ChooseClientBut.PerformClick())
-        Pick(C)
+        PickIn(F.ChooseClientBut, C)
         Assert.Equal(1, Ui(Function() F.AllocGrid.Rows.Count))
         Ui(Sub()
                F.Media.SelectedIndex = 0
@@ -145,8 +141,7 @@ Public Class LedgerTests
         Ui(Sub() MainOption("Make deposit"))
         Dim F = Opened(Of DepositForm)()
         Assert.NotNull(F)
-        Ui(Sub() F.ChooseAccountBut.PerformClick())
-        Pick(Bank)
+        PickIn(F.ChooseAccountBut, Bank)
         ' Tick the two payments (the grid's tick column is 1).
         Dim Rows = GridTexts(F.PayGrid)
         For Each PID In {P1, P2}
@@ -168,8 +163,7 @@ Public Class LedgerTests
         ' The banking window of the bank shows the deposit and the bank's balance.
         Ui(Sub() MainOption("Transactions"))
         Dim BF = Opened(Of BankingForm)()
-        Ui(Sub() BF.ChooseAccountBut.PerformClick())
-        Pick(Bank)
+        PickIn(BF.ChooseAccountBut, Bank)
         Assert.Contains(GridTexts(BF.TransGrid), Function(r) r.Contains("|Deposit|") AndAlso r.Contains("|100.00|"))
         Assert.Equal(Ui(Function() FormatCurrency(100D)), Ui(Function() BF.Balance.Text))
         ' Opened again, it starts on that bank, with the same balance.

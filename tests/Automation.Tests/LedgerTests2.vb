@@ -32,14 +32,12 @@ Public Class LedgerTests2
             Assert.Equal(2, GridTexts(F.TransGrid).Where(Function(r) r.EndsWith("|True")).Count())
 
             ' Bank charges of 5 and interest of 2, each its own entry, ticked as they are made.
-            Ui(Sub() F.ChooseChargesAccount.PerformClick())
-            Pick(Fees)
+            PickIn(F.ChooseChargesAccount, Fees)
             Ui(Sub()
                    F.ChargesAmount.Text = "5"
                    F.CreateChargeBut.PerformClick()
                End Sub)
-            Ui(Sub() F.ChooseEarningsAccount.PerformClick())
-            Pick(Interest)
+            PickIn(F.ChooseEarningsAccount, Interest)
             Ui(Sub()
                    F.EarningsAmount.Text = "2"
                    F.CreateEarnBut.PerformClick()

@@ -476,10 +476,7 @@ Public Class PartsTests
         Const Here = "250251", There = "250252"
         Dim Was = {Scalar("SELECT SiteID FROM Control"), Scalar("SELECT RemoteGroup FROM Control"), Ui(Function() GetIniVal("Remote", "Listen"))}
         Execute("UPDATE Control SET SiteID = @p0, RemoteGroup = @p1", Here, There)
-        Ui(Sub()
-               SetIniVal("Remote", "Listen", "1")
-               GetControlVariables()
-           End Sub)
+        SetIniSettings("Remote", "Listen", "1")
         Try
             Dim Org = Ui(Function() GetOrgID())
             Dim Sent = Ui(Function() MyGetURL($"https://www.vendor.example/client/msg_send.asp?OrgID={Org}&FromSiteID={There}&ToSiteID={Here}&Subject=Parts%20Inquiry&Body=ENQ-J25"))
@@ -489,10 +486,7 @@ Public Class PartsTests
             Assert.Contains($";{Sent.Substring(2)};{Here};Parts Inquiry Reply;6", Replies)
         Finally
             Execute("UPDATE Control SET SiteID = @p0, RemoteGroup = @p1", Was(0), Was(1))
-            Ui(Sub()
-                   SetIniVal("Remote", "Listen", CStr(Was(2)))
-                   GetControlVariables()
-               End Sub)
+            SetIniSettings("Remote", "Listen", CStr(Was(2)))
         End Try
     End Sub
 

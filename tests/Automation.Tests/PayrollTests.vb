@@ -39,10 +39,8 @@ Public Class PayrollTests
         Ui(Sub() L.NewBut.PerformClick())
         Dim P = Opened(Of PayrollForm)()
         Assert.True(P IsNot Nothing, String.Join(vbLf, Seen))
-        Ui(Sub() P.ChooseEmployeeBut.PerformClick())
-        Pick(EID)
-        Ui(Sub() P.ChooseAccountBut.PerformClick())
-        Pick(Ui(Function() Acc_COH))
+        PickIn(P.ChooseEmployeeBut, EID)
+        PickIn(P.ChooseAccountBut, Ui(Function() Acc_COH))
         Ui(Sub()
                For i = 0 To P.Media.Items.Count - 1
                    If P.Media.Items(i).IntValue = MT Then P.Media.SelectedIndex = i
@@ -167,8 +165,7 @@ Public Class PayrollTests
         Ui(Sub() L.AutoBut.PerformClick())
         Dim A = Opened(Of PayrollAutoForm)()
         Assert.True(A IsNot Nothing, String.Join(vbLf, Seen))
-        Ui(Sub() A.AccountBut.PerformClick())
-        Pick(Ui(Function() Acc_COH))
+        PickIn(A.AccountBut, Ui(Function() Acc_COH))
         Ui(Sub()
                For i = 0 To A.Media.Items.Count - 1
                    If A.Media.Items(i).IntValue = MT Then A.Media.SelectedIndex = i

@@ -26,8 +26,7 @@ Public Class PurchasingTests
         Ui(Sub() MainOption(MenuOption))
         Pick(Supplier)
         Dim F = Opened(Of POForm)()
-        Ui(Sub() F.AddPartBut.PerformClick())
-        Pick(Parts)
+        PickIn(F.AddPartBut, Parts)
         Ui(Sub()
                F.PORef.Text = Ref
                Fill?.Invoke(F)
@@ -43,8 +42,7 @@ Public Class PurchasingTests
     Private Shared Function PayFrom(Bank As Integer, Media As Integer) As BillPaymentForm
         Dim F = Opened(Of BillPaymentForm)()
         Assert.True(F IsNot Nothing, Why())
-        Ui(Sub() F.ChooseAccountBut.PerformClick())
-        Pick(Bank)
+        PickIn(F.ChooseAccountBut, Bank)
         Ui(Sub() F.Media.SelectedIndex = Enumerable.Range(0, F.Media.Items.Count).First(Function(i) F.Media.Items(i).IntValue = Media))
         Return F
     End Function
@@ -89,8 +87,7 @@ Public Class PurchasingTests
         Dim PL = Opened(Of PicklistForm)()
         Ui(Sub() PL.CancelBut.PerformClick())
         Dim F = Opened(Of POForm)()
-        Ui(Sub() F.AddPartBut.PerformClick())
-        Pick(P1)
+        PickIn(F.AddPartBut, P1)
         Seen.Clear()
         Ui(Sub()
                F.PORef.Text = "NOSUP-26"
@@ -140,8 +137,7 @@ Public Class PurchasingTests
         Dim B2 = SaveNew("Enter bill / receive items", Sup, "TWO-2", NewPart("TWOPART2", Cost:=200D, Price:=200D, Part:="TWOPART2", Units:=""))
         Ui(Sub() MainOption("Pay bills"))
         Dim F = Opened(Of BillPaymentForm)()
-        Ui(Sub() F.ChooseSupplierBut.PerformClick())
-        Pick(Sup)
+        PickIn(F.ChooseSupplierBut, Sup)
         PayFrom(Bank, Media)
         Ui(Sub()
                F.PaymentAmount.Text = "150.00"
@@ -218,8 +214,7 @@ Public Class PurchasingTests
             Ui(Sub() MainOption("Create purchase order"))
             Pick(Sup)
             Dim F = Opened(Of POForm)()
-            Ui(Sub() F.AddPartBut.PerformClick())
-            Pick(Part)
+            PickIn(F.AddPartBut, Part)
             Ui(Sub() F.PORef.Text = Ref)
             Ui(Sub() F.NavBut.PerformClick())
 

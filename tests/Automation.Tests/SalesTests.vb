@@ -34,8 +34,7 @@ Public Class SalesTests
         Ui(Sub() MainOption("Receive payment"))
         Dim F = Opened(Of PaymentForm)()
         Assert.NotNull(F)
-        Ui(Sub() F.ChooseClientBut.PerformClick())
-        Pick(ClientID)
+        PickIn(F.ChooseClientBut, ClientID)
         Ui(Sub()
                F.PaymentAmount.Text = Amount
                FindComboNumberValue(F.Media, MediaID)
@@ -134,8 +133,7 @@ Public Class SalesTests
         Ui(Sub() MainOption("Receipts"))
         Dim L = Opened(Of PayListForm)()
         Assert.NotNull(L)
-        Ui(Sub() L.SelectClientBut.PerformClick())
-        Pick(ClientID)
+        PickIn(L.SelectClientBut, ClientID)
         Ui(Sub() L.RestrictClient.Checked = True)
         Return L
     End Function
@@ -228,8 +226,7 @@ Public Class SalesTests
     Private Shared Function SelectiveStatements(ClientID As Integer) As ESRForm
         Ui(Sub() MainOption("Create statements"))
         Dim DC = Opened(Of DoubleChoiceForm)()
-        Ui(Sub() DC.Button2.PerformClick())
-        Pick(ClientID)
+        PickIn(DC.Button2, ClientID)
         Dim E = Opened(Of ESRForm)()
         Assert.NotNull(E)
         Return E
@@ -348,12 +345,7 @@ Public Class SalesTests
 
     ''' <summary>Sets the [Till] keys, which no window sets, and has the program read them again.</summary>
     Private Shared Sub Till(Use As String, Port As String, Printer As String)
-        Ui(Sub()
-               SetIniVal("Till", "UseTill", Use)
-               SetIniVal("Till", "TillPort", Port)
-               SetIniVal("Till", "TillPrinter", Printer)
-               GetControlVariables()
-           End Sub)
+        SetIniSettings("Till", "UseTill", Use, "Till", "TillPort", Port, "Till", "TillPrinter", Printer)
     End Sub
 
     <Fact>

@@ -39,10 +39,7 @@ Public Class SettingsTests
             Assert.Null(Opened(Of ControlForm)())
         Finally
             Execute("UPDATE Control SET TradingName = '', TaxCodeID = 1, SMS = 0")
-            Ui(Sub()
-                   SetIniVal("Diary", "Startup", "")
-                   GetControlVariables()
-               End Sub)
+            SetIniSettings("Diary", "Startup", "")
         End Try
     End Sub
 
@@ -93,11 +90,7 @@ Public Class SettingsTests
             Assert.Equal(25.0!, InvoiceHeaderSpace)
             Assert.True(PrintLogos)
         Finally
-            Ui(Sub()
-                   SetIniVal("Print", "HeaderSpace", "")
-                   SetIniVal("Print", "PrintLogos", "0")
-                   GetControlVariables()
-               End Sub)
+            SetIniSettings("Print", "HeaderSpace", "", "Print", "PrintLogos", "0")
         End Try
     End Sub
 

@@ -48,6 +48,16 @@ Friend Module TestData
         Ui(Sub() GetControlVariables())
     End Sub
 
+    ''' <summary>Sets these INI settings (section, key, value, ...) and has the program read its settings again.</summary>
+    Public Sub SetIniSettings(ParamArray SKV() As String)
+        Ui(Sub()
+               For i = 0 To SKV.Length \ 3 - 1
+                   SetIniVal(SKV(3 * i), SKV(3 * i + 1), SKV(3 * i + 2))
+               Next
+               GetControlVariables()
+           End Sub)
+    End Sub
+
     ''' <summary>
     ''' Puts this address in the address service stand-in's book, once.
     ''' </summary>
