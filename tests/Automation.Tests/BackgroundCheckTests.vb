@@ -7,8 +7,6 @@ Imports System.IO
 ''' </summary>
 <Collection("Program")>
 Public Class BackgroundCheckTests
-    Private Const Stubs As String = "/var/lib/automation-stubs"
-
     ''' <summary>
     ''' Makes the check due and lets the timer run it. The checks run one a tick in their list's
     ''' order, so just after the start, when all are due, a later one waits its turn a few seconds.
@@ -105,8 +103,7 @@ Public Class BackgroundCheckTests
     <Fact>
     Public Sub SiteMessagesAreShownLoggedAndToldDone()
         Dim Site = OwnSite()
-        Dim Dir = Path.Combine(Stubs, "sitemessages", "0-" & Site)
-        Directory.CreateDirectory(Dir)
+        Dim Dir = StubFolder("sitemessages", "0-" & Site)
         File.WriteAllText(Path.Combine(Dir, "a.txt"), "Closed on Friday 32" & vbLf & "for the upgrade")
         Dim Was = Scalar("SELECT DBSiteMessages FROM Control")
         Execute("UPDATE Control SET DBSiteMessages = 1")
@@ -177,7 +174,7 @@ Public Class BackgroundCheckTests
 
     <Fact>
     Public Sub PingTellsTheVendorThisClientAndItsVersion()
-        Dim Log = Path.Combine(Stubs, "vendor", "pings.tsv")
+        Dim Log = Path.Combine(StubFolder("vendor"), "pings.tsv")
         Dim Before = If(File.Exists(Log), File.ReadAllLines(Log).Length, 0)
         RunCheck("Ping")
         Dim Line = File.ReadAllLines(Log).Skip(Before).Select(Function(l) l.Split(CChar(vbTab))).LastOrDefault()
@@ -192,7 +189,7 @@ Public Class BackgroundCheckTests
         ' The timer runs the check soon after the start, then hourly. (Under the test runner
         ' Application.ProductVersion is the runner's, which the check cannot compare, so only its
         ' first run asks; Automation.exe's own version is the plain "1.0.0".)
-        Dim Log = Path.Combine(Stubs, "cloud", "versionchecks.tsv")
+        Dim Log = Path.Combine(StubFolder("cloud"), "versionchecks.tsv")
         Dim Db = Ui(Function() MySQLGetCurrentDatabaseName())
         Dim Since = Process.GetCurrentProcess().StartTime.ToUniversalTime().AddSeconds(-1).ToString("s")
         Dim Asked = Function() File.Exists(Log) AndAlso File.ReadAllLines(Log).Select(Function(l) l.Split(CChar(vbTab))).Any(Function(c) c.Length > 3 AndAlso c(2) = Db AndAlso String.CompareOrdinal(c(0), Since) >= 0)
@@ -210,8 +207,7 @@ Public Class BackgroundCheckTests
         Dim S = Add("Services", "Service", "Logbook 32", "Code", "LB32")
         Dim EE = Add("EEs", "ClientID", C, "VehicleID", V, "ServiceID", S, "SentDate", GetMyDateFromDate(Date.Today.AddDays(-3)))
         Dim Day = Date.Today.AddDays(5)
-        Dim Response = Path.Combine(Stubs, "ee", "responses", "0-" & Site & "-" & EE & ".txt")
-        Directory.CreateDirectory(Path.GetDirectoryName(Response))
+        Dim Response = Path.Combine(StubFolder("ee", "responses"), "0-" & Site & "-" & EE & ".txt")
         File.WriteAllText(Response, "OrgID: 0" & vbLf & "SiteID: " & Site & vbLf & "EEID: " & EE & vbLf & "SentDate: " & Date.Today.AddDays(-3).ToString("yyyyMMdd") & vbLf &
                           "ResponseDate: " & Date.Today.ToString("yyyy-MM-dd") & vbLf & "StartDate: " & Day.ToString("yyyy-MM-dd") & vbLf & "StartTime: 14:30" & vbLf &
                           "EndDate: " & Day.ToString("yyyy-MM-dd") & vbLf & "EndTime: 16:00" & vbLf & vbLf & "Brakes pulling left 32")
@@ -349,8 +345,7 @@ Public Class BackgroundCheckTests
     Public Sub SupplierCreditIsRetrievedByTheTimer()
         Dim Sup = NewSupplier("NAPA32", "Terms", "30 days")
         Dim Gln = "CLN32-" & Date.Now.Ticks
-        Dim Dir = Path.Combine(Stubs, "invoices", Gln)
-        Directory.CreateDirectory(Dir)
+        Dim Dir = StubFolder("invoices", Gln)
         File.WriteAllText(Path.Combine(Dir, "N32-7.txt"), "Type: C" & vbLf & "Date: " & Date.Today.ToString("yyyy-MM-dd") & vbLf & vbLf & "RET32-1" & vbTab & "Returned core" & vbTab & "1" & vbTab & "40.00" & vbTab & "0" & vbLf)
         Dim Was = {Scalar("SELECT DBCID FROM Control"), Scalar("SELECT CLN FROM Control"), Scalar("SELECT COVSupplierID FROM Control"), Ui(Function() GetIniVal("CID", "CID"))}
         Execute("UPDATE Control SET DBCID = 1, CLN = @p0, COVSupplierID = @p1", Gln, Sup)

@@ -390,9 +390,8 @@ Public Class DiaryTests
     Public Sub RemoteBookingIsShownAcceptedAndBooked()
         Dim Site = "jobs23-" & Guid.NewGuid.ToString("N").Substring(0, 8)
         Dim Id = 2300000 + CInt(Now.Ticks Mod 99999)
-        Dim Folder = "/var/lib/automation-stubs/remotebookings"
+        Dim Folder = StubFolder("remotebookings")
         Dim Day = Now.AddDays(3)
-        IO.Directory.CreateDirectory(Folder)
         IO.File.WriteAllText(IO.Path.Combine(Folder, Id & ".txt"), String.Join(vbLf, {"OrgID: 0", "SiteID: " & Site, "IsPrivate: True", "ClientCompany: Remoteson",
             "FirstName: Rita", "Mobile: 0411000023", "Registration: RB" & Id, "Make: Mazda", "Model: 3", "Service: Remote requested service",
             "WorkDone: Brakes squeal", "StartDate: " & Day.ToString("yyyy-MM-dd"), "StartTime: 09:00", "EndDate: " & Day.ToString("yyyy-MM-dd"), "EndTime: 11:00"}) & vbLf)

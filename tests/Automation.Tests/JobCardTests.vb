@@ -16,7 +16,7 @@ Public Class JobCardTests
     ''' <summary>The job card that opened last: its type, client and vehicle.</summary>
     Private Shared Function NewCard() As String
         Dim J = Opened(Of JobCardForm)()
-        Assert.True(J IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(J IsNot Nothing, SeenText())
         Dim R = Ui(Function() J.JobType.Text & "|" & J.ClientID.Text & "|" & GetInteger(J.VehicleID.Text))
         Done(J)
         Return R
@@ -53,7 +53,7 @@ Public Class JobCardTests
     ''' <summary>A new cash sale with this part on it, saved; its job card.</summary>
     Friend Shared Function CashSaleWith(PartID As Integer) As JobCardForm
         Dim J = NewJobCard("Cash sale")
-        Assert.True(J IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(J IsNot Nothing, SeenText())
         PickIn(J.PartBut, PartID)
         Ui(Sub() J.SaveBut.PerformClick())
         Return J
@@ -64,7 +64,7 @@ Public Class JobCardTests
         Dim PID = NewPart("J24-CASH", Qty:=5, Cost:=8, Price:=22, Part:="J24-CASH filter", Units:="")
         Dim J = CashSaleWith(PID)
         Dim JID = Ui(Function() CInt(J.JobID.Text))
-        Assert.True(JID > 0, String.Join(vbLf, Seen))
+        Assert.True(JID > 0, SeenText())
         Ui(Sub() J.CloseJobBut.PerformClick())
         Dim C = Opened(Of JobCloseForm)()
         Assert.NotNull(C)
@@ -157,7 +157,7 @@ Public Class JobCardTests
         Dim J = NewJobCard("Charge invoice", CID)
         PickIn(J.BuyInBut, SupID)
         Dim B = Opened(Of POForm)()
-        Assert.True(B IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(B IsNot Nothing, SeenText())
         PickIn(B.AddBuyInBut, PID)
         Ui(Sub()
                B.PORef.Text = "J24-INV-1"
@@ -208,7 +208,7 @@ Public Class JobCardTests
             Dim J = NewJobCard("Charge invoice", CID)
             Ui(Sub() J.SMSBut.PerformClick())
             Dim S = Opened(Of SendSMSForm)()
-            Assert.True(S IsNot Nothing, String.Join(vbLf, Seen))
+            Assert.True(S IsNot Nothing, SeenText())
             Assert.Equal(Mobile, Ui(Function() S.Number.Text))
             Dim Before = Seen.Count
             Ui(Sub()
@@ -325,7 +325,7 @@ Public Class JobCardTests
         Execute("INSERT INTO Jobs (JobType, ClientID, OpenedDate, JobTotalInc) VALUES ('Estimate', @p0, @p1, 330)", CID, CInt(Now.ToString("yyyyMMdd")))
         Ui(Sub() MainOption("View estimates"))
         Dim S = Opened(Of SalesForm)()
-        Assert.True(S IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(S IsNot Nothing, SeenText())
         Dim Rows = Ui(Function() S.TypeCombo.Text & ": " & String.Join(vbLf, Enumerable.Range(0, S.SalesGrid.Rows.Count).Select(Function(r) S.SalesGrid.Cells(r, 4).Value & "|" & S.SalesGrid.Cells(r, 5).Value & "|" & S.SalesGrid.Cells(r, 7).Value)))
         Done(S)
         Assert.StartsWith("Estimates - All: ", Rows)

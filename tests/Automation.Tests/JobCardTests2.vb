@@ -19,7 +19,7 @@ Public Class JobCardTests2
     ''' <summary>Fills the open adjustment log (who and why) and clicks OK.</summary>
     Private Shared Sub LogAdjustment(Why As String)
         Dim A = Opened(Of AdjustmentForm)()
-        Assert.True(A IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(A IsNot Nothing, SeenText())
         Ui(Sub()
                A.Who.Text = "Jobs Tester"
                A.Why.Text = Why
@@ -31,7 +31,7 @@ Public Class JobCardTests2
     Friend Shared Function Viewed() As String
         Return Ui(Function()
                       Dim V = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.GetType() Is GetType(MyBaseFormClass))
-                      If V Is Nothing Then Return "no viewer; " & String.Join(vbLf, Seen)
+                      If V Is Nothing Then Return "no viewer; " & SeenText()
                       Dim T = V.Text & vbLf & String.Join(vbLf, AllControls(V).OfType(Of TextBox).Select(Function(b) b.Text))
                       V.Close()
                       Return T
@@ -42,7 +42,7 @@ Public Class JobCardTests2
     Private Shared Function PrintShown(J As JobCardForm, Button As String) As String
         Ui(Sub() J.PrintBut.PerformClick())
         Dim P = Opened(Of JobPrintForm)()
-        Assert.True(P IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(P IsNot Nothing, SeenText())
         Ui(Sub()
                P.PrintOption0.Checked = True
                AllControls(P).OfType(Of Button).First(Function(b) b.Name = Button).PerformClick()
@@ -76,6 +76,17 @@ Public Class JobCardTests2
 
     Private Shared Function Items(J As JobCardForm) As String
         Return Ui(Function() String.Join(",", Enumerable.Range(0, J.JobGrid.Rows.Count).Select(Function(r) CStr(J.JobGrid.CellValues(r, "Item")))))
+    End Function
+
+    ''' <summary>The job card's items once this one is among them (the card polls its supplier's portal every five seconds), or after 15 seconds.</summary>
+    Private Shared Function ItemsOnceOn(J As JobCardForm, Item As String) As String
+        Dim Lines As String = ""
+        For i = 1 To 60
+            Pump(250)
+            Lines = Items(J)
+            If Lines.Contains(Item) Then Exit For
+        Next
+        Return Lines
     End Function
 
     <Fact>
@@ -121,7 +132,7 @@ Public Class JobCardTests2
         Ui(Sub() E.ConvertBut.PerformClick())
         Dim EstID = CInt(Scalar("SELECT MAX(JobID) FROM Jobs WHERE JobType = 'Estimate'"))
         Dim NewID = CInt(Scalar("SELECT Converted FROM Jobs WHERE JobID = @p0", EstID))
-        Assert.True(NewID > EstID, String.Join(vbLf, Seen))
+        Assert.True(NewID > EstID, SeenText())
         Assert.Equal("Invoice|" & EstID & "|132.00", CStr(Scalar("SELECT CONCAT_WS('|', JobType, Converted, JobTotalInc) FROM Jobs WHERE JobID = @p0", NewID)))
         Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM JobItems WHERE JobID = @p0 AND ServiceID = @p1", NewID, SID)))
         ' The new job opens in the booking editor.
@@ -139,7 +150,7 @@ Public Class JobCardTests2
         PickIn(J.PartBut, PID)
         PickIn(J.OrderBut, SupID)
         Dim O = Opened(Of POForm)()
-        Assert.True(O IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(O IsNot Nothing, SeenText())
         Ui(Sub()
                O.PORef.Text = "J24-PO-1"
                O.OKBut.PerformClick()
@@ -165,7 +176,7 @@ Public Class JobCardTests2
         PickIn(J.ServiceBut, LabID)
         Ui(Sub() J.LabourBut.PerformClick())
         Dim L = Opened(Of LabourAllocationForm)()
-        Assert.True(L IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(L IsNot Nothing, SeenText())
         ' The technician's row takes what is left to allocate.
         Ui(Sub()
                L.AllocGrid.SetCurRow(Enumerable.Range(0, L.AllocGrid.Rows.Count).First(Function(r) GetInteger(L.AllocGrid.CellValues(r, 0)) = EID))
@@ -189,7 +200,7 @@ Public Class JobCardTests2
                J.ClockBut.PerformClick()
            End Sub)
         Dim C = Opened(Of ClockForm)()
-        Assert.True(C IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(C IsNot Nothing, SeenText())
         Assert.Equal(JID.ToString, Ui(Function() C.JobID.Text))
         Dim Before = Seen.Count
         Ui(Sub() C.TechCombo.SelectedIndex = Enumerable.Range(0, C.TechCombo.Items.Count).First(Function(i) CType(C.TechCombo.Items(i), MyComboItem).IntValue = EID))
@@ -240,7 +251,7 @@ Public Class JobCardTests2
         Ui(Sub() J.NoteBut.PerformClick())
         MenuItemClick(J, "NotesMenu", "Tech notes")
         Dim T = Opened(Of TechNotesForm)()
-        Assert.True(T IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(T IsNot Nothing, SeenText())
         Ui(Sub() T.AddNoteBut.PerformClick())
         Dim C = Opened(Of CommentForm)()
         Ui(Sub()
@@ -267,7 +278,7 @@ Public Class JobCardTests2
         PickIn(J.ServiceBut, SID)
         Ui(Sub() J.ChecklistsBut.PerformClick())
         Dim A = Opened(Of AttachmentShowForm)()
-        Assert.True(A IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(A IsNot Nothing, SeenText())
         Assert.Equal("J24 safety check", Ui(Function() CStr(A.AttachmentGrid.CellValues(0, 1))))
         Answer(Click("Yes"))
         Ui(Sub()
@@ -295,7 +306,7 @@ Public Class JobCardTests2
         Dim JID = Ui(Function() CInt(C.JobID.Text))
         Ui(Sub() C.PaymentBut.PerformClick())
         Dim P = Opened(Of PaymentForm)()
-        Assert.True(P IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(P IsNot Nothing, SeenText())
         Ui(Sub()
                P.Media.SelectedIndex = Enumerable.Range(0, P.Media.Items.Count).First(Function(i) P.Media.Items(i).ToString = "J24 Cash")
                P.PaymentAmount.Text = "55.00"
@@ -405,13 +416,12 @@ Public Class JobCardTests2
         ' A file the user added to the job through the web app (the site's online ID is 0: the
         ' licence server gives it no profile).
         Dim Name = "jobs24-" & Guid.NewGuid().ToString("N") & ".pdf"
-        Dim Dir = "/var/lib/automation-stubs/webapp/0/" & JID
-        Directory.CreateDirectory(Dir)
+        Dim Dir = StubFolder("webapp", "0", CStr(JID))
         File.WriteAllText(Path.Combine(Dir, Name), "%PDF-1.4 jobs24")
         Try
             Ui(Sub() J.FilesBut.PerformClick())
             Dim T = Opened(Of ThumbForm)()
-            Assert.True(T IsNot Nothing, String.Join(vbLf, Seen))
+            Assert.True(T IsNot Nothing, SeenText())
             Assert.Equal("Files for Job " & JID, Ui(Function() T.Text))
             Dim Listed = Ui(Function() Enumerable.Range(0, T.PicGrid.Rows.Count).Select(Function(r) CStr(T.PicGrid.CellValues(r, 2))).ToList())
             Done(T)
@@ -433,7 +443,7 @@ Public Class JobCardTests2
         Done(J)
         Ui(Sub() DoDiagnostic(JID))
         Dim D = Opened(Of DiagnosticForm)()
-        Assert.True(D IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(D IsNot Nothing, SeenText())
         Dim Tag = Ui(Function()
                          Dim Box = D.Controls.OfType(Of CheckBox).First(Function(c) c.Name <> "HaveDiag")
                          Box.Checked = True
@@ -468,7 +478,7 @@ Public Class JobCardTests2
             Dim J2 = Opened(Of JobCardForm)()
             Ui(Sub() J2.SIBut.PerformClick())
             Dim I = Opened(Of InspectionForm)()
-            Assert.True(I IsNot Nothing, String.Join(vbLf, Seen))
+            Assert.True(I IsNot Nothing, SeenText())
             Assert.Equal("J24 logbook 60000|Rear tyres at 3mm", Ui(Function() I.InspectionName.Text & "|" & I.FurtherNotes.Text))
             Done(I)
             Done(J2)
@@ -477,17 +487,11 @@ Public Class JobCardTests2
         End Try
     End Sub
 
-    ''' <summary>Adds a line to a stand-in server's data file, once.</summary>
-    Private Shared Sub StubLine(FileName As String, Line As String)
-        If Not File.Exists(FileName) OrElse Not File.ReadAllLines(FileName).Contains(Line) Then File.AppendAllText(FileName, vbLf & Line & vbLf)
-    End Sub
-
     <Fact>
     Public Sub NavigatorQuoteIsImportedIntoTheJob()
         ' Navigator turned on in site settings, with this site's portal login (which the portal
         ' stand-in knows).
-        Dim Dir = "/var/lib/automation-stubs/navlink"
-        Directory.CreateDirectory(Dir)
+        Dim Dir = StubFolder("navlink")
         StubLine(Path.Combine(Dir, "accounts.txt"), "J24SITE" & vbTab & "jobs24" & vbTab & "pw-jobs24")
         SetIniSettings("Navigator", "NavEnable", "1", "Navigator", "NavSitecode", "J24SITE", "Navigator", "NavUsername", "jobs24", "Navigator", "NavPassword", "pw-jobs24")
         Try
@@ -508,12 +512,7 @@ Public Class JobCardTests2
                     {"NEW_ITEM-CUST_FIELD35[1]", "90.00"}, {"NEW_ITEM-CUST_FIELD36[1]", "99.00"}, {"NEW_ITEM-CUST_FIELD38[1]", "45.00"}})
             End Using
             ' The job card polls the portal every five seconds and then takes the part.
-            Dim Lines As String = ""
-            For i = 1 To 60
-                Pump(250)
-                Lines = Items(J)
-                If Lines.Contains("J24-NAV-PAD") Then Exit For
-            Next
+            Dim Lines = ItemsOnceOn(J, "J24-NAV-PAD")
             Done(J)
             Assert.Contains("J24-NAV-PAD", Lines)
             Assert.Equal("Brake pad set|J24NAVSKU1", CStr(Scalar("SELECT CONCAT_WS('|', Part, SKU) FROM Parts WHERE PartNumber = 'J24-NAV-PAD'")))
@@ -525,8 +524,7 @@ Public Class JobCardTests2
     <Fact>
     Public Sub EzyPartsQuoteIsImportedIntoTheJob()
         ' The EzyParts stand-in knows this site and has the part in its catalogue.
-        Dim Dir = "/var/lib/automation-stubs/ezyparts"
-        Directory.CreateDirectory(Dir)
+        Dim Dir = StubFolder("ezyparts")
         StubLine(Path.Combine(Dir, "accounts.txt"), "J24EZY" & vbTab & "J24TERM")
         StubLine(Path.Combine(Dir, "catalogue.txt"), String.Join(vbTab, "J24EZYSKU", "J24-EZY-FILTER", "Oil filter jobs24", "Filters", "Ryco", "", "EA", "8.00", "15.00"))
         ' EzyParts turned on, with its settings, as site settings save them.
@@ -552,12 +550,7 @@ Public Class JobCardTests2
                 W.UploadValues("http://ezyparts.example/OconneX/quote.aspx?RequestID=" & Path.GetFileNameWithoutExtension(Request.F),
                                New Specialized.NameValueCollection From {{"qty_J24EZYSKU", "1"}})
             End Using
-            Dim Lines As String = ""
-            For i = 1 To 60
-                Pump(250)
-                Lines = Items(J)
-                If Lines.Contains("J24-EZY-FILTER") Then Exit For
-            Next
+            Dim Lines = ItemsOnceOn(J, "J24-EZY-FILTER")
             Done(J)
             Assert.Contains("J24-EZY-FILTER", Lines)
             Assert.Equal("Oil filter jobs24", CStr(Scalar("SELECT Part FROM Parts WHERE PartNumber = 'J24-EZY-FILTER'")))

@@ -94,7 +94,7 @@ Public Class LedgerTests
                L.EditBut.PerformClick()
            End Sub)
         Dim F2 = Opened(Of JournalEntryForm)()
-        Assert.True(F2 IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(F2 IsNot Nothing, SeenText())
         Assert.Equal(EID.ToString, Ui(Function() F2.EntryID.Text))
         Ui(Sub() F2.Close())
         Ui(Sub() L.Close())
@@ -288,7 +288,7 @@ Public Class LedgerTests
         Assert.Equal(-1000D, AccountBalance(AID))
         Assert.Equal(1000D, CDec(Scalar("SELECT SUM(TransAmount) FROM Transactions WHERE TransAccID = @p0 AND BaseID IN (SELECT BaseID FROM Transactions WHERE TransAccID = @p1)", Acc_OBalE, AID)))
         Dim E = Opened(Of EquipmentDetailsForm)()
-        Assert.True(E IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(E IsNot Nothing, SeenText())
         Assert.Equal("Hoist jobs28", Ui(Function() E.Equipment.Text))
         Ui(Sub()
                E.SerialNo.Text = "SN28"
@@ -347,7 +347,7 @@ Public Class LedgerTests
         ' Print reports what the grid shows.
         Ui(Sub() L.PrintBut.PerformClick())
         Dim T = ReportText("General ledger printout")
-        Assert.True(T IsNot Nothing AndAlso T.Contains("LG28") AndAlso T.Contains("Accounts Receivable - Ledger client"), T & String.Join(vbLf, Seen))
+        Assert.True(T IsNot Nothing AndAlso T.Contains("LG28") AndAlso T.Contains("Accounts Receivable - Ledger client"), T & SeenText())
 
         ' New entry opens a blank journal.
         Ui(Sub() L.EntryBut.PerformClick())

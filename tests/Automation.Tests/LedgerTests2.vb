@@ -22,7 +22,7 @@ Public Class LedgerTests2
         Ui(Sub() MainOption("Reconcile"))
         Pick(Bank)
         Dim F = Opened(Of ReconcileForm)()
-        Assert.True(F IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(F IsNot Nothing, SeenText())
         Try
             Dim n = Seen.Count
             Answer(ChooseFile(Csv))
@@ -132,7 +132,7 @@ Public Class LedgerTests2
             Dim FileName = IO.Path.Combine(IO.Path.GetTempPath(), "jobs28-" & Guid.NewGuid().ToString("N") & ".aba")
             Answer(ChooseFile(FileName))
             Ui(Sub() L.ExportBut.PerformClick())
-            Assert.True(IO.File.Exists(FileName), String.Join(vbLf, Seen))
+            Assert.True(IO.File.Exists(FileName), SeenText())
             Dim Lines = IO.File.ReadAllLines(FileName)
             IO.File.Delete(FileName)
             ' Descriptive record, the payment, the balancing debit and the file total.
@@ -145,7 +145,7 @@ Public Class LedgerTests2
             ' The list prints what it shows.
             Ui(Sub() L.PrintBut.PerformClick())
             Dim T = ReportText("Bill payment list")
-            Assert.True(T IsNot Nothing AndAlso T.Contains("Payee jobs28"), T & String.Join(vbLf, Seen))
+            Assert.True(T IsNot Nothing AndAlso T.Contains("Payee jobs28"), T & SeenText())
         Finally
             Ui(Sub() L.Close())
         End Try
@@ -180,7 +180,7 @@ Public Class LedgerTests2
             Answer(Click("No"))
             Ui(Sub() F.ReportBut.PerformClick())
             Dim T = ReportText("Budget")
-            Assert.True(T IsNot Nothing AndAlso T.Contains("Budget expense jobs28") AndAlso T.Contains("300.00"), T & String.Join(vbLf, Seen))
+            Assert.True(T IsNot Nothing AndAlso T.Contains("Budget expense jobs28") AndAlso T.Contains("300.00"), T & SeenText())
         Finally
             Ui(Sub() F.Close())
         End Try
@@ -294,7 +294,7 @@ Public Class LedgerTests2
                    S.OpenBut.PerformClick()
                End Sub)
             Dim J = Opened(Of JobCardForm)()
-            Assert.True(J IsNot Nothing, String.Join(vbLf, Seen))
+            Assert.True(J IsNot Nothing, SeenText())
             Assert.Equal(Est.ToString, Ui(Function() J.JobID.Text))
             Ui(Sub() J.Close())
         Finally

@@ -55,7 +55,7 @@ Public Class MarketingTests
     Public Sub MarketingExtractShowsTheClientsDueInTheRange()
         Dim C = ClientDue("Mkt30a", "9301", "0411300001", "mia@mkt30a.example")
         Dim R = Extract("9301")
-        Assert.True(R IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(R IsNot Nothing, SeenText())
         Dim L = Rows(R)
         Assert.Equal(1, L.Count)
         Assert.Equal(CStr(C), L(0)(0))
@@ -168,11 +168,9 @@ Public Class MarketingTests
             B.Save(IO.Path.Combine(EE, "banner.jpg"), Drawing.Imaging.ImageFormat.Jpeg)
         End Using
         ' Reminders recorded for this test's site by earlier runs (each run's database starts again at EEID 1).
-        If IO.Directory.Exists("/var/lib/automation-stubs/ee/sent") Then
-            For Each Old In IO.Directory.GetFiles("/var/lib/automation-stubs/ee/sent", "0-930030-*.txt")
-                IO.File.Delete(Old)
-            Next
-        End If
+        For Each Old In IO.Directory.GetFiles(StubFolder("ee", "sent"), "0-930030-*.txt")
+            IO.File.Delete(Old)
+        Next
         Execute("UPDATE Control SET DBEnhancedEmails = 1, SiteID = '930030'")
         Try
             Dim R = Extract("9304")
@@ -191,7 +189,7 @@ Public Class MarketingTests
             Assert.Contains("Dear Mia, your MKT30D is due for its Mkt30d service on 15 June 2031.", Html)
             Assert.Contains("https://www.reminders.example/ee/booking.asp?OrgID=0&SiteID=930030&EEID=" & EEID & """", Html)
             Assert.Contains("Content-Type: image/jpeg", Mail(0), StringComparison.OrdinalIgnoreCase)
-            Dim Sent = IO.Path.Combine("/var/lib/automation-stubs/ee/sent", "0-930030-" & EEID & ".txt")
+            Dim Sent = IO.Path.Combine(StubFolder("ee", "sent"), "0-930030-" & EEID & ".txt")
             Assert.True(IO.File.Exists(Sent), Sent)
             Assert.Contains("An enhanced email service reminder was sent to this client.", CStr(Scalar("SELECT TaskNotes FROM Tasks WHERE LinkID = @p0 AND TaskType = 2", C)))
             Ui(Sub() R.Dispose())
@@ -244,7 +242,7 @@ Public Class MarketingTests
                    F.RewardCom.Text = "SMS"
                    F.OKBut.PerformClick()
                End Sub)
-            Assert.True(Seen.Last().Contains("1 SMS messages sent successfully."), String.Join(vbLf, Seen))
+            Assert.True(Seen.Last().Contains("1 SMS messages sent successfully."), SeenText())
             Assert.Single(Found(StubFolder("sms", "sent"), Tag))
             Dim RewardID = CInt(Scalar("SELECT RewardID FROM Rewards WHERE RewardTitle = 'Thanks 30'"))
             Assert.Equal(40D, CDec(Scalar("SELECT ReferAmount FROM Refers WHERE ClientID = @p0 AND RewardID = @p1", C, RewardID)))

@@ -27,7 +27,7 @@ Public Class OnlineTests
                End Function)
         Ui(Act)
         If Details Is Nothing Then PumpUntil(Function() Details IsNot Nothing)
-        Assert.True(Details IsNot Nothing, "No launch was reported. " & String.Join(vbLf, Seen))
+        Assert.True(Details IsNot Nothing, "No launch was reported. " & SeenText())
         Return Regex.Match(Details, "Extra: (\S+)").Groups(1).Value
     End Function
 
@@ -346,7 +346,7 @@ Public Class OnlineTests
                        End Function)
             Assert.Equal("Send Summary", Ui(Function() T.InvoiceBut.Text))
             Ui(Sub() T.InvoiceBut.PerformClick())
-            Assert.True(PumpUntil(Function() Seen.Any(Function(m) m.Contains("Summary " & JobID & " sent to MyAutoConnect."))), String.Join(vbLf, Seen))
+            Assert.True(PumpUntil(Function() Seen.Any(Function(m) m.Contains("Summary " & JobID & " sent to MyAutoConnect."))), SeenText())
             Assert.True(File.Exists(Upload))
             Assert.Equal("%PDF", File.ReadAllText(Upload).Substring(0, 4))
             Dim CommID = CInt(Scalar("SELECT MAX(commid) FROM myac_comms WHERE toid = 3103 AND commtype = 4 AND jobid = @p0", JobID))
@@ -362,7 +362,7 @@ Public Class OnlineTests
         Dim Catalog = Path.Combine(StubFolder("vehiclevisuals"), "catalog.txt")
         For Each Line In {String.Join(vbTab, {"31000", "0", "0", "Brakes31", "brakes", "How brakes work"}),
                           String.Join(vbTab, {"31000", "31001", "0", "Pads31", "pads", "Brake pads wear down"})}
-            If Not File.Exists(Catalog) OrElse Not File.ReadAllLines(Catalog).Contains(Line) Then File.AppendAllText(Catalog, Line & vbLf)
+            StubLine(Catalog, Line)
         Next
         Dim JobID = NewJob("VV31", "VVR31", 0)
         ' The catalogue is loaded once, when first asked for (as after the program's start).
@@ -394,7 +394,7 @@ Public Class OnlineTests
                    V.OKBut.PerformClick()
                End Sub)
             Dim Link = Regex.Match(Ui(Function() J.WorkDone.Text), "https://au\.vehiclevisuals\.com/animation\.php\?id=(\d+)")
-            Assert.True(Link.Success, Ui(Function() J.WorkDone.Text) & String.Join(vbLf, Seen))
+            Assert.True(Link.Success, Ui(Function() J.WorkDone.Text) & SeenText())
             Dim Made = File.ReadAllText(Path.Combine(StubFolder("vehiclevisuals", "links"), Link.Groups(1).Value & ".txt"))
             Assert.Contains("PartID: 31001" & vbLf, Made)
             Assert.Contains("APIKey: key31" & vbLf, Made)
@@ -434,7 +434,7 @@ Public Class OnlineTests
         Assert.Equal(File.ReadAllBytes(Local), File.ReadAllBytes(Stored))
         Dim Listed = Function() Ui(Function() Enumerable.Range(0, P.PicGrid.Rows.Count).Select(Function(r) CStr(P.PicGrid.CellValues(r, 2))).ToList())
         Dim Row = Listed().IndexOf(Name)
-        Assert.True(Row >= 0, String.Join(vbLf, Seen))
+        Assert.True(Row >= 0, SeenText())
         ' Its thumbnail came from the store.
         Assert.True(File.Exists(Path.Combine(Ui(Function() AppDotPath()), "temp", Name)))
         ' Insert puts the picture's address into the email.

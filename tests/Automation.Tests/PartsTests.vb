@@ -199,8 +199,7 @@ Public Class PartsTests
 
     <Fact>
     Public Sub APartsUpdateDownloadedFromTheServerIsImported()
-        Dim Offered = "/var/lib/automation-stubs/partsupdates/jobs25-update.adb"
-        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(Offered))
+        Dim Offered = IO.Path.Combine(StubFolder("partsupdates"), "jobs25-update.adb")
         IO.File.Copy(IO.Path.Combine(Application.StartupPath, "partsupdate", "pub.adb"), Offered, True)
         Using C As New System.Data.SQLite.SQLiteConnection("Data Source=" & Offered & ";Version=3;")
             C.Open()

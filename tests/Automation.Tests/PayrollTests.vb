@@ -35,10 +35,10 @@ Public Class PayrollTests
         Dim MT = PayrollMedia()
         Ui(Sub() MainOption("Payroll"))
         Dim L = Opened(Of PayrollListForm)()
-        Assert.True(L IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(L IsNot Nothing, SeenText())
         Ui(Sub() L.NewBut.PerformClick())
         Dim P = Opened(Of PayrollForm)()
-        Assert.True(P IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(P IsNot Nothing, SeenText())
         PickIn(P.ChooseEmployeeBut, EID)
         PickIn(P.ChooseAccountBut, Ui(Function() Acc_COH))
         Ui(Sub()
@@ -67,12 +67,12 @@ Public Class PayrollTests
         Assert.Equal(Tax, CDec(Scalar("SELECT Tax FROM Payments WHERE PaymentID = @p0", PID)))
         Dim L = Opened(Of PayrollListForm)()
         Ui(Sub() L.DateCombo.Text = "All dates")
-        Assert.True(Ui(Function() Enumerable.Range(0, L.PayrollGrid.Rows.Count).Any(Function(r) GetInteger(L.PayrollGrid.CellValues(r, 0)) = PID)), String.Join(vbLf, Seen))
+        Assert.True(Ui(Function() Enumerable.Range(0, L.PayrollGrid.Rows.Count).Any(Function(r) GetInteger(L.PayrollGrid.CellValues(r, 0)) = PID)), SeenText())
         Ui(Sub() L.Close())
         Ui(Sub() MainOption("General ledger"))
         Dim G = Opened(Of LedgerForm)()
         Ui(Sub() G.DateCombo.Text = "All dates")
-        Assert.True(Ui(Function() Enumerable.Range(0, G.TransGrid.Rows.Count).Any(Function(r) GetInteger(G.TransGrid.CellValues(r, 1)) = PID AndAlso GetCurrency(G.TransGrid.CellValues(r, 9)) = 1140D - Tax)), String.Join(vbLf, Seen))
+        Assert.True(Ui(Function() Enumerable.Range(0, G.TransGrid.Rows.Count).Any(Function(r) GetInteger(G.TransGrid.CellValues(r, 1)) = PID AndAlso GetCurrency(G.TransGrid.CellValues(r, 9)) = 1140D - Tax)), SeenText())
         Ui(Sub() G.Close())
     End Sub
 
@@ -164,7 +164,7 @@ Public Class PayrollTests
         Dim L = Opened(Of PayrollListForm)()
         Ui(Sub() L.AutoBut.PerformClick())
         Dim A = Opened(Of PayrollAutoForm)()
-        Assert.True(A IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(A IsNot Nothing, SeenText())
         PickIn(A.AccountBut, Ui(Function() Acc_COH))
         Ui(Sub()
                For i = 0 To A.Media.Items.Count - 1
@@ -203,7 +203,7 @@ Public Class PayrollTests
         Dim FileName = Ui(Function() AppDotPath() & BankCode & ".aba")
         If IO.File.Exists(FileName) Then IO.File.Delete(FileName)
         Ui(Sub() L.ExportBut.PerformClick())
-        Assert.True(IO.File.Exists(FileName), String.Join(vbLf, Seen))
+        Assert.True(IO.File.Exists(FileName), SeenText())
         Dim Lines = IO.File.ReadAllLines(FileName)
         Assert.Equal(4, Lines.Length)
         Assert.StartsWith("1062-000 12345678 53" & (Net * 100).ToString("0000000000") & "B BANKSIA", Lines(1))
@@ -225,13 +225,13 @@ Public Class PayrollTests
         Ui(Sub() L.Close())
         ' The guarded routines themselves: the pay event goes to the STP service, which then reports on it.
         Dim PID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE EmployeeID = @p0", EID))
-        Assert.True(Ui(Function() STP_Send(PID, True, False)), String.Join(vbLf, Seen))
+        Assert.True(Ui(Function() STP_Send(PID, True, False)), SeenText())
         Assert.Equal(2, CInt(Scalar("SELECT STPStatus FROM Payments WHERE PaymentID = @p0", PID)))
-        Dim Sent = IO.Directory.GetFiles("/var/lib/automation-stubs/stp/submissions", "*.txt").OrderBy(Function(f) f, StringComparer.Ordinal).Select(Function(f) IO.File.ReadAllText(f)).LastOrDefault(Function(t) t.Contains("DBName: " & Ui(Function() GetIniVal("Credentials", "DBName")) & vbLf) AndAlso t.Contains("PayrollID: " & PID & vbLf))
+        Dim Sent = IO.Directory.GetFiles(StubFolder("stp", "submissions"), "*.txt").OrderBy(Function(f) f, StringComparer.Ordinal).Select(Function(f) IO.File.ReadAllText(f)).LastOrDefault(Function(t) t.Contains("DBName: " & Ui(Function() GetIniVal("Credentials", "DBName")) & vbLf) AndAlso t.Contains("PayrollID: " & PID & vbLf))
         Assert.True(Sent IsNot Nothing)
         Assert.Contains("TFN=123456782", Sent)
         Assert.Contains("Gross=930.00", Sent)
-        Assert.True(Ui(Function() STP_Check(PID, "")), String.Join(vbLf, Seen))
+        Assert.True(Ui(Function() STP_Check(PID, "")), SeenText())
         Assert.Equal(6, CInt(Scalar("SELECT STPStatus FROM Payments WHERE PaymentID = @p0", PID)))
         ' The STP log, as the list's (hidden) log button opens it.
         Dim X = Ui(Function()
@@ -244,14 +244,14 @@ Public Class PayrollTests
                        MyShowForm(F)
                        Return F
                    End Function)
-        Assert.True(Ui(Function() Enumerable.Range(0, X.LogGrid.Rows.Count).Any(Function(r) CStr(X.LogGrid.CellValues(r, 14)).Contains("Payroll " & PID))), String.Join(vbLf, Seen))
+        Assert.True(Ui(Function() Enumerable.Range(0, X.LogGrid.Rows.Count).Any(Function(r) CStr(X.LogGrid.CellValues(r, 14)).Contains("Payroll " & PID))), SeenText())
         Ui(Sub() X.Close())
     End Sub
 
     ''' <summary>In the report options window: all dates, and only this employee.</summary>
     Friend Shared Function ReportFor(EID As Integer) As ReportOptionsForm
         Dim RO = Opened(Of ReportOptionsForm)()
-        Assert.True(RO IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(RO IsNot Nothing, SeenText())
         Ui(Sub()
                RO.DateCombo.Text = "All dates"
                RO.EmployeesSelected.Checked = True
@@ -269,11 +269,11 @@ Public Class PayrollTests
         Ui(Sub() P.OKBut.PerformClick())
         Ui(Sub() MainOption("SAFF data file"))
         Dim S = Opened(Of SAFFForm)()
-        Assert.True(S IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(S IsNot Nothing, SeenText())
         Ui(Sub() S.NewBut.PerformClick())
         Dim RO = ReportFor(EID)
         Ui(Sub() RO.OKBut.PerformClick())
-        Assert.True(Seen.LastOrDefault() = "SAFF file created. | Automation", String.Join(vbLf, Seen))
+        Assert.True(Seen.LastOrDefault() = "SAFF file created. | Automation", SeenText())
         Dim Details = CStr(Scalar("SELECT LogDetails FROM Log WHERE LogType = 'SAFF' ORDER BY LogID DESC LIMIT 1"))
         Assert.Contains("Saffron", Details)
         Assert.Contains("$131.10", Details)
@@ -296,7 +296,7 @@ Public Class PayrollTests
         Ui(Sub() MainOption("EMPDUPE data file"))
         Dim RO = ReportFor(EID)
         Ui(Sub() RO.OKBut.PerformClick())
-        Assert.True(Seen.LastOrDefault().StartsWith("EMPDUPE file for 1 employees written to: "), String.Join(vbLf, Seen))
+        Assert.True(Seen.LastOrDefault().StartsWith("EMPDUPE file for 1 employees written to: "), SeenText())
         Dim Recs = IO.File.ReadAllLines(FileName)
         Assert.True(Recs.All(Function(r) r.Length = 628))
         Dim Payee = Recs.Single(Function(r) r.StartsWith("628DINB"))

@@ -157,8 +157,8 @@ Public Class PurchasingTests
         Ui(Sub() GoToUniqueForm(GetType(BillPayListForm), False, 0))
         Dim L = Opened(Of BillPayListForm)()
         Pump()
-        Dim Cells = Ui(Function() Enumerable.Range(0, L.BillGrid.Rows.Count).SelectMany(Function(r) Enumerable.Range(0, L.BillGrid.Cols.Count).Select(Function(c) CStr(If(L.BillGrid.CellValues(r, c), "")))).ToList())
-        Assert.True(Cells.Any(Function(c) c.Contains("Two Bills Supplier")), String.Join(",", Cells))
+        Dim Rows = GridTexts(L.BillGrid)
+        Assert.True(Rows.Any(Function(r) r.Contains("Two Bills Supplier")), String.Join(vbLf, Rows))
         Ui(Sub() L.Close())
     End Sub
 
@@ -194,10 +194,9 @@ Public Class PurchasingTests
 
     <Fact>
     Public Sub OrderIsPlacedThroughTheSuppliersOrderPortal()
-        Dim Dir = "/var/lib/automation-stubs/orderportal"
+        Dim Dir = StubFolder("orderportal")
         IO.Directory.CreateDirectory(Dir & "/sessions")
-        Dim Account = "JOBS26" & vbTab & "jobs26" & vbTab & "portal26"
-        If Not IO.File.Exists(Dir & "/accounts.txt") OrElse Not IO.File.ReadAllLines(Dir & "/accounts.txt").Contains(Account) Then IO.File.AppendAllText(Dir & "/accounts.txt", Account & vbLf)
+        StubLine(Dir & "/accounts.txt", "JOBS26" & vbTab & "jobs26" & vbTab & "portal26")
         Dim Sup = NewSupplier("Repco26", Ordering)
         Dim Part = NewPart("NAVPART", Cost:=15D, Price:=15D, Part:="NAVPART", Units:="")
         Execute("UPDATE Parts SET SKU = 'SKU26NAV' WHERE PartID = @p0", Part)
@@ -300,8 +299,7 @@ Public Class PurchasingTests
     Public Sub SupplierInvoicesOnlineBecomeBillsAndADuplicateIsAskedAbout()
         Dim Sup = NewSupplier("Online26 Parts", Ordering)
         Dim Gln = "GLN26-" & Date.Now.Ticks
-        Dim Dir = "/var/lib/automation-stubs/invoices/" & Gln
-        IO.Directory.CreateDirectory(Dir)
+        Dim Dir = StubFolder("invoices", CStr(Gln))
         Dim Invoice = "Type: B" & vbLf & "Date: " & Date.Today.ToString("yyyy-MM-dd") & vbLf & vbLf &
                       "RET26-1" & vbTab & "Retrieved filter" & vbTab & "2" & vbTab & "12.50" & vbTab & "30.00" & vbLf
         IO.File.WriteAllText(Dir & "/R26-100.txt", Invoice)

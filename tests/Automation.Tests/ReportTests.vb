@@ -31,13 +31,13 @@ Public Class ReportTests
                     "SourceID", SourceID, "Salesperson", "Sal33", "OrderNumber", "Ord33", "PromotionID", PromotionID, "VehicleOdo", 123456)
         Add("JobItems", "JobID", JobID, "ServiceID", ServiceID, "ServiceAmt", 100, "ServiceTax", 10, "TotalEx", 100, "TaxAmt", 10, "TotalInc", 110, "TaxCodeID", TaxID, "TaxRate", 0.1, "Qty", 1, "UnitPrice", 50, "Sequence", 1, "Main", 1, "UpSell", 1)
         Add("JobItems", "JobID", JobID, "ServiceID", ServiceID, "PartID", PartID, "Qty", 2, "UnitPrice", 25, "TotalEx", 50, "TaxAmt", 5, "TotalInc", 55, "TV", 20, "TaxCodeID", TaxID, "TaxRate", 0.1, "Sequence", 2)
-        Assert.True(Ui(Function() TransactionJob(JobID)), "TransactionJob: " & String.Join(vbLf, Seen))
+        Assert.True(Ui(Function() TransactionJob(JobID)), "TransactionJob: " & SeenText())
         Add("JRV", "JobID", JobID, "JobValue", 165, "ViewDT", New Date(2025, 3, 10, 9, 30, 0), "WhoID", Add("Users", "Username", "Viewer33"))
         PaymentID = Add("Payments", "ClientID", ClientID, "JobID", JobID, "PaymentDate", Day, "PaymentAmount", 50, "MediaTypeID", 1, "AccountID", Acc_UF, "Record", "Rcpt33")
-        Assert.True(Ui(Function() TransactionReceipt(PaymentID)), "TransactionReceipt: " & String.Join(vbLf, Seen))
+        Assert.True(Ui(Function() TransactionReceipt(PaymentID)), "TransactionReceipt: " & SeenText())
         BillID = Add("POs", "SupplierID", SupplierID, "POType", "B", "PODate", Day, "DueDate", Day + 20, "PORef", "Bill33", "POTotalEx", 100, "POTaxAmt", 10, "POTotalInc", 110)
         Add("POItems", "POID", BillID, "PartID", PartID, "Qty", 4, "UnitPrice", 25, "TotalEx", 100, "TaxAmt", 10, "TotalInc", 110, "TaxCodeID", TaxID, "TaxRate", 0.1, "Received", 4)
-        Assert.True(Ui(Function() TransactionPO(BillID)), "TransactionPO: " & String.Join(vbLf, Seen))
+        Assert.True(Ui(Function() TransactionPO(BillID)), "TransactionPO: " & SeenText())
     End Sub
 
     ' ----- Accounts receivable -----

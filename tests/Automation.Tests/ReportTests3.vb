@@ -23,7 +23,7 @@ Public Class ReportTests3
         For i = 0 To AccAmt.Length - 1 Step 2
             Items.Add(New EntryDataType With {.AccountID = CInt(AccAmt(i)), .Amount = CDec(AccAmt(i + 1)), .OtherID = "0", .OtherType = ""})
         Next
-        Assert.True(Ui(Function() TransactionEntry(E, Items)), "TransactionEntry: " & String.Join(vbLf, Seen))
+        Assert.True(Ui(Function() TransactionEntry(E, Items)), "TransactionEntry: " & SeenText())
         Return E
     End Function
 
@@ -53,24 +53,24 @@ Public Class ReportTests3
         JobID = Add("Jobs", "ClientID", ClientID, "VehicleID", VehicleID, "JobType", "Charge", "OpenedDate", Day, "ClosedDate", Day, "JobTotalEx", 300, "JobTaxAmt", 30, "JobTotalInc", 330)
         Add("JobItems", "JobID", JobID, "ServiceID", ServiceID, "ServiceAmt", 200, "ServiceTax", 20, "TotalEx", 200, "TaxAmt", 20, "TotalInc", 220, "TaxCodeID", TaxID, "TaxRate", 0.1, "Qty", 1, "UnitPrice", 200, "Sequence", 1, "Main", 1)
         Add("JobItems", "JobID", JobID, "ServiceID", ServiceID, "PartID", PartID, "Qty", 1, "UnitPrice", 100, "TotalEx", 100, "TaxAmt", 10, "TotalInc", 110, "TV", 40, "TaxCodeID", TaxID, "TaxRate", 0.1, "Sequence", 2)
-        Assert.True(Ui(Function() TransactionJob(JobID)), "TransactionJob: " & String.Join(vbLf, Seen))
+        Assert.True(Ui(Function() TransactionJob(JobID)), "TransactionJob: " & SeenText())
         PaymentID = Add("Payments", "ClientID", ClientID, "JobID", JobID, "PaymentDate", Day, "PaymentAmount", 110, "MediaTypeID", 1, "AccountID", Acc_UF, "Record", "Rcpt34")
-        Assert.True(Ui(Function() TransactionReceipt(PaymentID)), "TransactionReceipt: " & String.Join(vbLf, Seen))
+        Assert.True(Ui(Function() TransactionReceipt(PaymentID)), "TransactionReceipt: " & SeenText())
         BankID = Add("Accounts", "Account", "Bank34", "FullAccount", "Bank34", "AccountNo", "1-34", "AccountTypeID", 1)
         TillID = Add("Accounts", "Account", "Till34", "FullAccount", "Till34", "AccountTypeID", 1)
         DepositID = Add("Deposits", "AccountID", BankID, "FromAccountID", Acc_UF, "DepositDate", Day, "DepositAmount", 110, "DepositMemo", "Dep34")
         Execute("UPDATE Payments SET DepositID = @p0 WHERE PaymentID = @p1", DepositID, PaymentID)
-        Assert.True(Ui(Function() TransactionDeposit(DepositID)), "TransactionDeposit: " & String.Join(vbLf, Seen))
+        Assert.True(Ui(Function() TransactionDeposit(DepositID)), "TransactionDeposit: " & SeenText())
         BillID = Add("POs", "SupplierID", SupplierID, "POType", "B", "PODate", Day, "DueDate", Day + 10, "PORef", "Bill34", "POTotalEx", 80, "POTaxAmt", 8, "POTotalInc", 88)
         Add("POItems", "POID", BillID, "PartID", PartID, "Qty", 2, "UnitPrice", 40, "TotalEx", 80, "TaxAmt", 8, "TotalInc", 88, "TaxCodeID", TaxID, "TaxRate", 0.1, "Received", 2)
-        Assert.True(Ui(Function() TransactionPO(BillID)), "TransactionPO: " & String.Join(vbLf, Seen))
+        Assert.True(Ui(Function() TransactionPO(BillID)), "TransactionPO: " & SeenText())
         ' Debits are stored negative, credits positive.
         WagesID = Add("Accounts", "Account", "Wages34", "FullAccount", "Wages:Wages34", "AccountTypeID", 10, "SubOfID", Acc_Wages)
         Journal(Day, "JE34 wages", WagesID, -70, BankID, 70)
         LoanID = Add("Accounts", "Account", "Loan34", "FullAccount", "Loan34", "AccountTypeID", 14)
         Journal(Day, "JE34 loan", BankID, -500, LoanID, 500)
         Dim T = Add("Payments", "FromAccountID", BankID, "AccountID", TillID, "PaymentDate", Day, "PaymentAmount", 30, "Record", "Xfer34", "Comments", "Float34")
-        Assert.True(Ui(Function() TransactionTransfer(T)), "TransactionTransfer: " & String.Join(vbLf, Seen))
+        Assert.True(Ui(Function() TransactionTransfer(T)), "TransactionTransfer: " & SeenText())
     End Sub
 
     ' ----- General ledger -----

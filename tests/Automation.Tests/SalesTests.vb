@@ -16,7 +16,7 @@ Public Class SalesTests
         Dim T = Add("TaxCodes", "TaxCode", Left(Name, 6), "Description", Name & " tax", "Rate", 0.1, "AccountID", Acc_TPG)
         Dim S = Add("Services", "Service", Name & " service", "AccountID", Acc_Labour, "TaxCodeID", T, "Price1", 100)
         Add("JobItems", "JobID", J, "ServiceID", S, "Main", 1, "Qty", 1, "UnitPrice", 100, "ServiceAmt", 100, "ServiceTax", 10, "TotalEx", 100, "TaxAmt", 10, "TotalInc", 110, "TaxCodeID", T, "TaxRate", 0.1, "Sequence", 1)
-        Assert.True(Ui(Function() TransactionJob(J)), "TransactionJob: " & String.Join(vbLf, Seen))
+        Assert.True(Ui(Function() TransactionJob(J)), "TransactionJob: " & SeenText())
         Return (C, J)
     End Function
 
@@ -61,7 +61,7 @@ Public Class SalesTests
         ' Posted as the ledger keeps it: the money comes off receivables into undeposited funds.
         Assert.Equal(UF - 110D, AccountBalance(Acc_UF))
         Assert.Equal(AR + 110D, AccountBalance(Acc_AR))
-        Assert.False(Ui(Function() F.Visible), String.Join(vbLf, Seen))
+        Assert.False(Ui(Function() F.Visible), SeenText())
     End Sub
 
     <Fact>
@@ -124,7 +124,7 @@ Public Class SalesTests
         Dim P = Add("Payments", "ClientID", X.Client, "PaymentDate", Today, "PaymentAmount", 110, "MediaTypeID", Openpay(), "AccountID", Acc_UF, "Record", Record)
         Add("PayAlloc", "PaymentID", P, "JobID", X.Job, "Amount", 110)
         Execute("UPDATE Jobs SET Paid = 110 WHERE JobID = @p0", X.Job)
-        Assert.True(Ui(Function() TransactionReceipt(P)), "TransactionReceipt: " & String.Join(vbLf, Seen))
+        Assert.True(Ui(Function() TransactionReceipt(P)), "TransactionReceipt: " & SeenText())
         Return P
     End Function
 
@@ -138,16 +138,12 @@ Public Class SalesTests
         Return L
     End Function
 
-    Private Shared Function PayRows(L As PayListForm) As List(Of String)
-        Return GridTexts(L.PayGrid)
-    End Function
-
     <Fact>
     Public Sub AReceiptEditedFromTheReceiptsListPrintsAndGoesToTheReceiptPrinter()
         Dim X = ClientOwing("Printee27")
         Dim P = Receipt(X, "Slip27")
         Dim L = ReceiptsList(X.Client)
-        Assert.Equal({P.ToString}, PayRows(L).Select(Function(r) r.Split("|"c)(0)))
+        Assert.Equal({P.ToString}, GridTexts(L.PayGrid).Select(Function(r) r.Split("|"c)(0)))
         Ui(Sub()
                L.PayGrid.SetCurRow(0)
                L.EditBut.PerformClick()
@@ -182,7 +178,7 @@ Public Class SalesTests
         Assert.Equal("Slip27b", Scalar("SELECT Record FROM Payments WHERE PaymentID = @p0", P))
         Assert.Equal(110D, CDec(Scalar("SELECT Paid FROM Jobs WHERE JobID = @p0", X.Job)))
         Assert.Equal(0D, Balance(X.Client))
-        Assert.Contains(PayRows(L), Function(r) r.Contains("Slip27b"))
+        Assert.Contains(GridTexts(L.PayGrid), Function(r) r.Contains("Slip27b"))
         Ui(Sub() L.Close())
     End Sub
 
@@ -217,8 +213,8 @@ Public Class SalesTests
            End Sub)
         Pick(Bank)
         Ui(Sub() D.OKBut.PerformClick())
-        Assert.True(CInt(Scalar("SELECT DepositID FROM Payments WHERE PaymentID = @p0", P)) > 0, String.Join(vbLf, Seen))
-        Assert.Contains(PayRows(L), Function(r) r.Contains("Bank27") AndAlso r.Contains("Cash On Hand"))
+        Assert.True(CInt(Scalar("SELECT DepositID FROM Payments WHERE PaymentID = @p0", P)) > 0, SeenText())
+        Assert.Contains(GridTexts(L.PayGrid), Function(r) r.Contains("Bank27") AndAlso r.Contains("Cash On Hand"))
         Ui(Sub() L.Close())
     End Sub
 
@@ -296,7 +292,7 @@ Public Class SalesTests
                F.AKF.Text = "5.50"
                F.ProcessBut.PerformClick()
            End Sub)
-        Assert.True(String.Join(vbLf, Seen).Contains("All account keeping fees processed successfully."), String.Join(vbLf, Seen))
+        Assert.True(SeenText().Contains("All account keeping fees processed successfully."), SeenText())
         Dim J = CInt(Scalar("SELECT JobID FROM Jobs WHERE ClientID = @p0", C))
         Assert.Equal("Account keeping fee", Scalar("SELECT OrderNumber FROM Jobs WHERE JobID = @p0", J))
         Assert.Equal(5.5D, CDec(Scalar("SELECT JobTotalInc FROM Jobs WHERE JobID = @p0", J)))

@@ -7,7 +7,7 @@ Public Class SettingsTests
     Private Shared Function SiteSettings() As ControlForm
         Ui(Sub() MainOption("Site settings"))
         Dim C = Opened(Of ControlForm)()
-        Assert.True(C IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(C IsNot Nothing, SeenText())
         Return C
     End Function
 
@@ -58,7 +58,7 @@ Public Class SettingsTests
             Dim Bank As Integer = CInt(Scalar("SELECT AccountID FROM Accounts INNER JOIN AccountTypes ON Accounts.AccountTypeID = AccountTypes.AccountTypeID WHERE AccountType = 'Bank' LIMIT 1"))
             Ui(Sub() MainOption("Transfer funds"))
             Dim T = Opened(Of TransferForm)()
-            Assert.True(T IsNot Nothing, String.Join(vbLf, Seen))
+            Assert.True(T IsNot Nothing, SeenText())
             Ui(Sub()
                    T.FromAccountID.Text = Acc_UF.ToString
                    T.AccountID.Text = Bank.ToString
@@ -170,7 +170,7 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub SmsAlphaTagIsRequestedFromSiteSettings()
-        Dim Pending As String = Path.Combine(If(Environment.GetEnvironmentVariable("STUB_DATA"), "/var/lib/automation-stubs"), "sms", "alphatags", "921021.pending")
+        Dim Pending As String = Path.Combine(StubFolder("sms", "alphatags"), "921021.pending")
         Execute("UPDATE Control SET SMS = 1, SiteID = '921021'")
         Try
             Ui(Sub() GetControlVariables())

@@ -8,7 +8,7 @@ Public Class StaffTests
         Dim PL = Opened(Of PicklistForm)()
         Ui(Sub() PL.NewBut.PerformClick())
         Dim E = Opened(Of EmployeeDetailsForm)()
-        Assert.True(E IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(E IsNot Nothing, SeenText())
         Ui(Sub()
                E.ELastName.Text = "Calculon"
                E.EFirstName.Text = "Chris"
@@ -80,7 +80,7 @@ Public Class StaffTests
         Dim PL = Opened(Of PicklistForm)()
         EditRecord(PL, CID)
         Dim D = Opened(Of ClockDetailsForm)()
-        Assert.True(D IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(D IsNot Nothing, SeenText())
         Assert.Equal("8:00AM", Ui(Function() D.ClockOnTime.Text))
         Assert.Equal("9:00AM", Ui(Function() D.ClockOffTime.Text))
         Ui(Sub()
@@ -102,7 +102,7 @@ Public Class StaffTests
         Ui(Sub() DoClockCheck(Date.Today))
         Ui(Sub() SetIniVal("General", "ClockCheckTime", ""))
         Dim K = Opened(Of ClockCheckForm)()
-        Assert.True(K IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(K IsNot Nothing, SeenText())
         Ui(Sub()
                Dim R = Enumerable.Range(0, K.ClockGrid.Rows.Count).First(Function(x) GetInteger(K.ClockGrid.CellValues(x, 2)) = EID)
                K.ClockGrid.SetCurRow(R)
@@ -129,7 +129,7 @@ Public Class StaffTests
         Dim PL = Opened(Of PicklistForm)()
         EditRecord(PL, TID)
         Dim D = Opened(Of TimeDetailsForm)()
-        Assert.True(D IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(D IsNot Nothing, SeenText())
         Assert.Equal("Timekeeper, Pat", Ui(Function() D.TechBox.Text))
         Ui(Sub()
                D.TimeOnDate.Text = "02/01/25"
@@ -174,7 +174,7 @@ Public Class StaffTests
                E.AddFundBut.PerformClick()
            End Sub)
         Dim F = Opened(Of FundDetailsForm)()
-        Assert.True(F IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(F IsNot Nothing, SeenText())
         Ui(Sub()
                F.Fund.Text = "Fundsworth Super"
                F.MemberNo.Text = "FW1"
@@ -189,7 +189,7 @@ Public Class StaffTests
                E.SickDaysB.Text = "2.5"
                E.OKBut.PerformClick()
            End Sub)
-        Assert.Contains("Sick days by: 2.5", String.Join(vbLf, Seen))
+        Assert.Contains("Sick days by: 2.5", SeenText())
         Assert.Equal(2.5, CDbl(Scalar("SELECT SickDays FROM Employees WHERE EmployeeID = @p0", EID)))
         Assert.Equal("RN", CStr(Scalar("SELECT TTC FROM Employees WHERE EmployeeID = @p0", EID)).Substring(0, 2))
         EditRecord(PL, EID)
@@ -199,7 +199,7 @@ Public Class StaffTests
                E.LogBut.PerformClick()
            End Sub)
         Dim L = Opened(Of EALForm)()
-        Assert.True(L IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(L IsNot Nothing, SeenText())
         Assert.Equal("0.000 / 2.500 / 2.500", Ui(Function() CStr(L.LogGrid.CellValues(0, 4))))
         Ui(Sub()
                L.Close()
@@ -221,7 +221,7 @@ Public Class StaffTests
         Dim EID = PayrollTests.NewEmployee("Barcoder", 1, 1D)
         Ui(Sub() MainOption("Employee barcodes"))
         Dim RO = Opened(Of ReportOptionsForm)()
-        Assert.True(RO IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(RO IsNot Nothing, SeenText())
         Ui(Sub() RO.OKBut.PerformClick())
         Dim Text = ViewerText()
         Assert.Contains("Barcoder, Pat", Text)
@@ -273,7 +273,7 @@ Public Class StaffTests
         Dim E = Opened(Of EmployeeDetailsForm)()
         ' Contacts: the employee's other contact details open in their own window.
         Ui(Sub() E.AltContBut.PerformClick())
-        Assert.True(Opened(Of EMSDetailsForm)() IsNot Nothing, String.Join(vbLf, Seen))
+        Assert.True(Opened(Of EMSDetailsForm)() IsNot Nothing, SeenText())
         Ui(Sub() Opened(Of EMSDetailsForm)().Close())
         Ui(Sub()
                E.EmployeeTab.SelectedTab = E.DetailsTab

@@ -13,8 +13,7 @@ Public Class StartTests
 
     ''' <summary>The stand-in server's record of a service (scripts/server.sh's data folder).</summary>
     Private Shared Function StubLog(ParamArray Parts() As String) As String()
-        Dim Root As String = If(Environment.GetEnvironmentVariable("STUB_DATA"), "/var/lib/automation-stubs")
-        Return File.ReadAllLines(Path.Combine({Root}.Concat(Parts).ToArray))
+        Return File.ReadAllLines(Path.Combine(StubFolder(), Path.Combine(Parts)))
     End Function
 
     <Fact>

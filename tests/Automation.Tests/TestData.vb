@@ -58,11 +58,13 @@ Friend Module TestData
            End Sub)
     End Sub
 
-    ''' <summary>
-    ''' Puts this address in the address service stand-in's book, once.
-    ''' </summary>
+    ''' <summary>Puts this address in the address service stand-in's book, once.</summary>
     Public Sub KnownAddress(Line As String)
-        Dim Book = IO.Path.Combine(StubFolder("addressify"), "addresses.txt")
-        If Not IO.File.Exists(Book) OrElse Not IO.File.ReadAllLines(Book).Contains(Line) Then IO.File.AppendAllText(Book, Line & vbLf)
+        StubLine(IO.Path.Combine(StubFolder("addressify"), "addresses.txt"), Line)
+    End Sub
+
+    ''' <summary>Adds a line to a stand-in server's data file, once.</summary>
+    Public Sub StubLine(FileName As String, Line As String)
+        If Not IO.File.Exists(FileName) OrElse Not IO.File.ReadAllLines(FileName).Contains(Line) Then IO.File.AppendAllText(FileName, vbLf & Line & vbLf)
     End Sub
 End Module

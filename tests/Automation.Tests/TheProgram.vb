@@ -257,7 +257,7 @@ Friend Module ReportRuns
     ''' <summary>The last report run, written again by the program to a PDF file, as pdftotext reads it.</summary>
     Public Function ReportPdf() As String
         Dim F = IO.Path.Combine(IO.Path.GetTempPath(), "report-" & Guid.NewGuid().ToString("N") & ".pdf")
-        Assert.True(Ui(Function() ShowReport(New ReportOptionsType With {.PDFFile = F}, True)), "ShowReport to PDF failed: " & String.Join(vbLf, Seen))
+        Assert.True(Ui(Function() ShowReport(New ReportOptionsType With {.PDFFile = F}, True)), "ShowReport to PDF failed: " & SeenText())
         Dim T = PdfText(F, True)
         IO.File.Delete(F)
         Return T
@@ -325,7 +325,7 @@ Friend Module BackgroundChecks
     End Function
 End Module
 
-''' <summary>What a user does in a picklist and in a grid: pick a record, type into a cell, click a cell's "..." button.</summary>
+''' <summary>What a user does in a list, a window and a grid: pick or open a record, press a button, type into a cell, answer a dialog, click a cell's "..." button.</summary>
 Friend Module UserActions
     ''' <summary>In the last picklist opened, picks these records as its user does: ticks them in a multi-select list (or selects the one) and clicks Select.</summary>
     Public Sub Pick(ParamArray IDs() As Integer)
