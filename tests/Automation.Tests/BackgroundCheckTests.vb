@@ -315,7 +315,8 @@ Public Class BackgroundCheckTests
         Dim E = PayrollTests.NewEmployee("Overtime32", 1, 1D)
         Dim J = Add("Jobs", "JobType", "Job", "OpenedDate", GetMyDateFromDate(Date.Today))
         Dim K = Add("Clocks", "EmployeeID", E, "JobID", J, "ClockOn", Date.Today.AddMinutes(5))
-        Ui(Sub() SetIniVal("General", "ClockCheckTime", "12:15AM"))
+        Dim CheckTime = PassedClockCheckTime()
+        Ui(Sub() SetIniVal("General", "ClockCheckTime", CheckTime))
         Try
             RunCheck("Clocked")
             Dim F = Opened(Of ClockCheckForm)()

@@ -98,7 +98,8 @@ Public Class StaffTests
         Dim JID = OpenJob()
         ClockOnOff(JID, EID)
         ' The check time has passed since the last check (the main window's timer passes that time).
-        Ui(Sub() SetIniVal("General", "ClockCheckTime", "12:15AM"))
+        Dim CheckTime = PassedClockCheckTime()
+        Ui(Sub() SetIniVal("General", "ClockCheckTime", CheckTime))
         Ui(Sub() DoClockCheck(Date.Today))
         Ui(Sub() SetIniVal("General", "ClockCheckTime", ""))
         Dim K = Opened(Of ClockCheckForm)()

@@ -1,5 +1,17 @@
 ''' <summary>The rows the tests make for themselves, each test with names of its own; values go in as parameters.</summary>
 Friend Module TestData
+    ''' <summary>
+    ''' An end-of-day clock check time that has passed today: the latest quarter hour (the program's
+    ''' time unit). Midnight itself turns the check off, so before 00:15 this waits for 00:15.
+    ''' </summary>
+    Public Function PassedClockCheckTime() As String
+        While Now.TimeOfDay < TimeSpan.FromMinutes(15)
+            Threading.Thread.Sleep(1000)
+        End While
+        Dim Q = Now.Date.AddMinutes(Math.Floor(Now.TimeOfDay.TotalMinutes / 15) * 15)
+        Return Q.ToString("h:mmtt", Globalization.CultureInfo.InvariantCulture)
+    End Function
+
     ''' <summary>Inserts a row (column, value, column, value, ...; a column named again takes its last value) and returns its new ID.</summary>
     Public Function Add(Table As String, ParamArray CV() As Object) As Integer
         Dim Pairs = Enumerable.Range(0, CV.Length \ 2).GroupBy(Function(i) CStr(CV(2 * i))).Select(Function(g) g.Last()).ToList()
