@@ -75,6 +75,37 @@ Public Class ClientTests
     End Function
 
     <Fact>
+    Public Sub EmailButtonSendsTheInvoiceChosenInTheClientsHistory()
+        Dim Address = "history-" & Guid.NewGuid().ToString("N") & "@jobs22.example"
+        Dim CID = NewClient("Emailed22", "FirstName", "Pat", "Email", Address)
+        Dim PID = NewPart("J22-MAIL", Qty:=3, Cost:=8, Price:=20, Units:="")
+        SetSiteSettings("Email", "workshop-jobs22@example.com")
+        Try
+            Dim J = JobCardTests.NewJobCard("Charge invoice", CID)
+            PickIn(J.PartBut, PID)
+            Ui(Sub() J.CloseJobBut.PerformClick())
+            Dim C = Opened(Of JobCloseForm)()
+            Dim JID = Ui(Function() CInt(C.JobID.Text))
+            Ui(Sub() C.OKBut.PerformClick())
+            JobCardTests.Done(J)
+
+            Ui(Sub() DoClientDetails(CID))
+            Dim F = Opened(Of ClientDetailsForm)()
+            Ui(Sub()
+                   F.ClientTab.SelectedTab = F.HistoryTab
+                   F.ShowBox.Text = "Jobs - all"
+                   F.HistGrid.SetCurRow(Enumerable.Range(0, F.HistGrid.Rows.Count).First(Function(r) CInt(F.HistGrid.CellValues(r, 0)) = JID))
+                   F.EmailBut.PerformClick()
+               End Sub)
+            Dim Eml = JobCardTests.MailTo(Address)
+            Assert.Contains("Invoice " & JID & " from ", Eml)
+            Ui(Sub() F.Close())
+        Finally
+            SetSiteSettings("Email", "")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AClientDoubleClickedInTheListOpensWithItsHistoryTasksReferralsAndDrivers()
         Dim ID = NewClient("Tabbard22", Addressed)
         Execute("INSERT INTO Jobs (ClientID, ClosedDate, JobType, JobTotalInc) VALUES (@p0, @p1, 'Invoice', 110)", ID, GetMyDateFromDate(Date.Today))
