@@ -184,7 +184,7 @@ err:
 
 		RemoveItemFromPO = False
 
-		If MySQLQuickQuery("Select POItemID from POItems WHERE POID = " & POID & " AND POType = 'P' AND JobID = " & jid & " AND ServiceID = " & sid & " AND PartID = " & pid, dt, False) Then
+		If MySQLQuickQuery("Select POItemID from POItems INNER JOIN POs ON POItems.POID = POs.POID WHERE POItems.POID = " & POID & " AND POType = 'P' AND JobID = " & jid & " AND ServiceID = " & sid & " AND PartID = " & pid, dt, False) Then
 			iid = CInt(dt.Rows(0)("POItemID"))
 
 			' We need to close any open POForms we have pointing to this PO

@@ -260,7 +260,7 @@ Module StepModule
                         AbortSBS()
                         If GetInteger(id) = 1 Then
                             'print it 
-                            For Each JCF As JobCardForm In Application.OpenForms.OfType(Of JobCardForm)()
+                            For Each JCF As JobCardForm In Application.OpenForms.OfType(Of JobCardForm)().ToList()
                                 If GetInteger(JCF.JobID.Text) = SBS_JobID Then
                                     JCF.PrintBut.PerformClick()
                                 End If

@@ -35,7 +35,7 @@ Namespace StubServer
                 If Rec.Field("TaxRate") <> "" Then Rate = Decimal.Parse(Rec.Field("TaxRate"), Inv)
                 Dim Head As String() = {"*", InvNo, If(Rec.Field("Type") = "", "B", Rec.Field("Type")), "0", D.ToString("yyyyMMdd"), R.Field("GLN"), Rec.Field("PO")}
                 Dim Items As New List(Of String())
-                Dim SumEx, SumTax As Decimal
+                Dim SumEx As Decimal = 0, SumTax As Decimal = 0
                 For Each C In Rec.Body.Replace(vbCr, "").Split(CChar(vbLf)).Where(Function(L) L.Trim <> "").Select(Function(L) L.Split(CChar(vbTab)))
                     Dim Qty As Decimal = Decimal.Parse(C(2), Inv), Unit As Decimal = Decimal.Parse(C(3), Inv)
                     Dim Ex As Decimal = Math.Round(Qty * Unit, 2), Tax As Decimal = Math.Round(Qty * Unit * Rate / 100, 2)
