@@ -160,13 +160,6 @@ Public Class MarketingTests
     Public Sub EnhancedEmailIsSentRecordedAndToldToTheRemindersServer()
         Dim Tag = Guid.NewGuid.ToString("N")
         Dim C = ClientDue("Mkt30d", "9304", "", "mia." & Tag & "@mkt30d.example")
-        ' The site's own template and banner in ee\, as the enhanced email settings keep them.
-        Dim EE = IO.Path.Combine(Application.StartupPath, "ee")
-        IO.Directory.CreateDirectory(EE)
-        IO.File.WriteAllText(IO.Path.Combine(EE, "template.html"), "<html><body><img src=""cid:banner.jpg""><p>Dear <!--ClientFirstName-->, your <!--VehicleRegistration--> is due for its <!--ServiceDue--> on <!--ServiceDate-->.</p><p><a href=""<!--BookingURL-->"">Book now</a> - <!--SiteName--></p></body></html>")
-        Using B As New Drawing.Bitmap(8, 8)
-            B.Save(IO.Path.Combine(EE, "banner.jpg"), Drawing.Imaging.ImageFormat.Jpeg)
-        End Using
         ' Reminders recorded for this test's site by earlier runs (each run's database starts again at EEID 1).
         For Each Old In IO.Directory.GetFiles(StubFolder("ee", "sent"), "0-930030-*.txt")
             IO.File.Delete(Old)
@@ -195,7 +188,6 @@ Public Class MarketingTests
             Ui(Sub() R.Dispose())
         Finally
             SetSiteSettings("DBEnhancedEmails", 0, "SiteID", "")
-            IO.Directory.Delete(EE, True)
         End Try
     End Sub
 

@@ -836,12 +836,12 @@ Public Class ReportTests3
 
     <Fact>
     Public Sub LicensedVehicleTesterAuditIsReportedOnceEveryItemIsConfirmed()
-        Add("TextItems", "Class", "RW", "Title", "A34", "Description", "Brake tester calibrated 34")
-        Add("TextItems", "Class", "RW", "Title", "B34", "Description", "Certificates stored 34")
         RunReport("Licensed vehicle tester audits")
         Dim RF = Opened(Of RoadworthyForm)()
         Ui(Sub() RF.NewBut.PerformClick())
         Dim AF = Opened(Of AuditForm)()
+        ' The requirements that the program ships (Data\roadworthy.sql).
+        Dim Items = GridTexts(AF.AuditGrid).Select(Function(x) x.Split("|"c)(1)).ToList()
         Dim Tick = Sub(Text As String)
                        Ui(Sub()
                               Dim I = Enumerable.Range(0, AF.AuditGrid.Rows.Count).First(Function(x) CStr(AF.AuditGrid.CellValues(x, 1)) = Text)
@@ -851,18 +851,18 @@ Public Class ReportTests3
                           End Sub)
                    End Sub
         Ui(Sub() AF.Auditor.Text = "Auditor34")
-        Tick("Brake tester calibrated 34")
+        Tick(Items(0))
         Dim N = Seen.Count
         Ui(Sub() AF.ReportBut.PerformClick())
         Assert.Contains("You have not completed all items.", String.Join(vbLf, Seen.Skip(N)))
-        Tick("Certificates stored 34")
+        Items.Skip(1).ToList().ForEach(Tick)
         Ui(Sub() AF.ReportBut.PerformClick())
         Dim V = ViewerText()
-        Assert.Contains("Brake tester calibrated 34", V)
+        Assert.Contains(Items(0), V)
         Assert.Contains("Auditor34", V)
-        Assert.Contains("Certificates stored 34", ReportPdf())
+        Assert.Contains(Items.Last(), ReportPdf())
         Dim A = CInt(Scalar("SELECT AuditID FROM Audits WHERE Auditor = 'Auditor34'"))
-        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM AuditItems WHERE AuditID = @p0 AND AuditItemDone = 1", A)))
+        Assert.Equal(Items.Count, CInt(Scalar("SELECT COUNT(*) FROM AuditItems WHERE AuditID = @p0 AND AuditItemDone = 1", A)))
         Ui(Sub()
                AF.Close()
                RF.Close()
