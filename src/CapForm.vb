@@ -260,7 +260,7 @@ Public Class CapForm
 
             Dim Stuff() As String = Rec.Split(",")
             For i = 0 To Stuff.Length - 1
-                Stuff(i) = Stuff(i).Trim
+                Stuff(i) = Stuff(i).Trim.Trim(""""c)
             Next
 
             ' The split does not honour quotes, so a field containing a comma yields more than

@@ -504,7 +504,7 @@ Partial Module FormUtilModule
             If YesNo(msg & "Are you sure you want to delete this Transfer?", "Delete Transfer?") = False Then Return False
         End If
         If Not MyBeginTransaction("DeleteTransfer") Then Return False
-        If TransactionTransferUndo(id) Then
+        If TransactionTransferUndo(id, True) Then
             MyCommit("DeleteTransfer")
             FormMessage(0, "Transfer Update", id)
             PickListIsOld(PickMode.PM_Accounts)
@@ -517,9 +517,7 @@ Partial Module FormUtilModule
     Public Function DoDeleteEntry(ByVal id As Integer) As Boolean
         If YesNo("Are you sure you want to delete this Entry?", "Delete Entry?") = False Then Return False
         If Not MyBeginTransaction("DeleteEntry") Then Return False
-        ' The second argument is left at its default. Passing False as the third is the only
-        ' difference from the other undo calls.
-        If TransactionEntryUndo(id, , False) Then
+        If TransactionEntryUndo(id, True, False) Then
             MyCommit("DeleteEntry")
             FormMessage(0, "Entry Update", id)
             PickListIsOld(PickMode.PM_Accounts)
@@ -589,7 +587,7 @@ Partial Module FormUtilModule
 
         If Not MyBeginTransaction("DeletePayment") Then Exit Sub
         ' Quiet is passed through, so the undo routine can suppress its own messages as well.
-        If TransactionReceiptUndo(id, , quiet) Then
+        If TransactionReceiptUndo(id, True, quiet) Then
             MyCommit("DeletePayment")
             FormMessage(0, "Receipt Update", id)
             PickListIsOld(PickMode.PM_Accounts)

@@ -26,9 +26,11 @@ Public Class MyRSClass
         Get
             Dim result As Object = Nothing
             ' Keys are lower-cased on both read and write, so field names ignore case; an unset
-            ' field reads as Nothing.
+            ' field reads the loaded row's value, or Nothing when no row was loaded.
             If Fields.TryGetValue(LCase(fld), result) Then
                 Return result
+            ElseIf DT IsNot Nothing AndAlso DT.Rows.Count > 0 Then
+                Return DT.Rows(0)(fld)
             Else
                 Return Nothing
             End If

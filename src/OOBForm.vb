@@ -282,8 +282,7 @@ Public Class OOBForm
 
             ' These strings must match the Type values written by the two loaders.
             Select Case BookingType
-                Case "Booking"
-                Case "Estimate"
+                Case "Booking", "Estimate"
 
                     ' A registration match gives both IDs. The name match gives only the client,
                     ' so the Vehicle button then reports no match.

@@ -860,7 +860,7 @@ Public Module PicklistModule
             Case "model", "series", "engine type", "done by", "opened by", "closed by", "make/model", "frequency", "incident#"
                 Return ColSetting.Col_MediumLeft
 
-            Case "clock on", "clock off", "last pay", "next pay"
+            Case "clock on", "clock off", "time on", "time off", "last pay", "next pay"
                 Return ColSetting.Col_MediumLeft
 
             Case "client", "driver", "contact"

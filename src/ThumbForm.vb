@@ -61,7 +61,7 @@ Public Class ThumbForm
 
     End Sub
 
-    Private Sub CertBut_Click()
+    Private Sub CertBut_Click() Handles CertificateBut.Click
         Static Busy As Boolean
         If Busy Then Exit Sub
         Busy = True
