@@ -1471,12 +1471,13 @@ CREATE TABLE `Vehicles` (
 -- its first and last five characters, so each database gets its own.
 INSERT INTO `Info` (`DBID`) VALUES (UPPER(REPLACE(UUID(), '-', '')));
 
--- Control: the one settings row (GetControlVariables_ reads row 0; every column keeps its
+-- Control: the one settings row (GetControlVariables_ reads row 0; every other column keeps its
 -- default). TaxCodeID 1 is the default tax code below. Security holds MyMD5("Disabled"), which the
 -- program reads as security off: a new database has no users, and users are made in the program
--- (Lists, Users). Any other value turns the login on (LocalLogin, LocalLoginForm).
-INSERT INTO `Control` (`ControlID`, `TaxCodeID`, `Security`)
-SELECT 1, 1, UPPER(MD5(CONCAT(LEFT(`DBID`, 5), 'Disabled', RIGHT(`DBID`, 5)))) FROM `Info`;
+-- (Lists, Users). Any other value turns the login on (LocalLogin, LocalLoginForm). A new part takes
+-- the default accounts Parts (9) and Cost Of Goods Sold (12), a new service Labour (10).
+INSERT INTO `Control` (`ControlID`, `TaxCodeID`, `Security`, `DefPartsIncomeAccID`, `DefPartsCOGSAccID`, `DefServicesIncomeAccID`)
+SELECT 1, 1, UPPER(MD5(CONCAT(LEFT(`DBID`, 5), 'Disabled', RIGHT(`DBID`, 5)))), 9, 12, 10 FROM `Info`;
 
 -- AccountTypes: InitAccounts looks the names up (a missing name throws); the reports use the IDs
 -- (1 Bank, 2 Credit Card, 3 Other Current Asset, 4 Fixed Asset, 5 Accounts Payable, 6 Other
@@ -1500,10 +1501,11 @@ INSERT INTO `AccountTypes` (`AccountTypeID`, `AccountType`, `DBCR`) VALUES
 
 -- Accounts: InitAccounts makes the system accounts, but stops with an error while the table is
 -- empty. These are system accounts it looks for by name; InvUtilForm files its part
--- accounts under parents 9 (Parts, Income) and 12 (Cost Of Goods Sold); the tax codes below post
--- their tax to 14 (GST under Tax Payable, as InitAccounts files it).
+-- accounts under parents 9 (Parts, Income) and 12 (Cost Of Goods Sold); services earn Labour (10);
+-- the tax codes below post their tax to 14 (GST under Tax Payable, as InitAccounts files it).
 INSERT INTO `Accounts` (`AccountID`, `Account`, `FullAccount`, `AccountTypeID`, `SubOfID`, `System`) VALUES
  (9, 'Parts', 'Parts', 8, 0, 1),
+ (10, 'Labour', 'Labour', 8, 0, 1),
  (12, 'Cost Of Goods Sold', 'Cost Of Goods Sold', 9, 0, 1),
  (13, 'Tax Payable', 'Tax Payable', 6, 0, 1),
  (14, 'GST', 'Tax Payable - GST', 6, 13, 1);
@@ -1516,13 +1518,62 @@ INSERT INTO `TaxCodes` (`TaxCodeID`, `TaxCode`, `Description`, `Rate`, `System`,
  (2, 'CAP', 'Capital acquisitions', 0.1, 1, 14);
 
 -- PayTypes: InitPayroll and SetupPayrollSpecial stop with an error while the table is empty;
--- InitPayroll looks these names up. The super reports read employer super as pay type 23 and
--- employee super as 24.
+-- InitPayroll looks up sick, holiday, RDO, LSL, tax and super by name. The code reads the rest by ID:
+-- the payroll transaction report (1-4 base, 5-6 commission/bonus, 9 and 15-20 overtime, 10 leave
+-- loading, 11 sick, 12 tool, 13 other, 14 zone, 21 holiday, 28 RDO, 29 LSL; deductions 24 voluntary
+-- super, 25 loans, 26-27 child support/other), the payment summaries and EMPDUPE (allowances 12, 13,
+-- 14, 30, 42), the super reports (23 employer, 24 employee), a leave update pay (22 tax, 23 super).
+-- SetupPayrollSpecial adds its other types after these.
 INSERT INTO `PayTypes` (`PayTypeID`, `PayType`, `Deduction`, `System`, `Sequence`) VALUES
- (1, 'Sick pay', 0, 1, 1),
- (2, 'Holiday pay', 0, 1, 2),
- (3, 'Rostered Days Off', 0, 1, 3),
- (4, 'Long Service Leave', 0, 1, 4),
- (5, 'Income tax', 1, 1, 5),
- (23, 'Employer super contribution', 1, 1, 6),
- (24, 'Employee super contribution', 1, 1, 7);
+ (1, 'Ordinary hours', 0, 1, 1),
+ (2, 'Hourly type 2', 0, 1, 2),
+ (3, 'Hourly type 3', 0, 1, 3),
+ (4, 'Salary', 0, 1, 4),
+ (5, 'Commission', 0, 1, 5),
+ (6, 'Bonus', 0, 1, 6),
+ (9, 'Overtime', 0, 1, 9),
+ (10, 'Leave loading', 0, 1, 10),
+ (11, 'Sick pay', 0, 1, 11),
+ (12, 'Tool allowance', 0, 1, 12),
+ (13, 'Other payments', 0, 1, 13),
+ (14, 'Zone allowance', 0, 1, 14),
+ (15, 'Overtime Sat', 0, 1, 15),
+ (16, 'Overtime Sun', 0, 1, 16),
+ (21, 'Holiday pay', 0, 1, 21),
+ (22, 'Income tax', 1, 1, 22),
+ (23, 'Employer super contribution', 1, 1, 23),
+ (24, 'Employee super contribution', 1, 1, 24),
+ (25, 'Loan repayment', 1, 1, 25),
+ (26, 'Child support deduction', 1, 1, 26),
+ (27, 'Other deduction', 1, 1, 27),
+ (28, 'Rostered Days Off', 0, 1, 28),
+ (29, 'Long Service Leave', 0, 1, 29),
+ (30, 'Other allowance', 0, 1, 30),
+ (42, 'Vehicle allowance', 0, 1, 42);
+
+-- MediaTypes: what receipts (Receipt), bill payments (BillPayment) and pays (Payroll) are made by.
+-- The code reads 2 as a cheque (next cheque number), 3 as a credit card (card type) and 8 as paid
+-- straight to the bank (never in a deposit); the default payment accounts (DAccID) hold IDs 0 to 20.
+-- SetupOpenpay and SetupAmpol add their types after these.
+INSERT INTO `MediaTypes` (`MediaTypeID`, `MediaType`, `Receipt`, `BillPayment`, `Payroll`) VALUES
+ (1, 'Cash', 1, 1, 1),
+ (2, 'Cheque', 1, 1, 1),
+ (3, 'Credit card', 1, 1, 0),
+ (4, 'EFTPOS', 1, 1, 0),
+ (8, 'Direct deposit', 1, 1, 1);
+
+-- myac_templates: one per MyAC comm type (1 to 12, as the MyAC settings window labels them), off
+-- until ticked there; each Options button opens the template of its comm type.
+INSERT INTO `myac_templates` (`TemplateID`, `commtype`, `Title`, `active`) VALUES
+ (1, 1, 'Message', 0),
+ (2, 2, 'Estimate', 0),
+ (3, 3, 'Promotion', 0),
+ (4, 4, 'Invoice', 0),
+ (5, 5, 'Service reminder', 0),
+ (6, 6, 'Booking confirmation', 0),
+ (7, 7, 'Booking reminder', 0),
+ (8, 8, 'Work commenced', 0),
+ (9, 9, 'Work completed', 0),
+ (10, 10, 'RSA issued', 0),
+ (11, 11, 'RSA expired', 0),
+ (12, 12, 'Rego check due', 0);

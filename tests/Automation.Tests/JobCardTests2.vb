@@ -293,10 +293,6 @@ Public Class JobCardTests2
 
     <Fact>
     Public Sub PaymentIsTakenWhileClosingTheJob()
-        ' (Media type 3 is the program's credit card: a site's own, taken here unless another type has it. A fixed
-        ' high ID would push the next media types past the 0 to 20 that the default payment accounts hold.)
-        Execute("INSERT IGNORE INTO MediaTypes (MediaTypeID, MediaType, Receipt) VALUES (3, 'J24 Credit card', 1)")
-        Execute("INSERT INTO MediaTypes (MediaType, Receipt) VALUES ('J24 Cash', 1)")
         Dim CID = NewClient("J24 Paying Co", "FirstName", "Pat")
         Dim PID = NewPart("J24-PAY", Qty:=2, Cost:=8, Price:=50, Part:="J24-PAY filter", Units:="")
         Dim J = NewJobCard("Charge invoice", CID)
@@ -308,7 +304,7 @@ Public Class JobCardTests2
         Dim P = Opened(Of PaymentForm)()
         Assert.True(P IsNot Nothing, SeenText())
         Ui(Sub()
-               P.Media.SelectedIndex = Enumerable.Range(0, P.Media.Items.Count).First(Function(i) P.Media.Items(i).ToString = "J24 Cash")
+               P.Media.SelectedIndex = Enumerable.Range(0, P.Media.Items.Count).First(Function(i) P.Media.Items(i).ToString = "Cash")
                P.PaymentAmount.Text = "55.00"
                P.OKBut.PerformClick()
            End Sub)

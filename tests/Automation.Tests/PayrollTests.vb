@@ -4,12 +4,6 @@ Public Class PayrollTests
     ''' <summary>An employee paid weekly with standard pay items (PaymentID = -EmployeeID): Hours at Rate, taxed and supered.</summary>
     Friend Shared Function NewEmployee(LastName As String, Hours As Double, Rate As Decimal, Optional Email As String = "") As Integer
         Dim PT = Scalar("SELECT PayTypeID FROM PayTypes WHERE PayType = @p0", "Ordinary hours")
-        If PT Is Nothing Then
-            Execute("INSERT INTO PayTypes (PayType, Deduction, System, Sequence) VALUES (@p0, 0, 0, 8)", "Ordinary hours")
-            PT = Scalar("SELECT PayTypeID FROM PayTypes WHERE PayType = @p0", "Ordinary hours")
-            ' The program reads its pay types as it starts.
-            Ui(Sub() LoadPayTypeInfo())
-        End If
         Execute("INSERT INTO Employees (ELastName, EFirstName, EType, PayFreq, SuperPercent, EHourlyRate, Email, DH, SuperAccountID, WagesAccountID, IsTech, SickDPY, HolDPY) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, 1, 10, 20)",
                 LastName, "Pat", "Full-time", "Weekly", 11.5, Rate, Email, "days", Ui(Function() Acc_Wages), Ui(Function() Acc_Wages))
         Dim EID = CInt(Scalar("SELECT MAX(EmployeeID) FROM Employees WHERE ELastName = @p0", LastName))
@@ -22,12 +16,7 @@ Public Class PayrollTests
 
     ''' <summary>The payroll media type the tests pay by.</summary>
     Friend Shared Function PayrollMedia() As Integer
-        Dim M = Scalar("SELECT MediaTypeID FROM MediaTypes WHERE MediaType = @p0", "EFT jobs29")
-        If M Is Nothing Then
-            Execute("INSERT INTO MediaTypes (MediaType, Payroll) VALUES (@p0, 1)", "EFT jobs29")
-            M = Scalar("SELECT MediaTypeID FROM MediaTypes WHERE MediaType = @p0", "EFT jobs29")
-        End If
-        Return CInt(M)
+        Return CInt(Scalar("SELECT MediaTypeID FROM MediaTypes WHERE MediaType = @p0 AND Payroll = 1", "Direct deposit"))
     End Function
 
     ''' <summary>A new pay from the payroll list: employee, account, media and period chosen as a user does.</summary>

@@ -9,9 +9,8 @@ Public Class PurchasingTests
     ''' <summary>What the suppliers of these tests are made with: an email address for orders and their terms.</summary>
     Private Shared ReadOnly Ordering As Object() = {"Email", "orders@example.com", "Terms", "30 days"}
 
-    Private Shared Function NewBillMedia(Name As String) As Integer
-        Execute("INSERT INTO MediaTypes (MediaType, BillPayment) VALUES (@p0, 1)", Name)
-        Return CInt(Scalar("SELECT MAX(MediaTypeID) FROM MediaTypes"))
+    Private Shared Function BillMedia() As Integer
+        Return CInt(Scalar("SELECT MediaTypeID FROM MediaTypes WHERE MediaType = @p0 AND BillPayment = 1", "Direct deposit"))
     End Function
 
     ''' <summary>
@@ -116,7 +115,7 @@ Public Class PurchasingTests
     <Fact>
     Public Sub BillIsPaidThroughItsPaymentButton()
         Dim Sup = NewSupplier("Paid Supplier", Ordering)
-        Dim Bank = NewAccount("Jobs26 Cheque", "Bank"), Media = NewBillMedia("Jobs26 EFT")
+        Dim Bank = NewAccount("Jobs26 Cheque", "Bank"), Media = BillMedia()
         Dim Bill = SaveNew("Enter bill / receive items", Sup, "PAY-26", NewPart("PAYPART", Cost:=50D, Price:=50D, Part:="PAYPART", Units:=""))
         Ui(Sub() DoBill(Bill))
         Dim F = Opened(Of POForm)()
@@ -132,7 +131,7 @@ Public Class PurchasingTests
     <Fact>
     Public Sub PayBillsPaysOneBillInFullAndOneInPart()
         Dim Sup = NewSupplier("Two Bills Supplier", Ordering)
-        Dim Bank = NewAccount("Jobs26 Savings", "Bank"), Media = NewBillMedia("Jobs26 Card")
+        Dim Bank = NewAccount("Jobs26 Savings", "Bank"), Media = BillMedia()
         Dim B1 = SaveNew("Enter bill / receive items", Sup, "TWO-1", NewPart("TWOPART1", Cost:=100D, Price:=100D, Part:="TWOPART1", Units:=""))
         Dim B2 = SaveNew("Enter bill / receive items", Sup, "TWO-2", NewPart("TWOPART2", Cost:=200D, Price:=200D, Part:="TWOPART2", Units:=""))
         Ui(Sub() MainOption("Pay bills"))
@@ -343,7 +342,7 @@ Public Class PurchasingTests
         Dim Cap = NewSupplier("Capricorn26", Ordering)
         Dim Member = NewSupplier("Member26 Spares", Ordering)
         Execute("UPDATE Suppliers SET SubOfID = @p0, CapNo = '2626' WHERE SupplierID = @p1", Cap, Member)
-        Dim Bank = NewAccount("Jobs26 Cap Account", "Bank"), Media = NewBillMedia("Jobs26 Cap EFT")
+        Dim Bank = NewAccount("Jobs26 Cap Account", "Bank"), Media = BillMedia()
         Dim Bill = SaveNew("Enter bill / receive items", Member, "CAP26-1", NewPart("CAPPART", Cost:=25D, Price:=25D, Part:="CAPPART", Units:=""))
         Dim Statement = IO.Path.Combine(IO.Path.GetTempPath(), "jobs26-capricorn.csv")
         IO.File.WriteAllLines(Statement, {"Payables Supplier Statement,,", ",Statement," & Date.Today.ToString("dd/MM/yyyy") & ",,,,",

@@ -246,7 +246,7 @@ Public Class ReportTests3
                          "EGender", "Female", "EmployeeNumber", "E34", "DH", "D", "CostPerHour", 30, "HolDays", 10, "SickDays", 5, "JoinedDate", 20100101)
         FundID = Add("Funds", "EmployeeID", EmployeeID, "Fund", "Fund34", "ABN", "11 222 333 444", "USI", "USI34", "MemberNo", "M34", "JoinedDate", 20100101, "Method", "BPAY", "BPAYBiller", "1234")
         Execute("UPDATE Employees SET EmployerFundID = @p0, EmployeeFundID = @p0 WHERE EmployeeID = @p1", FundID, EmployeeID)
-        Dim Media = Add("MediaTypes", "MediaType", "EFT34", "Payroll", 1)
+        Dim Media = CInt(Scalar("SELECT MediaTypeID FROM MediaTypes WHERE MediaType = 'Direct deposit' AND Payroll = 1"))
         PayID = Add("Payments", "EmployeeID", EmployeeID, "PaymentDate", Day, "PFromDate", 20120201, "PToDate", 20120214, "Gross", 1000, "Tax", 200, "PaymentAmount", 760, "Super", 95,
                     "MediaTypeID", Media, "Record", "Pay34", "HolAcc", 1.5, "HolPaid", 1, "SickAcc", 0.5, "EmployerFundID", FundID, "EmployeeFundID", FundID)
         Add("PayrollItems", "PaymentID", PayID, "PayTypeID", 1, "Quantity", 40, "Rate", 25, "Total", 1000)
@@ -263,7 +263,7 @@ Public Class ReportTests3
         Assert.Equal(760D, CDec(S("Net")))
         Assert.Equal(95D, CDec(S("Super")))
         Dim D = Row(ReportShows("Payroll detail", "35_PayrollDetail", "Pay34", February), "Ref", "Pay34")
-        Assert.Equal("EFT34", CStr(D("Media")))
+        Assert.Equal("Direct deposit", CStr(D("Media")))
         Assert.Equal("15/02/12", CStr(D("PayDate")))
         Assert.Equal(200D, CDec(D("Tax")))
     End Sub

@@ -202,21 +202,16 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub MyACSettingsAreSaved()
-        Execute("INSERT INTO myac_templates (commtype, active, Title) VALUES (1, 0, @p0)", "Jobs21")
-        Try
-            Dim C = SiteSettings()
-            Press(C.MyACBut)
-            Dim M = Opened(Of MyACSettingsForm)()
-            Assert.NotNull(M)
-            Ui(Sub()
-                   DirectCast(M.Controls("CheckBox1"), CheckBox).Checked = True
-                   M.OKBut.PerformClick()
-               End Sub)
-            Assert.Equal(1, CInt(Scalar("SELECT active FROM myac_templates WHERE commtype = 1")))
-            Ui(Sub() C.Close())
-        Finally
-            Execute("DELETE FROM myac_templates WHERE Title = @p0", "Jobs21")
-        End Try
+        Dim C = SiteSettings()
+        Press(C.MyACBut)
+        Dim M = Opened(Of MyACSettingsForm)()
+        Assert.NotNull(M)
+        Ui(Sub()
+               DirectCast(M.Controls("CheckBox1"), CheckBox).Checked = True
+               M.OKBut.PerformClick()
+           End Sub)
+        Assert.Equal(1, CInt(Scalar("SELECT active FROM myac_templates WHERE commtype = 1")))
+        Ui(Sub() C.Close())
     End Sub
 
     <Fact>

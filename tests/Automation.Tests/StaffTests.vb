@@ -3,7 +3,6 @@ Public Class StaffTests
 
     <Fact>
     Public Sub EmployeeIsAddedWithStandardPayWorkedOutByTheTaxCalculator()
-        PayrollTests.NewEmployee("Standard", 1, 1D) ' makes sure the "Ordinary hours" pay type exists
         Ui(Sub() MainOption("Employees"))
         Dim PL = Opened(Of PicklistForm)()
         Ui(Sub() PL.NewBut.PerformClick())
