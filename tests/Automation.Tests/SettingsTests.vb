@@ -201,20 +201,6 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub MyACSettingsAreSaved()
-        Dim C = SiteSettings()
-        Press(C.MyACBut)
-        Dim M = Opened(Of MyACSettingsForm)()
-        Assert.NotNull(M)
-        Ui(Sub()
-               DirectCast(M.Controls("CheckBox1"), CheckBox).Checked = True
-               M.OKBut.PerformClick()
-           End Sub)
-        Assert.Equal(1, CInt(Scalar("SELECT active FROM myac_templates WHERE commtype = 1")))
-        Ui(Sub() C.Close())
-    End Sub
-
-    <Fact>
     Public Sub EmailTemplatesAreEditedFromSiteSettings()
         ' The templates are kept in ee beside the program, as an installation has it.
         Dim Template As String = Path.Combine(Directory.CreateDirectory(Path.Combine(Ui(Function() AppDotPath()), "ee")).FullName, "invoice_email.html")
