@@ -271,8 +271,8 @@ cleanup:
             End If
 
             'Don't replace or insert
-            If LastSameServiceID >= JobGrid.Rows.Count - 1 Then
-                'At or the end.
+            If LastSameServiceID >= JobGrid.Rows.Count Then
+                'At the end.
                 JobGrid.Rows.Add()
                 RowToFill = JobGrid.Rows.Count - 1
             Else
