@@ -137,8 +137,8 @@ Public Class PrintTests
         Ui(Sub() DoForm(PickMode.PM_Tasks, 0))
         Dim K = Opened(Of TaskForm)()
         PickIn(K.ChooseChecklistBut, L)
-        ' The checklist goes straight to the printer, and this machine has none: what it staged
-        ' is read back through the program's PDF route.
+        ' The checklist goes straight to the printer: what it staged is read back through the
+        ' program's PDF route.
         ' Its print button shows once the task is being completed.
         Ui(Sub()
                K.TaskTitle.Text = "Deliver34"

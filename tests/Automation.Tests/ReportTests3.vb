@@ -294,8 +294,8 @@ Public Class ReportTests3
     <Fact>
     Public Sub PAYGPaymentSummariesPrintOnePerEmployee()
         Payroll()
-        ' Each summary goes straight to the printer, and this machine has none ("No printers are
-        ' installed."): the staged summary is read back through the program's PDF route.
+        ' Each summary goes straight to the printer (PrinterTests reads a print back): the staged
+        ' summary is read back through the program's PDF route.
         RunReport("PAYG payment summaries", Sub(RO)
                                                 February(RO)
                                                 PickEmployee(RO, EmployeeID)

@@ -154,8 +154,8 @@ Public Class VehicleTests
         Ui(Sub() R.OKBut.PerformClick())
         Pump()
         Assert.False(Ui(Function() R.Visible))
-        ' The certificate goes to the printer; this machine has none, which the code reports.
-        Assert.Contains(Seen.Skip(Before), Function(s) s.Contains("while printing report"))
+        ' The certificate goes to the printer (its print dialog is accepted), with no error.
+        Assert.DoesNotContain(Seen.Skip(Before), Function(s) s.Contains("while printing report"))
         Ui(Sub() F.Close())
     End Sub
 
