@@ -66,6 +66,11 @@ Public Class EEEForm
         Return True
     End Function
     ' -----------------------------------------------------------------------------------------------------------------------
+    Public Overrides Sub PrepMe()
+        ' Reset runs this once it has copied the default back: the box shows the file again.
+        SetMode(OriginatorID, Mode)
+    End Sub
+    ' -----------------------------------------------------------------------------------------------------------------------
     Private Sub OKBut_Click(sender As Object, e As EventArgs) Handles OKBut.Click
         ' Saves the box text as the template for the current Mode.
         MyWriteFile(Filename, EEBox.Text, False)

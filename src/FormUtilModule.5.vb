@@ -642,7 +642,7 @@ Partial Module FormUtilModule
         End If
         If Not MyBeginTransaction("DeleteBillPayment") Then Exit Sub
         ' As with receipts, quiet is passed on to the undo routine.
-        If TransactionBillPaymentUndo(id, , quiet) Then
+        If TransactionBillPaymentUndo(id, True, quiet) Then
             MyCommit("DeleteBillPayment")
             FormMessage(0, "Bill Payment Update", id)
             PickListIsOld(PickMode.PM_Accounts)

@@ -54,10 +54,9 @@ Public Class ShippedFilesTests
         Answer(Click("Yes"))
         Ui(Sub() E.ResetBut.PerformClick())
         Assert.Contains("Reset complete.", Seen.Last())
+        ' The editor shows the default again, so OK keeps it.
+        Ui(Sub() E.OKBut.PerformClick())
         Assert.Equal(Shipped, File.ReadAllText(Template))
-        Ui(Sub() E.CancelBut.PerformClick())
-        E = Edit()
-        Assert.DoesNotContain("today 39", Ui(Function() E.EEBox.Text))
     End Sub
 
     <Fact>

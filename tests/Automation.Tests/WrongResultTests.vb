@@ -106,16 +106,18 @@ Public Class WrongResultTests
     End Sub
 
     <Fact>
-    Public Sub ADeletedReceiptTransferAndEntryAreGoneFromTheirListsAndTheLedger()
+    Public Sub ADeletedReceiptTransferEntryAndBillPaymentAreGoneFromTheirListsAndTheLedger()
         Dim C = NewClient("Deleted41")
         Dim PID = NewReceipt(C, 41D, "DEL41R")
         Dim TID = Add("Payments", "FromAccountID", NewAccount("Del41 from", "Bank"), "AccountID", NewAccount("Del41 to", "Bank"), "PaymentDate", GetMyDateFromDate(Date.Today), "PaymentAmount", 41, "Record", "DEL41T")
         Assert.True(Ui(Function() TransactionTransfer(TID)))
         ClientDebit(C, 41D, "Del41 entry")
         Dim EID = CInt(Scalar("SELECT EntryID FROM Entries WHERE EntryMemo = 'Del41 entry'"))
+        Dim BID = Add("Payments", "SupplierID", NewSupplier("Deleted41"), "AccountID", NewAccount("Del41 bill bank", "Bank"), "MediaTypeID", 8, "PaymentDate", GetMyDateFromDate(Date.Today), "PaymentAmount", 41, "Remainder", 41, "Record", "DEL41B")
+        Assert.True(Ui(Function() TransactionBillPayment(BID)))
         Ui(Sub() MainOption("General ledger"))
         Dim L = Opened(Of LedgerForm)()
-        For Each TypeRef In {"Receipt|DEL41R", "Transfer|DEL41T", "Entry|" & EID}
+        For Each TypeRef In {"Receipt|DEL41R", "Transfer|DEL41T", "Entry|" & EID, "Bill Payment|DEL41B"}
             Ui(Sub()
                    L.Reference.Text = TypeRef.Split("|"c)(1)
                    L.RestrictRef.Checked = True
@@ -130,7 +132,7 @@ Public Class WrongResultTests
                End Sub)
             Assert.DoesNotContain(GridTexts(L.TransGrid), Function(x) x.Contains("|" & TypeRef & "|"))
         Next
-        Assert.Equal("0|0", Scalar("SELECT CONCAT((SELECT COUNT(*) FROM Payments WHERE PaymentID IN (@p0, @p1)), '|', (SELECT COUNT(*) FROM Entries WHERE EntryID = @p2))", PID, TID, EID))
+        Assert.Equal("0|0", Scalar("SELECT CONCAT((SELECT COUNT(*) FROM Payments WHERE PaymentID IN (@p0, @p1, @p3)), '|', (SELECT COUNT(*) FROM Entries WHERE EntryID = @p2))", PID, TID, EID, BID))
         Ui(Sub() MainOption("Receipts"))
         Assert.DoesNotContain(GridTexts(Opened(Of PayListForm)().PayGrid), Function(x) x.Contains("DEL41R"))
     End Sub
