@@ -642,22 +642,22 @@ Module MainModule
 
     Public Function GetSpecificInfo(Of T)(TheList As List(Of T), IDFieldName As String, IDFieldValue As Integer, PropName As String) As Object
         Dim ClassType As Type
-        Dim IDProp As Reflection.PropertyInfo
+        Dim IDProp As Reflection.FieldInfo
 
         For Each Item As T In TheList
             ' Get the type of the item
             ClassType = Item.GetType()
 
-            ' Get the PropertyInfo for the ID property
-            IDProp = ClassType.GetProperty(IDFieldName)
+            ' Get the FieldInfo for the ID field: the info classes hold plain fields, not properties
+            IDProp = ClassType.GetField(IDFieldName)
 
             ' If the ID property exists and holds the wanted value
-            If IDProp IsNot Nothing AndAlso IDProp.CanRead AndAlso DirectCast(IDProp.GetValue(Item), Integer) = IDFieldValue Then
+            If IDProp IsNot Nothing AndAlso DirectCast(IDProp.GetValue(Item), Integer) = IDFieldValue Then
                 ' Get the requested property
-                Dim DataTypeProp As Reflection.PropertyInfo = ClassType.GetProperty(PropName)
+                Dim DataTypeProp As Reflection.FieldInfo = ClassType.GetField(PropName)
 
                 ' If the requested property exists, get its value
-                If DataTypeProp IsNot Nothing AndAlso DataTypeProp.CanRead Then
+                If DataTypeProp IsNot Nothing Then
                     Return DataTypeProp.GetValue(Item)
                 End If
             End If

@@ -252,10 +252,10 @@ Module ProgramModule
         Dim fList As New List(Of Form)
 
         ' Forms are gathered first and closed in a second loop, because closing a form changes
-        ' Application.OpenForms while it is being enumerated. Matching is by Name, so with the
-        ' default ExceptForm of "" any form whose Name is empty is also kept open.
+        ' Application.OpenForms while it is being enumerated. Matching is by Name; the default
+        ' ExceptForm of "" keeps none, so unnamed forms (the report windows) are closed too.
         For Each F As Form In Application.OpenForms()
-            If F.Name <> "MainForm" And F.Name <> ExceptForm Then
+            If F.Name <> "MainForm" And (ExceptForm = "" Or F.Name <> ExceptForm) Then
                 fList.Add(F)
             End If
         Next

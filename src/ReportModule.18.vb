@@ -64,9 +64,9 @@ Partial Module ReportModule
             AddToString(GetDateStringFromMyDate(drJob!EndDate) & "  " & GetTimeStringFromMyTime(drJob!EndTime), strText, "Finish: ", 0, True, 0, 0, 0)
             drRep!Availability = strText
 
-            ' VehicleID is DBNull when the job has no vehicle, because of the LEFT JOIN. The
-            ' vehicle fields are then left unset and the card prints without them.
-            If IsDBNull(drJob!VehicleID) = False Then
+            ' VehicleID (the job's own) is 0 when the job has no vehicle. The vehicle fields are
+            ' then left unset and the card prints without them.
+            If GetInteger(drJob!VehicleID) <> 0 Then
                 drRep!Rego = drJob!Registration
 
                 strHead = strHead & "Rego: " & drJob!Registration & "     "
@@ -275,9 +275,9 @@ Partial Module ReportModule
             drRep!Finish = GetDateStringFromMyDate(drJob!EndDate) & "  " & GetTimeStringFromMyTime(drJob!EndTime)
             ' Hours are filled from the joined vehicle columns even when the job has no vehicle.
             drRep!EH = GetNonZero(drJob!VehicleEH)
-            ' VehicleID is DBNull when the job has no vehicle, because of the LEFT JOIN. All
-            ' vehicle fields are then skipped.
-            If IsDBNull(drJob!VehicleID) = False Then
+            ' VehicleID (the job's own) is 0 when the job has no vehicle. All vehicle fields are
+            ' then skipped.
+            If GetInteger(drJob!VehicleID) <> 0 Then
                 drRep!Rego = drJob!Registration
                 drRep!Make = drJob!Make
                 drRep!Model = drJob!Model

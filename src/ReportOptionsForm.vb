@@ -133,6 +133,8 @@ Partial Public Class ReportOptionsForm
             Enabled = False
             ContinueReport(ReportTitle)
             SaveOriginalValues()
+            ' Enabled again first: a disabled form does not close under Mono.
+            Enabled = True
             Close()
         End If
     End Sub
