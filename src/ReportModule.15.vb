@@ -266,6 +266,7 @@ Partial Module ReportModule
 
         Dim myTable As System.Data.DataTable = Nothing
 
+        CurrentReportTitle = "RSA issue"
         If Not InitReport({"133_RSAIssue"}, False, ShowStatus, "", "") Then Return
         Dim dt As DataTable = GetReportDataTable("133_RSAIssue")
 

@@ -204,6 +204,7 @@ Partial Module ReportModule
 		Dim LineTable As DataTable
 		Dim Count As Integer
 
+		CurrentReportTitle = "Incident report"
 		If InitReport({"84_IncidentMain", "84_IncidentItems"}, False, ShowStatus, "", "") = True Then
 
 			ReportTable = GetReportDataTable("84_IncidentMain")
