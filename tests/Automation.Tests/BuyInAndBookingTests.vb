@@ -28,21 +28,12 @@ Public Class BuyInAndBookingTests
 
     <Fact>
     Public Sub StepByStepBookingPrintsItsJobCardAtTheEnd()
-        Dim vid = NewVehicle(NewClient("B43 Stepwise", "FirstName", "Di"), "SB43")
-        Dim cid = CInt(Scalar("SELECT ClientID FROM Vehicles WHERE VehicleID = @p0", vid))
+        Dim vid As Integer
+        Dim cid = DiaryTests.NewClientVehicle("B43 Stepwise", "SB43", vid)
         Dim sid = JobCardTests.NewService("B43STEP", 90)
         SetSiteSettings("StepByStep", 1)
         Try
-            Ui(Sub() MainOption("Diary"))
-            Dim D = Opened(Of DiaryForm)()
-            Ui(Sub() D.NowBut.PerformClick())
-            Ui(Sub() D.BookingBut.PerformClick())
-            Ui(Sub() Opened(Of DoubleChoiceForm)().Button2.PerformClick())      ' existing client
-            Ui(Sub() Opened(Of PicklistForm)().CancelBut.PerformClick())        ' no promotion
-            Ui(Sub() Opened(Of DoubleChoiceForm)().Button1.PerformClick())      ' by client
-            Pick(cid)
-            Pick(vid)
-            Pick(sid)
+            DiaryTests.StartStepBooking(cid, vid, sid)
             Ui(Sub() Opened(Of StepFormMaster)().OKBut.PerformClick())          ' work to be done
             Ui(Sub() Opened(Of StepFormMaster)().OKBut.PerformClick())          ' availability
             Ui(Sub() Opened(Of DoubleChoiceForm)().Button2.PerformClick())      ' no booking sheet print
@@ -67,11 +58,7 @@ Public Class BuyInAndBookingTests
         Dim Dir = StubFolder("invoices", Gln)
         IO.File.WriteAllText(Dir & "/R43-1.txt", "Type: B" & vbLf & vbLf & "RET43-1" & vbTab & "Pads" & vbTab & "1" & vbTab & "41.80" & vbTab & "60.00" & vbLf)
         IO.File.WriteAllText(Dir & "/R43-2.txt", "Type: C" & vbLf & vbLf & "RET43-1" & vbTab & "Pads" & vbTab & "1" & vbTab & "8.50" & vbTab & "60.00" & vbLf)
-        Execute("UPDATE Control SET DBRID = 1, GLN = @p0, RepcoSupplierID = @p1", Gln, Sup)
-        Ui(Sub()
-               GetControlVariables()
-               RID = True
-           End Sub)
+        PurchasingTests.TakeInvoices(Gln, Sup)
         Try
             Seen.Clear()
             Ui(Sub() DoInvoiceRetrieval())
@@ -79,11 +66,7 @@ Public Class BuyInAndBookingTests
             Dim Made = CStr(Scalar("SELECT GROUP_CONCAT(POType, ' ', POTotalInc ORDER BY PORef SEPARATOR '|') FROM POs WHERE SupplierID = @p0", Sup))
             Assert.True(Made = "B 45.98|C 9.35", Made & " " & Why())
         Finally
-            Execute("UPDATE Control SET DBRID = 0, GLN = '', RepcoSupplierID = 0")
-            Ui(Sub()
-                   GetControlVariables()
-                   RID = False
-               End Sub)
+            PurchasingTests.TakeInvoices("", 0)
         End Try
     End Sub
 End Class

@@ -2,7 +2,7 @@ Imports TenTec.Windows.iGridLib
 
 <Collection("Program")>
 Public Class DiaryTests
-    Private Function NewClientVehicle(Name As String, Rego As String, ByRef VehicleID As Integer) As Integer
+    Friend Shared Function NewClientVehicle(Name As String, Rego As String, ByRef VehicleID As Integer) As Integer
         Dim cid = NewClient(Name, "FirstName", "Di", "FullClientCompany", Name & " Di")
         VehicleID = NewVehicle(cid, Rego, "Make", "Holden", "Model", "Astra")
         Return cid
@@ -18,10 +18,23 @@ Public Class DiaryTests
         Return jid
     End Function
 
-    Private Function Diary() As DiaryForm
+    Friend Shared Function Diary() As DiaryForm
         Ui(Sub() MainOption("Diary"))
         Dim D = Opened(Of DiaryForm)()
         Ui(Sub() D.NowBut.PerformClick())
+        Return D
+    End Function
+
+    ''' <summary>The diary's Booking button with the step-by-step booking on: an existing client, its vehicle and a service picked.</summary>
+    Friend Shared Function StartStepBooking(cid As Integer, vid As Integer, sid As Integer) As DiaryForm
+        Dim D = Diary()
+        Ui(Sub() D.BookingBut.PerformClick())
+        Ui(Sub() Opened(Of DoubleChoiceForm)().Button2.PerformClick())      ' existing client
+        Ui(Sub() Opened(Of PicklistForm)().CancelBut.PerformClick())        ' no promotion
+        Ui(Sub() Opened(Of DoubleChoiceForm)().Button1.PerformClick())      ' by client
+        Pick(cid)
+        Pick(vid)
+        Pick(sid)
         Return D
     End Function
 
@@ -257,14 +270,7 @@ Public Class DiaryTests
         Dim sid = CInt(Scalar("SELECT MAX(ServiceID) FROM Services"))
         SetSiteSettings("StepByStep", 1)
         Try
-            Dim D = Diary()
-            Ui(Sub() D.BookingBut.PerformClick())
-            Ui(Sub() Opened(Of DoubleChoiceForm)().Button2.PerformClick())      ' existing client
-            Ui(Sub() Opened(Of PicklistForm)().CancelBut.PerformClick())        ' no promotion
-            Ui(Sub() Opened(Of DoubleChoiceForm)().Button1.PerformClick())      ' by client
-            Pick(cid)
-            Pick(vid)
-            Pick(sid)
+            Dim D = StartStepBooking(cid, vid, sid)
             Dim M = Opened(Of StepFormMaster)()
             Ui(Sub()
                    M.WorkDone.Text = "Noise from the front"

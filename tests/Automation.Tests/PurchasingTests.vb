@@ -294,6 +294,15 @@ Public Class PurchasingTests
         Ui(Sub() L.Close())
     End Sub
 
+    ''' <summary>The site takes Repco invoices for this GLN from this supplier, or none when Gln is "".</summary>
+    Friend Shared Sub TakeInvoices(Gln As String, Sup As Integer)
+        Execute("UPDATE Control SET DBRID = @p0, GLN = @p1, RepcoSupplierID = @p2", If(Gln = "", 0, 1), Gln, Sup)
+        Ui(Sub()
+               GetControlVariables()
+               RID = Gln <> ""
+           End Sub)
+    End Sub
+
     <Fact>
     Public Sub SupplierInvoicesOnlineBecomeBillsAndADuplicateIsAskedAbout()
         Dim Sup = NewSupplier("Online26 Parts", Ordering)
@@ -303,11 +312,7 @@ Public Class PurchasingTests
                       "RET26-1" & vbTab & "Retrieved filter" & vbTab & "2" & vbTab & "12.50" & vbTab & "30.00" & vbLf
         IO.File.WriteAllText(Dir & "/R26-100.txt", Invoice)
         ' The site takes Repco invoices (the database's and this machine's settings).
-        Execute("UPDATE Control SET DBRID = 1, GLN = @p0, RepcoSupplierID = @p1", Gln, Sup)
-        Ui(Sub()
-               GetControlVariables()
-               RID = True
-           End Sub)
+        TakeInvoices(Gln, Sup)
         Try
             Seen.Clear()
             Ui(Sub() DoInvoiceRetrieval())
@@ -329,11 +334,7 @@ Public Class PurchasingTests
             Assert.Equal(27.5D, CDec(Scalar("SELECT POTotalInc FROM POs WHERE PORef = 'R26-100_1' AND SupplierID = @p0", Sup)))
             Assert.Equal(55D, SupplierBalance(Sup))
         Finally
-            Execute("UPDATE Control SET DBRID = 0, GLN = '', RepcoSupplierID = 0")
-            Ui(Sub()
-                   GetControlVariables()
-                   RID = False
-               End Sub)
+            TakeInvoices("", 0)
         End Try
     End Sub
 
