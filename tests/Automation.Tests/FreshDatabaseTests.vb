@@ -66,8 +66,7 @@ Public Class FreshDatabaseTests
 
     <Fact>
     Public Sub MyACSettingsKeepTheirTicksAndOpenTheirTemplates()
-        Ui(Sub() MainOption("Site settings"))
-        Dim C = Opened(Of ControlForm)()
+        Dim C = SettingsTests.SiteSettings()
         Press(C.MyACBut)
         Dim M = Opened(Of MyACSettingsForm)()
         Ui(Sub()

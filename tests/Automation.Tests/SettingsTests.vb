@@ -4,7 +4,7 @@ Imports System.IO
 Public Class SettingsTests
 
     ''' <summary>Opens Site settings from the menu, as the user does.</summary>
-    Private Shared Function SiteSettings() As ControlForm
+    Friend Shared Function SiteSettings() As ControlForm
         Ui(Sub() MainOption("Site settings"))
         Dim C = Opened(Of ControlForm)()
         Assert.True(C IsNot Nothing, SeenText())
