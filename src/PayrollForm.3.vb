@@ -349,10 +349,10 @@ Partial Public Class PayrollForm
             HDPy.Text = PHDPY.Text
             RDPy.Text = PRDPY.Text
             LDPy.Text = PLDPY.Text
-            SDCu.Text = Format(SickDays.Text, "0.000")
-            HDCu.Text = Format(HolDays.Text, "0.000")
-            RDCu.Text = Format(RDODays.Text, "0.000")
-            LDCu.Text = Format(LSLDays.Text, "0.000")
+            SDCu.Text = Format(GetDouble(SickDays.Text), "0.000")
+            HDCu.Text = Format(GetDouble(HolDays.Text), "0.000")
+            RDCu.Text = Format(GetDouble(RDODays.Text), "0.000")
+            LDCu.Text = Format(GetDouble(LSLDays.Text), "0.000")
 
             If IsDate(PFromDate.Text) And IsDate(PToDate.Text) Then
                 ' Two accrual bases are used. For a 14-day period with 20 days a year, the weeks
