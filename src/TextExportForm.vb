@@ -237,7 +237,7 @@ Public Partial Class TextExportForm : Inherits MyBaseFormClass
                         Next Cnt
 
                         ' add business heading
-                        ClientRec += vbTab + BusinessHeading
+                        ClientRec += BusinessHeading
 
                         ' A line break inside a field would split one record over two lines of the
                         ' extract.
