@@ -604,9 +604,8 @@ Partial Module ReportModule
                             dt2.Rows.Add(newrow)
                         End If
                         If Not ValidID(r("PartID")) Then
-                            ' Labour is assigned, so the last labour line seen for a service sets
-                            ' the value. Count tallies every labour line.
-                            newrow("Labour") = r("ServiceAmt")
+                            ' Count tallies every labour line.
+                            newrow("Labour") += r("ServiceAmt")
                             newrow("Count") += 1
                         Else
                             newrow("Parts") += r("TotalEx")
