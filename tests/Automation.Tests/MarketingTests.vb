@@ -23,7 +23,7 @@ Public Class MarketingTests
     ''' A client of this post code with a vehicle and a service reminder due on 15/06/31; returns the
     ''' client's ID.
     ''' </summary>
-    Private Shared Function ClientDue(Tag As String, PostCode As String, Mobile As String, Email As String) As Integer
+    Friend Shared Function ClientDue(Tag As String, PostCode As String, Mobile As String, Email As String) As Integer
         Dim C = Add("Clients", "FirstName", "Mia", "ClientCompany", Tag, "FullClientCompany", Tag & " Mia", "PostCode", PostCode, "Mobile", Mobile, "Email", Email)
         Dim V = NewVehicle(C, Tag.ToUpper(), "Make", "Mazda", "Model", "3")
         Dim S = Add("Services", "Service", Tag & " service", "Code", Tag)
@@ -32,7 +32,7 @@ Public Class MarketingTests
     End Function
 
     ''' <summary>Runs the marketing extract of the clients due for a service in June 2031 in this post code.</summary>
-    Private Shared Function Extract(PostCode As String) As ResultsForm
+    Friend Shared Function Extract(PostCode As String) As ResultsForm
         ' Results windows left by a test that failed would take the next test's choices too.
         Ui(Sub() Application.OpenForms.OfType(Of ResultsForm).ToList().ForEach(Sub(x) x.Dispose()))
         Ui(Sub() MainOption("Marketing"))
