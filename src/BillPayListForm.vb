@@ -577,6 +577,7 @@ Public Class BillPayListForm
 
         If BillGrid.CurRow IsNot Nothing Then
             Dim PaymentID As Integer = GetInteger(BillGrid.Cells(BillGrid.CurRow.Index, 0).Value)
+            DoDeleteBillPayment(PaymentID, False)
         End If
 
     End Sub
