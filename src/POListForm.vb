@@ -522,7 +522,7 @@ Public Class POListForm
 
         If TypeOption2.Checked = True Then
 
-            Description = "Supplier credit"
+            Description = "Supplier Credit"
 
         End If
 
@@ -538,7 +538,7 @@ Public Class POListForm
 
             If POType = "C" Then
 
-                Description = "Supplier credit"
+                Description = "Supplier Credit"
 
             End If
 
@@ -546,7 +546,7 @@ Public Class POListForm
 
         If TypeOption4.Checked = True Then
 
-            Description = "Purchase order"
+            Description = "Purchase Order"
 
         End If
 
