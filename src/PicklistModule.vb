@@ -459,6 +459,8 @@ Public Module PicklistModule
                         Else
                             DT.Rows(r).Item(c) *= rate
                         End If
+                    Else
+                        DT.Rows(r).Item(c) = 0
                     End If
                 Case 8
                     IsTI = GetBoolean(DT.Rows(r)!_TaxIncluded)
