@@ -17,7 +17,7 @@ Public Class PurchasingTests
     ''' Fills the POForm that a menu option opened as a user does: the supplier from its pick list,
     ''' the parts through Add part, the reference; then OK. Returns the saved record's ID.
     ''' </summary>
-    Private Shared Function SaveNew(MenuOption As String, Supplier As Integer, Ref As String, ParamArray Parts() As Integer) As Integer
+    Friend Shared Function SaveNew(MenuOption As String, Supplier As Integer, Ref As String, ParamArray Parts() As Integer) As Integer
         Return SaveNew(MenuOption, Supplier, Ref, Nothing, Parts)
     End Function
 
