@@ -106,3 +106,9 @@ if [ -f "$INI" ] && ! grep -q '^\[Config\]' "$INI"; then
   printf '[Config]\nMailServer=relay.example\nSMTPPort=587\nSMTPUser=%s\nSMTPPass=%s\n' "$NAME" "$NAME" >> "$INI"
   echo "db.sh: mail settings for the SMTP stand-in written to $INI"
 fi
+
+# The invoice's item columns (File > Printer settings) are shown when none are chosen.
+if [ -f "$INI" ] && ! grep -q '^\[Print\]' "$INI"; then
+  printf '[Print]\nCol_Qty=1\nCol_Desc=1\nCol_UnitPrice=1\nCol_TotalEx=1\nCol_Tax=1\nCol_TotalInc=1\n' >> "$INI"
+  echo "db.sh: the invoice's item columns written to $INI"
+fi

@@ -66,29 +66,16 @@ Public Class PrintTests
     <Fact>
     Public Sub InvoiceEstimateCreditAndSummaryPrintWithTheColumnsChosen()
         Data()
-        ' The item columns shown are those ticked in the printer settings.
-        PrinterSettings(Sub(P)
-                            P.Col_Qty.Checked = True
-                            P.Col_Desc.Checked = True
-                            P.Col_TotalInc.Checked = True
-                        End Sub)
-        Try
-            ' As the job's print window e-mails it: to a PDF.
-            Dim T = Pdf(Sub(F) DoInvoice(JobID, F, , , False))
-            Assert.Contains("Tax Invoice", T)
-            Assert.Contains("Wiper34", T)
-            Assert.Contains("PRN34", T)
-            Assert.Contains("Estimate", Pdf(Sub(F) DoInvoice(Job("Estimate", 0, 220), F, , , False)))
-            Assert.Contains("Credit Memo", Pdf(Sub(F) DoInvoice(Job("Credit", Day, 220), F, , , False)))
-            ' A charge job still open prints as a summary.
-            Assert.Contains("Summary", Pdf(Sub(F) DoInvoice(Job("Charge", 0, 220), F, , , False)))
-        Finally
-            PrinterSettings(Sub(P)
-                                P.Col_Qty.Checked = False
-                                P.Col_Desc.Checked = False
-                                P.Col_TotalInc.Checked = False
-                            End Sub)
-        End Try
+        ' The item columns shown are those ticked in the printer settings (a new install ticks them).
+        ' As the job's print window e-mails it: to a PDF.
+        Dim T = Pdf(Sub(F) DoInvoice(JobID, F, , , False))
+        Assert.Contains("Tax Invoice", T)
+        Assert.Contains("Wiper34", T)
+        Assert.Contains("PRN34", T)
+        Assert.Contains("Estimate", Pdf(Sub(F) DoInvoice(Job("Estimate", 0, 220), F, , , False)))
+        Assert.Contains("Credit Memo", Pdf(Sub(F) DoInvoice(Job("Credit", Day, 220), F, , , False)))
+        ' A charge job still open prints as a summary.
+        Assert.Contains("Summary", Pdf(Sub(F) DoInvoice(Job("Charge", 0, 220), F, , , False)))
         Dim N = Seen.Count
         Ui(Sub() DoInvoice(0, "", , , False))
         Assert.Contains("Invalid JobID (0) for invoice.", String.Join(vbLf, Seen.Skip(N)))
