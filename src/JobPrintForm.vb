@@ -75,6 +75,7 @@ Public Class JobPrintForm
     Private Sub PrintInvoiceBut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintInvoiceBut.Click
 
         If PrintInvoiceBut.Text = "Summary" Then If Not CheckAccess(23, -1, "Access denied." & vbCrLf & vbCrLf & "The current user does not have permission to use this function.") Then Exit Sub
+        SaveOptions()
         If Multi Then
 
             ' If the owning form is not a SalesForm, nothing prints but the dialog still closes.
@@ -92,6 +93,7 @@ Public Class JobPrintForm
 
     Private Sub PrintWorkOrderBut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintWorkOrderBut.Click
 
+        SaveOptions()
         If Multi Then
 
             Dim r = GetFormRefFromID(Me.DependencyID)
@@ -108,6 +110,7 @@ Public Class JobPrintForm
 
     Private Sub PrintJobCardBut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintJobCardBut.Click
 
+        SaveOptions()
         If Multi Then
 
             Dim r = GetFormRefFromID(Me.DependencyID)

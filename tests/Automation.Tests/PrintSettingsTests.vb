@@ -28,4 +28,23 @@ Public Class PrintSettingsTests
         Next
         Done(W.Card)
     End Sub
+
+    <Fact>
+    Public Sub JobPrintWindowKeepsPrintChosen()
+        Dim W = PrintWindow("PS46B")
+        Ui(Sub()
+               W.Print.PrintOption1.Checked = True
+               W.Print.PrintJobCardBut.PerformClick()
+           End Sub)
+        Ui(Sub() W.Card.PrintBut.PerformClick())
+        Dim P = Opened(Of JobPrintForm)()
+        Assert.True(Ui(Function() P.PrintOption1.Checked))
+        ' Display again, as the other tests find it.
+        Ui(Sub()
+               P.PrintOption0.Checked = True
+               P.PrintWorkOrderBut.PerformClick()
+           End Sub)
+        Assert.NotNull(ViewerText())
+        Done(W.Card)
+    End Sub
 End Class
