@@ -67,7 +67,8 @@ Public Class PaymentForm
 
     ''' <summary>
     ''' Lists the client's invoices and journal entries that are still owing, together with any
-    ''' this payment is already allocated to. Balance is what is owing apart from this payment.
+    ''' this payment is already allocated to, and the job it was taken for (still open while the
+    ''' close window takes it). Balance is what is owing apart from this payment.
     ''' </summary>
     Private Sub LoadAllocations()
         Dim DT As DataTable = Nothing
@@ -80,8 +81,8 @@ Public Class PaymentForm
         If MySQLParamQuery("SELECT Jobs.JobID,JobType,ClosedDate,JobTotalInc,Paid,PA.Amount AS `ThisAmt` FROM Jobs" &
                            " LEFT JOIN (SELECT JobID,Sum(Amount) AS `Amount` FROM PayAlloc WHERE PaymentID = @p1 AND PaymentID > 0 AND JobID > 0 GROUP BY JobID) PA ON PA.JobID = Jobs.JobID" &
                            " WHERE (Jobs.ClientID = @p0 AND Jobs.ClientID > 0 AND JobType <> 'Estimate' AND JobType <> 'Booking' AND JobType <> 'Rebuild'" &
-                           " AND ClosedDate <> 0 AND Jobs.TransactionID <> -1 AND Paid <> JobTotalInc) OR PA.Amount IS NOT NULL" &
-                           " ORDER BY ClosedDate, Jobs.JobID", DT, cid, pid) Then
+                           " AND (ClosedDate <> 0 OR Jobs.JobID = @p2) AND Jobs.TransactionID <> -1 AND Paid <> JobTotalInc) OR PA.Amount IS NOT NULL" &
+                           " ORDER BY ClosedDate, Jobs.JobID", DT, cid, pid, GetInteger(JobID.Text)) Then
             For Each Row As DataRow In DT.Rows
                 Dim Sign As Integer = If(Row("JobType") & "" = "Credit", -1, 1)
                 Dim ThisAmt As Decimal = GetDecimal(Row("ThisAmt"))
@@ -324,6 +325,8 @@ Public Class PaymentForm
             If Not quiet Then MyMsgBox("You must enter the amount of this payment.")
             Return False
         End If
+        ' A new receipt taken for a job (the close window's Make payment) is allocated to it.
+        If Not ValidID(PaymentID.Text) AndAlso ValidID(JobID.Text) AndAlso Allocated() = 0 Then ApplyAutoApply()
         If Unallocated() < 0 Then
             If Not quiet Then MyMsgBox("More has been allocated than this payment covers.")
             Return False

@@ -1,0 +1,30 @@
+''' <summary>Receipts a new user took (issues 47 and 49): for a job being closed, of a credit, by a medium with its own account.</summary>
+<Collection("Program")>
+Public Class ReceiptTests
+
+    <Fact>
+    Public Sub PaymentMadeWhileClosingACashSalePaysIt()
+        Dim J = JobCardTests.CashSaleWith(NewPart("R47-PAY", Qty:=2, Cost:=8, Price:=50, Units:=""))
+        Dim JID = Ui(Function() CInt(J.JobID.Text))
+        Ui(Sub() J.CloseJobBut.PerformClick())
+        Dim C = Opened(Of JobCloseForm)()
+        Ui(Sub() C.PaymentBut.PerformClick())
+        Dim P = Opened(Of PaymentForm)()
+        Ui(Sub()
+               FindComboNumberValue(P.Media, 4)
+               P.PaymentAmount.Text = "55.00"
+               P.OKBut.PerformClick()
+           End Sub)
+        Ui(Sub() C.OKBut.PerformClick())
+        JobCardTests.Done(J)
+        Dim PayID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE JobID = @p0", JID))
+        Assert.Equal(55D, CDec(Scalar("SELECT Amount FROM PayAlloc WHERE PaymentID = @p0 AND JobID = @p1", PayID, JID)))
+        Assert.Equal(55D, CDec(Scalar("SELECT Paid FROM Jobs WHERE JobID = @p0 AND ClosedDate > 0", JID)))
+        ' The cash-basis copy of the invoice, posted as the job closed.
+        Assert.True(CLng(Scalar("SELECT COUNT(*) FROM Transactions WHERE TransLinkID = @p0 AND PaymentID = @p1 AND IsCash = 1 AND IsAccrual = 0", JID, PayID)) > 0)
+        Ui(Sub() MainOption("Sales"))
+        Dim S = Opened(Of SalesForm)()
+        Ui(Sub() S.TypeCombo.Text = "Unpaid invoices")
+        Assert.DoesNotContain(GridTexts(S.SalesGrid), Function(r) r.StartsWith(JID & "|"))
+    End Sub
+End Class
