@@ -309,7 +309,10 @@ Public Class PaymentForm
             If Not quiet Then MyMsgBox("You must select an account for this payment.")
             Return False
         End If
-        If Not ValidID(MediaTypeID.Text) Then
+        ' A receipt of $0 whose ticked items net to zero applies a credit: media type -1, listed as
+        ' "Applied credit", with no media type asked.
+        Dim AppliedCredit As Boolean = GetCurrency(PaymentAmount.Text) = 0 AndAlso Allocated() = 0 AndAlso Enumerable.Range(0, AllocGrid.Rows.Count).Any(Function(r) GetDecimal(AllocGrid.Cells(r, PayCol).Value) <> 0)
+        If Not ValidID(MediaTypeID.Text) And Not AppliedCredit Then
             If Not quiet Then MyMsgBox("You must select a media type for this payment.")
             Return False
         End If
@@ -321,7 +324,7 @@ Public Class PaymentForm
             If Not quiet Then MyMsgBox("You must enter a valid date for this payment.")
             Return False
         End If
-        If GetCurrency(PaymentAmount.Text) = 0 Then
+        If GetCurrency(PaymentAmount.Text) = 0 And Not AppliedCredit Then
             If Not quiet Then MyMsgBox("You must enter the amount of this payment.")
             Return False
         End If
@@ -331,6 +334,7 @@ Public Class PaymentForm
             If Not quiet Then MyMsgBox("More has been allocated than this payment covers.")
             Return False
         End If
+        If AppliedCredit Then MediaTypeID.Text = "-1"
 
         ' Remove from a deposit, if there is one (as PayrollForm does).
         Dim DepID As Integer = 0

@@ -27,4 +27,21 @@ Public Class ReceiptTests
         Ui(Sub() S.TypeCombo.Text = "Unpaid invoices")
         Assert.DoesNotContain(GridTexts(S.SalesGrid), Function(r) r.StartsWith(JID & "|"))
     End Sub
+
+    <Fact>
+    Public Sub AReceiptOfNothingAppliesACreditToAnInvoice()
+        Dim Today = CInt(Date.Today.ToString("yyyyMMdd"))
+        Dim CID = NewClient("Credited47")
+        Dim Inv = Add("Jobs", "ClientID", CID, "JobType", "Charge", "OpenedDate", Today, "ClosedDate", Today, "JobTotalInc", 297, "Paid", 242)
+        Dim Cr = Add("Jobs", "ClientID", CID, "JobType", "Credit", "OpenedDate", Today, "ClosedDate", Today, "JobTotalInc", 55)
+        Dim F = SalesTests.NewPayment(CID, "", 0)
+        ' The credit is ticked first, then the invoice it covers.
+        For Each ID In {Cr, Inv}
+            ClickCell(F.AllocGrid, Ui(Function() Enumerable.Range(0, F.AllocGrid.Rows.Count).First(Function(r) CInt(F.AllocGrid.Cells(r, 0).Value) = ID)), 9)
+        Next
+        Ui(Sub() F.OKBut.PerformClick())
+        Assert.Equal("297.00|55.00", CStr(Scalar("SELECT GROUP_CONCAT(Paid ORDER BY JobID SEPARATOR '|') FROM Jobs WHERE ClientID = @p0", CID)))
+        Assert.Equal(-1, CInt(Scalar("SELECT MediaTypeID FROM Payments WHERE ClientID = @p0", CID)))
+        Assert.Contains(GridTexts(SalesTests.ReceiptsList(CID).PayGrid), Function(r) r.Contains("Applied credit"))
+    End Sub
 End Class

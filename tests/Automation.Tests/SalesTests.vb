@@ -30,7 +30,7 @@ Public Class SalesTests
     End Function
 
     ''' <summary>Opens "Receive payment" and fills in the client, amount and media.</summary>
-    Private Shared Function NewPayment(ClientID As Integer, Amount As String, MediaID As Integer) As PaymentForm
+    Friend Shared Function NewPayment(ClientID As Integer, Amount As String, MediaID As Integer) As PaymentForm
         Ui(Sub() MainOption("Receive payment"))
         Dim F = Opened(Of PaymentForm)()
         Assert.NotNull(F)
@@ -129,7 +129,7 @@ Public Class SalesTests
     End Function
 
     ''' <summary>Opens the receipts list narrowed to the client.</summary>
-    Private Shared Function ReceiptsList(ClientID As Integer) As PayListForm
+    Friend Shared Function ReceiptsList(ClientID As Integer) As PayListForm
         Ui(Sub() MainOption("Receipts"))
         Dim L = Opened(Of PayListForm)()
         Assert.NotNull(L)
