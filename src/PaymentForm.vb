@@ -213,6 +213,8 @@ Public Class PaymentForm
     Private Sub Media_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Media.SelectedIndexChanged
         If Not FormReady Then Exit Sub
         If Media.SelectedIndex >= 0 Then MediaTypeID.Text = Media.Items(Media.SelectedIndex).IntValue.ToString
+        ' A media type with a default deposit account (MediaTypes.DAccID2) deposits to it.
+        If Media.SelectedIndex >= 0 AndAlso ValidID(DAccID2(GetInteger(MediaTypeID.Text))) Then MyEvent("Account", DAccID2(GetInteger(MediaTypeID.Text)))
         ShowCard()
         CalcAlloc()
     End Sub

@@ -44,4 +44,21 @@ Public Class ReceiptTests
         Assert.Equal(-1, CInt(Scalar("SELECT MediaTypeID FROM Payments WHERE ClientID = @p0", CID)))
         Assert.Contains(GridTexts(SalesTests.ReceiptsList(CID).PayGrid), Function(r) r.Contains("Applied credit"))
     End Sub
+
+    <Fact>
+    Public Sub CashReceiptDepositsToTheAccountSetForCash()
+        Dim C = SettingsTests.SiteSettings()
+        ClickEllipsis(C.ARGrid, Ui(Function() Enumerable.Range(0, C.ARGrid.Rows.Count).First(Function(r) CInt(C.ARGrid.Cells(r, 0).Value) = 1)), 3)
+        Pick(Acc_COH)
+        Ui(Sub() C.OKBut.PerformClick())
+        Try
+            Dim CID = NewClient("Cash49")
+            Dim F = SalesTests.NewPayment(CID, "20.00", 1)
+            Ui(Sub() F.OKBut.PerformClick())
+            Assert.Equal(Acc_COH, CInt(Scalar("SELECT AccountID FROM Payments WHERE ClientID = @p0", CID)))
+        Finally
+            Execute("UPDATE MediaTypes SET DAccID2 = 0")
+            Ui(Sub() GetControlVariables())
+        End Try
+    End Sub
 End Class
