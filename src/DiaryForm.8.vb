@@ -121,6 +121,7 @@ Partial Public Class DiaryForm
         Dim dt As DataTable = Nothing
         Dim v As Integer
         v = UserList.Items(UserList.SelectedIndex).IntValue
+        CUserID = v
         If MySQLQuickQuery("Select UserType from Users WHERE UserID = " & v, dt, False) = False Then
             MyMsgBox("Error - Unable to find user.", "Automation", False, "")
         Else

@@ -1,0 +1,68 @@
+<Collection("Program")>
+Public Class DiaryTaskTests
+    ''' <summary>A new user made through Site settings, Manage users, with all rights; returns the UserID.</summary>
+    Private Function NewUser(Name As String) As Integer
+        Dim C = SettingsTests.SiteSettings()
+        Press(C.ManageUsersBut)
+        Ui(Sub() Opened(Of PicklistForm)().NewBut.PerformClick())
+        Ui(Sub()
+               Dim U = Opened(Of UserDetailsForm)()
+               U.Username.Text = Name
+               U.UserType.SelectedItem = "Manager"
+               U.NewPassword.Text = "pw48"
+               U.RetypePassword.Text = "pw48"
+               U.AAPBut.PerformClick()
+               U.OKBut.PerformClick()
+               Opened(Of PicklistForm)().Close()
+               C.Close()
+           End Sub)
+        Return CInt(Scalar("SELECT UserID FROM Users WHERE Username = @p0", Name))
+    End Function
+
+    Private Function TaskTitles(D As DiaryForm) As List(Of String)
+        Return Ui(Function() Enumerable.Range(0, D.TaskGrid.Rows.Count).Select(Function(r) CStr(D.TaskGrid.CellValues(r, 2))).ToList())
+    End Function
+
+    <Fact>
+    Public Sub WithSecurityOnTheTaskViewListsTheUsersOwnTasksAndAnotherUsersChosenInFor()
+        Dim Me48 = NewUser("Diary48")
+        Dim Other = NewUser("Other48")
+        Execute("INSERT INTO Tasks (ItemType, TaskType, TaskTitle, ForID, StartDT) VALUES (3, 1, 'Anyone 48', 0, NOW()), (3, 1, 'Other 48', @p0, NOW())", Other)
+        Try
+            Ui(Sub()
+                   GlobModule.Security = True
+                   ClearUser()
+               End Sub)
+            Answer(Function(F)
+                       Dim L = DirectCast(F, LocalLoginForm)
+                       L.Username.SelectedIndex = L.Username.FindStringExact("Diary48")
+                       L.Password.Text = "pw48"
+                       L.OKBut.PerformClick()
+                       Return True
+                   End Function)
+            Assert.True(Ui(Function() LocalLogin()))
+            Dim D = DiaryTests.Diary()
+            Ui(Sub() MainOption("Local tasks"))
+            DoubleClickCell(D.TaskGrid, Ui(Function() D.TaskGrid.Rows.Count - 1), 2)
+            Ui(Sub()
+                   Dim T = Opened(Of TaskForm)()
+                   T.TaskTitle.Text = "Mine 48"
+                   T.DueTime.Text = "9:00AM"
+                   T.OKBut.PerformClick()
+               End Sub)
+            Assert.Equal(Me48, CInt(Scalar("SELECT ForID FROM Tasks WHERE TaskTitle = 'Mine 48'")))
+            Dim Titles = TaskTitles(D)
+            Assert.Contains(Titles, Function(t) t.EndsWith("Mine 48"))
+            Assert.Contains(Titles, Function(t) t.EndsWith("Anyone 48"))
+            ' The user chosen in "For:" has their tasks listed.
+            Ui(Sub() FindComboNumberValue(D.UserList, Other))
+            Assert.Contains(TaskTitles(D), Function(t) t.EndsWith("Other 48"))
+        Finally
+            Ui(Sub()
+                   ClearUser()
+                   GlobModule.Security = False
+               End Sub)
+        End Try
+    End Sub
+
+End Class
