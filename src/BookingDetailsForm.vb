@@ -117,7 +117,9 @@ Public Class BookingDetailsForm
     End Sub
 
     Private Sub ChooseVehicleBut_Click(sender As Object, e As EventArgs) Handles ChooseVehicleBut.Click
-        ' With a client chosen, only that client's vehicles are offered.
+        ' With a client chosen, only that client's vehicles are offered; the list's New gives the
+        ' new vehicle to that client.
+        SetCurrentClient(GetInteger(ClientID.Text))
         If ValidID(ClientID.Text) Then
             DoPicklist(PickMode.PM_Vehicles, False, "ClientID = " & GetInteger(ClientID.Text), FormID, GetInteger(VehicleID.Text), "", 0, False, False, False, Nothing)
         Else

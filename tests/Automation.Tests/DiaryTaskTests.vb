@@ -65,4 +65,23 @@ Public Class DiaryTaskTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub VehicleMadeFromTheBookingWindowBelongsToTheBookingsClient()
+        Dim cid = NewClient("Owner48", "FirstName", "Di")
+        Dim D = DiaryTests.Diary()
+        Ui(Sub() D.BookingBut.PerformClick())
+        Dim B = Opened(Of BookingDetailsForm)()
+        PickIn(B.ChooseClientBut, cid)
+        Ui(Sub()
+               B.ChooseVehicleBut.PerformClick()
+               Opened(Of PicklistForm)().NewBut.PerformClick()
+               Dim V = Opened(Of VehicleDetailsForm)()
+               V.Registration.Text = "OWN48"
+               V.OKBut.PerformClick()
+           End Sub)
+        Dim vid = CInt(Scalar("SELECT VehicleID FROM Vehicles WHERE Registration = 'OWN48'"))
+        Assert.Equal(cid, CInt(Scalar("SELECT ClientID FROM Vehicles WHERE VehicleID = @p0", vid)))
+        Pick(vid)
+        Assert.Equal({vid, cid}, Ui(Function() {GetInteger(B.VehicleID.Text), GetInteger(B.ClientID.Text)}))
+    End Sub
 End Class
