@@ -1403,6 +1403,20 @@ Namespace TenTec.Windows.iGridLib
                 If keyData = Keys.Enter OrElse keyData = Keys.Escape Then Return True
                 Return MyBase.IsInputKey(keyData)
             End Function
+
+            ' The second click of a double-click lands on the editor that the first click opened: the text
+            ' box puts the caret where it falls and drops the selection that StartEdit made, so typing went
+            ' in front of the text (500 into a 0 gave 5000). That click leaves the text selected.
+            Private ReadOnly _opened As Integer = Environment.TickCount
+            Private _keepSelected As Boolean
+            Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+                _keepSelected = SelectionLength = TextLength AndAlso Environment.TickCount - _opened < SystemInformation.DoubleClickTime
+                MyBase.OnMouseDown(e)
+            End Sub
+            Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
+                MyBase.OnMouseUp(e)
+                If _keepSelected Then SelectAll()
+            End Sub
         End Class
 
         ''' <summary>The list that edits a cell with a drop-down; it keeps Enter and Escape from the form.</summary>
