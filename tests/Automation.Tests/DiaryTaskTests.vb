@@ -29,18 +29,7 @@ Public Class DiaryTaskTests
         Dim Other = NewUser("Other48")
         Execute("INSERT INTO Tasks (ItemType, TaskType, TaskTitle, ForID, StartDT) VALUES (3, 1, 'Anyone 48', 0, NOW()), (3, 1, 'Other 48', @p0, NOW())", Other)
         Try
-            Ui(Sub()
-                   GlobModule.Security = True
-                   ClearUser()
-               End Sub)
-            Answer(Function(F)
-                       Dim L = DirectCast(F, LocalLoginForm)
-                       L.Username.SelectedIndex = L.Username.FindStringExact("Diary48")
-                       L.Password.Text = "pw48"
-                       L.OKBut.PerformClick()
-                       Return True
-                   End Function)
-            Assert.True(Ui(Function() LocalLogin()))
+            Assert.True(StartTests.LogIn("Diary48", "pw48"))
             Dim D = DiaryTests.Diary()
             Ui(Sub() MainOption("Local tasks"))
             DoubleClickCell(D.TaskGrid, Ui(Function() D.TaskGrid.Rows.Count - 1), 2)
@@ -58,10 +47,7 @@ Public Class DiaryTaskTests
             Ui(Sub() FindComboNumberValue(D.UserList, Other))
             Assert.Contains(TaskTitles(D), Function(t) t.EndsWith("Other 48"))
         Finally
-            Ui(Sub()
-                   ClearUser()
-                   GlobModule.Security = False
-               End Sub)
+            StartTests.LogOut()
         End Try
     End Sub
 

@@ -124,27 +124,13 @@ Public Class SettingsTests
            End Sub)
 
         Try
-            Ui(Sub()
-                   GlobModule.Security = True
-                   ClearUser()
-               End Sub)
             ' The new user logs in and holds the permission ticked for them.
-            Answer(Function(F)
-                       Dim LL = DirectCast(F, LocalLoginForm)
-                       LL.Username.SelectedIndex = LL.Username.FindStringExact("Jobs21User")
-                       LL.Password.Text = "pw21"
-                       LL.OKBut.PerformClick()
-                       Return True
-                   End Function)
-            Assert.True(Ui(Function() LocalLogin()))
+            Assert.True(StartTests.LogIn("Jobs21User", "pw21"))
             Assert.Equal(UserID, CurrentUserID)
             Assert.True(Ui(Function() CheckAccess(Access.Classes.Admin, -1, "")))
             Assert.False(Ui(Function() CheckAccess(AccessFunctions.AF_Budget, -1, "")))
         Finally
-            Ui(Sub()
-                   ClearUser()
-                   GlobModule.Security = False
-               End Sub)
+            StartTests.LogOut()
         End Try
     End Sub
 

@@ -73,6 +73,29 @@ Public Class StartTests
         Return True
     End Function
 
+    ''' <summary>Turns security on and logs Name in through the start's login window; LogOut ends it.</summary>
+    Friend Shared Function LogIn(Name As String, Password As String) As Boolean
+        Ui(Sub()
+               GlobModule.Security = True
+               ClearUser()
+           End Sub)
+        Answer(Function(F)
+                   Dim LL = DirectCast(F, LocalLoginForm)
+                   LL.Username.SelectedIndex = LL.Username.FindStringExact(Name)
+                   LL.Password.Text = Password
+                   LL.OKBut.PerformClick()
+                   Return True
+               End Function)
+        Return Ui(Function() LocalLogin())
+    End Function
+
+    Friend Shared Sub LogOut()
+        Ui(Sub()
+               ClearUser()
+               GlobModule.Security = False
+           End Sub)
+    End Sub
+
     <Fact>
     Public Sub LoginRefusesAWrongPasswordAndLetsTheUserIn()
         Execute("INSERT INTO Users (Username, Password, Usertype) VALUES (@p0, @p1, @p2)", "Login21", Ui(Function() MyMD5("right21")), "Office")
@@ -99,21 +122,11 @@ Public Class StartTests
             Ui(Sub() L.Close())
 
             ' With security on, the start's login shows the window and lets the user in.
-            Answer(Function(F)
-                       Dim LL = DirectCast(F, LocalLoginForm)
-                       LL.Username.SelectedIndex = LL.Username.FindStringExact("Login21")
-                       LL.Password.Text = "right21"
-                       LL.OKBut.PerformClick()
-                       Return True
-                   End Function)
-            Assert.True(Ui(Function() LocalLogin()))
+            Assert.True(LogIn("Login21", "right21"))
             Assert.Equal("Login21", CurrentUsername)
             Assert.Equal(-2, CurrentUserClass)
         Finally
-            Ui(Sub()
-                   ClearUser()
-                   GlobModule.Security = False
-               End Sub)
+            LogOut()
         End Try
     End Sub
 
