@@ -33,7 +33,6 @@ Partial Public Class ClientDetailsForm
             DateCombo.SelectedIndex = 3
         Else
             ClientCompany.Enabled = True
-            SubCombo.Enabled = True
         End If
 
         If Created.Text = "" Then

@@ -108,7 +108,8 @@ Public Class JobCloseForm
 
         WaitOn()
 
-        OrigClientID.Text = ClientID.Text
+        ' A job charged here from another client's close window is handed that client as OrigClientID.
+        If Not ValidID(OrigClientID.Text) Then OrigClientID.Text = ClientID.Text
         ClientCompany.Text = GetClient(GetInteger(ClientID.Text))
         CCEmail.Text = GetCCEmail(GetInteger(ClientID.Text))
 
