@@ -114,7 +114,7 @@ Partial Public Class EmployeeDetailsForm
                 Call PlaceAddress(Me, CStr(id), False)
         End Select
     End Sub
-    Private Sub EmployeeDetailsForm_Load(sender As Object, e As EventArgs)
+    Private Sub EmployeeDetailsForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Call CalendarActivate(Me)
     End Sub
 

@@ -533,7 +533,7 @@ Partial Public Class EmployeeDetailsForm
 
         If FundGrid.CurRow Is Nothing Then Exit Sub
 
-        Dim FID As Integer = GetInteger(FundGrid.Cells(FundGrid.CurRow.Index, 0))
+        Dim FID As Integer = GetInteger(FundGrid.Cells(FundGrid.CurRow.Index, 0).Value)
 
         'We are deleting a fund. First, check to see that it isn't a part of any payments.
         If ValidID(FID) Then

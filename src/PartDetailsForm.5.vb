@@ -573,7 +573,7 @@ Partial Public Class PartDetailsForm
         Me.RefreshData()
 
     End Sub
-    Private Sub TaxIncluded_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub TaxIncluded_CheckedChanged(sender As Object, e As EventArgs) Handles TaxIncluded.CheckedChanged
         CheckIncEx()
     End Sub
 

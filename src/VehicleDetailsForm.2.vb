@@ -52,6 +52,11 @@ Partial Public Class VehicleDetailsForm
         EVType.Visible = EV.Checked
     End Sub
 
+    Private Sub DueOption_CheckedChanged(sender As Object, e As EventArgs) Handles DueOption6.CheckedChanged, DueOption12.CheckedChanged
+        ' The hidden DueMonths field, which is what is saved, follows the ticked option.
+        DueMonths.Text = If(DueOption12.Checked, "12", "6")
+    End Sub
+
     Private Sub Registration_TextChanged(sender As Object, e As EventArgs) Handles Registration.TextChanged
         UpperCase(Registration)
     End Sub
