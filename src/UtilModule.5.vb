@@ -179,7 +179,7 @@ Exit_Sub:
     ''' becomes 100.
     ''' </summary>
     Public Sub CalcTax(c As Control, TaxRate As Double, addtax As Integer)
-        Dim amt As Decimal = GetCurrency(c)
+        Dim amt As Decimal = GetCurrency(c.Text)
 
         If addtax = 1 Then
             If amt <> 0 Then
