@@ -217,7 +217,7 @@ Partial Public Class JobCardForm
                 TotalInc = TotalEx + taxAmt
                 JobGrid.CellValues(R, "Tax code") = newval
 
-            Case "Tax Amt"
+            Case "Tax amt"
                 taxAmt = MyRound(GetCurrency(newval))
                 TotalInc = TotalEx + taxAmt
 

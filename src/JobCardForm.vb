@@ -114,6 +114,6 @@ Partial Public Class JobCardForm : Inherits MyBaseFormClass
     ''' AddHandler.
     ''' </summary>
     Private spellCheckerAdv1 As SpellCheckerAdv
-    Private DragRow As Integer ' for logic drag rows
+    Private DragRow As Integer = -1 ' for logic drag rows; -1 is no drag
 
 End Class
