@@ -353,7 +353,7 @@ Partial Public Class POForm
     ''' </summary>
     Private Sub POGrid_CellClick(sender As Object, e As iGCellClickEventArgs) Handles POGrid.CellClick
 
-        Select Case POGrid.Cols(e.ColIndex).Text
+        Select Case POGrid.Cols(e.ColIndex).Key
             Case "..."
                 GetPOItemText(e.RowIndex)
             Case "^"

@@ -75,6 +75,9 @@ Namespace TenTec.Windows.iGridLib
         Private _editCol As iGCol
         Private _editList As iGDropDownList
         Private _committing As Boolean
+        ' Set when the program's TextBoxKeyUp handler ended the edit on Up or Down: it has sent F2
+        ' (HandleGridCursorKeys), which Mono's SendKeys delivers as the key "q" (F2's key code 113).
+        Private _sentF2 As Boolean
 
         Public Sub New()
             SetStyle(ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or
@@ -1332,6 +1335,8 @@ Namespace TenTec.Windows.iGridLib
         End Function
 
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
+            Dim sentF2 As Boolean = _sentF2
+            _sentF2 = False
             MyBase.OnKeyDown(e)
             If e.Handled Then Return
             EnsureLayout()
@@ -1345,8 +1350,9 @@ Namespace TenTec.Windows.iGridLib
                 Case Keys.End : MoveBy(_visRows.Count, 0, e.Modifiers)
                 Case Keys.Left : MoveBy(0, -1, Keys.None)
                 Case Keys.Right : MoveBy(0, 1, Keys.None)
-                Case Keys.F2
+                Case Keys.F2, If(sentF2, Keys.Q, Keys.F2)
                     If _curRow IsNot Nothing AndAlso _curCol IsNot Nothing Then StartEdit(_curRow, _curCol)
+                    e.SuppressKeyPress = True
                 Case Keys.Space
                     If _curRow Is Nothing OrElse _curCol Is Nothing OrElse CellType(_curRow, _curCol) <> iGCellType.Check OrElse Not CanEdit(_curRow, _curCol) Then Return
                     ToggleCheck(_curRow, _curCol)
@@ -1578,7 +1584,9 @@ Namespace TenTec.Windows.iGridLib
         End Sub
 
         Private Sub Editor_KeyUp(sender As Object, e As KeyEventArgs)
-            If sender Is _editor Then RaiseEvent TextBoxKeyUp(Me, New iGTextBoxKeyUpEventArgs With {.KeyData = e.KeyData})
+            If sender IsNot _editor Then Return
+            RaiseEvent TextBoxKeyUp(Me, New iGTextBoxKeyUpEventArgs With {.KeyData = e.KeyData})
+            _sentF2 = _editor Is Nothing AndAlso (e.KeyCode = Keys.Up OrElse e.KeyCode = Keys.Down)
         End Sub
 
         Private Sub Editor_Picked(sender As Object, e As EventArgs)
