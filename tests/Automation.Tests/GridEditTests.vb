@@ -12,11 +12,7 @@ Public Class GridEditTests
                        Return G.PointToScreen(New Drawing.Point(B.X + B.Width \ 2, B.Y + B.Height \ 2))
                    End Function)
         ' The first click opens the cell's editor (holding 0), the second lands on it.
-        For Each A In {$"mousemove {P.X} {P.Y} click --repeat 2 --delay 80 1", "type 500", "key Return"}
-            Pump()
-            Process.Start(New ProcessStartInfo("xdotool", A) With {.UseShellExecute = False}).WaitForExit()
-        Next
-        Pump()
+        XDo($"mousemove {P.X} {P.Y} click --repeat 2 --delay 80 1", "type 500", "key Return")
         Assert.Equal(500D, CDec(Scalar("SELECT Budget FROM Budget WHERE AccountID = @p0", Ui(Function() G.CellValues(R, 0)))))
     End Sub
 

@@ -2,15 +2,6 @@
 <Collection("Program")>
 Public Class GridFaultTests
 
-    ''' <summary>Runs each xdotool command in turn on the virtual screen, letting the program take each one.</summary>
-    Private Shared Sub XDo(ParamArray Commands() As String)
-        For Each A In Commands
-            Pump()
-            Process.Start(New ProcessStartInfo("xdotool", A) With {.UseShellExecute = False}).WaitForExit()
-        Next
-        Pump()
-    End Sub
-
     <Fact>
     Public Sub ClickingTheTickOfABuyInLineUnlinksItFromTheJobAndLinksItAgain()
         Dim SupID = NewSupplier("G52 Parts Supply")

@@ -4,15 +4,6 @@ Imports Automation.Tests.JobCardTests
 <Collection("Program")>
 Public Class JobCardFaultTests
 
-    ''' <summary>Runs these xdotool commands in turn, letting the program take each.</summary>
-    Private Shared Sub XDo(ParamArray Commands() As String)
-        For Each A In Commands
-            Pump()
-            Process.Start(New ProcessStartInfo("xdotool", A) With {.UseShellExecute = False}).WaitForExit()
-        Next
-        Pump()
-    End Sub
-
     ''' <summary>The centre of a grid cell on the screen.</summary>
     Private Shared Function CellPoint(G As TenTec.Windows.iGridLib.iGrid, r As Integer, c As Integer) As Drawing.Point
         Return Ui(Function()

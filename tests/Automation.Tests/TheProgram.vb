@@ -140,6 +140,15 @@ Friend Module TheProgram
         Ui(Sub() Application.DoEvents())
     End Sub
 
+    ''' <summary>Runs each xdotool command in turn on the virtual screen (the user's mouse and keys), letting the program take each one.</summary>
+    Public Sub XDo(ParamArray Commands() As String)
+        For Each A In Commands
+            Pump()
+            Process.Start(New ProcessStartInfo("xdotool", A) With {.UseShellExecute = False}).WaitForExit()
+        Next
+        Pump()
+    End Sub
+
     ''' <summary>A folder of the stand-in server's data (scripts/server.sh), made when missing.</summary>
     Public Function StubFolder(ParamArray Parts() As String) As String
         Return IO.Directory.CreateDirectory(IO.Path.Combine({If(Environment.GetEnvironmentVariable("STUB_DATA"), "/var/lib/automation-stubs")}.Concat(Parts).ToArray)).FullName
