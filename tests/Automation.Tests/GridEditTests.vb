@@ -7,12 +7,8 @@ Public Class GridEditTests
         Ui(Sub() MainOption("Budgeting"))
         Dim G = Opened(Of BudgetForm)().BudgetGrid
         Dim R = Ui(Function() Enumerable.Range(0, G.Rows.Count).First(Function(x) GetInteger(G.CellValues(x, 0)) > 0))
-        Dim P = Ui(Function()
-                       Dim B = G.Cells(R, 2).GetBounds()
-                       Return G.PointToScreen(New Drawing.Point(B.X + B.Width \ 2, B.Y + B.Height \ 2))
-                   End Function)
         ' The first click opens the cell's editor (holding 0), the second lands on it.
-        XDo($"mousemove {P.X} {P.Y} click --repeat 2 --delay 80 1", "type 500", "key Return")
+        TypeWithMouse(G, R, 2, "500")
         Assert.Equal(500D, CDec(Scalar("SELECT Budget FROM Budget WHERE AccountID = @p0", Ui(Function() G.CellValues(R, 0)))))
     End Sub
 

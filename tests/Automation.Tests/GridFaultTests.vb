@@ -41,24 +41,15 @@ Public Class GridFaultTests
         Dim J = JobCardTests.NewJobCard("Create estimate", CID, NewVehicle(CID, "G52KEY"))
         PickIn(J.ServiceBut, JobCardTests.NewService("G52ONE", 10), JobCardTests.NewService("G52TWO", 20))
         Dim G = J.JobGrid
-        Dim M = Ui(Function() GetMainFormRef())
-        Dim Was = Ui(Function() M.Bounds)
-        Try
-            Ui(Sub()
-                   M.Bounds = Screen.PrimaryScreen.WorkingArea
-                   J.WindowState = FormWindowState.Maximized
-               End Sub)
-            Assert.Equal("G52ONE,G52TWO", Ui(Function() String.Join(",", Enumerable.Range(0, G.Rows.Count).Select(Function(x) G.CellValues(x, "Item")))))
-            Dim P = Ui(Function()
-                           Dim B = G.Cells(0, G.Cols("Quantity").Index).GetBounds()
-                           Return G.PointToScreen(New Drawing.Point(B.X + B.Width \ 2, B.Y + B.Height \ 2))
-                       End Function)
-            ' The first click opens the first line's Quantity editor, the second lands on it; Down
-            ' commits it and opens the next line's.
-            XDo("windowfocus " & Ui(Function() M.Handle.ToInt64()), $"mousemove {P.X} {P.Y} click --repeat 2 --delay 80 1", "type 3", "key Down", "type 2", "key Return")
-        Finally
-            Ui(Sub() M.Bounds = Was)
-        End Try
+        OnAFullScreen(
+            Sub()
+                Ui(Sub() J.WindowState = FormWindowState.Maximized)
+                Assert.Equal("G52ONE,G52TWO", Ui(Function() String.Join(",", Enumerable.Range(0, G.Rows.Count).Select(Function(x) G.CellValues(x, "Item")))))
+                Dim P = CellPoint(G, 0, Ui(Function() G.Cols("Quantity").Index))
+                ' The first click opens the first line's Quantity editor, the second lands on it; Down
+                ' commits it and opens the next line's.
+                XDo("windowfocus " & Ui(Function() GetMainFormRef().Handle.ToInt64()), $"mousemove {P.X} {P.Y} click --repeat 2 --delay 80 1", "type 3", "key Down", "type 2", "key Return")
+            End Sub)
         Ui(Sub() J.SaveBut.PerformClick())
         Dim JID = Ui(Function() CInt(J.JobID.Text))
         JobCardTests.Done(J)

@@ -4,36 +4,6 @@ Imports Automation.Tests.JobCardTests
 <Collection("Program")>
 Public Class JobCardFaultTests
 
-    ''' <summary>The centre of a grid cell on the screen.</summary>
-    Private Shared Function CellPoint(G As TenTec.Windows.iGridLib.iGrid, r As Integer, c As Integer) As Drawing.Point
-        Return Ui(Function()
-                      Dim B = G.Cells(r, c).GetBounds()
-                      Return G.PointToScreen(New Drawing.Point(B.X + B.Width \ 2, B.Y + B.Height \ 2))
-                  End Function)
-    End Function
-
-    ''' <summary>Types into a grid cell as a user does with the mouse: a double-click opens its editor, then the text and Enter.</summary>
-    Private Shared Sub TypeWithMouse(G As TenTec.Windows.iGridLib.iGrid, r As Integer, c As Integer, Text As String)
-        Dim P = CellPoint(G, r, c)
-        XDo($"mousemove {P.X} {P.Y} click --repeat 2 --delay 80 1", "type " & Text, "key Return")
-    End Sub
-
-    ''' <summary>
-    ''' Runs the steps with the main window filling the screen, as the window manager of
-    ''' scripts/start.sh shows it (the tests run with none), so that a job card, sized to the main
-    ''' window, shows its lines on the screen; the main window's size is put back after.
-    ''' </summary>
-    Private Shared Sub OnAFullScreen(Steps As Action)
-        Dim M = Ui(Function() GetMainFormRef())
-        Dim Was = Ui(Function() M.Bounds)
-        Ui(Sub() M.Bounds = Screen.PrimaryScreen.Bounds)
-        Try
-            Steps()
-        Finally
-            Ui(Sub() M.Bounds = Was)
-        End Try
-    End Sub
-
     ''' <summary>The job card's lines in the grid's order: item and quantity.</summary>
     Private Shared Function Lines(G As TenTec.Windows.iGridLib.iGrid) As String
         Return Ui(Function() String.Join(",", Enumerable.Range(0, G.Rows.Count).Select(Function(r) G.CellValues(r, "Item") & ":" & GetDouble(G.CellValues(r, "Quantity")))))

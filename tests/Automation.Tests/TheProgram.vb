@@ -149,6 +149,36 @@ Friend Module TheProgram
         Pump()
     End Sub
 
+    ''' <summary>The centre of a grid cell on the screen.</summary>
+    Public Function CellPoint(G As TenTec.Windows.iGridLib.iGrid, r As Integer, c As Integer) As Drawing.Point
+        Return Ui(Function()
+                      Dim B = G.Cells(r, c).GetBounds()
+                      Return G.PointToScreen(New Drawing.Point(B.X + B.Width \ 2, B.Y + B.Height \ 2))
+                  End Function)
+    End Function
+
+    ''' <summary>Types into a grid cell as a user does with the mouse: a double-click opens its editor, then the text and Enter.</summary>
+    Public Sub TypeWithMouse(G As TenTec.Windows.iGridLib.iGrid, r As Integer, c As Integer, Text As String)
+        Dim P = CellPoint(G, r, c)
+        XDo($"mousemove {P.X} {P.Y} click --repeat 2 --delay 80 1", "type " & Text, "key Return")
+    End Sub
+
+    ''' <summary>
+    ''' Runs the steps with the main window filling the screen, as the window manager of
+    ''' scripts/start.sh shows it (the tests run with none), so that a job card, sized to the main
+    ''' window, shows its lines on the screen; the main window's size is put back after.
+    ''' </summary>
+    Public Sub OnAFullScreen(Steps As Action)
+        Dim M = Ui(Function() GetMainFormRef())
+        Dim Was = Ui(Function() M.Bounds)
+        Ui(Sub() M.Bounds = Screen.PrimaryScreen.Bounds)
+        Try
+            Steps()
+        Finally
+            Ui(Sub() M.Bounds = Was)
+        End Try
+    End Sub
+
     ''' <summary>A folder of the stand-in server's data (scripts/server.sh), made when missing.</summary>
     Public Function StubFolder(ParamArray Parts() As String) As String
         Return IO.Directory.CreateDirectory(IO.Path.Combine({If(Environment.GetEnvironmentVariable("STUB_DATA"), "/var/lib/automation-stubs")}.Concat(Parts).ToArray)).FullName
