@@ -170,6 +170,7 @@ Public Class AKFForm
     End Sub
 
     Private Sub RemoveBut_Click(sender As Object, e As EventArgs) Handles RemoveBut.Click
+        If ap Then Exit Sub
         If PickGrid.CurRow Is Nothing Then Exit Sub
         PickGrid.Rows.RemoveAt(PickGrid.CurRow.Index)
     End Sub
