@@ -72,17 +72,17 @@ Restart:
             Case 1
                 Flattened = Flatten(Address) & " " & Suburb
                 ' Spaces become "+" for the query string.
-                Flattened = Replace(Flattened, " ", "+")
+                Flattened = System.Net.WebUtility.UrlEncode(Flattened)
                 URL = "https://api.addressify.com.au/address/autocomplete" &
                     "?api_key=" & AAPIKey &
                     "&close_matches=true" &
                     "&max_results=20" &
                     "&term=" & Flattened
-                If State <> "" Then URL &= "&state=" & Replace(State, " ", "+")
-                If Postcode <> "" Then URL &= "&postcode=" & Replace(Postcode, " ", "+")
+                If State <> "" Then URL &= "&state=" & System.Net.WebUtility.UrlEncode(State)
+                If Postcode <> "" Then URL &= "&postcode=" & System.Net.WebUtility.UrlEncode(Postcode)
             Case 2
                 Flattened = Flatten(Address) & " " & Suburb & " " & State & " " & Postcode
-                Flattened = Replace(Flattened, " ", "+")
+                Flattened = System.Net.WebUtility.UrlEncode(Flattened)
                 URL = "https://api.addressify.com.au/address/getSimilar" &
                     "?api_key=" & AAPIKey &
                     "&max_results=20" &
@@ -266,7 +266,7 @@ Restart:
 
         Dim Flattened As String = Trim(Address)
 
-        Flattened = Replace(Flattened, " ", "+")
+        Flattened = System.Net.WebUtility.UrlEncode(Flattened)
 
         Dim TA As String = ""
         Dim TB As String = ""
