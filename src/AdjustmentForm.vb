@@ -137,7 +137,7 @@ Public Class AdjustmentForm
         ' Filling both fields lets the empty-field checks in DoOK pass without user input.
         If Why.Text = "" Then Why.Text = "Integrity check"
 
-        OKBut.PerformClick()
+        DoOK()
 
     End Sub
 End Class
