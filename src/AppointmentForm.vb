@@ -63,6 +63,8 @@ Public Class AppointmentForm
             StartDT = DateTime.MinValue
             EndDT = DateTime.MinValue
             RemindDT = DateTime.MinValue
+            LoadRepeatCombo(RepeatCombo)
+            LoadRemindCombo(RemindCombo, True)
             RemindCheck.Checked = False
             RepeatCheck.Checked = False
         Else
