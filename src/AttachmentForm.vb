@@ -131,6 +131,7 @@ Public Class AttachmentForm
                     DoConvert()
                 End If
             End If
+            If FormReady Then AlwaysHaveBlank()
         End If
 
     End Sub
