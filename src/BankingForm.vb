@@ -187,9 +187,9 @@ Public Class BankingForm
             Dim ed As Integer = GetMyDateFromString(EndDate.Text)
             If sd > 0 Then
                 AddWhereClause(sWhere, "TransDate >= " & sd)
-                ' The opening balance is the sum of every earlier transaction for this account. It
+                ' The opening balance is the sum of every earlier accrual transaction for this account. It
                 ' is negated for "DB" accounts to match the sign used for each row below.
-                If MySQLQuickQuery("SELECT Sum(TransAmount) as `OBal` From Transactions WHERE TransDate < " & sd & " AND TransAccID = " & GetInteger(AccountID.Text), myTable, False) Then
+                If MySQLQuickQuery("SELECT Sum(TransAmount) as `OBal` From Transactions WHERE TransDate < " & sd & " AND IsAccrual = True AND TransAccID = " & GetInteger(AccountID.Text), myTable, False) Then
                     If Not IsDBNull(myTable.Rows(0)("OBal")) Then
                         runningTotal = CDec(myTable.Rows(0)("OBal"))
                         If DBCR.Text = "DB" Then runningTotal = -runningTotal
