@@ -210,7 +210,7 @@ Partial Class BillPayListForm
         'PrintBut
         '
         Me.PrintBut.Anchor = System.Windows.Forms.AnchorStyles.Bottom
-        Me.PrintBut.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.PrintBut.DialogResult = System.Windows.Forms.DialogResult.None
         Me.PrintBut.Image = CType(resources.GetObject("PrintBut.Image"), System.Drawing.Image)
         Me.PrintBut.Location = New System.Drawing.Point(725, 682)
         Me.PrintBut.Margin = New System.Windows.Forms.Padding(4, 3, 4, 3)
