@@ -24,10 +24,11 @@ Public Class BillPayListForm
     Private CurrentRestrictInv As Boolean = False
     Private CurrentInvNo As String = ""
     ''' <summary>
-    ''' PaymentIDs allocated to invoices whose reference matches InvNo. An empty list applies no
-    ''' restriction at all.
+    ''' PaymentIDs allocated to invoices whose reference matches InvNo. The list restricts the rows
+    ''' only while RestrictInvActive is set.
     ''' </summary>
     Private RestrictList As New List(Of Integer) ' used to inv no filter
+    Private RestrictInvActive As Boolean = False
 
     Private Sub CreateImageList()
 
@@ -245,6 +246,7 @@ Public Class BillPayListForm
 
         'formatting and check columns stops the screen flickering
         BillGrid.BeginUpdate()
+        Try
 
         ' The grid is cleared and refilled on every refresh, so current row and ticks are not
         ' kept.
@@ -264,7 +266,7 @@ Public Class BillPayListForm
 
                     ' Matching is done here rather than in SQL, so a payment shows only if its
                     ' PaymentID is in RestrictList.
-                    If RestrictList.Count > 0 Then
+                    If RestrictInvActive Then
                         'need to restrict list
                         Dim Found As Boolean = False
                         For Each InvNo In RestrictList
@@ -339,9 +341,11 @@ Public Class BillPayListForm
         ' The footer totals the Amount column for the rows currently shown.
         BillGrid.Footer.Cells(0, 2).AggregateFunction = iGAggregateFunction.Sum
 
+        Finally
         BillGrid.EndUpdate()
 
         WaitOff()
+        End Try
 
     End Sub
 
@@ -408,6 +412,7 @@ Public Class BillPayListForm
         Else
 
             Dim OldRestrictListCount As Integer = RestrictList.Count
+            Dim OldRestrictInvActive As Boolean = RestrictInvActive
 
             'clear the restrict list
             RestrictList.Clear()
@@ -438,11 +443,12 @@ Public Class BillPayListForm
             End If
 
             'return globals for next time
+            RestrictInvActive = RestrictInv.Checked And Not InvNo.Text = ""
             CurrentRestrictInv = RestrictInv.Checked
             CurrentInvNo = InvNo.Text
 
             'determine if restrict keys have changed
-            If OldRestrictListCount = 0 And RestrictList.Count = 0 Then
+            If OldRestrictListCount = 0 And RestrictList.Count = 0 And OldRestrictInvActive = RestrictInvActive Then
                 'no change
             Else
                 RestrictKeysChanged = True
