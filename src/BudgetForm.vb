@@ -273,6 +273,7 @@ Public Class BudgetForm
                 BudgetGrid.CellValues(R, C) = 0
             Next
         Next
+        If LastYear Then MySQLExecute("DELETE FROM Budget WHERE Month >= " & B_SD & " AND Month < " & B_ED, False, "", False)
 
         ' Start is inclusive and end is exclusive. For April 2024 over 12 months, B_ED is April
         ' 2025, so March 2025 is the last month loaded.
@@ -314,8 +315,8 @@ Public Class BudgetForm
     End Sub
 
     ''' <summary>
-    ''' Totals are worked out per visible month column in one pass down the grid. F is the number of
-    ''' the total row (-2) that comes next. With all five account types present the slots are: 1
+    ''' Totals are worked out per visible month column in one pass down the grid. F is the slot of the
+    ''' current group, taken from the heading (-1) and total (-2) row labels. The slots are: 1
     ''' Sales, 2 Other Income, 3 Cost Of Goods Sold, 4 Gross profit, 5 Expenses, 6 Other Expenses, 7
     ''' Net profit. This relies on the row order that RefreshBudgetGrid builds.
     ''' </summary>
@@ -339,7 +340,10 @@ Public Class BudgetForm
                 If i1 > 0 Then
                     v1 = GetCurrency(BudgetGrid.CellValues(R, C))
                     Val(F) = Val(F) + v1
+                ElseIf i1 = -1 Then
+                    If TotalSlot(CStr(BudgetGrid.CellValues(R, 1))) > 0 Then F = TotalSlot(CStr(BudgetGrid.CellValues(R, 1)))
                 ElseIf i1 = -2 Then
+                    If TotalSlot(CStr(BudgetGrid.CellValues(R, 1))) > 0 Then F = TotalSlot(CStr(BudgetGrid.CellValues(R, 1)))
                     ' Example: Sales 1000, Other Income 200, Cost Of Goods Sold 300 gives Gross
                     ' profit 900. With Expenses 400 and Other Expenses 100, Net profit is 400.
                     If F = 4 Then Val(4) = (Val(1) + Val(2)) - Val(3)
@@ -351,6 +355,19 @@ Public Class BudgetForm
         Next
 
     End Sub
+
+    Private Function TotalSlot(Label As String) As Integer
+        Select Case Label
+            Case "Sales", "Total Sales" : Return 1
+            Case "Other Income", "Total Other Income" : Return 2
+            Case "Cost Of Goods Sold", "Total Cost Of Goods Sold" : Return 3
+            Case "Gross profit" : Return 4
+            Case "Expenses", "Total Expenses" : Return 5
+            Case "Other Expenses", "Total Other Expenses" : Return 6
+            Case "Net profit" : Return 7
+        End Select
+        Return 0
+    End Function
 
     Private Sub BudgetGrid_Click(sender As Object, e As EventArgs) Handles BudgetGrid.Click
 
@@ -409,8 +426,8 @@ Public Class BudgetForm
     End Sub
 
     Private Sub BudgetGrid_BeforeCommitEdit(sender As Object, e As TenTec.Windows.iGridLib.iGBeforeCommitEditEventArgs) Handles BudgetGrid.BeforeCommitEdit
-        If Not IsNumeric(e.NewValue) Then
-            e.Result = TenTec.Windows.iGridLib.iGEditResult.Proceed
+        If Not IsNumeric(e.NewValue) AndAlso CStr(e.NewValue) <> "" Then
+            e.Result = TenTec.Windows.iGridLib.iGEditResult.Cancel
         End If
     End Sub
 
