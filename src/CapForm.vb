@@ -124,8 +124,9 @@ Public Class CapForm
             Exit Sub
         End If
 
-        If CapGrid.Footer.Cells(0, 8).Value = 0 Then
+        If CapGrid.Footer.Cells(0, 10).Value = 0 Then
             Call MyMsgBox("All the matching bills have been paid.", "Automation", False, "")
+            Exit Sub
         End If
 
         ' ok, there's something unpaid, let's fire it up
@@ -226,10 +227,11 @@ Public Class CapForm
 
         Dim CSVData As New List(Of String)
 
-        Dim FileLength As Long = New IO.FileInfo(TheFile).Length
+        Dim FileLength As Long = 0
         Dim Progress As Long = 0
 
         Try
+            FileLength = New IO.FileInfo(TheFile).Length
             Using SR As New IO.StreamReader(TheFile)
                 Do Until (SR.EndOfStream)
                     Dim s As String = SR.ReadLine
