@@ -31,7 +31,7 @@ Public Class ClockCheckForm
                 If row.Item("JobID") > 0 Then
                     whatitis = CType(row.Item("JobID"), String)
                 Else
-                    whatitis = CType(row.Item("NC"), String)
+                    whatitis = row.Item("NC").ToString()
                 End If
                 With ClockGrid.Rows.Add
                     .Cells(0).Value = row.Item("ClockID")
