@@ -155,11 +155,13 @@ Public Class ClockForm
     End Sub
     Private Sub NCCombo_SelectedIndexChanged(sender As Object, e As EventArgs) Handles NCCombo.SelectedIndexChanged
         Dim NCID As Integer
+        If NCCombo.SelectedIndex < 0 Then Exit Sub
         NCID = CType(NCCombo.Items(NCCombo.SelectedIndex), MyComboItem).IntValue
         If ValidID(NCID) = True Then GotNC(NCID)
     End Sub
     Private Sub TechCombo_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TechCombo.SelectedIndexChanged
         Dim EmployeeID As Integer
+        If TechCombo.SelectedIndex < 0 Then Exit Sub
         EmployeeID = CType(TechCombo.Items(TechCombo.SelectedIndex), MyComboItem).IntValue
         If ValidID(EmployeeID) = True Then GotEmployee(EmployeeID)
     End Sub
