@@ -68,7 +68,7 @@ Module CommonModule
 
         Dim DT As DataTable = Nothing
         Dim s As String = " Jobs.JobType <> 'Estimate' AND " &
-                          "Jobs.JobType <> 'Rebuild' AND ClosedDate <> 0 AND " &
+                          "ClosedDate <> 0 AND " &
                           "JobItems.PartID <> 0 AND JobItems.PartID = " & pid
 
         If sd > 0 Then AddWhereClause(s, "ClosedDate >= " & sd)
