@@ -395,7 +395,7 @@ Partial Public Class DiaryForm
             ' can only zero or replace this value.
             TechDetails(t).TodayHours = TechDetails(t).DefaultHours
 
-            Select Case GetDateFromMyDate(DiaryDate, "").ToString("dddd")
+            Select Case GetDateFromMyDate(DiaryDate, "").ToString("dddd", System.Globalization.CultureInfo.InvariantCulture)
                 Case "Monday"
                     If TechDetails(t).Monday = False Then
                         TechDetails(t).TodayHours = 0
