@@ -17,11 +17,14 @@ Partial Public Class DiaryForm
         ' BeginUpdate and EndUpdate bracket the whole rebuild, so the grid repaints once at the
         ' end and not after every added row.
         JobGrid.BeginUpdate()
-        JobGridRefresh_()
-        JobGrid.EndUpdate()
-        WaitOff()
+        Try
+            JobGridRefresh_()
+        Finally
+            JobGrid.EndUpdate()
+            WaitOff()
 
-        InRefresh = False
+            InRefresh = False
+        End Try
     End Sub
 
     Private Sub JobGridRefresh_()
@@ -451,10 +454,13 @@ Partial Public Class DiaryForm
         InJobWeekGridsRefresh = True
 
         WaitOn()
-        JobWeekGridsRefresh_()
-        WaitOff()
+        Try
+            JobWeekGridsRefresh_()
+        Finally
+            WaitOff()
 
-        InJobWeekGridsRefresh = False
+            InJobWeekGridsRefresh = False
+        End Try
     End Sub
 
 End Class
