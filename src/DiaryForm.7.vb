@@ -135,9 +135,12 @@ Partial Public Class DiaryForm
         If TaskWeekRefresh Then Exit Sub
         TaskWeekRefresh = True
         WaitOn()
-        TaskAppWeekGridsRefresh_()
-        WaitOff()
-        TaskWeekRefresh = False
+        Try
+            TaskAppWeekGridsRefresh_()
+        Finally
+            WaitOff()
+            TaskWeekRefresh = False
+        End Try
     End Sub
 
 #Enable Warning IDE0060 ' Remove unused parameter
@@ -182,6 +185,7 @@ Partial Public Class DiaryForm
                 G.Header.Cells(1, 1).Value = CurrentDate.ToString("D")
 
                 Col = 0
+                G.Rows.Count = 0
 
                 ' accumulate tasks for this date
                 SQL = "SELECT TaskID,StartDT,EndDT,TaskTitle" &
@@ -255,6 +259,7 @@ Partial Public Class DiaryForm
             G.BeginUpdate()
 
             Col = 0
+            G.Rows.Count = 0
 
             If MySQLQuickQuery(SQL, DT, False) Then
 
