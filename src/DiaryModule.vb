@@ -153,6 +153,7 @@ Module DiaryModule
     Public Sub DiaryResetDseq()
         ' do dseq = 0 without dates so that dragging within a day works when off date range
         MySQLExecute("UPDATE Jobs SET dseq = 0 WHERE dseq <> 0", True, "", False)
+        MySQLExecute("UPDATE Loans SET dseq = 0 WHERE dseq <> 0", True, "", False)
     End Sub
 
     Public Sub DiarySaveDseq(DF As DiaryForm)
