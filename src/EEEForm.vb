@@ -127,10 +127,13 @@ Public Class EEEForm
     ' -----------------------------------------------------------------------------------------------------------------------
     Private Sub ResetBut_Click(sender As Object, e As EventArgs) Handles ResetBut.Click
         Dim s1, s2 As String
-        ' Reset copies the underscore-prefixed default over the EE template whatever Mode is, and
+        ' Reset copies the underscore-prefixed default over the template for the current Mode, and
         ' then PrepMe runs.
         If YesNo("Are you sure you want to reset to default?", "Reset to default?") Then
-            If Organisation = "Zalveno" Then
+            If Mode <> "EE" Then
+                s1 = IO.Path.Combine(IO.Path.GetDirectoryName(Filename), "_" & IO.Path.GetFileName(Filename))
+                s2 = Filename
+            ElseIf Organisation = "Zalveno" Then
                 s1 = AppDotPath() & "\ee\_template_zalveno.html"
                 s2 = AppDotPath() & "\ee\template_zalveno.html"
             Else
