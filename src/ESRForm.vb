@@ -223,6 +223,7 @@ Public Class ESRForm
         Dim sendresult As String
         Dim emailerrors As String = ""
 
+        Try
         For i = 0 To PickGrid.Rows.Count - 1
 
             clientid = GetInteger(PickGrid.CellValues(i, 0))
@@ -312,8 +313,10 @@ Public Class ESRForm
             End If
         Next
 
-        WaitOff()
-        NoStatus(ss)
+        Finally
+            WaitOff()
+            NoStatus(ss)
+        End Try
 
         If how = "Email" Then
             message = ok & " statements successfully emailed."
@@ -382,8 +385,11 @@ Public Class ESRForm
         ' Stops a second preview starting while one is still being built.
         If en Then Exit Sub
         en = True
-        PreviewStatement()
-        en = False
+        Try
+            PreviewStatement()
+        Finally
+            en = False
+        End Try
     End Sub
 
     Private en As Boolean
