@@ -39,7 +39,7 @@ Module EmailModule
         Try
             ret = MySendEmail_(ToName, ToEmail, ESubject, EBody, fpath, cc, quiet, html, embed, fpath2, SF)
         Catch ex As Exception
-            DisplayException(ex, "while sending email [stage 1]", "", "MySendEmail")
+            If Not quiet Then DisplayException(ex, "while sending email [stage 1]", "", "MySendEmail")
             ret = ex.Message
         End Try
 
@@ -134,6 +134,7 @@ Module EmailModule
         End If
 
         Dim mail = New MailMessage()
+        Try
 
         If InStr(ToEmail, ";") <> 0 Then
             Dim bits As String()
@@ -182,7 +183,7 @@ Module EmailModule
                             GoTo exitit
                         End If
 
-                        mail.CC.Add(New MailAddress(addr, ToName))
+                        mail.CC.Add(New MailAddress(addr))
                     Next ctr
                 Else
                     ret = "Invalid multiple CC email addresses."
@@ -193,7 +194,7 @@ Module EmailModule
                     ret = "Invalid CC email address: " & cc
                     GoTo exitit
                 Else
-                    mail.CC.Add(New MailAddress(cc, ToName))
+                    mail.CC.Add(New MailAddress(cc))
                 End If
             End If
         End If
@@ -259,6 +260,9 @@ Module EmailModule
         End Try
 
         smtp.Dispose()
+        Finally
+            mail.Dispose()
+        End Try
 
 exitit:
         ' The relay use is reported only after a successful send, not after validation or send
