@@ -76,6 +76,7 @@ Public Class FleetManagementForm
                     RecordChange(PickMode.PM_Vehicles, ChosenVID, 1, sql)
                     UpdateNextServiceDue(ChosenVID, sql)
                     If sql <> "" Then MySQLExecute(sql, False, "Service schedule update", False)
+                    ChosenVID = 0
                 End If
 
                 RefreshFleetGrid()
@@ -232,7 +233,7 @@ Public Class FleetManagementForm
         If e.OldValue <> e.NewValue Then
             Dim row As Integer = e.RowIndex
             Dim vid As Integer = CInt(FleetGrid.CellValues(row, 0))
-            MySQLExecute("UPDATE Vehicles SET Odometer = " & e.NewValue & ",LastOdoEditDate = " & GetMyDateFromDate(Now) & " WHERE VehicleID = " & vid, False, "", False)
+            MySQLExecute("UPDATE Vehicles SET Odometer = " & CLng(e.NewValue).ToString & ",LastOdoEditDate = " & GetMyDateFromDate(Now) & " WHERE VehicleID = " & vid, False, "", False)
 
             ' Only this row is updated instead of reloading, which keeps the current row and
             ' scroll position.
@@ -255,6 +256,8 @@ Public Class FleetManagementForm
             FleetGrid.Cells(r, 8).ForeColor = Color.Red
             Return True
         Else
+            FleetGrid.Cells(r, 7).ForeColor = Color.Empty
+            FleetGrid.Cells(r, 8).ForeColor = Color.Empty
             Return False
         End If
     End Function
