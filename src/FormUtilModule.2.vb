@@ -35,7 +35,7 @@ Partial Module FormUtilModule
             Case "TextField" : s = DT.Rows(0).Item(DTFN) : If s Is Nothing Then s = ""
             Case "AutoField", "NumberField", "SingleField" : s = DT.Rows(0).Item(DTFN)
             ' For the Z types, a zero value shows as an empty field.
-            Case "ZNumberField", "ZSingleField" : s = DT.Rows(0).Item(DTFN) : If s = 0 Then s = ""
+            Case "ZNumberField", "ZSingleField" : s = DT.Rows(0).Item(DTFN) : If IsDBNull(s) OrElse s = 0 Then s = ""
             Case "DateField" : s = GetDateStringFromMyDate(DT.Rows(0).Item(DTFN))
             Case "TimeField" : s = GetTimeStringFromMyTime(DT.Rows(0).Item(DTFN))
             Case "DateTimeField" : s = GetDateTimeString(DT.Rows(0).Item(DTFN))
