@@ -92,6 +92,7 @@ Partial Module FormUtilModule
 
         TempFolder = CreateTempFolder("PDF")
         If TempFolder = "" Then
+            NoStatus(CurMyStatus)
             Exit Sub
         End If
 
@@ -100,7 +101,10 @@ Partial Module FormUtilModule
 
         ' A PDF left over from an earlier run is deleted first. Otherwise ValidPDF could pass on
         ' the stale file if DoInvoice wrote nothing.
-        If Not ClearPDF(InvFile) Then Exit Sub
+        If Not ClearPDF(InvFile) Then
+            NoStatus(CurMyStatus)
+            Exit Sub
+        End If
 
         CurStatus = "Creating " & JobThing
         StatusUpdate(CurMyStatus, CurStatus)
@@ -109,6 +113,7 @@ Partial Module FormUtilModule
         CurStatus = "Checking file"
         StatusUpdate(CurMyStatus, CurStatus)
         If Not ValidPDF(InvFile) Then
+            NoStatus(CurMyStatus)
             Exit Sub
         End If
 
@@ -159,9 +164,11 @@ Partial Module FormUtilModule
         MyRS = New MyRSClass
 
         If Not MyRS.DoQuery("Tasks",,, False, True) Then
+            CleanupMyRS(MyRS)
             Exit Function
         End If
         If Not MyRS.AddNew Then
+            CleanupMyRS(MyRS)
             Exit Function
         End If
 
@@ -245,9 +252,11 @@ Partial Module FormUtilModule
         MyRS = New MyRSClass
 
         If Not MyRS.DoQuery("Tasks",,, False, True) Then
+            CleanupMyRS(MyRS)
             Exit Function
         End If
         If Not MyRS.AddNew Then
+            CleanupMyRS(MyRS)
             Exit Function
         End If
 
@@ -426,11 +435,10 @@ Partial Module FormUtilModule
         ' shown in the failure message below.
         If ReturnStr = "" Then
             MySQLExecute("UPDATE Jobs SET EmailFlag = 1 WHERE JobID = " & JobID)
-            If CreateGeneralNote(ClientID, JobThing & " " & JobID & " emailed to client", InvFile, True, "Email",
-                                 AdditionalNote, JoinEmails(ToEmail, CCEmail)) Then
-                MyMsgBox(JobThing & " " & JobID & " emailed successfully.", "Automation", False, "")
-                Return True
-            End If
+            CreateGeneralNote(ClientID, JobThing & " " & JobID & " emailed to client", InvFile, True, "Email",
+                                 AdditionalNote, JoinEmails(ToEmail, CCEmail))
+            MyMsgBox(JobThing & " " & JobID & " emailed successfully.", "Automation", False, "")
+            Return True
         End If
 
         MyMsgBox("Failed to email " & JobThing & "." & vbNewLine & ReturnStr, "Automation", False, "")
@@ -472,10 +480,9 @@ Partial Module FormUtilModule
 
         ' Purchase order emails are always plain text and use no template.
         If MySendEmail(ToName, ToEmail, MySubject, MyBody, FileName, CCEmail, , HTMLEmail) = "" Then
-            If CreateGeneralNote_Supplier(SupplierID, POThing & " " & PORef & " emailed to supplier", FileName, True, "Email", AdditionalNote, JoinEmails(ToEmail, CCEmail)) Then
-                MyMsgBox(POThing & " emailed successfully.", "Automation", False, "")
-                Return True
-            End If
+            CreateGeneralNote_Supplier(SupplierID, POThing & " " & PORef & " emailed to supplier", FileName, True, "Email", AdditionalNote, JoinEmails(ToEmail, CCEmail))
+            MyMsgBox(POThing & " emailed successfully.", "Automation", False, "")
+            Return True
         End If
 
         MyMsgBox("Failed to email " & POThing, "Automation", False, "")
