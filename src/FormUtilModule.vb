@@ -374,6 +374,7 @@ Partial Module FormUtilModule
         End Select
 
         If Not r.Update(False, "n/a") Then
+            CleanupMyRS(r)
             WaitOff()
             Return False
         End If
