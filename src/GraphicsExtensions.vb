@@ -7,8 +7,8 @@ Friend Module GraphicsExtensions
     Dim h As Integer = r.Height
     ' The radius is capped at half of each side so opposite arcs never overlap: d=20 on a 30-high
     ' rectangle gives dy=15.
-    Dim dx As Integer = CInt(Math.Min(d, w / 2))
-    Dim dy As Integer = CInt(Math.Min(d, h / 2))
+    Dim dx As Integer = CInt(Math.Min(d, w \ 2))
+    Dim dy As Integer = CInt(Math.Min(d, h \ 2))
     '  upper left corner Arc curve.
     path.AddArc(x, y, 2 * dx, 2 * dy, 180, 90)
 
