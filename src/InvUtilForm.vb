@@ -381,7 +381,10 @@ Public Class InvUtilForm
         On Error GoTo PIMerror
 
         If Not OpenDAODB(AsDB, pupath) Then Exit Sub
-        If Not InitOp("Parts update", False, False, False) Then Exit Sub
+        If Not InitOp("Parts update", False, False, False) Then
+            AsDB.Close()
+            Exit Sub
+        End If
         WaitOn()
 
         ' Locations are imported only when the file has a Locations table. Without one, OldLoc
@@ -703,6 +706,7 @@ PIMerror:
 
         AsRs = Nothing
 
+        AsDB.Close()
         AsDB = Nothing
         CleanupMyRS(myRS)
 
@@ -784,7 +788,10 @@ PIMerror:
             MyMsgBox("Couldn't open file " & nfl & ". Unable to export.", "Automation", False, "")
             Exit Sub
         End If
-        If Not InitOp("Parts export", False, False, False) Then Exit Sub
+        If Not InitOp("Parts export", False, False, False) Then
+            AsDB.Close()
+            Exit Sub
+        End If
         WaitOn()
 
         OpStatusUpdate("Exporting locations...", False)
@@ -901,6 +908,7 @@ PEerror:
         End If
 
         AsRs = Nothing
+        AsDB.Close()
         AsDB = Nothing
         WaitOff()
         EndOp(False)
@@ -1560,7 +1568,7 @@ DoARBimportError2:
             Dim RetailPrice As Decimal = GetCurrency(Mid(Lines(i), 70, 8))
             RetailPrice /= 100
             ' Convert RRP to ex GST
-            Dim RRP As Decimal = GetCurrency(RetailPrice * 0.9)
+            Dim RRP As Decimal = GetCurrency(RetailPrice / 1.1)
 
             If PartNumber <> "" And p <> "" Then
                 ValidCount = ValidCount + 1
@@ -1745,8 +1753,8 @@ DoSuzukiImportError2:
                     If DoCapitalise Then
                         partname = Capitalise(partname, False, False)
                     End If
-                    ' Column 3 is written to Price1 and column 4 to Cost.
-                    baseprice(0) = GetCurrency(fields(3))
+                    ' Column 5 is written to Price1 and column 4 to Cost.
+                    baseprice(0) = GetCurrency(fields(5))
                     basecost = GetCurrency(fields(4))
 
                     If partnumberguid <> "" And partname <> "" Then

@@ -44,6 +44,10 @@ Namespace DAO
         Public Function OpenRecordset(name As String, Optional type As Object = Nothing, Optional options As Object = Nothing, Optional lockEdit As Object = Nothing) As Recordset
             Return New Recordset(Conn, name)
         End Function
+
+        Public Sub Close()
+            Conn.Close()
+        End Sub
     End Class
 
     Public Class TableDef
