@@ -314,7 +314,11 @@ Module InventoryModule
             qty = Q - qty2
             CurrentValue = CurrentValue + MyRound(PartValue * qty)
         Else
-            CurrentValue = MyRound(tr("TotalValue") * Q / tr("Quantity"))
+            If tr("Quantity") <= 0 Then
+                CurrentValue = 0 'never negative!
+            Else
+                CurrentValue = MyRound(tr("TotalValue") * Q / tr("Quantity"))
+            End If
         End If
         CleanupDT(t)
         Return CurrentValue
