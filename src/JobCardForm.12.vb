@@ -7,6 +7,8 @@ Imports Automation.Glob
 Partial Public Class JobCardForm
     Inherits MyBaseFormClass
 
+    Private PartsFrameButtonFont As Font
+
     Private Sub CreateActiveChecklist(ServiceNotes As String)
 
         'Create an active checklist item from the service notes text box
@@ -644,10 +646,18 @@ Partial Public Class JobCardForm
             Gap = 2
             Font = New Font("Tahoma", 7)
         End If
+        If PartsFrameButtonFont IsNot Nothing AndAlso PartsFrameButtonFont.Size = Font.Size Then
+            Font.Dispose()
+            Font = PartsFrameButtonFont
+        End If
         For Each b As Button In PartsFrame.Controls.OfType(Of Button)()
             b.Width = Wid
             b.Font = Font
         Next
+        If PartsFrameButtonFont IsNot Font Then
+            If PartsFrameButtonFont IsNot Nothing Then PartsFrameButtonFont.Dispose()
+            PartsFrameButtonFont = Font
+        End If
 
         c = {ServiceBut, PartBut, ScanBut, BuyInBut, RemoveBut, DiscountBut}
         For n = 0 To c.Length - 1
