@@ -828,12 +828,14 @@ Partial Public Class JobCardForm
 
         If Cnt <= 0 Then
             MyMsgBox("No parts found in ASQ export file.", "Automation", False, "")
+            ASQClose()
             Exit Sub
         End If
 
         For K = 0 To Cnt - 1
             If Not ASQPart(K, Num, Description, Price, Qty, Cost) Then
                 MyMsgBox("Unable to retrieve part " & CStr(K) & " from ASQ export file.", "Automation", False, "")
+                ASQClose()
                 Exit Sub
             End If
             ID = New ImportDataType
