@@ -502,22 +502,22 @@ Partial Public Class JobCardForm
                         Dim F2 As SmallGridForm
                         F2 = New SmallGridForm
                         F2.DependencyID = FormID
+                        ' Shown first: its Load sets up the columns and clears any rows.
+                        MyShowForm(F2)
 
                         For I = 0 To Res.Rows.Count - 1
                             With Res.Rows(I)
                                 F2.SelectGrid.Rows.Add()
                                 Dim CurRow = F2.SelectGrid.Rows.Count - 1
                                 F2.SelectGrid.CellValues(CurRow, 0) = .Item("POID")
-                                F2.SelectGrid.CellValues(CurRow, 0) = .Item("PODate")
-                                F2.SelectGrid.CellValues(CurRow, 0) = .Item("PORef")
-                                F2.SelectGrid.CellValues(CurRow, 0) = .Item("Supplier")
-                                F2.SelectGrid.CellValues(CurRow, 0) = .Item("LinkJobID")
-                                F2.SelectGrid.CellValues(CurRow, 0) = GetClientDetails(Res.Rows(I))
-                                F2.SelectGrid.CellValues(CurRow, 0) = .Item("POTotalInc")
+                                F2.SelectGrid.CellValues(CurRow, 1) = .Item("PODate")
+                                F2.SelectGrid.CellValues(CurRow, 2) = .Item("PORef")
+                                F2.SelectGrid.CellValues(CurRow, 3) = .Item("Supplier")
+                                F2.SelectGrid.CellValues(CurRow, 4) = .Item("LinkJobID")
+                                F2.SelectGrid.CellValues(CurRow, 5) = GetClientDetails(Res.Rows(I))
+                                F2.SelectGrid.CellValues(CurRow, 6) = .Item("POTotalInc")
                             End With
                         Next
-
-                        MyShowForm(F2)
                     End If
                 End If
                 CleanupDT(Res)
