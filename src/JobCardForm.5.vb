@@ -127,7 +127,9 @@ Cancel:    Don't do anything.
         End If
         CleanupDT(dt)
         If MySQLQuickQuery("Select * FROM Comments WHERE LinkType = 'Job' AND LinkID = " & OldJobID, dt) Then
-            AddToBatchSQL("INSERT INTO Comments (CommentDate,LinkType,LinkID,Comment) VALUES (" & dt.Rows(0)("CommentDate") & ",'Job'," & NewJobID & "," & CreateMySQLQueryString(dt.Rows(0)("Comment")) & ")", sc)
+            For i As Integer = 0 To dt.Rows.Count - 1
+                AddToBatchSQL("INSERT INTO Comments (CommentDate,LinkType,LinkID,Comment) VALUES (" & dt.Rows(i)("CommentDate") & ",'Job'," & NewJobID & "," & CreateMySQLQueryString(dt.Rows(i)("Comment")) & ")", sc)
+            Next
         End If
         CleanupDT(dt)
 
