@@ -216,6 +216,7 @@ Partial Public Class JobCardForm
                         SetJobItemText(RowID, LocRTF.Rtf)
                     End If
                 End If
+                LocRTF.Dispose()
             End If
             WaitOff()
             Return True
@@ -558,10 +559,10 @@ Partial Public Class JobCardForm
                     ' price instead.
                     If CurRate = 0 Then
 
-                        If MySQLQuickQuery("Select TaxIncluded,Price1,Price2,Price3 from Parts WHERE PartID = " & pid, PDT, False) Then
+                        If MySQLQuickQuery("Select TaxIncluded,Price1,Price2,Price3,Price4 from Parts WHERE PartID = " & pid, PDT, False) Then
 
                             With PDT.Rows(0)
-                                Dim UsePM As Integer = CInt(PPParts.Text)
+                                Dim UsePM As Integer = GetInteger(PPParts.Text)
 
                                 If UsePM = 0 Then UsePM = 1
                                 CurRate = MyRound(CType(.Item("Price" & CStr(UsePM)), Decimal))
