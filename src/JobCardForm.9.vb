@@ -154,7 +154,7 @@ Partial Public Class JobCardForm
                 ' A part inside a service can only be FP Inc while the service's own line (part ID
                 ' 0) is FP Inc.
                 nServ = FindSidPid(Ser, 0)
-                If Not CBool(JobGrid.CellValues(nServ, "_FPInc")) Then CantBeFP = True
+                If nServ = -1 OrElse Not CBool(JobGrid.CellValues(nServ, "_FPInc")) Then CantBeFP = True
             End If
         End If
         If ValidID(Ser) And Not ValidID(Y) Then
