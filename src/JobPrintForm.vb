@@ -124,7 +124,7 @@ Public Class JobPrintForm
 
 
             ' One checkbox covers both kinds, each passed on only if the job has it.
-            DoJobCardReport(JobID, PrintOption1.Checked, PrintAttachments.Checked And HaveChecklists, PrintAttachments.Checked And HaveDiag, True, FirstPageCheck.Checked)
+            DoJobCardReport(JobID, PrintOption1.Checked, PrintAttachments.Checked And HaveChecklists, PrintAttachments.Checked And HaveDiag, True, FirstPageCheck.Checked And PrintOption1.Checked)
 
         End If
         Me.Close()
