@@ -202,7 +202,7 @@ Public Class LabourAllocationForm
         ' handle numbers only entry
 
         If Not IsNumeric(e.NewValue) Then
-            e.Result = iGEditResult.Proceed
+            e.Result = iGEditResult.Cancel
         End If
 
     End Sub
