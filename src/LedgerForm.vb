@@ -152,6 +152,7 @@ Public Class LedgerForm
         'Disable redraw of grid until finished
 
         TransGrid.BeginUpdate()
+        Try
 
         TransGrid.Rows.Count = 0
 
@@ -174,6 +175,7 @@ Public Class LedgerForm
         Dim Found As Boolean
 
         Dim DT As DataTable = Nothing
+        Try
         If MySQLQuickQuery(SQL, DT, False) Then
 
             For RecNo As Integer = 0 To DT.Rows.Count - 1
@@ -246,7 +248,9 @@ Public Class LedgerForm
             Next
 
         End If
+        Finally
         CleanupDT(DT)
+        End Try
 
         ' The last posting is never followed by a BaseID change, so it is flushed here.
         DisplayTrans(ShortList)
@@ -254,9 +258,11 @@ Public Class LedgerForm
         ' Footer columns 8 and 9 sum Debit and Credit for all listed lines.
         TransGrid.Footer.Cells(0, 8).AggregateFunction = iGAggregateFunction.Sum
         TransGrid.Footer.Cells(0, 9).AggregateFunction = iGAggregateFunction.Sum
+        Finally
         TransGrid.EndUpdate()
 
         WaitOff()
+        End Try
 
     End Sub
 
