@@ -455,7 +455,7 @@ Public Class MarketingForm
                 If ExBookingCheck.Checked And ExList.Count > 0 Then
                     Dim Found As Boolean = True
                     For Each ET As ExType In ExList
-                        If ET.ClientID = DRR.Item("ClientID") And ET.VehicleID = DRR.Item("VehicleID") Then
+                        If ET.ClientID = DRR.Item("ClientID") AndAlso ET.VehicleID = GetInteger(DRR.Item("VehicleID")) Then
                             Found = False
                             Exit For
                         End If
@@ -544,6 +544,7 @@ Public Class MarketingForm
                 ' Progress counts every fetched row, including those skipped by the filters above.
                 OpStatusProgressUpdate(I + 1, ResCount, "records")
             Next
+            CleanupDT(DTR)
             ' ListOpen ensures EndOp runs once on each path, after the InitOp at the top.
             If ListOpen Then EndOp(False)
             ListOpen = False
