@@ -179,7 +179,7 @@ Module MyACModule
 		MyBody = Replace(MyBody, "<!--SitePhone-->", SitePhone, , , CompareMethod.Text)
 
 		''client
-		If InStr(1, MyBody, "<!--Client", CompareMethod.Text) Then
+		If InStr(1, MyBody, "<!--Client", CompareMethod.Text) > 0 OrElse InStr(1, MyBody, "<!--HomePhone-->", CompareMethod.Text) > 0 OrElse InStr(1, MyBody, "<!--WorkPhone-->", CompareMethod.Text) > 0 OrElse InStr(1, MyBody, "<!--Mobile-->", CompareMethod.Text) > 0 Then
 			' An invalid ClientID, or a failed lookup, leaves every client tag in place, and
 			' MyAC_CreateComm then refuses the message.
 			If ValidID(ClientID) Then
