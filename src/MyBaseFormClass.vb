@@ -25,7 +25,7 @@ Public Class MyBaseFormClass
             _insideFormTimer = True
             FormTimer.Stop()
             DoFormTimer()
-            FormTimer.Start()
+            If FormReady AndAlso Not IsDisposed Then FormTimer.Start()
             _insideFormTimer = False
         End If
     End Sub
