@@ -302,6 +302,7 @@ Module MyInternetModule
             For X = LBound(OU) To UBound(OU)
                 mySQL = OU(X)
                 mySQL = Trim(mySQL)
+                RecordsModified = 0
 
                 If mySQL <> "" Then
                     Select Case mySQL
@@ -338,7 +339,7 @@ Module MyInternetModule
                                     Select Case MyGetURL("https://www.vendor.example/premium/utility/checksr.asp?Check=" & result)
                                         Case "1"
                                             OpTop(False)
-                                            RecordsModified = RecordsModified + ResetTransactions()
+                                            RecordsModified = ResetTransactions()
                                         Case Else
                                             MyMsgBox("Invalid security code.", "Automation", False, "")
                                     End Select
@@ -464,12 +465,15 @@ Module MyInternetModule
                             Do
                                 ' Create a cancellation token for this read operation
                                 Using cts As New CancellationTokenSource(TimeSpan.FromSeconds(inactivityTimeoutSeconds))
-                                    bytesRead = Await stream.ReadAsync(buffer, 0, buffer.Length, cts.Token)
+                                    Try
+                                        bytesRead = Await stream.ReadAsync(buffer, 0, buffer.Length, cts.Token)
+                                    Catch ocEx As OperationCanceledException When cts.IsCancellationRequested
+                                        Throw New TimeoutException("Download timed out due to inactivity")
+                                    End Try
                                 End Using
                                 If bytesRead = 0 Then Exit Do
                                 Dim currentTime As DateTime = DateTime.Now
                                 speed = (currentTime - lastReadTime).TotalSeconds
-                                lastDisplayUpdate = currentTime
                                 Await fileStream.WriteAsync(buffer, 0, bytesRead)
                                 totalBytesRead += bytesRead
                                 If speed >= 1 OrElse bytesRead = 0 Then
@@ -482,6 +486,7 @@ Module MyInternetModule
                                 If currentTime - lastDisplayUpdate > TimeSpan.FromSeconds(inactivityTimeoutSeconds) Then
                                     Throw New TimeoutException("Download timed out due to inactivity")
                                 End If
+                                lastDisplayUpdate = currentTime
                             Loop
                         End Using
                     End Using
