@@ -272,7 +272,7 @@ Module MySQLModule
         Dim Reply As String = MyPostURL(PostURL, hash)
 
         Dim Token As String = ""
-        If Reply.Substring(0, 3) = "ok:" Then
+        If Left(Reply, 3) = "ok:" Then
             Token = Reply.Substring(3)
         Else
             MsgBox("A problem occurred while checking the remote gateway (phase 1): " & Reply)
@@ -427,6 +427,9 @@ Module MySQLModule
 
                 Catch ex As Exception
                     retries += 1
+                    If batchname <> "" Then
+                        retries = 3
+                    End If
                     If TypeOf (ex) Is MySql.Data.MySqlClient.MySqlException Then
                         Dim errnum As Integer = DirectCast(ex, MySql.Data.MySqlClient.MySqlException).Number
                         Select Case errnum
@@ -484,9 +487,11 @@ Module MySQLModule
 
     Public Function MySQLGetVar(varname As String, Optional quiet As Boolean = False) As Integer
         Try
-            Dim dt As DataTable = MySQLGetDataTable("SELECT " & varname)
+            Dim dt As DataTable = MySQLGetDataTable("SELECT " & varname, quiet)
             If DTHasResults(dt) Then
                 MySQLGetVar = GetInteger(dt.Rows(0).Item(0))
+            Else
+                MySQLGetVar = -1
             End If
             CleanupDT(dt)
         Catch ex As Exception
