@@ -130,8 +130,8 @@ Public Class NoteForm
             If ValidID(ID) Then
                 If MySQLQuickQuery("Select Email,Phone FROM Suppliers WHERE SupplierID = " & ID, DT, False) Then
                     ' For suppliers the Phone column and 'P' entries fill the Mobile list.
-                    DefaultMobile = DT.Rows(0)("Phone")
-                    DefaultEmail = DT.Rows(0)("Email")
+                    DefaultMobile = DT.Rows(0)("Phone").ToString
+                    DefaultEmail = DT.Rows(0)("Email").ToString
                 End If
                 CleanupDT(DT)
 
