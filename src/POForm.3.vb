@@ -192,6 +192,7 @@ Partial Public Class POForm
                     MyMsgBox("NOTE - This supplier has no category assigned to it." & vbCrLf & vbCrLf &
                 "You must assign a category to this Supplier before the " & WhatIsItLabel.Text & " can be closed.", "Automation", False, "")
                     DoSupplierDetails(GetInteger(SupplierID.Text))
+                    CleanupDT(DT)
                     Return False
                 End If
             End If
