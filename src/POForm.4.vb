@@ -260,13 +260,15 @@ Partial Public Class POForm
         End If
 
         ' Set up the POItemIDs
-        If MySQLQuickQuery("Select POItemID,PartID FROM POItems WHERE POID = " & NewPID, RS2, False) Then
+        If MySQLQuickQuery("Select POItemID,PartID FROM POItems WHERE POID = " & NewPID & " ORDER BY POItemID", RS2, False) Then
+            Dim Used(POGrid.Rows.Count - 1) As Boolean
             For RR = 0 To RS2.Rows.Count - 1
                 Dim Found As Boolean = False
                 For HR = 0 To POGrid.Rows.Count - 1
                     ' Match on partid
-                    If CInt(POGrid.Cells(HR, "_PartID").Value) = RS2.Rows(RR)("PartID") Then
+                    If Not Used(HR) AndAlso CInt(POGrid.Cells(HR, "_PartID").Value) = RS2.Rows(RR)("PartID") Then
                         Found = True
+                        Used(HR) = True
                         POGrid.Cells(HR, "_POItemID").Value = RS2.Rows(RR)("POItemID")
                         Exit For
                     End If
