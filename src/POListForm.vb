@@ -215,6 +215,8 @@ Public Class POListForm
 
         POGrid.BeginUpdate()
 
+        Try
+
         ' Rebuilt on every refresh because the type option may have changed since the last one.
         SetupPOGrid()
 
@@ -339,9 +341,14 @@ Public Class POListForm
         POGrid.Footer.Cells(0, 8).AggregateFunction = iGAggregateFunction.Sum
         POGrid.Footer.Cells(0, 9).AggregateFunction = iGAggregateFunction.Sum
         POGrid.Footer.Cells(0, 10).AggregateFunction = iGAggregateFunction.Sum
+
+        Finally
+
         POGrid.EndUpdate()
 
         WaitOff()
+
+        End Try
 
     End Sub
 
