@@ -250,6 +250,8 @@ L2:
         ' values.
         If PartType.Text = "Rebuild" Then
             If Not SaveRebuild() Then Return False
+            ' A rebuild barcode now copied into Barcode is kept.
+            If Barcode.Text <> "" Then HandleBarcode = False
         End If
 
         If UpdateForm(Me, True, False) Then
@@ -429,12 +431,12 @@ L2:
                     Else
                         u = 0
                     End If
-                    ' POIDs are kept only when copying another job's items. Reloading this job's
-                    ' own items sets them to 0.
+                    ' POIDs are kept only when reloading this job's own items. Copying another
+                    ' job's items sets them to 0.
                     If CopyRJID = -1 Then
-                        POID = 0
-                    Else
                         POID = .Item("POID")
+                    Else
+                        POID = 0
                     End If
 
                     Dim Ro As iGRow = RebuildGrid.Rows.Add
@@ -544,7 +546,7 @@ L2:
             .Cells(1).Value = pid
             .Cells(2).Value = MTemp.Rows(0).Item("PartNumber") & " - " & MTemp.Rows(0).Item("Part")
             .Cells(3).Value = Q
-            .Cells(4).Value = Cost
+            .Cells(4).Value = If(Q <> 0, MyRound(Cost / Q), 0D)
             .Cells(5).Value = Cost
             .Cells(6).Value = POID
         End With
