@@ -394,7 +394,7 @@ Partial Public Class PartDetailsForm
                 Price = MyRound(GetCurrency(newval))
                 ' A row with no valid ID in column 1 is new, so the price sets the quantity. An
                 ' existing row keeps its quantity, so the price sets the cost instead.
-                If Not ValidID(RebuildGrid.Cells(R, 1)) Then 'This is a new item so calc quantity
+                If Not ValidID(RebuildGrid.Cells(R, 1).Value) Then 'This is a new item so calc quantity
                     ' With no cost there is nothing to divide by, so quantity defaults to 1.
                     If Cost = 0 Then
                         Quantity = 1
