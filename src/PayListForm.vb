@@ -150,6 +150,7 @@ Public Class PayListForm
         Dim dt As DataTable = Nothing
         Dim row As DataRow
         Dim n As Integer
+        Try
         ' On a failed query this jumps to the cleanup, so the grid stays empty and EndUpdate and
         ' WaitOff still run.
         If Not MySQLQuickQuery(SQLstring, dt, False) Then GoTo finished
@@ -280,6 +281,7 @@ Public Class PayListForm
             End If
         Next n
 finished:
+        Finally
         CleanupDT(dt)
 
 
@@ -289,6 +291,7 @@ finished:
 
         PayGrid.EndUpdate()
         WaitOff()
+        End Try
     End Sub
 
     ''' <summary>
