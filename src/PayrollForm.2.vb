@@ -65,6 +65,7 @@ Partial Public Class PayrollForm
                 EmployerFundID.Text = CStr(Rst.Rows(0).Item("EmployerFundID"))
                 EmployeeFundID.Text = CStr(Rst.Rows(0).Item("EmployeeFundID"))
             End If
+            CleanupDT(Rst)
         End If
 
         RefreshFunds()
