@@ -84,9 +84,9 @@ Partial Public Class PayrollForm
             FromDate = GetMyDateFromString(PFromDate.Text)
             ToDate = GetMyDateFromString(PToDate.Text)
             ' This matches another regular (non-update) payment for the same employee whose period
-            ' contains either FromDate or ToDate. Excluding PaymentID stops a re-save from
-            ' matching its own record. Only the first match is shown.
-            If MySQLQuickQuery("Select * from Payments WHERE IsUpdate = 0 AND EmployeeID = " & GetInteger(EmployeeID.Text) & " AND PaymentID <> " & GetInteger(PaymentID.Text) & " AND ((PFromDate <= " & FromDate & " AND PToDate >= " & FromDate & ") OR (PFromDate <= " & ToDate & " AND PToDate >= " & ToDate & "))", mrec) Then
+            ' contains either FromDate or ToDate, or lies wholly within them. Excluding PaymentID
+            ' stops a re-save from matching its own record. Only the first match is shown.
+            If MySQLQuickQuery("Select * from Payments WHERE IsUpdate = 0 AND EmployeeID = " & GetInteger(EmployeeID.Text) & " AND PaymentID <> " & GetInteger(PaymentID.Text) & " AND ((PFromDate <= " & FromDate & " AND PToDate >= " & FromDate & ") OR (PFromDate <= " & ToDate & " AND PToDate >= " & ToDate & ") OR (PFromDate >= " & FromDate & " AND PToDate <= " & ToDate & "))", mrec) Then
                 If Not quiet Then
                     If Not GetConfirmation("Pay period overlap:", "The specified period overlaps another existing payroll period: " & GetDateStringFromMyDate(mrec.Rows(0).Item("PFromDate")) & " - " & GetDateStringFromMyDate(mrec.Rows(0).Item("PToDate")) & vbNewLine & "Are you sure you want this overlap?", "Yes, I'm sure I want this overlap", "Confirm payroll overlap") Then Return False
                 End If
@@ -261,8 +261,8 @@ NoGood:
         If InT Then
             MyRollback("Payroll")
             InT = False
+            PaymentID.Text = SavePayID.ToString
         End If
-        PaymentID.Text = SavePayID.ToString
         ' DepID is only set once the deposit step has run, so DepositID is restored only if it was
         ' cleared there.
         If ValidID(DepID) Then DepositID.Text = DepID.ToString
@@ -383,7 +383,7 @@ DoDamage:
                 Else
                     G.Cells(R, 5).Value = m
                     If q = 0 Then
-                        G.Cells(R, 5).Value = 1
+                        G.Cells(R, 4).Value = 1
                         q = 1
                     End If
                     If q <> 0 And m <> 0 Then G.Cells(R, 6).Value = MyRound(GetCurrency(q * m))
