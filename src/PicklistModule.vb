@@ -1970,6 +1970,7 @@ DeleteEnd:
         Dim RecordID As Integer = 0
 
         WaitOn()
+        Try
         Dim DT As DataTable
         DT = MySQLGetDataTable(F.SQL, False)
 
@@ -1983,6 +1984,7 @@ DeleteEnd:
 
             F.TheGrid.AutoResizeCols = False
             F.TheGrid.BeginUpdate()
+            Try
 
             PicklistCalcData(mode, DT, False)
 
@@ -2004,15 +2006,18 @@ DeleteEnd:
             If ValidID(RecordID) Then F.HighlightRecord(RecordID, False)
             F.RecallSelections()
 
-
+            Finally
             F.TheGrid.AutoResizeCols = True
             F.TheGrid.Enabled = True
 
             F.TheGrid.EndUpdate()
+            End Try
 
         End If
 
+        Finally
         WaitOff()
+        End Try
 
         If F.Mode = PickMode.PM_Employees Then RememberEmployees()
         If F.Mode = PickMode.PM_Sources Then RememberSources()
