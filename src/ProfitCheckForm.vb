@@ -82,7 +82,7 @@ Public Class ProfitCheckForm
 
                 ' All three price columns are scaled by the same ratio. The statements are batched
                 ' into SQLPart and run once after the loop.
-                AddToBatchSQL("UPDATE Parts SET Price1 = Price1 * " & Ratio & ", Price2 = Price2 * " & Ratio & ", Price3 = Price3 * " & Ratio & " WHERE PartID = " & PartID, SQLPart, False, False)
+                AddToBatchSQL("UPDATE Parts SET Price1 = Price1 * " & Ratio.ToString(System.Globalization.CultureInfo.InvariantCulture) & ", Price2 = Price2 * " & Ratio.ToString(System.Globalization.CultureInfo.InvariantCulture) & ", Price3 = Price3 * " & Ratio.ToString(System.Globalization.CultureInfo.InvariantCulture) & " WHERE PartID = " & PartID, SQLPart, False, False)
                 ' Parts are remembered for job repricing only when open jobs are to be updated.
                 If UpdateJobsCheck.Checked Then
                     x = New PIDListType
