@@ -319,17 +319,17 @@ Public Class ReconcileForm
       DeleteReconcile = True
     End If
 
-    ' Held ticks are rewritten from scratch on each save, so the existing item rows are removed
-    ' first. A final save therefore also drops any hold list.
-    MySQLExecute("DELETE FROM ReconcileItems WHERE ReconcileID = " & GetInteger(ReconcileID.Text), False, "", False)
-
     ' A held reconciliation skips the closing-balance check and the difference check, and posts no
     ' adjustment.
     If OnHold.Checked Then
       If UpdateForm(Me, False, False) Then
+        ' Held ticks are rewritten from scratch on each save, so the existing item rows are removed
+        ' first.
+        MySQLExecute("DELETE FROM ReconcileItems WHERE ReconcileID = " & GetInteger(ReconcileID.Text), False, "", False)
         HoldReconcile()
         Return True
       End If
+      Return False
     End If
 
     If IsNumeric(CBal.Text) = False Then
@@ -358,6 +358,9 @@ Public Class ReconcileForm
     If DeleteReconcile And ValidID(ReconcileID.Text) Then
       MySQLExecute("UPDATE Transactions SET ReconcileID = 0 WHERE ReconcileID = " & ReconcileID.Text, False, "", False)
     End If
+
+    ' A final save also drops any hold list.
+    MySQLExecute("DELETE FROM ReconcileItems WHERE ReconcileID = " & GetInteger(ReconcileID.Text), False, "", False)
 
     ' The adjustment entry is posted first so AdjustEntryID is set before the form is saved. The
     ' form is saved before FinaliseReconcile, because that refuses an invalid ReconcileID.
@@ -945,7 +948,7 @@ FoundR:     If dr.Item("TransType") = TransactionType.TT_Entry And _
         If Trim(Lines(i)) = "^" Then '-------transaction separator
           Dim PLine, DLine, TLine As Integer
           PLine = 0 : DLine = 0 : TLine = 0
-          For j = 1 To 3
+          For j = 1 To Math.Min(3, i)
             Select Case LCase(Microsoft.VisualBasic.Left(Lines(i - j), 1))
               Case "d"
                 DLine = j
