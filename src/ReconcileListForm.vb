@@ -54,7 +54,7 @@ Public Class ReconcileListForm
 
         ' Always added first so the two tables are joined row by row rather than crossed.
         AddWhereClause(RecWhereClause, "Reconciles.AccountID = Accounts.AccountID")
-        If RestrictAccount.Checked And ValidID(Account.Text) Then AddWhereClause(RecWhereClause, "Reconciles.AccountID = " & GetInteger(AccountID.Text))
+        If RestrictAccount.Checked And ValidID(AccountID.Text) Then AddWhereClause(RecWhereClause, "Reconciles.AccountID = " & GetInteger(AccountID.Text))
 
         Dim Sd As Integer = GetMyDateFromString(StartDate.Text)
         Dim Ed As Integer = GetMyDateFromString(EndDate.Text)
@@ -113,14 +113,16 @@ Public Class ReconcileListForm
 
         RecGrid.BeginUpdate()
 
-        ' ReconcileID breaks ties so rows on the same date keep a fixed order.
-        MySQLQuickQuery("Select ReconcileID,ReconcileDate,IF(OnHold,'On hold','Complete'),StatementNo,FullAccount,OBal,CBal FROM Reconciles,Accounts" & WhereClause & " ORDER BY ReconcileDate DESC,ReconcileID DESC", DT, False)
-        PopulateGrid(RecGrid, DT, False, PickMode.PM_Nothing, False, -1, "", -1, "", False, False)
-        CleanupDT(DT)
+        Try
+            ' ReconcileID breaks ties so rows on the same date keep a fixed order.
+            MySQLQuickQuery("Select ReconcileID,ReconcileDate,IF(OnHold,'On hold','Complete'),StatementNo,FullAccount,OBal,CBal FROM Reconciles,Accounts" & WhereClause & " ORDER BY ReconcileDate DESC,ReconcileID DESC", DT, False)
+            PopulateGrid(RecGrid, DT, False, PickMode.PM_Nothing, False, -1, "", -1, "", False, False)
+            CleanupDT(DT)
+        Finally
+            RecGrid.EndUpdate()
 
-        RecGrid.EndUpdate()
-
-        WaitOff()
+            WaitOff()
+        End Try
 
     End Sub
 
