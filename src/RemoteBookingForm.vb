@@ -200,7 +200,11 @@ Public Class RemoteBookingForm
             If TypeOf job Is JobCardForm Then
                 With CType(job, JobCardForm)
                     .AddServiceToJobCard(serviceid, -1, False, 0, False)
-                    .WorkDone.Text = WorkDone.Text
+                    If AddAsWorkDone = True Then
+                        .WorkDone.Text = WorkDone.Text
+                    Else
+                        .WorkDone.Text = Service.Text & vbCrLf & WorkDone.Text
+                    End If
                     ' Job will get saved when it's closed
                 End With
             End If
