@@ -87,7 +87,7 @@ Public Class RemotePicForm
 
     Private Sub InsertClick()
         If PicGrid.CurRow Is Nothing Then Exit Sub
-        Dim URL As String = "https://www.sitestore.example/databases/files/" & RemoteDBID & "/" & PicGrid.CellValues(PicGrid.CurRow.Index, Col_Filename)
+        Dim URL As String = "https://www.sitestore.example/databases/files/" & RemoteDBID & "/" & System.Uri.EscapeDataString(PicGrid.CellValues(PicGrid.CurRow.Index, Col_Filename))
         Dim Frm As System.Windows.Forms.Form = GetFormRefFromID(DependencyID)
         ' Only an EEEForm can take the address. For any other form nothing is inserted and this
         ' window stays open.
@@ -110,7 +110,7 @@ Public Class RemotePicForm
     End Sub
 
     Private Sub UploadBut_Click(sender As Object, e As EventArgs) Handles UploadBut.Click
-        Dim Busy As Boolean
+        Static Busy As Boolean
         If Busy Then Exit Sub
         Busy = True
         If UploadClick() Then
@@ -181,7 +181,9 @@ Public Class RemotePicForm
         ' The five icons are added first and take indexes 0 to 4. The fallback below relies on jpg
         ' being 1 and png being 3. Loaded thumbnails start at 5.
         Dim IL As New ImageList
+        Dim OldIL As ImageList = PicGrid.ImageList
         PicGrid.ImageList = IL
+        If OldIL IsNot Nothing Then OldIL.Dispose()
         IL.ImageSize = New Size(100, 120)
 
         IL.Images.Add(My.Resources.ImageResource.icon_doc)
@@ -194,6 +196,8 @@ Public Class RemotePicForm
 
         If Not MyDirectoryCreate(TempFolder) Then
             MyMsgBox("Unable to create temp folder: " & TempFolder, "Automation", False, "")
+            WaitOff()
+            CancelRefresh = False
             Exit Sub
         End If
 
