@@ -363,6 +363,8 @@ Partial Module ReportModule
 			AddToString(S, Ans, "", 0, True, 0, 0, 0)
 			AddToString(SiteEmail, Ans, "Email: ", 0, True, 0, 0, 0)
 			AddToString(SiteWeb, Ans, "Website: ", 0, True, 0, 0, 0)
+		End If
+		If IncludeRTA Then
 			AddToString(SiteRTA, Ans, "", 0, True, 0, 0, 0)
 		End If
 
