@@ -405,14 +405,14 @@ Partial Module ReportModule
         ' accumulate into the aging columns of Orow.
         For s As Integer = 2 To 1 Step -1
             Select Case s
-                ' The aging pass matches the chosen client only, not its sub-accounts, and leaves
+                ' The aging pass matches the chosen client and its sub-accounts, and leaves
                 ' out rows referenced '-SUMMARY-'. It has no lower bound at sd, so charges from
                 ' before the period still age.
                 Case 1
                     'Transactions
                     SQL = "Select Transactions.TransactionID,Transactions.TransDate,Transactions.TransAmount,Transactions.TransType,Jobs.JobTotalInc AS `JobAmt`,Jobs.Paid AS `JobPaid`,Payments.Remainder AS `PayRem`,JEs.Amt AS `JEAmt`,JEs.Paid AS `JEPaid`,Clients.ClientID,FirstName,ClientCompany,Gender " _
 & "FROM (((Transactions LEFT JOIN Clients ON Transactions.OtherID = Clients.ClientID) LEFT JOIN Jobs ON Jobs.JobID = Transactions.TransLinkID) LEFT JOIN Payments ON Payments.PaymentID = Transactions.TransLinkID) LEFT JOIN JEs ON Transactions.TransactionID = JEs.TransactionID " _
-& "WHERE TransAccID = " & GlobModule.Acc_AR & " AND TransDate > " & CODLimit & " AND TransDate <= " & ed & " AND IsAccrual = True AND TransRef <> '-SUMMARY-' AND Clients.ClientID = " & CID & " ORDER BY TransAmount ASC"
+& "WHERE TransAccID = " & GlobModule.Acc_AR & " AND TransDate > " & CODLimit & " AND TransDate <= " & ed & " AND IsAccrual = True AND TransRef <> '-SUMMARY-' AND (Clients.ClientID = " & CID & " OR Clients.SubOfID = " & CID & ") ORDER BY TransAmount ASC"
                 Case 2
                     'BBF
                     SQL = "Select BBF,Clients.ClientID,FirstName,ClientCompany,Gender FROM BBF LEFT JOIN Clients ON Clients.ClientID = BBF.ClientID WHERE BBF.ClientID = " & CID & " ORDER BY BBF ASC"
