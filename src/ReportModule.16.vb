@@ -133,7 +133,7 @@ Partial Module ReportModule
                         NewRow.Item("SuperPayAmount") = GetCurrency(DT2.Rows.Item(0).Item("SSuper"))
                     End If
                     CleanupDT(DT2)
-                    SQL = "Select Sum(Total) AS `SSuper` FROM Payments INNER JOIN PayrollItems ON Payments.PaymentID = PayrollItems.PaymentID WHERE EmployeeID = " & PayrollR.Item("EmployeeID") & " AND PaymentDate >= " & SP1 & " AND PaymentDate <= " & PayrollR.Item("PaymentDate") & " AND PayTypeID = " & PR_Super2
+                    SQL = "Select Sum(Total) AS `SSuper` FROM Payments INNER JOIN PayrollItems ON Payments.PaymentID = PayrollItems.PaymentID WHERE EmployeeID = " & PayrollR.Item("EmployeeID") & " AND PaymentDate > " & SP1 & " AND PaymentDate <= " & PayrollR.Item("PaymentDate") & " AND PayTypeID = " & PR_Super2
                     If MySQLQuickQuery(SQL, DT2, False) Then
                         NewRow.Item("SuperPayAmount2") = GetCurrency(DT2.Rows.Item(0).Item("SSuper"))
                     End If
