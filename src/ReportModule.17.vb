@@ -228,6 +228,9 @@ Partial Module ReportModule
         Dim SFN As String = "Arial"
         If UseFixedFont Then SFN = "Courier New"
 
+        ' One font for each style serves every character, and is released once the box is done
+        ' with it. The selection font belongs to the box, so it is not disposed here.
+        Dim Fonts As New Dictionary(Of System.Drawing.FontStyle, System.Drawing.Font)
         Using RTB As New RichTextBox()
 
             If IsRTF(RTF) Then
@@ -242,18 +245,17 @@ Partial Module ReportModule
             For Cntr As Integer = 0 To (RTB.TextLength - 1)
                 RTB.Select(Cntr, 1)
                 Dim F As System.Drawing.Font = RTB.SelectionFont
-                If F IsNot Nothing Then
-                    Dim NF As New System.Drawing.Font(SFN, 9, F.Style)
-                    RTB.SelectionFont = NF
-                Else
-                    Dim NF As New System.Drawing.Font(SFN, 9)
-                    RTB.SelectionFont = NF
-                End If
+                Dim Style As System.Drawing.FontStyle = If(F IsNot Nothing, F.Style, System.Drawing.FontStyle.Regular)
+                If Not Fonts.ContainsKey(Style) Then Fonts(Style) = New System.Drawing.Font(SFN, 9, Style)
+                RTB.SelectionFont = Fonts(Style)
             Next
 
             RTF = RTB.Rtf
 
         End Using
+        For Each NF As System.Drawing.Font In Fonts.Values
+            NF.Dispose()
+        Next
 
         Return RTF
     End Function
