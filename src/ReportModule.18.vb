@@ -267,7 +267,7 @@ Partial Module ReportModule
                 drRep!Mobile = drJob!Mobile
                 drRep!Email = drJob!Email
                 ' A company contact is shown only for business clients.
-                If drJob!Business Then
+                If GetBoolean(drJob!Business) Then
                     drRep!CC = drJob!CompanyContact
                 End If
             End If
