@@ -133,6 +133,7 @@ Partial Module ReportModule
         End If
 
         CleanupDT(DT)
+        CleanupDT(DT2)
 
         'Update report
         UpdateReportDatabases()
