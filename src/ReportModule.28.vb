@@ -225,7 +225,7 @@ Partial Module ReportModule
 
                         ' Find accrued/paid after end of period
 
-                        If MySQLQuickQuery("Select Sum(HolAcc) as `HA`,Sum(SickAcc) AS `SA`,Sum(HolPaid) AS `HP`,Sum(SickPaid) AS `SP`,Sum(LSLAcc) as `LA`,Sum(RDOAcc) AS `RA`,Sum(LSLPaid) AS `LP`,Sum(RDOPaid) AS `RP` FROM Payments WHERE EmployeeID = " & RR("EmployeeID") & " AND PToDate > " & ReportED, SDT, False) Then
+                        If MySQLQuickQuery("Select Sum(HolAcc) as `HA`,Sum(SickAcc) AS `SA`,Sum(HolPaid) AS `HP`,Sum(SickPaid) AS `SP`,Sum(LSLAcc) as `LA`,Sum(RDOAcc) AS `RA`,Sum(LSLPaid) AS `LP`,Sum(RDOPaid) AS `RP` FROM Payments WHERE EmployeeID = " & RR("EmployeeID") & " AND PFromDate >= " & ReportSD & " AND PToDate > " & ReportED, SDT, False) Then
 
                             PR = SDT.Rows(0)
 
@@ -347,6 +347,7 @@ Partial Module ReportModule
 
                             Next
                         End If
+                        CleanupDT(SDT)
                     End If
                 Next
             End If
