@@ -392,8 +392,8 @@ Partial Module ReportModule
             Do While D1 <= ED
 
                 TechHours = GetDouble(dt.Rows(0).Item("TechHours"))
-                ' The column is looked up by the full weekday name in the current culture.
-                Dim DW As String = D1.ToString("dddd")
+                ' The column is looked up by the full English weekday name.
+                Dim DW As String = D1.ToString("dddd", System.Globalization.CultureInfo.InvariantCulture)
                 If Not GetBoolean(dt.Rows(0).Item(DW)) Then TechHours = 0
 
                 For Each day In ActualHours
@@ -482,7 +482,7 @@ Partial Module ReportModule
                     If DR1.Item("TaxIncluded") Then
                         DR3.Item("Cost") = DR1.Item("Cost")
                     Else
-                        DR3.Item("Cost") = DR1.Item("Cost") * (1 + DR1.Item("Rate"))
+                        DR3.Item("Cost") = DR1.Item("Cost") * (1 + GetDouble(DR1.Item("Rate")))
                     End If
                     DT1.Rows.Add(DR3)
                 Next
