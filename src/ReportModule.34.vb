@@ -204,7 +204,7 @@ Partial Module ReportModule
 
             Dim SortOrder As String = "Test1Date"
 
-            Dim Query As String = "Select Test1Date,Test2Date,Test1Status,Test2Status,RVE,Folder,Make,Model,ClientCompany,FirstName,Address,Suburb,State,PostCode,Registration,VINNumber,EngineNumber,JobPics.EmployeeID,Complaints FROM ((JobPics INNER JOIN Jobs ON JobPics.JobID = Jobs.JobID) INNER JOIN Vehicles ON Jobs.VehicleID = Vehicles.VehicleID) INNER JOIN Clients ON Jobs.ClientID = Clients.ClientID WHERE Test1Date <> 0 AND Test1Status <> 0 AND (Test1Date >= " & ReportSD & " AND Test1Date <= " & ReportED & ") OR (Test2Date >= " & ReportSD & " AND Test2Date <= " & ReportED & ") ORDER BY " & SortOrder
+            Dim Query As String = "Select Test1Date,Test2Date,Test1Status,Test2Status,RVE,Folder,Make,Model,ClientCompany,FirstName,Address,Suburb,State,PostCode,Registration,VINNumber,EngineNumber,JobPics.EmployeeID,Complaints FROM ((JobPics INNER JOIN Jobs ON JobPics.JobID = Jobs.JobID) INNER JOIN Vehicles ON Jobs.VehicleID = Vehicles.VehicleID) INNER JOIN Clients ON Jobs.ClientID = Clients.ClientID WHERE Test1Date <> 0 AND Test1Status <> 0 AND ((Test1Date >= " & ReportSD & " AND Test1Date <= " & ReportED & ") OR (Test2Date >= " & ReportSD & " AND Test2Date <= " & ReportED & ")) ORDER BY " & SortOrder
 
             Dim TotalRow As DataRow = InvRptDT.NewRow
             ' Num1 to Num9 start at 0 so the += counts below work.
