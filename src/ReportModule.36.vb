@@ -121,7 +121,7 @@ Partial Module ReportModule
                 All = HaveReportCriteria("MyAC_All")
                 If MySQLQuickQuery("Select CommType,Sent,Received,FromID,ToID,`Read`,Clients.ClientID,Clients.PersonID,ClientCompany,FirstName,Gender,Registration,Make,Model,ItemValue AS `Title` " &
                    "FROM (((MyAC_Comms LEFT JOIN MyAC_CommItems ON MyAC_Comms.CommID = MyAC_CommItems.CommID AND MyAC_CommItems.ItemName LIKE 'title') LEFT JOIN Vehicles ON MyAC_Comms.VehicleID = Vehicles.VehicleID) LEFT JOIN Clients ON (MyAC_Comms.FromID > 0 AND MyAC_Comms.FromID = Clients.PersonID) OR (MyAC_Comms.ToID > 0 AND MyAC_Comms.ToID = Clients.PersonID)) " &
-                   "WHERE Sent >= " & GetDateFromMyDate(ReportSD, "").ToString("\'yyyy-MM-dd HH:mm:ss\'") & " AND Sent <= " & GetDateFromMyDate(ReportED, "").ToString("\'yyyy-MM-dd HH:mm:ss\'") & " ORDER BY Sent", DT, False) Then
+                   "WHERE Sent >= " & GetDateFromMyDate(ReportSD, "").ToString("\'yyyy-MM-dd HH:mm:ss\'") & " AND Sent < " & DateAdd(DateInterval.Day, 1, GetDateFromMyDate(ReportED, "")).ToString("\'yyyy-MM-dd HH:mm:ss\'") & " ORDER BY Sent", DT, False) Then
                     For I = 0 To DT.Rows.Count - 1
                         With DT.Rows(I)
                             ' With the MyAC_All criterion, every message type is kept. Otherwise
