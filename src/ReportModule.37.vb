@@ -348,8 +348,8 @@ Partial Module ReportModule
                     SiteContactLastName = SiteContact
                     SiteContactFirstName = "Unspecified"
                 End If
-                Here = Here & SiteContactFirstName & ","
                 Here = Here & SiteContactLastName & ","
+                Here = Here & SiteContactFirstName & ","
                 Here = Here & ","
                 Here = Here & SiteEmail & ","
                 Here = Here & SitePhone & ","
