@@ -333,6 +333,7 @@ Partial Module ReportModule
                     ' ClientID too.
                     clause = " AND Payments.ClientID = " & ClientID
                     tempr = " For client " & GetClient(ClientID)
+                    CurrentReportTitle = "Receipts report" & tempr
                 End If
             End If
 
