@@ -231,7 +231,7 @@ Partial Module ReportModule
             CleanupDT(DT)
             ' Rows are summed per job and service, so one invoice may produce several lines.
             ' Estimates are excluded.
-            If MySQLQuickQuery("Select Sum(ServiceAmt+ServiceTax) AS `LabAmt`, Sum(TotalInc) AS `TotInc`,ClosedDate,JobType,Jobs.JobID,Registration,Service from (((Jobs INNER JOIN Clients ON Jobs.ClientID = Clients.ClientID) INNER JOIN JobItems ON Jobs.JobID = JobItems.JobID) INNER JOIN Services ON JobItems.ServiceID = Services.ServiceID) LEFT JOIN Vehicles ON Jobs.VehicleID = Vehicles.VehicleID WHERE Clients.ClientID = " & ClientID & " AND ClosedDate > " & ReportSD & " AND ClosedDate <= " & ReportED & " AND JobType <> 'Estimate' GROUP BY ClosedDate,JobType,Jobs.JobID,Registration,Service ORDER BY ClosedDate,Service", DT, False) Then
+            If MySQLQuickQuery("Select Sum(ServiceAmt+ServiceTax) AS `LabAmt`, Sum(TotalInc) AS `TotInc`,ClosedDate,JobType,Jobs.JobID,Registration,Service from (((Jobs INNER JOIN Clients ON Jobs.ClientID = Clients.ClientID) INNER JOIN JobItems ON Jobs.JobID = JobItems.JobID) INNER JOIN Services ON JobItems.ServiceID = Services.ServiceID) LEFT JOIN Vehicles ON Jobs.VehicleID = Vehicles.VehicleID WHERE Clients.ClientID = " & ClientID & " AND ClosedDate >= " & ReportSD & " AND ClosedDate <= " & ReportED & " AND JobType <> 'Estimate' GROUP BY ClosedDate,JobType,Jobs.JobID,Registration,Service ORDER BY ClosedDate,Service", DT, False) Then
                 For Each DR In DT.Rows
                     labourInc = GetCurrency(DR("LabAmt"))
                     ' Parts is whatever the inclusive total holds beyond labour. With TotInc 220
@@ -252,8 +252,8 @@ Partial Module ReportModule
                 Next
             End If
             CleanupDT(DT)
-            ' Payments are filtered with an inclusive start date, unlike the invoice query above,
-            ' which uses ClosedDate > ReportSD.
+            ' Payments are filtered with an inclusive start date, like the invoice query above,
+            ' which uses ClosedDate >= ReportSD.
             If MySQLQuickQuery("Select * from (Payments INNER JOIN Clients ON Payments.ClientID = Clients.ClientID) INNER JOIN MediaTypes ON Payments.MediaTypeID = MediaTypes.MediaTypeID WHERE Clients.ClientID = " & ClientID & " AND PaymentDate >= " & ReportSD & " AND PaymentDate <= " & ReportED & " ORDER BY PaymentDate", DT, False) Then
                 For Each DR In DT.Rows
                     NDR = PaymentsDT.NewRow()
@@ -474,7 +474,7 @@ Partial Module ReportModule
         Dim X As String = ""
         AddToString(DR(FirstBit), X, "", 0, True, 0, 0, 0)
         ' The " - " separator is added only when both parts are non-empty.
-        If DR(FirstBit) <> "" And DR(LastBit) <> "" Then AddToString(" - ", X, "", 0, False, 0, 0, 0)
+        If ("" & DR(FirstBit)) <> "" And ("" & DR(LastBit)) <> "" Then AddToString(" - ", X, "", 0, False, 0, 0, 0)
         AddToString(DR(LastBit), X, "", 0, False, 255, 0, 0)
         Return X
     End Function
