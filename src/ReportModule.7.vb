@@ -405,7 +405,7 @@ Partial Module ReportModule
                                 For i = 0 To .Rows.Count - 1
                                     dr2 = .Rows(i)
                                     '
-                                    PartID = dr2("PartID")
+                                    PartID = If(IsDBNull(dr2("PartID")), 0, dr2("PartID"))
                                     '
                                     If ValidID(PartID) = False Then
                                         '
@@ -435,7 +435,7 @@ Partial Module ReportModule
                                     End If
 
                                     IncludePart = True
-                                    If HaveSelectedCategory(dr2("CategoryID")) = False Then IncludePart = False
+                                    If HaveSelectedCategory(GetInteger(dr2("CategoryID"))) = False Then IncludePart = False
 
                                     '
                                     If IncludePart = True Then
