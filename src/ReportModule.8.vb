@@ -112,9 +112,9 @@ Partial Module ReportModule
                                 rowRR("Price2") = rowPL("Price2")
                                 rowRR("Price3") = rowPL("Price3")
                             Else
-                                rowRR("Price1") = rowPL("Price1") * (1 + rowPL("Rate"))
-                                rowRR("Price2") = rowPL("Price2") * (1 + rowPL("Rate"))
-                                rowRR("Price3") = rowPL("Price3") * (1 + rowPL("Rate"))
+                                rowRR("Price1") = rowPL("Price1") * (1 + GetDecimal(rowPL("Rate")))
+                                rowRR("Price2") = rowPL("Price2") * (1 + GetDecimal(rowPL("Rate")))
+                                rowRR("Price3") = rowPL("Price3") * (1 + GetDecimal(rowPL("Rate")))
                             End If
                             rstRR.Rows.Add(rowRR)
                         End If
@@ -175,7 +175,7 @@ Partial Module ReportModule
             End If
 
             If HaveReportCriteria("Received") Then
-                s = ""
+                s = "Select Parts.*,Category,FullCategory,TaxCode,Rate FROM (Parts LEFT JOIN Categories ON Parts.CategoryID = Categories.CategoryID) LEFT JOIN TaxCodes ON Parts.TaxCodeID = TaxCodes.TaxCodeID WHERE Barcode <> '' AND Parts.Hidden = False ORDER BY PartNumber,Part"
             Else
                 s = "Select Parts.*,Category,FullCategory,TaxCode,Rate FROM (Parts LEFT JOIN Categories ON Parts.CategoryID = Categories.CategoryID) LEFT JOIN TaxCodes ON Parts.TaxCodeID = TaxCodes.TaxCodeID WHERE Barcode <> '' AND Parts.Hidden = False ORDER BY PartNumber,Part"
             End If
@@ -196,7 +196,7 @@ Partial Module ReportModule
                             If rowBR("TaxIncluded") Then
                                 rowBL("PriceText" & whichlabel) = FormatCurrency(rowBR("Price1")) & " Inc " & rowBR("TaxCode")
                             Else
-                                rowBL("PriceText" & whichlabel) = FormatCurrency(rowBR("Price1") * (1 + rowBR("Rate"))) & " Inc " & rowBR("TaxCode")
+                                rowBL("PriceText" & whichlabel) = FormatCurrency(rowBR("Price1") * (1 + GetDecimal(rowBR("Rate")))) & " Inc " & rowBR("TaxCode")
                             End If
                             rowBL("ShowBarcode" & whichlabel) = rowBR("Barcode")
                             ' The barcode column gets the value wrapped in asterisks, while
