@@ -400,6 +400,7 @@ Partial Module ReportModule
                                     End If
                                 Next
                             End If
+                            CleanupDT(DT)
 
                             If TotAlloc = 0 Then
                                 rr("AllowTotal") = ""
@@ -463,6 +464,10 @@ Partial Module ReportModule
                             ' The whole run stops at the first employee whose report cannot be
                             ' initialised, so later employees are not printed and no skipped count
                             ' is shown.
+                            CleanupDT(DT)
+                            CleanupDT(DT2)
+                            NoStatus(S)
+                            WaitOff()
                             Exit Sub
                         End If
                     End If
