@@ -14,10 +14,13 @@ Public Class RoundedPanel
     End Property
 
     Protected Overrides Sub OnPaint(e As PaintEventArgs)
-        Dim gp As New Drawing2D.GraphicsPath
-        ' The region is rebuilt on every paint, so a resize or new radius reshapes the panel.
-        gp.AddRoundedRectangle(New Rectangle(0, 0, Width, Height), _cornerRadius)
-        Me.Region = New Region(gp)
+        Using gp As New Drawing2D.GraphicsPath
+            ' The region is rebuilt on every paint, so a resize or new radius reshapes the panel.
+            gp.AddRoundedRectangle(New Rectangle(0, 0, Width, Height), _cornerRadius)
+            Dim oldRegion As Region = Me.Region
+            Me.Region = New Region(gp)
+            If oldRegion IsNot Nothing Then oldRegion.Dispose()
+        End Using
         MyBase.OnPaint(e)
     End Sub
 
