@@ -401,7 +401,7 @@ Module SMSModule
             ' Matches a substring against the stored number with its spaces removed. Only the
             ' first returned row is used, so if several clients share the number, the reply goes
             ' to whichever row comes back first.
-            If MySQLQuickQuery("SELECT ClientID FROM Clients WHERE replace(Mobile,' ','') LIKE '%" & Mobile & "%'", DTc) Then
+            If Mobile <> "" AndAlso MySQLQuickQuery("SELECT ClientID FROM Clients WHERE replace(Mobile,' ','') LIKE '%" & Mobile & "%'", DTc) Then
                 Success = True
                 ClientID = DTc.Rows(0)("ClientID")
                 Client = GetClient(ClientID)
@@ -411,7 +411,7 @@ Module SMSModule
             ' a client ('M' and 'C'), then a vehicle driver contact. The first match wins and the
             ' later lookups are skipped.
             If Not Success Then
-                If MySQLQuickQuery("SELECT LinkID FROM EMS WHERE EMType = 'M' AND LinkType = 'C' AND replace(EMValue,' ','') LIKE '%" & Mobile & "%'", DTc) Then
+                If Mobile <> "" AndAlso MySQLQuickQuery("SELECT LinkID FROM EMS WHERE EMType = 'M' AND LinkType = 'C' AND replace(EMValue,' ','') LIKE '%" & Mobile & "%'", DTc) Then
                     Success = True
                     ClientID = DTc.Rows(0)("LinkID")
                     Client = GetClient(ClientID)
@@ -456,7 +456,7 @@ Module SMSModule
             ' Runs only when neither client lookup matched, so a number on both a client and a
             ' vehicle is always filed against the client.
             If Not Success Then
-                If MySQLQuickQuery("Select VehicleID,Driver,DriverContact FROM Vehicles WHERE Replace(DriverContact,' ','') LIKE '%" & Mobile & "%'", DTv) Then
+                If Mobile <> "" AndAlso MySQLQuickQuery("Select VehicleID,Driver,DriverContact FROM Vehicles WHERE Replace(DriverContact,' ','') LIKE '%" & Mobile & "%'", DTv) Then
                     Success = True
                     Dim VehicleID As Integer = DTv.Rows(0)("VehicleID")
                     Dim Driver As String = DTv.Rows(0)("Driver")
