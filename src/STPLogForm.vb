@@ -33,7 +33,7 @@ Public Class STPLogForm
         If fname = "" Then Exit Sub
 
         Line = ""
-        Line += "Timestamp,Application,AppID,Computer,User,From,Role,Action,Conversation ID,Message ID,Result,Code,Description,Details"
+        Line += "Log ID,Timestamp,Application,AppID,Computer,User,From,Role,Action,Conversation ID,Message ID,Result,Code,Description,Details"
 
         Dim R As Integer
         For R = 0 To LogGrid.Rows.Count - 1
@@ -103,7 +103,7 @@ Public Class STPLogForm
         PostVars.Add("sd", sMy)
         PostVars.Add("ed", eMy)
         ' Sent as a Double so a half-hour offset such as 5.5 is kept.
-        PostVars.Add("tzd", CStr(H))
+        PostVars.Add("tzd", H.ToString(System.Globalization.CultureInfo.InvariantCulture))
         Response = MyPostURL(URL, PostVars)
 
         ' A successful reply starts with "*"; anything else is shown whole as the error, and the
