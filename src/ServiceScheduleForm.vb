@@ -70,18 +70,18 @@ Public Class ServiceScheduleForm
 
         Call DoSpecials(Me)
 
-        'Load schedule
-        LoadSchedule()
-
-        'Set text
-        Me.Text = "Service schedule for " & Registration.Text & " " & Make.Text & " " & Model.Text
-
         'Set odo fields
         If Fleet.Checked = False Then
             ' A non-fleet vehicle starts from its own odometer. Any entry due strictly below the
             ' current reading is then Skipped, and one due exactly at it is Due.
             FleetStartOdo.Text = Odometer.Text
         End If
+
+        'Load schedule
+        LoadSchedule()
+
+        'Set text
+        Me.Text = "Service schedule for " & Registration.Text & " " & Make.Text & " " & Model.Text
     End Sub
 
     Public Sub SetupScheduleGrid()
