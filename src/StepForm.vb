@@ -33,6 +33,7 @@ Public Class StepForm
     End Sub
 
     Private Sub AttachedForm_Closing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
+        If e.Cancel Then Return
         Me.Close()
         If Me IsNot Nothing Then Me.Dispose()
     End Sub
