@@ -718,7 +718,7 @@ Module StepModule
             .Choices.Text = SBS_Choices
             .Other1.Text = SBS_Other1
             .Other2.Text = SBS_Other2
-            .Other2.Text = SBS_Other3
+            .Other3.Text = SBS_Other3
 
         End With
 
