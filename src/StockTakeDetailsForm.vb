@@ -101,7 +101,7 @@ Public Class StockTakeDetailsForm
     End Sub
     Private Sub STGrid_BeforeCommitEdit(sender As Object, e As iGBeforeCommitEditEventArgs) Handles STGrid.BeforeCommitEdit
         If IsNumeric(e.NewValue) = False Then
-            e.Result = iGEditResult.Proceed
+            e.Result = iGEditResult.Cancel
         End If
     End Sub
     Private Sub STGrid_AfterCommitEdit(sender As Object, e As iGAfterCommitEditEventArgs) Handles STGrid.AfterCommitEdit
@@ -115,6 +115,7 @@ Public Class StockTakeDetailsForm
         Dim BatchCount As Integer
         Dim PartVal As Integer
         Dim CountVal As Double
+        Dim SaveFailed As Boolean = False
 
         ' Once EndDate is set the stock take is closed. Nothing is saved, but True is returned so
         ' callers carry on.
@@ -145,12 +146,19 @@ Public Class StockTakeDetailsForm
                 StatusUpdate(Status, "Saving...", False)
                 BatchCount = 0
                 For Each Command In Batch
-                    MySQLExecute(Command, False, "Stocktake update", False)
+                    If MySQLExecute(Command, False, "Stocktake update", False) = -1 Then
+                        SaveFailed = True
+                        Exit For
+                    End If
                     BatchCount += 1
                     StatusProgressUpdate(Status, BatchCount, Batch.Count, " batch records", False)
                 Next
                 NoStatus(Status)
                 WaitOff()
+                If SaveFailed Then
+                    MyMsgBox("Stock take save failed.", "Automation", False, "")
+                    Return False
+                End If
 
                 ' Only callers that need the figure (Update, Variation report) recompute the
                 ' on-screen variation.
@@ -181,7 +189,7 @@ Public Class StockTakeDetailsForm
     End Sub
     Public Function CheckCountValues(MustHave As Boolean) As Boolean
         For i As Integer = 0 To STGrid.Rows.Count - 1
-            If IsNumeric(GetDouble(STGrid.Cells(i, Col_Count).Value)) = False Then
+            If IsNumeric(STGrid.Cells(i, Col_Count).Value) = False Then
                 MyMsgBox("You must enter a value for the count.", "Automation", False, "")
 
                 STGrid.CurRow.Index = i
@@ -274,6 +282,12 @@ Public Class StockTakeDetailsForm
                             StatusProgressUpdate(Status, i, TempTable.Rows.Count, "records", False)
                         End If
                     Next
+                Else
+                    CleanupDT(TempTable)
+                    NoStatus(Status)
+                    WaitOff()
+                    MyMsgBox("Stock take update failed.", "Automation", False, "")
+                    Return
                 End If
 
                 CleanupDT(TempTable)
