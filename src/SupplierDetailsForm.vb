@@ -148,11 +148,11 @@ Public Class SupplierDetailsForm
         MyLock(FullCategory, IsSystem.Checked)
         MyLock(ChooseCatBut, IsSystem.Checked)
 
-        ShowData()
-
         ShowHaveComments(Me)
 
         FormReady = True
+
+        ShowData()
 
     End Sub
 
