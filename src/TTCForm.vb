@@ -263,7 +263,7 @@ Public Class TTCForm
                             Combo2.SelectedIndex = 0
                     End Select
                 Case 3 ' Study training support
-                    If TDigit = "S" Then
+                    If TDigit = "S" AndAlso Combo3.Items.Count > 1 Then
                         ' Index 1 is the loan item, following the "Not applicable" entry that
                         ' SetOptions always puts first in Combo3.
                         Combo3.SelectedIndex = 1
@@ -271,7 +271,7 @@ Public Class TTCForm
                         Combo3.SelectedIndex = 0
                     End If
                 Case 4 ' Medicare levy surcharge
-                    Select Case TDigit
+                    Select Case If(Combo4.Items.Count > 1, TDigit, "")
                         Case "1"
                             ' Each index is one more than the tier digit, because index 0 is "Not
                             ' applicable".
@@ -284,7 +284,7 @@ Public Class TTCForm
                             Combo4.SelectedIndex = 0
                     End Select
                 Case 5 ' Medicare levy exemption
-                    Select Case TDigit
+                    Select Case If(Combo5.Items.Count > 1, TDigit, "")
                         Case "H"
                             Combo5.SelectedIndex = 1
                         Case "F"
@@ -293,7 +293,7 @@ Public Class TTCForm
                             Combo5.SelectedIndex = 0
                     End Select
                 Case 6 ' Medicare levy reduction
-                    Select Case TDigit
+                    Select Case If(Combo6.Items.Count > 1, TDigit, "")
                         Case "0"
                             ' Each index is one more than the digit, because "Not applicable" is
                             ' at index 0. Spouse "0" is index 1 and "A" is index 11.
