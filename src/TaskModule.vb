@@ -520,7 +520,7 @@ Module TaskModule
 
                 If who = "Supplier" Then
                     If MySQLQuickQuery("Select Phone FROM Suppliers WHERE SupplierID = " & SID, DT) Then
-                        Mobile = CleanupNumber(DT.Rows(0)("Phone"))
+                        Mobile = CleanupNumber(DT.Rows(0)("Phone").ToString)
                     End If
                     CleanupDT(DT)
                 End If
@@ -782,6 +782,7 @@ Module TaskModule
         ' of letting the exception escape a timer pass.
         Try
             PF.ShowDialog()
+            PF.Dispose()
         Catch ex As Exception
             PF?.Dispose()
         End Try
@@ -1160,6 +1161,7 @@ Module TaskModule
                                         Else
                                             MyRollback(ForWho & " - PO")
                                             ex += 1
+                                            LastInvNo = ""
                                             ' we need to delete the po
                                             MySQLExecute("DELETE FROM POs WHERE POID = " & id)
                                             MySQLExecute("DELETE FROM POItems WHERE POID = " & id)
@@ -1195,11 +1197,11 @@ Module TaskModule
                                         ' down.
                                         If ll(2) = "B" Then LongWhat = "Bill"
                                         If ll(2) = "C" Then LongWhat = "Supplier Credit"
-                                        AnsWhat = LongWhat & " " & PORef
+                                        Dim DupWhat As String = LongWhat & " " & PORef
                                         If Not RetrievalRemember Or AnsWhat = "" Then
                                             Dim R As New DuplicatePOForm
-                                            R.Text = "New data for " & AnsWhat
-                                            R.MainLabel.Text = "New data has been downloaded for the existing " & AnsWhat & "."
+                                            R.Text = "New data for " & DupWhat
+                                            R.MainLabel.Text = "New data has been downloaded for the existing " & DupWhat & "."
                                             R.DoWhatLabel0.Text = "Replace the existing " & LongWhat & " with the new data."
                                             R.DoWhatLabel1.Text = "Keep the existing " & LongWhat & ". Create a new " & LongWhat & " with the new data, and give it a new Invoices/Ref#."
                                             R.DoWhatLabel2.Text = "Keep the existing " & LongWhat & ". Ignore the new data."
@@ -1217,8 +1219,10 @@ Module TaskModule
                                                     AnsWhat = "Keep"
                                                 Case Else
                                                     ' do nothing
+                                                    AnsWhat = ""
                                             End Select
                                             HoldWait(True)
+                                            R.Dispose()
                                         End If
                                         ANS = AnsWhat
                                         If ANS = "Replace" Then
@@ -1242,6 +1246,7 @@ Module TaskModule
                                             Else
                                                 MyRollback(ForWho & " - POUndo")
                                                 goneOk = False
+                                                LastInvNo = ""
                                             End If
                                         ElseIf ANS = "New" Then
                                             Dim q As Integer = 0
@@ -1254,7 +1259,7 @@ Module TaskModule
                                                 curInvNo = ll(1) & "_" & q
                                                 inuse = MySQLCheckQuery("Select POID FROM POs WHERE POType = " & CreateMySQLQueryString(ll(2)) & " AND SupplierID = " & s & " AND PORef = " & CreateMySQLQueryString(curInvNo))
                                             Loop Until Not inuse
-                                        ElseIf ANS = "Keep" Then
+                                        ElseIf ANS = "Keep" Or ANS = "" Then
                                             ' Keeping the existing PO leaves id at 0, so this
                                             ' invoice's line items are all skipped until the next
                                             ' header.
@@ -1479,6 +1484,7 @@ Module TaskModule
             Else
                 MyRollback(ForWho & " - PO")
                 ex += 1
+                LastInvNo = ""
                 ' we need to delete the po
                 MySQLExecute("DELETE FROM POs WHERE POID = " & id)
                 MySQLExecute("DELETE FROM POItems WHERE POID = " & id)
