@@ -166,7 +166,7 @@ Public Partial Class TextExportForm : Inherits MyBaseFormClass
             For Cnt = LBound(BusinessHeaders) To UBound(BusinessHeaders)
                 ' Only the first Control row is used. If the query fails, the business columns are
                 ' left empty on every line.
-                BusinessHeading += vbTab + Flatten(CStr(DT.Rows(0).Item(BusinessFields(Cnt))))
+                BusinessHeading += vbTab + Flatten(DT.Rows(0).Item(BusinessFields(Cnt)).ToString())
             Next
         End If
         CleanupDT(DT)
@@ -222,9 +222,9 @@ Public Partial Class TextExportForm : Inherits MyBaseFormClass
                                     If RF.SRCheck Then
                                         ClientRec += GetDateStringFromMyDate(CInt(.Item("DateOn")))
                                     ElseIf RF.BCheck Then
-                                        ClientRec += CStr(RecDate)
+                                        ClientRec += GetDateStringFromMyDate(RecDate)
                                     ElseIf RF.EstCheck Then
-                                        ClientRec += CStr(RecDate)
+                                        ClientRec += GetDateStringFromMyDate(RecDate)
                                     Else
                                         ClientRec += GetDateStringFromMyDate(GetInteger(.Item("NextServiceDate")))
                                     End If
