@@ -194,7 +194,7 @@ Public Class ThumbForm
 
         If Msg <> "" Then MyMsgBox(Msg, "Automation", False, "")
 
-        If NumOK > 1 Then RefreshPicList()
+        If NumOK > 0 Then RefreshPicList()
 
     End Sub
 
