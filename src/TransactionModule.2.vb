@@ -198,12 +198,13 @@ Partial Module TransactionModule
             CleanupMyRS(trs)
 
             QRY = "Select * from Transactions WHERE TransactionID = " & TRecID
-            If Not DTHasResults(MySQLGetDataTable(QRY, False), False) Then
+            Dim ndt As DataTable = MySQLGetDataTable(QRY, False)
+            If Not DTHasResults(ndt, False) Then
                 Err.Raise(ErrTrans + 5, "Automation Client", "Unable to find newly created transaction.")
             End If
 
             ErrPoint = "ImmediateApply"
-            If Not ApplyTransaction(trs.DT.Rows(0), False, False, IgnoreDateLock, False, ApplySQL) Then
+            If Not ApplyTransaction(ndt.Rows(0), False, False, IgnoreDateLock, False, ApplySQL) Then
                 'on error - tidy up
                 QRY = "DELETE FROM Transactions WHERE TransactionID = " & TRecID
                 Call MySQLExecute(QRY, False, "", False)
