@@ -275,8 +275,8 @@ L0:
         AddToBatchSQL("DELETE FROM Transactions WHERE TransType = 2 AND TransLinkID = " & payid, sqlBatch, False, False)
         CleanupDT(dtPay)
         CleanupDT(dtTrans)
-        If sqlBatch <> "" Then
-            MySQLExecute(sqlBatch, False, "Undo receipt " & payid, False)
+        If sqlBatch <> "" AndAlso MySQLExecute(sqlBatch, False, "Undo receipt " & payid, False) = -1 Then
+            Return False
         End If
         ' Allocations are removed and the deposit is updated only after the ledger batch has been
         ' executed.
