@@ -276,6 +276,7 @@ trap:
                     ' against Worth 200 gives 0.25. Each MimicTransaction call runs its own batch,
                     ' so if a later payment fails, earlier payments stay written.
                     If Not MimicTransaction(jopo, id, .Item("PaymentID"), .Item("PaymentDate"), UtilModule.GetDouble(.Item("Amount") / Worth)) Then
+                        Call CleanupDT(dt)
                         Return False
                     End If
                 End With
@@ -359,10 +360,10 @@ trap:
         'All the rest of transactions have gone through UI object where it is already determined if it's + or -
         If vdiff > 0 Then
             AccID = Acc_IAG
-            If Acc_IAG = 0 Then AccID = Acc_IAG
+            If Acc_IAG = 0 Then AccID = Acc_IAL
         Else
             AccID = Acc_IAL
-            If Acc_IAL = 0 Then AccID = Acc_IAL
+            If Acc_IAL = 0 Then AccID = Acc_IAG
         End If
 
         'This form of write transaction will record adjust amount in the first account between
@@ -396,6 +397,7 @@ trap:
         ' The stock update, the adjustment row and both ledger lines are sent as one batch.
         If ApplySQL <> "" Then
             If MySQLExecute(ApplySQL, False, "Inventory adjustment", False) = -1 Then
+                Call CleanupDT(PDt) : Call CleanupMyRS(PartRS)
                 Return False
             End If
         End If
@@ -447,7 +449,10 @@ trap:
         Call AddToBatchSQL("DELETE FROM Adjustments WHERE AdjustmentID = " & adjid, ApplySQL, False, False)
 
         If ApplySQL <> "" Then
-            If MySQLExecute(ApplySQL, False, "Undo inventory adjustment", False) = -1 Then Return False
+            If MySQLExecute(ApplySQL, False, "Undo inventory adjustment", False) = -1 Then
+                Call CleanupDT(dt) : Call CleanupDT(ADt) : Call CleanupDT(PDt)
+                Return False
+            End If
         End If
 
         Call CleanupDT(dt) : Call CleanupDT(ADt) : Call CleanupDT(PDt)
