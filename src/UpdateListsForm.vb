@@ -16,7 +16,7 @@ Public Class UpdateListsForm
         ' Enables / disables buttons on form while an operation is running so user doesn't click something and cause a problem.
 
         Dim i As Control
-        For Each i In Controls
+        For Each i In ProcessBut.Parent.Controls
             If TypeOf i Is Button Then i.Enabled = Not Busy
         Next
 
