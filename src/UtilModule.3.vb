@@ -31,7 +31,7 @@ Partial Module UtilModule
 				startidx = endidx + 2
 			End If
 		Next
-		If startidx < Len(s) Then
+		If startidx <= Len(s) Then
 			endidx = Len(s) + 1
 			CapitaliseSentence(s, startidx, endidx, EveryWord, CheckRTF)
 		End If
@@ -81,7 +81,7 @@ Partial Module UtilModule
 
 		Next i
 
-		If word_beg < Len(sentence) Then
+		If word_beg <= Len(sentence) Then
 
 			' Skip leading spaces so the final word starts at a letter.
 			Do
@@ -492,13 +492,13 @@ Partial Module UtilModule
 				' TaxIncluded. Rate is a fraction, so with Price1 100 and Rate 0.15 not included,
 				' RateInc(1) becomes 100 + 15 = 115.
 				If GetBoolean(dt.Rows(i)("TaxIncluded")) Then
-					x.RateEx(1) -= CalcTaxAmt(x.RateEx(1), dt.Rows(i)("Rate"))
-					x.RateEx(2) -= CalcTaxAmt(x.RateEx(2), dt.Rows(i)("Rate"))
-					x.RateEx(3) -= CalcTaxAmt(x.RateEx(3), dt.Rows(i)("Rate"))
+					x.RateEx(1) -= CalcTaxAmt(x.RateEx(1), GetDecimal(dt.Rows(i)("Rate")))
+					x.RateEx(2) -= CalcTaxAmt(x.RateEx(2), GetDecimal(dt.Rows(i)("Rate")))
+					x.RateEx(3) -= CalcTaxAmt(x.RateEx(3), GetDecimal(dt.Rows(i)("Rate")))
 				Else
-					x.RateInc(1) += GetCurrency(x.RateInc(1) * dt.Rows(i)("Rate"))
-					x.RateInc(2) += GetCurrency(x.RateInc(2) * dt.Rows(i)("Rate"))
-					x.RateInc(3) += GetCurrency(x.RateInc(3) * dt.Rows(i)("Rate"))
+					x.RateInc(1) += GetCurrency(x.RateInc(1) * GetDecimal(dt.Rows(i)("Rate")))
+					x.RateInc(2) += GetCurrency(x.RateInc(2) * GetDecimal(dt.Rows(i)("Rate")))
+					x.RateInc(3) += GetCurrency(x.RateInc(3) * GetDecimal(dt.Rows(i)("Rate")))
 				End If
 				LabourRate.Add(x)
 			Next
