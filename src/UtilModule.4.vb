@@ -543,7 +543,7 @@ Partial Module UtilModule
         Dim F As Form = con.FindForm
         ' Pressing Enter in a date box sends the same "DateRangeChange" message that a calendar
         ' pick does.
-        SpecificFormMessage(CType(F, MyBaseFormClass).FormID, "DateRangeChange", 0)
+        If TypeOf F Is MyBaseFormClass Then SpecificFormMessage(CType(F, MyBaseFormClass).FormID, "DateRangeChange", 0)
     End Sub
 
     Public Sub DateButClick(ByVal sender As Object, ByVal e As System.EventArgs)
