@@ -71,7 +71,7 @@ Partial Module UtilModule
                 StartDate.Text = CDate(Format(D, "dd/MMMM") & "/" & Format(D2, "yyyy")).ToString("dd/MM/yy")
                 EndDate.Text = Now.ToString("dd/MM/yy")
             Case "Last week"
-                StartDate.Text = DateAdd("d", -Weekday(Now, FirstDayOfWeek.Monday) - 7, Now).ToString("dd/MM/yy")
+                StartDate.Text = DateAdd("d", 1 - Weekday(Now, FirstDayOfWeek.Monday) - 7, Now).ToString("dd/MM/yy")
                 EndDate.Text = DateAdd("d", -Weekday(Now, FirstDayOfWeek.Monday), Now).ToString("dd/MM/yy")
             Case "Last month"
                 StartDate.Text = DateAdd("m", -1, CDate(Format(Now, "MMMM yyyy"))).ToString("dd/MM/yy")
