@@ -220,10 +220,9 @@ Partial Module UtilModule
                                     id = GetInteger(G.Cells(r2, BaseColumn).Value)
                                     If id = RR("Trans") Then
                                         G.Cells(r2, MemoColumn).Value = Flatten(RR("Mem"))
-                                        ' Each result row fills only the first visible placeholder
-                                        ' with that ID. A filled cell no longer reads "...", so it
+                                        ' Each result row fills every visible placeholder with
+                                        ' that ID. A filled cell no longer reads "...", so it
                                         ' is not matched again.
-                                        Exit For
                                     End If
                                 End If
                             End If
@@ -512,7 +511,7 @@ Partial Module UtilModule
 
         If SpaceBefore Then
             ' Remove any trailing CR/LF to prevent blank lines
-            If c.SelectionStart > 0 Then RemoveTrailingCRLF(c, c.SelectionStart - 1, 2)
+            If c.SelectionStart > 0 Then RemoveTrailingCRLF(c, c.SelectionStart, 2)
 
             ' See if we already have a space or fake space before this
             If c.SelectionStart > 0 Then
@@ -586,7 +585,7 @@ Partial Module UtilModule
         If cnt > 1 Then
             ' For "ab" CRLF with start = 4, the loop stops at i = 2 with cnt = 3. That removes 2
             ' characters starting at 0-based index 2.
-            c.SelectionStart = i + 1
+            c.SelectionStart = i
             c.SelectionLength = cnt - 1
             c.SelectedText = ""
         End If
