@@ -337,8 +337,7 @@ Partial Public Class DiaryForm
     Public Sub TechGridRefresh()
 
         ' This Static flag keeps one refresh per form instance and drops calls that arrive while
-        ' one is running. If TechGridRefresh_ throws, the flag stays set and WaitOff is not
-        ' reached, so later calls return at once.
+        ' one is running.
         Static TechGridRefreshInProgress As Boolean = False
 
         If TechGridRefreshInProgress Then
@@ -349,14 +348,15 @@ Partial Public Class DiaryForm
         WaitOn()
 
         TechGrid.BeginUpdate()
+        Try
+            TechGridRefresh_()
+        Finally
+            TechGrid.EndUpdate()
 
-        TechGridRefresh_()
+            WaitOff()
 
-        TechGrid.EndUpdate()
-
-        WaitOff()
-
-        TechGridRefreshInProgress = False
+            TechGridRefreshInProgress = False
+        End Try
 
     End Sub
     Private Sub TechGridRefresh_()
@@ -533,15 +533,16 @@ Partial Public Class DiaryForm
 
         ClockGrid.BeginUpdate()
         ClockGrid2.BeginUpdate()
+        Try
+            ClockGridRefresh_()
+        Finally
+            ClockGrid.EndUpdate()
+            ClockGrid2.EndUpdate()
 
-        ClockGridRefresh_()
+            WaitOff()
 
-        ClockGrid.EndUpdate()
-        ClockGrid2.EndUpdate()
-
-        WaitOff()
-
-        ClockGridRefreshInProgress = False
+            ClockGridRefreshInProgress = False
+        End Try
 
         Exit Sub
 
