@@ -608,18 +608,21 @@ Partial Public Class DiaryForm
         DoingProcess = True
 
         WaitOn()
-        Me.TaskGrid.BeginUpdate()
+        Try
+            Me.TaskGrid.BeginUpdate()
 
-        ShowTasks()
+            ShowTasks()
 
-        Me.TaskGrid.EndUpdate()
+            Me.TaskGrid.EndUpdate()
 
-        Me.AppGrid.BeginUpdate()
-        ShowAppointments()
-        Me.AppGrid.EndUpdate()
-        WaitOff()
+            Me.AppGrid.BeginUpdate()
+            ShowAppointments()
+            Me.AppGrid.EndUpdate()
+        Finally
+            WaitOff()
 
-        DoingProcess = False
+            DoingProcess = False
+        End Try
     End Sub
 
     Private Sub ShowTasks()
