@@ -476,6 +476,23 @@ Public Class DiaryTests
     End Sub
 
     <Fact>
+    Public Sub NewAppointmentRepeatsWeekly()
+        Dim D = Diary()
+        Ui(Sub() MainOption("Local tasks"))
+        DoubleClickCell(D.AppGrid, 44 - 20, 3)                                    ' the 11am slot
+        Dim A = Opened(Of AppointmentForm)()
+        Ui(Sub()
+               A.TaskTitle.Text = "Weekly meeting 56"
+               A.EndTime.Text = "11:30AM"
+               A.RepeatCheck.Checked = True
+               A.RepeatCombo.SelectedIndex = 1                                    ' Weekly
+               A.OKBut.PerformClick()
+           End Sub)
+        Assert.Equal(2, CInt(Scalar("SELECT `Repeat` FROM Tasks WHERE ItemType = 2 AND TaskTitle = 'Weekly meeting 56'")))
+        Ui(Sub() MainOption("Jobs"))
+    End Sub
+
+    <Fact>
     Public Sub ToDoListTemplateIsMadeAndATaskTakesItsItems()
         Ui(Sub() MainOption("To-do lists"))
         Dim PL = Opened(Of PicklistForm)()
