@@ -152,6 +152,24 @@ Public Class LedgerTests2
     End Sub
 
     <Fact>
+    Public Sub BillPaymentsListFilteredByAnUnknownInvoiceShowsNoPayments()
+        Dim S = NewSupplier("Payee jobs56")
+        Execute("INSERT INTO Payments (SupplierID, AccountID, MediaTypeID, PaymentDate, PaymentAmount, Remainder, Record) VALUES (@p0, @p1, 1, @p2, 56, 56, 'INV56')", S, NewAccount("Bill pay bank jobs56", "Bank"), CInt(Date.Now.ToString("yyyyMMdd")))
+        Ui(Sub() MainOption("Bill payments"))
+        Dim L = Opened(Of BillPayListForm)()
+        Try
+            Assert.NotEmpty(GridTexts(L.BillGrid))
+            Ui(Sub()
+                   L.InvNo.Text = "NO-SUCH-INV56"
+                   L.RestrictInv.Checked = True
+               End Sub)
+            Assert.Empty(GridTexts(L.BillGrid))
+        Finally
+            Ui(Sub() L.Close())
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub BudgetingKeepsTypedFiguresImportsLastYearsAndReports()
         Dim Exp = NewAccount("Budget expense jobs28", "Expense")
         ' Last year's figure for February, waiting to be imported.
