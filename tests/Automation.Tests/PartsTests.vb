@@ -526,6 +526,19 @@ Public Class PartsTests
     End Sub
 
     <Fact>
+    Public Sub APartUsedInAClosedRebuildShowsThatUseAmongItsSales()
+        Dim PID = NewPart("RBUSE-J56")
+        Dim Today = GetMyDateFromDate(Date.Today)
+        Execute("INSERT INTO Jobs (JobType, OpenedDate, ClosedDate) VALUES ('Rebuild', @p0, @p0)", Today)
+        Dim Job = CInt(Scalar("SELECT MAX(JobID) FROM Jobs"))
+        Execute("INSERT INTO JobItems (JobID, PartID, Qty) VALUES (@p0, @p1, 1)", Job, PID)
+        Dim F = OpenPart(PID)
+        Ui(Sub() F.PartTab.SelectedTab = F.SalesTab)
+        Assert.Equal({Job & "|Rebuild"}, GridTexts(F.LastSalesGrid).Select(Function(t) t.Split("|"c)(0) & "|" & t.Split("|"c)(3)))
+        Ui(Sub() F.Close())
+    End Sub
+
+    <Fact>
     Public Sub AnAdjustmentFromThePartWindowChangesTheStockAndItsDeleteUndoesIt()
         Dim PID = NewPart("ADJ-J25", "Inventory", 5, 4D)
         Dim F = OpenPart(PID)
