@@ -230,7 +230,7 @@ Public Class PartsTests
                                  "ARB-J25,Bull Bar 25,G1,Bars 25,,EA,1,1,1,1,1,110,100,90,80,20,BC,,,,"},
             {"Suzuki parts import", "SZ-J25".PadRight(15) & "Oil Seal 25".PadRight(36) & "".PadRight(10) & "00001995" & "00002990"},
             {"TJM parts import", "ITEMNUMBER,Base Description,Part Group,Price Structure,Cost Price,Retail Price,Trade Price,Current Stock,Available Stock,Stock On Order,Stock On Pick,Minimum Stock,Maximum Stock,sbdesc,Barcode" & vbCrLf &
-                                 "TJM-J25,Snorkel 25,G,55,40,0,0,0,0,0,0,0,0,S,B"},
+                                 "TJM-J25,Snorkel 25,G,0,40,55,0,0,0,0,0,0,0,S,B"},
             {"Ironman import", "PRODUCT DESCRIPTION,PRODUCT CODE,RRP,UNIT QTY,DEALER PRICE,TRADE PRICE" & vbCrLf & "Shock 25,IM-J25,100,1,60,70"},
             {"Yokohama import", "Brand,Cat,YRC Part Code,Description 1,Description 2,,,,,,,,LSI,MSI,ESI,PCR,SUV,TBR,List Price,Cost Price" & vbCrLf &
                                 "YOKOHAMA,TYRES 25,A25,YK-J25,Tyre 25,,,,,,,,0,0,0,0,150,100,0,0"}}
@@ -254,6 +254,21 @@ Public Class PartsTests
         Assert.Equal("Tyre 25|Inventory|100.00|150.00|YOKOHAMA TYRES 25", Made("YK-J25"))
         Assert.Equal("Parts - TJM Parts", Scalar("SELECT FullAccount FROM Accounts JOIN Parts ON Parts.AccountID = Accounts.AccountID WHERE PartNumber = 'TJM-J25'"))
         Ui(Sub() U.Close())
+    End Sub
+
+    <Fact>
+    Public Sub TheSuzukiImportTakesTheGSTOutOfTheRetailPrice()
+        Dim Name = IO.Path.Combine(IO.Path.GetTempPath(), "jobs25-suzuki-gst.csv")
+        IO.File.WriteAllText(Name, "SZ-GST25".PadRight(15) & "Gasket 25".PadRight(36) & "".PadRight(10) & "00002000" & "00003300" & vbCrLf)
+        Dim U = Utility()
+        Answer(ChooseFile(Name))
+        Ui(Sub()
+               U.SpecialCombo.Text = "Suzuki parts import"
+               U.SpecialBut.PerformClick()
+           End Sub)
+        Assert.Equal("33.00|30.00", Scalar("SELECT CONCAT(Price1, '|', Price3) FROM Parts WHERE PartNumber = 'SZ-GST25'"))
+        Ui(Sub() U.Close())
+        IO.File.Delete(Name)
     End Sub
 
     <Fact>
