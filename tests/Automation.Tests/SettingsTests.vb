@@ -213,6 +213,36 @@ Public Class SettingsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ResetInTheInvoiceEmailTemplateLeavesTheEnhancedTemplateAsEdited()
+        Dim Template As String = Path.Combine(Ui(Function() AppDotPath()), "ee", "template.html")
+        Dim Before As String = File.ReadAllText(Template)
+        Try
+            Dim C = SiteSettings()
+            Press(C.EditEEBut)
+            Dim EE = Opened(Of EEEForm)()
+            Assert.True(EE IsNot Nothing, SeenText())
+            Ui(Sub()
+                   EE.EEBox.Text = "<p>Jobs21 enhanced</p>"
+                   EE.OKBut.PerformClick()
+               End Sub)
+            Press(C.CustomEmailsButton)
+            Dim B = Opened(Of EEEBaseForm)()
+            Ui(Sub() B.InvoicesBut.PerformClick())
+            Dim E = Opened(Of EEEForm)()
+            Answer(Click("Yes"))
+            Ui(Sub() E.ResetBut.PerformClick())
+            Assert.Equal("<p>Jobs21 enhanced</p>", File.ReadAllText(Template))
+            Ui(Sub()
+                   E.Close()
+                   B.Close()
+                   C.Close()
+               End Sub)
+        Finally
+            File.WriteAllText(Template, Before)
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Runs a routine that ends by restarting the program (ShutDown(True)) up to that point: its
     ''' re-entry guard keeps the test process from restarting.
