@@ -275,6 +275,27 @@ Public Class SalesTests
     End Sub
 
     <Fact>
+    Public Sub AStatementsCopyGoesToTheCCAddressWithoutTheClientsName()
+        Dim Name = "Copied27x" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim X = ClientOwing(Name)
+        Dim Copy = "books." & LCase(Name) & "@jobs27.example"
+        Execute("INSERT INTO EMS (EMType, LinkType, LinkID, EMNum, EMValue, CC) VALUES ('E', 'C', @p0, 2, @p1, 1)", X.Client, Copy)
+        Dim SiteMail = CStr(Scalar("SELECT Email FROM Control"))
+        SetSiteSettings("Email", "office@jobs27.example")
+        Try
+            Dim E = SelectiveStatements(X.Client)
+            Answer(Click("Yes"))
+            Ui(Sub() E.EmailBut.PerformClick())
+            Dim Mail = Found(StubFolder("mail"), Copy)
+            Assert.Single(Mail)
+            Dim Cc = Mail(0).Split({vbCrLf, vbLf}, StringSplitOptions.None).First(Function(l) l.StartsWith("Cc:", StringComparison.OrdinalIgnoreCase))
+            Assert.DoesNotContain(Name, Cc)
+        Finally
+            SetSiteSettings("Email", SiteMail)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AccountKeepingFeesAreChargedToTheirClients()
         ' The fee line takes tax code 1 (GST), whose account the user sets in Tax codes.
         Execute("UPDATE TaxCodes SET AccountID = @p0 WHERE TaxCodeID = 1 AND AccountID = 0", Acc_TPG)
