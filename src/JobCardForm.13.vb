@@ -32,6 +32,10 @@ Partial Public Class JobCardForm
             TheDiff = 2
             NewFont = New Font("Tahoma", 8)
         End If
+        If Cons(0).Font.Size = NewFont.Size AndAlso Cons(0).Font.Name = NewFont.Name Then
+            NewFont.Dispose()
+            NewFont = Cons(0).Font
+        End If
 
         For Each C1 In Cons
             If TypeOf C1 Is Button Then
