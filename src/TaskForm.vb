@@ -753,8 +753,8 @@ Public Class TaskForm
             sid = GetInteger(LinkID.Text)
             If ValidID(sid) Then
                 If MySQLQuickQuery("Select Email,Phone FROM Suppliers WHERE SupplierID = " & sid, FL, False) Then
-                    DefaultMobile = CStr(FL.Rows(0).Item("Phone"))
-                    DefaultEmail = CStr(FL.Rows(0).Item("Email"))
+                    DefaultMobile = FL.Rows(0).Item("Phone").ToString
+                    DefaultEmail = FL.Rows(0).Item("Email").ToString
                 End If
                 CleanupDT(FL)
                 Email.Items.Clear()
