@@ -142,6 +142,20 @@ Public Class JobCardTests2
     End Sub
 
     <Fact>
+    Public Sub EstimateIsConvertedWithAllItsTechNotes()
+        Dim E = EstimateWith("J24 Noted Estimate Co", NewService("J24CONVN", 60))
+        Ui(Sub() E.SaveBut.PerformClick())
+        Dim EstID = Ui(Function() CInt(E.JobID.Text))
+        Add("Comments", "LinkType", "Job", "LinkID", EstID, "Comment", "Rattle at idle")
+        Add("Comments", "LinkType", "Job", "LinkID", EstID, "Comment", "Check the brakes too")
+        Answer(Click("Job card"))
+        Ui(Sub() E.ConvertBut.PerformClick())
+        Dim NewID = CInt(Scalar("SELECT Converted FROM Jobs WHERE JobID = @p0", EstID))
+        Done(Opened(Of BookingDetailsForm)())
+        Assert.Equal("Check the brakes too|Rattle at idle", CStr(Scalar("SELECT GROUP_CONCAT(Comment ORDER BY Comment SEPARATOR '|') FROM Comments WHERE LinkType = 'Job' AND LinkID = @p0", NewID)))
+    End Sub
+
+    <Fact>
     Public Sub PartsShortForAJobAreOrdered()
         Dim SupID = NewSupplier("J24 Order Supply")
         Dim PID = NewPart("J24-ORDER", Qty:=0, Cost:=8, Price:=35, Part:="J24-ORDER filter", Units:="")
