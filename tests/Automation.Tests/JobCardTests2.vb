@@ -176,6 +176,25 @@ Public Class JobCardTests2
         Assert.Equal(JID, CInt(Scalar("SELECT LinkJobID FROM POs WHERE SupplierID = @p0", SupID)))
     End Sub
 
+    <Fact>
+    Public Sub OrderedPartHeldByTwoOrdersListsBothOrders()
+        Dim SupID = NewSupplier("J24 Two Orders Supply")
+        Dim PID = NewPart("J24-TWOPO", Qty:=0, Cost:=8, Price:=35, Part:="J24-TWOPO filter", Units:="")
+        PurchasingTests.SaveNew("Create purchase order", SupID, "J24-TWOPO-1", PID)
+        Answer(Click("Yes"))    ' the part is already on order: go on
+        PurchasingTests.SaveNew("Create purchase order", SupID, "J24-TWOPO-2", PID)
+        Dim J = NewJobCard("Charge invoice", NewClient("J24 Two Orders Co", "FirstName", "Pat"))
+        PickIn(J.PartBut, PID)
+        Dim R = Ui(Function() J.JobGrid.Rows.Count - 1)
+        DoubleClickCell(J.JobGrid, R, Ui(Function() J.JobGrid.Cols("Order ").Index))
+        Dim L = Opened(Of SmallGridForm)()
+        Assert.True(L IsNot Nothing, SeenText())
+        Dim Shown = Ui(Function() Enumerable.Range(0, L.SelectGrid.Rows.Count).Select(Function(i) L.SelectGrid.CellValues(i, "Reference") & "|" & L.SelectGrid.CellValues(i, "Supplier")).OrderBy(Function(x) x).ToList())
+        Done(L)
+        Done(J)
+        Assert.Equal({"J24-TWOPO-1|J24 Two Orders Supply", "J24-TWOPO-2|J24 Two Orders Supply"}, Shown)
+    End Sub
+
     Friend Shared Function NewTech(First As String, Last As String) As Integer
         Execute("INSERT INTO Employees (EFirstName, ELastName, IsTech) VALUES (@p0, @p1, 1)", First, Last)
         Return CInt(Scalar("SELECT MAX(EmployeeID) FROM Employees WHERE ELastName = @p0", Last))
