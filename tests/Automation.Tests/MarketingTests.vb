@@ -66,6 +66,27 @@ Public Class MarketingTests
         Ui(Sub() R.Dispose())
     End Sub
 
+    <Fact>
+    Public Sub ExtractLeavingOutBookingsKeepsAClientWithNoVehicle()
+        Dim Booked = NewClient("Mkt30b Booked")
+        Add("Jobs", "JobType", "Booking", "ClientID", Booked, "VehicleID", NewVehicle(Booked, "MKT30B"))
+        Dim C = NewClient("Mkt30b", "FirstName", "Noa", "PostCode", "9302")
+        Ui(Sub() Application.OpenForms.OfType(Of ResultsForm).ToList().ForEach(Sub(x) x.Dispose()))
+        Ui(Sub() MainOption("Marketing"))
+        Dim M = Opened(Of MarketingForm)()
+        Ui(Sub()
+               M.ExBookingCheck.Checked = True
+               M.PostCodes.Text = "9302"
+               M.OKBut.PerformClick()
+           End Sub)
+        Dim R = Opened(Of ResultsForm)()
+        Assert.True(R IsNot Nothing, SeenText())
+        Dim L = Rows(R)
+        Ui(Sub() R.Dispose())
+        Assert.Equal(1, L.Count)
+        Assert.Equal(CStr(C), L(0)(0))
+    End Sub
+
     ''' <summary>An answer that ticks the confirmation box and clicks Yes.</summary>
     Private Shared Function Confirm() As Func(Of Form, Boolean)
         Return Function(F)
