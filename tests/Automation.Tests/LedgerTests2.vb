@@ -116,6 +116,68 @@ Public Class LedgerTests2
     End Sub
 
     <Fact>
+    Public Sub ReconciliationsListRestrictedToAnAccountShowsOnlyThatAccountsReconciliations()
+        Dim Today = CInt(Date.Now.ToString("yyyyMMdd"))
+        Dim Banks As New List(Of Integer)
+        Dim RIDs As New List(Of Integer)
+        For Each Ref In {"RR28a", "RR28b"}
+            Banks.Add(NewAccount("Restricted bank " & Ref, "Bank"))
+            Execute("INSERT INTO Reconciles (AccountID, ReconcileDate, StatementNo, OBal, CBal) VALUES (@p0, @p1, @p2, 0, 10)", Banks.Last, Today, Ref)
+            RIDs.Add(CInt(Scalar("SELECT ReconcileID FROM Reconciles WHERE StatementNo = @p0", Ref)))
+        Next
+
+        Ui(Sub() MainOption("Reconciliations"))
+        Dim L = Opened(Of ReconcileListForm)()
+        PickIn(L.SelectAccountBut, Banks(0))
+        Ui(Sub() L.RestrictAccount.Checked = True)
+        Pump(1200)
+        Dim Rows = GridTexts(L.RecGrid)
+        Assert.Contains(Rows, Function(x) x.StartsWith(RIDs(0) & "|"))
+        Assert.DoesNotContain(Rows, Function(x) x.StartsWith(RIDs(1) & "|"))
+    End Sub
+
+    <Fact>
+    Public Sub HeldReconciliationKeepsItsTicksWhenTheUserDeclinesTheAdjustment()
+        Dim Bank = NewAccount("Held bank jobs28", "Bank")
+        Dim Other = NewAccount("Held other jobs28", "Bank")
+        Execute("INSERT INTO Payments (FromAccountID, AccountID, PaymentDate, PaymentAmount, Record) VALUES (@p0, @p1, @p2, 80, 'HELD28')", Other, Bank, CInt(Date.Now.ToString("yyyyMMdd")))
+        Dim PID = CInt(Scalar("SELECT PaymentID FROM Payments WHERE Record = 'HELD28'"))
+        Assert.True(Ui(Function() TransactionTransfer(PID)))
+
+        ' The transfer is ticked and the reconciliation put on hold.
+        Ui(Sub() MainOption("Reconcile"))
+        Pick(Bank)
+        Dim F = Opened(Of ReconcileForm)()
+        ClickCell(F.TransGrid, 0, Ui(Function() F.TransGrid.Cols.Count - 1))
+        Ui(Sub()
+               F.OnHold.Checked = True
+               F.OKBut.PerformClick()
+           End Sub)
+        Dim RID = CInt(Scalar("SELECT ReconcileID FROM Reconciles WHERE AccountID = @p0", Bank))
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM ReconcileItems WHERE ReconcileID = @p0", RID)))
+
+        ' Reopened to finish it, the closing balance does not match and the user declines the adjustment.
+        Ui(Sub() MainOption("Reconciliations"))
+        Dim L = Opened(Of ReconcileListForm)()
+        Ui(Sub()
+               L.RecGrid.SetCurRow(GridTexts(L.RecGrid).FindIndex(Function(x) x.StartsWith(RID & "|")))
+               L.EditBut.PerformClick()
+           End Sub)
+        Dim F2 = Opened(Of ReconcileForm)()
+        Assert.Equal(1, GridTexts(F2.TransGrid).Where(Function(r) r.EndsWith("|True")).Count())
+        Dim n = Seen.Count
+        Answer(Click("No"))
+        Ui(Sub()
+               F2.OnHold.Checked = False
+               F2.CBal.Text = "50.00"
+               F2.UpdateBal()
+               F2.OKBut.PerformClick()
+           End Sub)
+        Assert.Contains(Seen.Skip(n), Function(s) s.Contains("Do you want to automatically adjust this account?"))
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM ReconcileItems WHERE ReconcileID = @p0", RID)))
+    End Sub
+
+    <Fact>
     Public Sub BillPaymentsListExportsTheTickedPaymentsToABankFileAndPrints()
         Dim S = NewSupplier("Payee jobs28", "BankBSB", "062-000", "BankAccountNumber", "12345678", "BankAccountName", "PAYEE JOBS28")
         Dim Bank = NewAccount("Bill pay bank jobs28", "Bank")
