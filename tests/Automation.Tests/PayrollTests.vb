@@ -66,6 +66,24 @@ Public Class PayrollTests
     End Sub
 
     <Fact>
+    Public Sub PayWhosePeriodEnclosesASavedPayIsQueriedAsAnOverlap()
+        Dim EID = NewEmployee("Enclosure", 38, 30D)
+        Dim P = NewPay(EID, "08/07/24")
+        Ui(Sub() P.OKBut.PerformClick())
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM Payments WHERE EmployeeID = @p0", EID)))
+        ' Three weeks from the week before: the saved week lies wholly within them.
+        Dim P2 = NewPay(EID, "01/07/24")
+        Dim n = Seen.Count
+        Answer(Click("No"))
+        Ui(Sub()
+               P2.PToDate.Text = "21/07/24"
+               P2.OKBut.PerformClick()
+           End Sub)
+        Assert.Contains(Seen.Skip(n), Function(s) s.Contains("overlaps another existing payroll period: 08/07/24 - 14/07/24"))
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM Payments WHERE EmployeeID = @p0", EID)))
+    End Sub
+
+    <Fact>
     Public Sub PayslipIsPrintedAndEmailedAsPDF()
         Dim Addr = "slip." & Guid.NewGuid.ToString("N").Substring(0, 8) & ".jobs29@example.com"
         Dim EID = NewEmployee("Slipper", 20, 25D, Addr)
