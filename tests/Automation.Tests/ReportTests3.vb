@@ -767,6 +767,12 @@ Public Class ReportTests3
         Assert.Equal(11D, CDec(Row(ReportShows("Other items list", "101_OtherList", "Other34"), "Description", "Other34")("Cost")))
     End Sub
 
+    <Fact>
+    Public Sub OtherItemsListShowsAnItemWithoutATaxCodeAtItsCost()
+        Add("Parts", "Part", "Untaxed34", "PartType", "Other", "Cost", 10)
+        Assert.Equal(10D, CDec(Row(ReportShows("Other items list", "101_OtherList", "Untaxed34"), "Description", "Untaxed34")("Cost")))
+    End Sub
+
     ' ----- Other -----
 
     <Fact>
