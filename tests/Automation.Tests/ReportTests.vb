@@ -362,6 +362,24 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub InventoryValuationOnAPastDateShowsTheStockOfADeletedPartAsUnknown()
+        Dim P = NewPart("Gone33", "Inventory", 0, 10D)
+        Assert.True(Ui(Function() TransactionInvAdjust(P, 2, 20D, "Stk33", "found")), SeenText())
+        Ui(Sub() MainOption("Parts"))
+        Dim PL = Opened(Of PicklistForm)()
+        Answer(Click("Yes"))
+        Ui(Sub()
+               PL.HighlightRecord(P, False)
+               PL.DeleteBut.PerformClick()
+               PL.Close()
+           End Sub)
+        ReportShows("Inventory valuation", "12_InventoryValuation", "Unknown", Sub(RO)
+                                                                                 RO.CHHistorical.Checked = True
+                                                                                 RO.HistoricalDate.Text = Now.ToString("dd/MM/yy")
+                                                                             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub InventoryStockStatusShowsEachPartsStock()
         Data()
         Dim R = ReportShows("Inventory stock status", "13_StockStatus", "Filter33").Rows.Cast(Of DataRow).First(Function(x) CStr(x("Description")) = "Filter33")
