@@ -336,6 +336,35 @@ Public Class PartsTests
     End Sub
 
     <Fact>
+    Public Sub AStockTakeCountTypedInWordsIsNotTaken()
+        Execute("INSERT INTO Locations (Location) VALUES ('Typed shelf 25')")
+        Dim Loc = CInt(Scalar("SELECT MAX(LocationID) FROM Locations"))
+        Dim PID = NewPart("ST-T25", "Inventory", 5, 2D)
+        Execute("UPDATE Parts SET LocationID = @p0 WHERE PartID = @p1", Loc, PID)
+        Ui(Sub() MainOption("Stock take"))
+        Dim L = Opened(Of StockTakeForm)()
+        Ui(Sub() L.NewBut.PerformClick())
+        Dim N = Opened(Of NewStockTakeForm)()
+        Ui(Sub()
+               N.InventoryCheck.Checked = True
+               N.NoCatCheck.Checked = False
+               N.LocCatOpt2.Checked = True
+           End Sub)
+        PickIn(N.OKBut, Loc)
+        Dim F = Opened(Of StockTakeDetailsForm)()
+        TypeInCell(F.STGrid, 0, 7, "5")
+        TypeInCell(F.STGrid, 0, 7, "five")
+        Answer(Click("Yes"))
+        Ui(Sub() F.UpdateBut.PerformClick())
+        Assert.Contains("Your Inventory has been updated successfully.", Seen.Last())
+        Assert.Equal(5.0, CDbl(Scalar("SELECT Quantity FROM Parts WHERE PartID = @p0", PID)))
+        Ui(Sub()
+               F.Close()
+               L.Close()
+           End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ANewSubCategoryWithAMarkupPricesItsParts()
         Execute("INSERT INTO Categories (Category, FullCategory, AppliesTo) VALUES ('Engine 25', 'Engine 25', 'Parts')")
         Dim Parent = CInt(Scalar("SELECT MAX(CategoryID) FROM Categories"))
