@@ -150,6 +150,18 @@ Public Class JobCardTests
     End Sub
 
     <Fact>
+    Public Sub TwoFaultsPickedTogetherGoOnTheJobWhenTheFirstEndsInALineBreak()
+        Dim F1 = NewTextItem("F", "J56 a squeal", "Squeal from the front brakes" & vbCrLf)
+        Dim F2 = NewTextItem("F", "J56 b pull", "Pulls to the left")
+        Dim J = NewJobCard("Charge invoice", NewClient("J56 Squeal Co", "FirstName", "Pat"))
+        Dim N = Seen.Count
+        PickIn(J.FaultsBut, F1, F2)
+        Assert.Empty(Seen.Skip(N))
+        Assert.Equal("Squeal from the front brakes Pulls to the left", Ui(Function() J.Faults.Text))
+        Done(J)
+    End Sub
+
+    <Fact>
     Public Sub BuyInIsBilledToTheJob()
         Dim SupID = NewSupplier("J24 Parts Supply")
         Dim PID = NewPart("J24-BUY", "Buy-In", Cost:=250, Price:=400, Part:="J24 windscreen", Units:="")
