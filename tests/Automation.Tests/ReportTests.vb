@@ -109,6 +109,13 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub LastWeekRunsFromMondayToSunday()
+        Dim Monday = Date.Today.AddDays(-((Date.Today.DayOfWeek + 6) Mod 7) - 7)
+        Dim V = RunReport("Receipts report", Sub(RO) RO.DateCombo.Text = "Last week")
+        Assert.Contains("For the period " & Monday.ToString("dd/MM/yy") & " to " & Monday.AddDays(6).ToString("dd/MM/yy") & ".", V)
+    End Sub
+
+    <Fact>
     Public Sub ClientActivityReportWithoutAClientSaysSo()
         Dim N = Seen.Count
         Assert.Null(RunReport("Client activity report"))
