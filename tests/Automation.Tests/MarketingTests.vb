@@ -292,6 +292,29 @@ Public Class MarketingTests
     End Sub
 
     <Fact>
+    Public Sub BookingExtractExportsTheBookingDateAsADate()
+        Dim C = Add("Clients", "FirstName", "Mia", "ClientCompany", "Mkt56b", "FullClientCompany", "Mkt56b Mia", "PostCode", "9356")
+        Add("Jobs", "ClientID", C, "VehicleID", NewVehicle(C, "MKT56B"), "JobType", "Booking", "StartDate", 20310620, "EndDate", 20310620, "OpenedDate", 20310620)
+        Ui(Sub() Application.OpenForms.OfType(Of ResultsForm).ToList().ForEach(Sub(x) x.Dispose()))
+        Ui(Sub() MainOption("Marketing"))
+        Dim M = Opened(Of MarketingForm)()
+        Answer(Range("01/06/31", "30/06/31"))
+        Ui(Sub() M.BChoose.PerformClick())
+        Ui(Sub()
+               M.BCheck.Checked = True
+               M.PostCodes.Text = "9356"
+               M.OKBut.PerformClick()
+           End Sub)
+        Dim R = Opened(Of ResultsForm)()
+        Ui(Sub() R.ExportBut.PerformClick())
+        Ui(Sub() Opened(Of TextExportForm)().OKBut.PerformClick())
+        Dim Lines = IO.File.ReadAllLines(IO.Path.Combine(Application.StartupPath, "Letters", "Extract.txt"))
+        Dim Head = Lines(0).Split(vbTab(0)).ToList()
+        Assert.Equal("20/06/31", Lines(1).Split(vbTab(0))(Head.IndexOf("Next Service Due Date")))
+        Ui(Sub() R.Dispose())
+    End Sub
+
+    <Fact>
     Public Sub ResultsRowOpensItsClientVehicleBookingNoteAndTask()
         Dim C = ClientDue("Mkt30h", "9308", "", "")
         Dim R = Extract("9308")
