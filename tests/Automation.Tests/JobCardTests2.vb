@@ -142,6 +142,20 @@ Public Class JobCardTests2
     End Sub
 
     <Fact>
+    Public Sub EstimateIsConvertedWithAllItsTechNotes()
+        Dim E = EstimateWith("J24 Noted Estimate Co", NewService("J24CONVN", 60))
+        Ui(Sub() E.SaveBut.PerformClick())
+        Dim EstID = Ui(Function() CInt(E.JobID.Text))
+        Add("Comments", "LinkType", "Job", "LinkID", EstID, "Comment", "Rattle at idle")
+        Add("Comments", "LinkType", "Job", "LinkID", EstID, "Comment", "Check the brakes too")
+        Answer(Click("Job card"))
+        Ui(Sub() E.ConvertBut.PerformClick())
+        Dim NewID = CInt(Scalar("SELECT Converted FROM Jobs WHERE JobID = @p0", EstID))
+        Done(Opened(Of BookingDetailsForm)())
+        Assert.Equal("Check the brakes too|Rattle at idle", CStr(Scalar("SELECT GROUP_CONCAT(Comment ORDER BY Comment SEPARATOR '|') FROM Comments WHERE LinkType = 'Job' AND LinkID = @p0", NewID)))
+    End Sub
+
+    <Fact>
     Public Sub PartsShortForAJobAreOrdered()
         Dim SupID = NewSupplier("J24 Order Supply")
         Dim PID = NewPart("J24-ORDER", Qty:=0, Cost:=8, Price:=35, Part:="J24-ORDER filter", Units:="")
@@ -160,6 +174,25 @@ Public Class JobCardTests2
         Assert.Equal("P|1", CStr(Scalar("SELECT CONCAT_WS('|', POType, Qty) FROM POs INNER JOIN POItems ON POs.POID = POItems.POID WHERE SupplierID = @p0 AND PartID = @p1", SupID, PID)))
         Assert.Equal(1.0, CDbl(Scalar("SELECT OnOrder FROM Parts WHERE PartID = @p0", PID)))
         Assert.Equal(JID, CInt(Scalar("SELECT LinkJobID FROM POs WHERE SupplierID = @p0", SupID)))
+    End Sub
+
+    <Fact>
+    Public Sub OrderedPartHeldByTwoOrdersListsBothOrders()
+        Dim SupID = NewSupplier("J24 Two Orders Supply")
+        Dim PID = NewPart("J24-TWOPO", Qty:=0, Cost:=8, Price:=35, Part:="J24-TWOPO filter", Units:="")
+        PurchasingTests.SaveNew("Create purchase order", SupID, "J24-TWOPO-1", PID)
+        Answer(Click("Yes"))    ' the part is already on order: go on
+        PurchasingTests.SaveNew("Create purchase order", SupID, "J24-TWOPO-2", PID)
+        Dim J = NewJobCard("Charge invoice", NewClient("J24 Two Orders Co", "FirstName", "Pat"))
+        PickIn(J.PartBut, PID)
+        Dim R = Ui(Function() J.JobGrid.Rows.Count - 1)
+        DoubleClickCell(J.JobGrid, R, Ui(Function() J.JobGrid.Cols("Order ").Index))
+        Dim L = Opened(Of SmallGridForm)()
+        Assert.True(L IsNot Nothing, SeenText())
+        Dim Shown = Ui(Function() Enumerable.Range(0, L.SelectGrid.Rows.Count).Select(Function(i) L.SelectGrid.CellValues(i, "Reference") & "|" & L.SelectGrid.CellValues(i, "Supplier")).OrderBy(Function(x) x).ToList())
+        Done(L)
+        Done(J)
+        Assert.Equal({"J24-TWOPO-1|J24 Two Orders Supply", "J24-TWOPO-2|J24 Two Orders Supply"}, Shown)
     End Sub
 
     Friend Shared Function NewTech(First As String, Last As String) As Integer

@@ -66,6 +66,27 @@ Public Class MarketingTests
         Ui(Sub() R.Dispose())
     End Sub
 
+    <Fact>
+    Public Sub ExtractLeavingOutBookingsKeepsAClientWithNoVehicle()
+        Dim Booked = NewClient("Mkt30b Booked")
+        Add("Jobs", "JobType", "Booking", "ClientID", Booked, "VehicleID", NewVehicle(Booked, "MKT30B"))
+        Dim C = NewClient("Mkt30b", "FirstName", "Noa", "PostCode", "9302")
+        Ui(Sub() Application.OpenForms.OfType(Of ResultsForm).ToList().ForEach(Sub(x) x.Dispose()))
+        Ui(Sub() MainOption("Marketing"))
+        Dim M = Opened(Of MarketingForm)()
+        Ui(Sub()
+               M.ExBookingCheck.Checked = True
+               M.PostCodes.Text = "9302"
+               M.OKBut.PerformClick()
+           End Sub)
+        Dim R = Opened(Of ResultsForm)()
+        Assert.True(R IsNot Nothing, SeenText())
+        Dim L = Rows(R)
+        Ui(Sub() R.Dispose())
+        Assert.Equal(1, L.Count)
+        Assert.Equal(CStr(C), L(0)(0))
+    End Sub
+
     ''' <summary>An answer that ticks the confirmation box and clicks Yes.</summary>
     Private Shared Function Confirm() As Func(Of Form, Boolean)
         Return Function(F)
@@ -267,6 +288,29 @@ Public Class MarketingTests
         Assert.Equal("MKT30G", Line(Head.IndexOf("Registration")))
         Assert.Equal("Mkt30g service", Line(Head.IndexOf("Next Service Due")))
         Assert.Equal("15/06/31", Line(Head.IndexOf("Next Service Due Date")))
+        Ui(Sub() R.Dispose())
+    End Sub
+
+    <Fact>
+    Public Sub BookingExtractExportsTheBookingDateAsADate()
+        Dim C = Add("Clients", "FirstName", "Mia", "ClientCompany", "Mkt56b", "FullClientCompany", "Mkt56b Mia", "PostCode", "9356")
+        Add("Jobs", "ClientID", C, "VehicleID", NewVehicle(C, "MKT56B"), "JobType", "Booking", "StartDate", 20310620, "EndDate", 20310620, "OpenedDate", 20310620)
+        Ui(Sub() Application.OpenForms.OfType(Of ResultsForm).ToList().ForEach(Sub(x) x.Dispose()))
+        Ui(Sub() MainOption("Marketing"))
+        Dim M = Opened(Of MarketingForm)()
+        Answer(Range("01/06/31", "30/06/31"))
+        Ui(Sub() M.BChoose.PerformClick())
+        Ui(Sub()
+               M.BCheck.Checked = True
+               M.PostCodes.Text = "9356"
+               M.OKBut.PerformClick()
+           End Sub)
+        Dim R = Opened(Of ResultsForm)()
+        Ui(Sub() R.ExportBut.PerformClick())
+        Ui(Sub() Opened(Of TextExportForm)().OKBut.PerformClick())
+        Dim Lines = IO.File.ReadAllLines(IO.Path.Combine(Application.StartupPath, "Letters", "Extract.txt"))
+        Dim Head = Lines(0).Split(vbTab(0)).ToList()
+        Assert.Equal("20/06/31", Lines(1).Split(vbTab(0))(Head.IndexOf("Next Service Due Date")))
         Ui(Sub() R.Dispose())
     End Sub
 

@@ -109,6 +109,13 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub LastWeekRunsFromMondayToSunday()
+        Dim Monday = Date.Today.AddDays(-((Date.Today.DayOfWeek + 6) Mod 7) - 7)
+        Dim V = RunReport("Receipts report", Sub(RO) RO.DateCombo.Text = "Last week")
+        Assert.Contains("For the period " & Monday.ToString("dd/MM/yy") & " to " & Monday.AddDays(6).ToString("dd/MM/yy") & ".", V)
+    End Sub
+
+    <Fact>
     Public Sub ClientActivityReportWithoutAClientSaysSo()
         Dim N = Seen.Count
         Assert.Null(RunReport("Client activity report"))
@@ -359,6 +366,24 @@ Public Class ReportTests
                                                                                              End Sub)
         ' Bought 4, sold 2 by the end of March 2025.
         Assert.Equal(2.0, CDbl(Then_.Rows.Cast(Of DataRow).First(Function(x) CStr(x("Description")) = "Filter33")("OnHand")))
+    End Sub
+
+    <Fact>
+    Public Sub InventoryValuationOnAPastDateShowsTheStockOfADeletedPartAsUnknown()
+        Dim P = NewPart("Gone33", "Inventory", 0, 10D)
+        Assert.True(Ui(Function() TransactionInvAdjust(P, 2, 20D, "Stk33", "found")), SeenText())
+        Ui(Sub() MainOption("Parts"))
+        Dim PL = Opened(Of PicklistForm)()
+        Answer(Click("Yes"))
+        Ui(Sub()
+               PL.HighlightRecord(P, False)
+               PL.DeleteBut.PerformClick()
+               PL.Close()
+           End Sub)
+        ReportShows("Inventory valuation", "12_InventoryValuation", "Unknown", Sub(RO)
+                                                                                 RO.CHHistorical.Checked = True
+                                                                                 RO.HistoricalDate.Text = Now.ToString("dd/MM/yy")
+                                                                             End Sub)
     End Sub
 
     <Fact>
