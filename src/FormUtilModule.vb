@@ -26,13 +26,13 @@ Partial Module FormUtilModule
     End Function
 
     Public Function GetFormControlRef(F As Form, CName As String) As Control
-        Dim cefgrList() As Control
+        Dim Found() As Control
         ' Searching all children also finds controls inside panels and tabs. If several controls
         ' share the name, only the first match is used.
-        cefgrList = (DirectCast(F, Control)).Controls.Find(CName, True)
+        Found = (DirectCast(F, Control)).Controls.Find(CName, True)
 
-        If cefgrList.Length > 0 Then
-            Return cefgrList(0)
+        If Found.Length > 0 Then
+            Return Found(0)
         Else
             Return Nothing
         End If
@@ -127,8 +127,8 @@ Partial Module FormUtilModule
                 If mode = PickMode.PM_EmployeeComments Then mode = PickMode.PM_Employees
 
                 GetModeInfo(mode, T, Fld, sTitle, display, "FinishForm: " & F.Name)
-                Dim cefgrList As List(Of Control) = GetAllFormControls(F)
-                For Each c As Control In cefgrList
+                Dim FormControls As List(Of Control) = GetAllFormControls(F)
+                For Each c As Control In FormControls
                     ' If several controls carry the ID field name, the last one found wins.
                     If c.Name = Fld Then
                         IDValue = GetInteger(c.Text)
@@ -282,14 +282,14 @@ Partial Module FormUtilModule
         If mode = PickMode.PM_EmployeeComments Then mode = PickMode.PM_Employees
 
         GetModeInfo(mode, tablename, idFld, sTitle, display, "UpdateForm: " & F.Name)
-        Dim cefgrList As List(Of Control) = GetAllFormControls(F)
+        Dim FormControls As List(Of Control) = GetAllFormControls(F)
 
         'check for System record
         If Not AllowSystemUpdate Then 'If we are not allowed to amend system records then check this is ok
             ' A checked CheckBox named "System" blocks the save unless AllowSystemUpdate is True.
-            For Each cefgr As Control In cefgrList
-                If cefgr.Name = "System" And TypeOf cefgr Is CheckBox Then
-                    If CType(cefgr, CheckBox).Checked Then
+            For Each C As Control In FormControls
+                If C.Name = "System" And TypeOf C Is CheckBox Then
+                    If CType(C, CheckBox).Checked Then
                         WaitOff()
                         MyMsgBox("This record is a system record. It cannot be changed.", "Automation", False, "")
                         Return False
@@ -299,18 +299,18 @@ Partial Module FormUtilModule
         End If
 
         'now check entries are all valid and find ID for later
-        For Each cefgr As Control In cefgrList
+        For Each C As Control In FormControls
             ' The first invalid control aborts the save before any database work starts.
-            If Not ValidityCheck(cefgr) Then
+            If Not ValidityCheck(C) Then
                 WaitOff()
                 Return False
             End If
 
             ' The record ID control must be named after the ID field and tagged "AutoField".
             ' Without it the save stops.
-            If cefgr.Name = idFld AndAlso GetControlTagString(cefgr) = "AutoField" Then
-                ID = GetInteger(cefgr.Text)
-                ctrlForID = cefgr
+            If C.Name = idFld AndAlso GetControlTagString(C) = "AutoField" Then
+                ID = GetInteger(C.Text)
+                ctrlForID = C
             End If
         Next
         If ctrlForID Is Nothing Then
@@ -345,10 +345,10 @@ Partial Module FormUtilModule
         End If
 
         'ready to store data...goes in direct from the form
-        For Each cefgr As Control In cefgrList
+        For Each C As Control In FormControls
             ' Every control is offered to UpdateFromControl. The mode-specific columns below are
             ' set afterwards, so they override any control bound to the same column.
-            UpdateFromControl(cefgr, r)
+            UpdateFromControl(C, r)
         Next
 
         'now check for additional fields and update them
@@ -392,17 +392,17 @@ Partial Module FormUtilModule
 
     Public Sub DoSpecials(F As Form) 'Do the autofill options
         Dim OtherTables As New List(Of OtherTableType)
-        Dim cefgrList As List(Of Control) = GetAllFormControls(F)
+        Dim FormControls As List(Of Control) = GetAllFormControls(F)
 
-        For Each cefgr As Control In cefgrList 'First find all <ID> fields
+        For Each C As Control In FormControls 'First find all <ID> fields
             ' For example, a control named "ClientID" gives the table name "Client".
-            If cefgr.Name Like "*ID" And (TypeOf cefgr Is TextBox Or TypeOf cefgr Is RichTextBox) Then
-                OtherTables.Add(New OtherTableType With {.Tablename = Left(cefgr.Name, Len(cefgr.Name) - 2), .IDValue = GetInteger(cefgr.Text), .Wanted = False, .DT = Nothing})
+            If C.Name Like "*ID" And (TypeOf C Is TextBox Or TypeOf C Is RichTextBox) Then
+                OtherTables.Add(New OtherTableType With {.Tablename = Left(C.Name, Len(C.Name) - 2), .IDValue = GetInteger(C.Text), .Wanted = False, .DT = Nothing})
             End If
         Next
 
-        For Each cefgr As Control In cefgrList 'Now populate each *_ control
-            Dim assString As String = GetControlTagString(cefgr)
+        For Each C As Control In FormControls 'Now populate each *_ control
+            Dim assString As String = GetControlTagString(C)
             If assString <> "" Then
                 Dim assTable As String = GetSpecialPart(assString)
                 If assTable <> "" Then
@@ -422,7 +422,7 @@ Partial Module FormUtilModule
                                 ' With no valid ID the control is blanked and DT stays Nothing, so
                                 ' every other control linked to that table is blanked too.
                                 If Not ValidID(OtherTables(i).IDValue) Then
-                                    BlankControl(cefgr)
+                                    BlankControl(C)
                                     Exit For
                                 End If
 
@@ -430,7 +430,7 @@ Partial Module FormUtilModule
                                 OtherTables(i).DT = MySQLGetDataTable(SQL, False)
                             End If
 
-                            PopulateControl(cefgr, OtherTables(i).DT, True)
+                            PopulateControl(C, OtherTables(i).DT, True)
                             Exit For
                         End If
                     Next
