@@ -421,21 +421,21 @@ Partial Module ReportModule
     ''' place.
     ''' </summary>
     Private Sub AddAgeAlloc(ByVal AAList As List(Of AgeAllocType), ByVal SupplierID As Integer, ByVal GoesTo As String, ByVal Amt As Decimal)
-        Dim aagoes As AgeAllocType
+        Dim NewAlloc As AgeAllocType
 
         If Amt = 0 Then Exit Sub
-        For aagoesidx As Integer = 0 To AAList.Count - 1
-            If AAList(aagoesidx).SupplierID = SupplierID And AAList(aagoesidx).GoesTo = GoesTo Then
-                AAList(aagoesidx).Amt += Amt
+        For idx As Integer = 0 To AAList.Count - 1
+            If AAList(idx).SupplierID = SupplierID And AAList(idx).GoesTo = GoesTo Then
+                AAList(idx).Amt += Amt
                 Exit Sub
             End If
         Next
 
-        aagoes = New AgeAllocType
-        aagoes.SupplierID = SupplierID
-        aagoes.GoesTo = GoesTo
-        aagoes.Amt = Amt
-        AAList.Add(aagoes)
+        NewAlloc = New AgeAllocType
+        NewAlloc.SupplierID = SupplierID
+        NewAlloc.GoesTo = GoesTo
+        NewAlloc.Amt = Amt
+        AAList.Add(NewAlloc)
     End Sub
 
     ''' <summary>
@@ -464,8 +464,8 @@ Partial Module ReportModule
     ''' found.
     ''' </summary>
     Private Function HaveBP(ByVal BPList As List(Of BPType), ByVal PaymentID As Integer) As Boolean
-        For bpyx As Integer = 0 To BPList.Count - 1
-            If BPList(bpyx).PaymentID = PaymentID Then Return True
+        For idx As Integer = 0 To BPList.Count - 1
+            If BPList(idx).PaymentID = PaymentID Then Return True
         Next
         Return False
     End Function
