@@ -45,14 +45,14 @@ Partial Module ReportModule
                 If MySQLQuickQuery("Select SupplierID,Sum(BBF) AS `Bal` FROM BBF WHERE SupplierID > 0 GROUP BY SupplierID", MyDT, False) Then
                     For i = 0 To MyDT.Rows.Count - 1
                         Dim CurrRow As DataRow = MyDT.Rows(i)
-                        Dim YourID As Integer = CurrRow("SupplierID")
+                        Dim SupplierID As Integer = CurrRow("SupplierID")
                         Dim Amt As Decimal = CurrRow("Bal")
                         ' Brought-forward balances carry no date, so the whole summed balance goes
                         ' into the oldest band.
                         Dim GoesTo As String = ">90"
 
                         If Amt <> 0 Then
-                            AddAgeAlloc(AgeAlloc, YourID, GoesTo, Amt)
+                            AddAgeAlloc(AgeAlloc, SupplierID, GoesTo, Amt)
                         End If
 
                     Next
