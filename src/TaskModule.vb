@@ -1016,7 +1016,7 @@ Module TaskModule
         End If
     End Sub
 
-    Private Ing As Boolean = False
+    Private Retrieving As Boolean = False
 
     ' --------------------------------------------------------------------------------
 
@@ -1028,24 +1028,24 @@ Module TaskModule
     End Sub
 
     Private Sub CheckOnlineInvoices(ForWho As String, TheSupplierID As Integer, DBEnabled As Boolean, MachineEnabled As Boolean, TheGLN As String, MaintainProfit As Boolean)
-        ' Ing stops a second retrieval from starting while one is running, including one triggered
+        ' Retrieving stops a second retrieval from starting while one is running, including one triggered
         ' from inside its own dialogs. It is only set once InitOp succeeds, so a refused start
         ' leaves it clear.
-        If Ing Then Exit Sub
+        If Retrieving Then Exit Sub
 
         If Not InitOp(ForWho & " invoice retrieval...", False, False) Then Exit Sub
-        Ing = True
+        Retrieving = True
 
         WaitOn()
         Try
-            ' Exceptions are reported here so that WaitOff, the Ing reset and EndOp always run.
+            ' Exceptions are reported here so that WaitOff, the Retrieving reset and EndOp always run.
             CheckOnlineInvoices_(ForWho, TheSupplierID, DBEnabled, MachineEnabled, TheGLN, MaintainProfit)
         Catch ex As Exception
             HandleException(ex, "while retrieving " & ForWho & " invoices")
         End Try
         WaitOff()
 
-        Ing = False
+        Retrieving = False
         EndOp()
     End Sub
 
@@ -2003,7 +2003,7 @@ Module TaskModule
                             Dim rtid As Integer
                             Dim subject As String
                             Dim body As String
-                            Dim gef As Integer
+                            Dim r As Integer
                             mid = 0
                             frid = 0
                             rtid = 0
@@ -2017,14 +2017,14 @@ Module TaskModule
                                 subject = args(3)
                                 body = args(4)
                                 If subject = "Parts Inquiry Reply" Then
-                                    For gef = 0 To ef.EnquiryGrid.Rows.Count - 1
-                                        If ef.EnquiryGrid.CellValues(gef, 0) = frid Then
+                                    For r = 0 To ef.EnquiryGrid.Rows.Count - 1
+                                        If ef.EnquiryGrid.CellValues(r, 0) = frid Then
                                             ' Column 0 is cleared so the same site is not counted
                                             ' twice. Each matched reply is acknowledged to the
                                             ' service.
-                                            ef.EnquiryGrid.CellValues(gef, 0) = 0
+                                            ef.EnquiryGrid.CellValues(r, 0) = 0
                                             sdis = sdis - 1
-                                            ef.EnquiryGrid.CellValues(gef, 4) = body
+                                            ef.EnquiryGrid.CellValues(r, 4) = body
                                             res = MyGetURL("https://www.vendor.example/client/msg_got.asp?MsgID=" & mid)
                                             Exit For
                                         End If
