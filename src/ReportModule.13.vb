@@ -129,7 +129,7 @@ Partial Module ReportModule
         Dim RepDT0 As DataTable
         Dim NewRow As DataRow
         Dim dt0 As DataTable
-        Dim DegASSIgn As String
+        Dim HiddenClause As String
 
         ' The lookups and span start begin at 0 and only take real values once the first matching
         ' row is read.
@@ -161,14 +161,14 @@ Partial Module ReportModule
         RepDT0 = GetReportDataTable("97_TechWorksheet")
 
         NewRow = Nothing
-        DegASSIgn = ""
+        HiddenClause = ""
         If Not HaveReportCriteria("TechsHidden") Then
-            DegASSIgn = " AND Employees.Hidden = False"
+            HiddenClause = " AND Employees.Hidden = False"
         End If
 
         ' Rows must stay ordered by employee, date, job and time, because the loop below finds
         ' each run of contiguous time slots by comparing every row with the one before it.
-        If MySQLQuickQuery("Select * FROM (((TechTime2 INNER JOIN Employees ON TechTime2.EmployeeID = Employees.EmployeeID) INNER JOIN Jobs ON Jobs.JobID = TechTime2.JobID) LEFT JOIN Clients ON Jobs.ClientID = Clients.ClientID) LEFT JOIN Vehicles ON Jobs.VehicleID = Vehicles.VehicleID WHERE TheDate >= " & ReportSD & " AND TheDate <= " & ReportED & DegASSIgn & " ORDER BY TechTime2.EmployeeID,TheDate,TechTime2.JobID,TheTime", dt0, False) Then
+        If MySQLQuickQuery("Select * FROM (((TechTime2 INNER JOIN Employees ON TechTime2.EmployeeID = Employees.EmployeeID) INNER JOIN Jobs ON Jobs.JobID = TechTime2.JobID) LEFT JOIN Clients ON Jobs.ClientID = Clients.ClientID) LEFT JOIN Vehicles ON Jobs.VehicleID = Vehicles.VehicleID WHERE TheDate >= " & ReportSD & " AND TheDate <= " & ReportED & HiddenClause & " ORDER BY TechTime2.EmployeeID,TheDate,TechTime2.JobID,TheTime", dt0, False) Then
 
             For A = 0 To dt0.Rows.Count - 1
                 With dt0.Rows(A)
