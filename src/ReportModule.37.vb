@@ -167,7 +167,7 @@ Partial Module ReportModule
         Dim EmployerTotal As Decimal
         Dim GrandTotal As Decimal = 0
         Dim Here As String
-        Dim ByeByePrefix1 As String
+        Dim SAFFName As String
         Dim SAFFDir As String
         Dim Here2 As String
         Dim NewName As String
@@ -199,9 +199,9 @@ Partial Module ReportModule
         Dim FileNo As Integer = 0
         Do
             FileNo += 1
-            ByeByePrefix1 = "SAFF" & Format(FileNo, "000") & ".CSV"
-        Loop While MyFileExists(SAFFDir & ByeByePrefix1)
-        Here2 = SAFFDir & ByeByePrefix1
+            SAFFName = "SAFF" & Format(FileNo, "000") & ".CSV"
+        Loop While MyFileExists(SAFFDir & SAFFName)
+        Here2 = SAFFDir & SAFFName
 
         'Get the ER component of superannuation, from the Payments table (from Commissions)
         If MySQLQuickQuery("Select Payments.EmployeeID,Payments.EmployerFundID AS `PayFundID`,Employees.EmployerFundID AS `BackupFundID`,Sum(Super) AS `SSuper` FROM (Payments INNER JOIN Employees ON Payments.EmployeeID = Employees.EmployeeID) WHERE PaymentDate >= " & ReportSD & " AND PaymentDate <= " & ReportED & " AND Super <> 0 " & Emp2 & " GROUP BY Payments.EmployeeID,Payments.EmployerFundID,Employees.EmployerFundID", DT1, False) Then
