@@ -347,7 +347,7 @@ Partial Module ReportModule
         Dim dt1 As DataTable = Nothing
         Dim dt2 As DataTable
         Dim empstr As String
-        Dim nposd As Integer
+        Dim EmpID As Integer
         Dim Techs As List(Of EDetailsType)
         Dim count As Integer
 
@@ -410,8 +410,8 @@ Partial Module ReportModule
                         ' to that ID. For example, EmployeeID 7 on an empty list creates 8
                         ' entries, with indices 0 to 6 left blank. A blank name, whether empty or
                         ' Nothing, compares equal to "" and marks an unused slot.
-                        nposd = CInt(.Item("EmployeeID"))
-                        While nposd >= Techs.Count
+                        EmpID = CInt(.Item("EmployeeID"))
+                        While EmpID >= Techs.Count
 
                             Dim newItem As New EDetailsType
                             Techs.Add(newItem)
@@ -421,12 +421,12 @@ Partial Module ReportModule
                         ' Each filled slot increments count exactly once. A set name always
                         ' contains ", " and is never blank again, so count always equals the
                         ' number of named technicians.
-                        If Techs(nposd).EName = "" Then
-                            Techs(nposd).EName = .Item("ELastName") & ", " & .Item("EFirstName")
-                            Techs(nposd).Worth = CDec(0 + .Item("Wor"))
-                            Techs(nposd).Charged = CDbl(0 + .Item("Char"))
-                            Techs(nposd).Actual = CDbl(0 + .Item("Act"))
-                            Techs(nposd).Avail = CalcAvailableHours(nposd)
+                        If Techs(EmpID).EName = "" Then
+                            Techs(EmpID).EName = .Item("ELastName") & ", " & .Item("EFirstName")
+                            Techs(EmpID).Worth = CDec(0 + .Item("Wor"))
+                            Techs(EmpID).Charged = CDbl(0 + .Item("Char"))
+                            Techs(EmpID).Actual = CDbl(0 + .Item("Act"))
+                            Techs(EmpID).Avail = CalcAvailableHours(EmpID)
                             count += 1
                         End If
                     End With
@@ -448,8 +448,8 @@ Partial Module ReportModule
 
                     With dt1.Rows(i)
 
-                        nposd = CInt(.Item("EmployeeID"))
-                        While nposd >= Techs.Count
+                        EmpID = CInt(.Item("EmployeeID"))
+                        While EmpID >= Techs.Count
 
                             Dim newItem As New EDetailsType
                             Techs.Add(newItem)
@@ -458,34 +458,34 @@ Partial Module ReportModule
 
                         ' A technician with wages but no labour in the range still gets a slot, so
                         ' wages are reported with zero sales and hours.
-                        If Techs(nposd).EName = "" Then
-                            Techs(nposd).EName = .Item("ELastName") & ", " & .Item("EFirstName")
-                            Techs(nposd).Avail = CalcAvailableHours(nposd)
+                        If Techs(EmpID).EName = "" Then
+                            Techs(EmpID).EName = .Item("ELastName") & ", " & .Item("EFirstName")
+                            Techs(EmpID).Avail = CalcAvailableHours(EmpID)
                             count += 1
                         End If
                         ' Sales, Charged, Actual and Avail go only on the first row written for a
                         ' technician. They are then reset to their default values, so every later
                         ' Super or cost row for that technician carries none of these figures.
                         newrow = dt2.NewRow
-                        newrow.Item("Employee") = Techs(nposd).EName
-                        newrow.Item("Sales") = Techs(nposd).Worth
-                        newrow.Item("Charged") = Techs(nposd).Charged
-                        newrow.Item("Actual") = Techs(nposd).Actual
-                        newrow.Item("Avail") = Techs(nposd).Avail
-                        Techs(nposd).Worth = Nothing
-                        Techs(nposd).Charged = Nothing
-                        Techs(nposd).Actual = Nothing
-                        Techs(nposd).Avail = Nothing
+                        newrow.Item("Employee") = Techs(EmpID).EName
+                        newrow.Item("Sales") = Techs(EmpID).Worth
+                        newrow.Item("Charged") = Techs(EmpID).Charged
+                        newrow.Item("Actual") = Techs(EmpID).Actual
+                        newrow.Item("Avail") = Techs(EmpID).Avail
+                        Techs(EmpID).Worth = Nothing
+                        Techs(EmpID).Charged = Nothing
+                        Techs(EmpID).Actual = Nothing
+                        Techs(EmpID).Avail = Nothing
                         newrow.Item("AccountName") = "Wages"
                         newrow.Item("AccountValue") = 0 + .Item("Wages")
                         dt2.Rows.Add(newrow)
 
                         newrow = dt2.NewRow
-                        newrow.Item("Employee") = Techs(nposd).EName
-                        newrow.Item("Sales") = Techs(nposd).Worth
-                        newrow.Item("Charged") = Techs(nposd).Charged
-                        newrow.Item("Actual") = Techs(nposd).Actual
-                        newrow.Item("Avail") = Techs(nposd).Avail
+                        newrow.Item("Employee") = Techs(EmpID).EName
+                        newrow.Item("Sales") = Techs(EmpID).Worth
+                        newrow.Item("Charged") = Techs(EmpID).Charged
+                        newrow.Item("Actual") = Techs(EmpID).Actual
+                        newrow.Item("Avail") = Techs(EmpID).Avail
                         newrow.Item("AccountName") = "Super"
                         newrow.Item("AccountValue") = 0 + .Item("Sup")
                         dt2.Rows.Add(newrow)
