@@ -405,7 +405,7 @@ Partial Module ReportModule
             Dim GroupDesc As String
             Dim DateValue As Integer
             Dim TypeID As Integer
-            Dim TypeDescendant As String
+            Dim TypeDesc As String
             Dim SPAmt As Decimal
             Dim NewDayCount As Integer
 
@@ -438,7 +438,7 @@ Partial Module ReportModule
 
                     'Service
                     TypeID = dr("ServiceID")
-                    TypeDescendant = dr("Service")
+                    TypeDesc = dr("Service")
 
                     ' GroupID, DateValue and TypeID together act as the key. All matching source
                     ' rows add into one report row.
@@ -450,7 +450,7 @@ Partial Module ReportModule
                         dr2("DateValue") = DateValue
                         dr2("TypeID") = TypeID
                         dr2("GroupDesc") = GroupDesc
-                        dr2("TypeDesc") = TypeDescendant
+                        dr2("TypeDesc") = TypeDesc
                         dr2("DateString") = GetDateStringFromMyDate(DateValue)
                         dr2("Days") = NewDayCount
                         dr2("TotalValue") = 0
@@ -483,11 +483,11 @@ Partial Module ReportModule
 
                     GroupID = 3
                     GroupDesc = "Invoice Type"
-                    TypeDescendant = dr("JobType")
+                    TypeDesc = dr("JobType")
 
                     ' All other job types, Credit among them, share TypeID 5. They merge into one
                     ' row per day, labelled with whichever type created it.
-                    Select Case TypeDescendant
+                    Select Case TypeDesc
                         Case "Cash"
                             TypeID = 1
                         Case "Charge"
@@ -510,7 +510,7 @@ Partial Module ReportModule
                         dr2("DateValue") = DateValue
                         dr2("TypeID") = TypeID
                         dr2("GroupDesc") = GroupDesc
-                        dr2("TypeDesc") = TypeDescendant
+                        dr2("TypeDesc") = TypeDesc
                         dr2("DateString") = GetDateStringFromMyDate(DateValue)
                         dr2("Days") = NewDayCount
                         dr2("TotalValue") = 0
@@ -536,7 +536,7 @@ Partial Module ReportModule
                         dr2("DateValue") = DateValue
                         dr2("TypeID") = TypeID
                         dr2("GroupDesc") = GroupDesc
-                        dr2("TypeDesc") = TypeDescendant
+                        dr2("TypeDesc") = TypeDesc
                         dr2("DateString") = ""
                         dr2("Days") = NewDayCount
                         dr2("TotalValue") = 0
