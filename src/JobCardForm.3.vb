@@ -505,7 +505,7 @@ Partial Public Class JobCardForm
         Dim Success As Boolean
         Dim NewJobID As Integer, NewJobType As String
         Dim DoSummary As Boolean
-        Dim EstimateVeggie As Boolean = False
+        Dim NoVehicle As Boolean = False
 
         If JobType.Text <> "Estimate" Then
             MyMsgBox("This job (" & JobType.Text & ") is not an estimate. It cannot be converted.", "Automation", False, "")
@@ -519,7 +519,7 @@ Partial Public Class JobCardForm
 
         If Not ValidID(VehicleID.Text) Then
             ' An estimate without a vehicle skips the dialog and always becomes a Charge.
-            EstimateVeggie = True
+            NoVehicle = True
             SumOrBook = 1
         Else
 
@@ -574,7 +574,7 @@ Partial Public Class JobCardForm
 
         NewJobType = "Invoice"
 
-        If EstimateVeggie Then
+        If NoVehicle Then
             NewJobType = "Charge"
             OpenedDate.Text = Date.Now.ToString("dd/MM/yy")
         Else
@@ -610,7 +610,7 @@ Partial Public Class JobCardForm
         NewJobID = GetInteger(JobID.Text)
 
         If HandleEstimateConverted(OriginalJobID, NewJobID, NewJobType) Then
-            If EstimateVeggie Then
+            If NoVehicle Then
                 DoJobCard(NewJobID, "", 0, 0, False)
             Else
                 Dim bdf As BookingDetailsForm = TryCast(GetFormRefFromID(DoBookingDetails(NewJobID, 0, 0, "Booking", 0, 0)), BookingDetailsForm)
