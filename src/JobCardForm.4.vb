@@ -142,8 +142,8 @@ Partial Public Class JobCardForm
         Dim CD As Integer
         Dim NewCD As Integer
         Dim Res As System.Data.DataTable = Nothing
-        Dim JCng As Boolean = False
-        Dim NewCJctID As Integer
+        Dim JobChanged As Boolean = False
+        Dim NewChangeID As Integer
 
         CID = GetInteger(JobID.Text)
         CD = GetMyDateFromString(ClosedDate.Text)
@@ -160,7 +160,7 @@ Partial Public Class JobCardForm
         ' A stored closed date differing from the one on screen means another user closed or
         ' reopened the job. A zero date on screen with a non-zero stored date means it was closed.
         If CD <> NewCD Then
-            JCng = True
+            JobChanged = True
             If CD = 0 And NewCD <> 0 Then
                 MyMsgBox("This job has been closed by another user, and must now be refreshed.")
             Else
@@ -168,21 +168,21 @@ Partial Public Class JobCardForm
             End If
         End If
 
-        If Not JCng Then
-            NewCJctID = GetLastRecordChangeID(PickMode.PM_Jobs, CID)
-            If NewCJctID <> LastChangeIDForThisJob Then
+        If Not JobChanged Then
+            NewChangeID = GetLastRecordChangeID(PickMode.PM_Jobs, CID)
+            If NewChangeID <> LastChangeIDForThisJob Then
                 ' The stored change ID is updated only when the user agrees to refresh; if they
                 ' decline, the save goes ahead over the other change.
                 If WantToRefresh("Job card", PickMode.PM_Jobs, CID, LastChangeIDForThisJob) Then
-                    JCng = True
-                    LastChangeIDForThisJob = NewCJctID
+                    JobChanged = True
+                    LastChangeIDForThisJob = NewChangeID
                 End If
             End If
         End If
 
         ' The card is reloaded from the database and False is returned, so the caller does not
         ' save the stale values.
-        If JCng Then
+        If JobChanged Then
             IsNew.Checked = False
             DoJobCard(CID, "", 0, 0, True)
             Return False
@@ -617,22 +617,22 @@ Partial Public Class JobCardForm
         Next
 
         If Needed.Count > 0 Then
-            Dim AOnly = False
-            Dim REn = False
+            Dim RepcoOnly = False
+            Dim HaveRepco = False
             ' A supplier of 0 passes no supplier to the new order unless the user chooses a
             ' Repco-only order.
             Dim RSupp = 0
             If ValidID(RepcoSupplierID) Then
                 For Each DT In Needed
                     If IsRepcoPart(DT.ID) Then
-                        REn = True
+                        HaveRepco = True
                         Exit For
                     End If
                 Next
             End If
-            If REn Then
+            If HaveRepco Then
                 If YesNo("Do you wish to make an order for Repco parts only?", "Repco only?") Then
-                    AOnly = True
+                    RepcoOnly = True
                     RSupp = RepcoSupplierID
                 End If
             End If
@@ -645,7 +645,7 @@ Partial Public Class JobCardForm
                 For Each DT In Needed
                     ' When the user chose Repco only, non-Repco parts are left off this order;
                     ' otherwise every short part is added.
-                    If REn And AOnly Then
+                    If HaveRepco And RepcoOnly Then
                         If IsRepcoPart(DT.ID) Then
                             PO.AutoAddPartToPO(DT.ID, DT.DoubleValue)
                         End If
