@@ -406,59 +406,59 @@ cleanup:
         'FromJobID = the id of the job we came from (consolidate the codes!)
         'StartRow = the start row to check (everything before this we leave alone)
 
-        Dim bif As Integer
+        Dim R As Integer
         Dim ThereAreBuyins As Boolean
 
         'Loop through lines that have been pasted in
-        For bif = StartRow To JobGrid.Rows.Count - 1
+        For R = StartRow To JobGrid.Rows.Count - 1
             'Check that the job is different since no need to renumber if the same IDs
             If FromJobID <> GetInteger(JobID.Text) Then
                 ' Rows copied from another job have their _TransID values zeroed. Rows copied
                 ' within the same job keep them.
-                JobGrid.CellValues(bif, "_TransID1") = 0
-                JobGrid.CellValues(bif, "_TransID2") = 0
-                JobGrid.CellValues(bif, "_TransID3") = 0
-                JobGrid.CellValues(bif, "_TransID4") = 0
+                JobGrid.CellValues(R, "_TransID1") = 0
+                JobGrid.CellValues(R, "_TransID2") = 0
+                JobGrid.CellValues(R, "_TransID3") = 0
+                JobGrid.CellValues(R, "_TransID4") = 0
             End If
 
             'Deal with '#' codes if piid now present
-            If ValidID(JobGrid.CellValues(bif, "_PartID")) Then
+            If ValidID(JobGrid.CellValues(R, "_PartID")) Then
                 'Get service for part
-                Dim SsID As Integer = FindSidPid(JobGrid.CellValues(bif, "_ServiceID"), 0)
+                Dim SsID As Integer = FindSidPid(JobGrid.CellValues(R, "_ServiceID"), 0)
 
                 'Check service if FP mark on items in service is FP and part is not discount - so set FP flag if set
-                If CBool(JobGrid.CellValues(SsID, "_FPInc")) And GetInteger(JobGrid.CellValues(bif, "_PartID")) <> LoyaltyPartID Then
+                If CBool(JobGrid.CellValues(SsID, "_FPInc")) And GetInteger(JobGrid.CellValues(R, "_PartID")) <> LoyaltyPartID Then
                     'Set FP - Note this will check for stock and will flage up on screen if not available
-                    SetCheck(JobGrid, bif, "^FP", JobGrid.CellValues(bif, "_FPInc"))
+                    SetCheck(JobGrid, R, "^FP", JobGrid.CellValues(R, "_FPInc"))
                 Else
                     'Uncheck - item now no longer FP.
-                    ItemCannotBeFPInc(bif)
+                    ItemCannotBeFPInc(R)
                 End If
 
                 ' Buy-ins count only when they were pasted from a different job.
-                If (Not FromJobID = GetInteger(JobID.Text)) And (JobGrid.CellValues(bif, "Type") = "Buy-In") Then
+                If (Not FromJobID = GetInteger(JobID.Text)) And (JobGrid.CellValues(R, "Type") = "Buy-In") Then
                     ThereAreBuyins = True
                 End If
 
                 'This will flag a part which is on order
-                CheckPartStatus(bif)
+                CheckPartStatus(R)
             Else
                 'Note : Can bold here to bold the service header, but it makes me feel ill.
                 'Bolden the service header
-                JobGrid.Cells(bif, "Item").Font = New Font(JobGrid.Font, FontStyle.Bold)
-                JobGrid.Cells(bif, "Description").Font = New Font(JobGrid.Font, FontStyle.Bold)
+                JobGrid.Cells(R, "Item").Font = New Font(JobGrid.Font, FontStyle.Bold)
+                JobGrid.Cells(R, "Description").Font = New Font(JobGrid.Font, FontStyle.Bold)
 
                 'and for service header not discount or loyalty - uncheck
-                If Not GetInteger(JobGrid.CellValues(bif, "_ServiceID")) = DiscountServiceID And Not GetInteger(JobGrid.CellValues(bif, "_ServiceID")) = DynamicServiceID Then
-                    SetCheck(JobGrid, bif, "^FP", JobGrid.CellValues(bif, "_FPInc"))
+                If Not GetInteger(JobGrid.CellValues(R, "_ServiceID")) = DiscountServiceID And Not GetInteger(JobGrid.CellValues(R, "_ServiceID")) = DynamicServiceID Then
+                    SetCheck(JobGrid, R, "^FP", JobGrid.CellValues(R, "_FPInc"))
                 End If
 
                 'Deal with discount checkboxes if there is a discount on this item
-                CheckDiscountStatus(JobGrid, bif)
+                CheckDiscountStatus(JobGrid, R)
             End If
 
             'Show Note
-            ShowNote(JobGrid, bif, "...", JobGrid.CellValues(bif, "_JobItemText") <> "", 0)
+            ShowNote(JobGrid, R, "...", JobGrid.CellValues(R, "_JobItemText") <> "", 0)
         Next
 
         'Offer to create a PO/bill if there are any buy-ins
@@ -474,16 +474,16 @@ cleanup:
 
                     ' Walks backwards so RemoveAt does not shift rows that have not been visited
                     ' yet. Rows before StartRow are never touched.
-                    For bif = JobGrid.Rows.Count - 1 To StartRow Step -1
-                        If (Not FromJobID = GetInteger(JobID.Text)) And (JobGrid.CellValues(bif, "Type") = "Buy-In") Then
+                    For R = JobGrid.Rows.Count - 1 To StartRow Step -1
+                        If (Not FromJobID = GetInteger(JobID.Text)) And (JobGrid.CellValues(R, "Type") = "Buy-In") Then
                             'Move buy-ins to the PO module
                             DirectCast(BillForm, POForm).AddingBuyIns = True
                             DirectCast(BillForm, POForm).AddingInventory = False
-                            DirectCast(BillForm, POForm).LinkServiceID.Text = GetInteger(JobGrid.CellValues(bif, "_ServiceID"))
-                            DirectCast(BillForm, POForm).GotPartForPO(GetInteger(JobGrid.CellValues(bif, "_PartID")), JobGrid.CellValues(bif, "Item"), "Buy-In", False)
+                            DirectCast(BillForm, POForm).LinkServiceID.Text = GetInteger(JobGrid.CellValues(R, "_ServiceID"))
+                            DirectCast(BillForm, POForm).GotPartForPO(GetInteger(JobGrid.CellValues(R, "_PartID")), JobGrid.CellValues(R, "Item"), "Buy-In", False)
                             ' The row leaves the job once it is on the bill. Its service header
                             ' stays.
-                            JobGrid.Rows.RemoveAt(bif)
+                            JobGrid.Rows.RemoveAt(R)
                         End If
                     Next
 
@@ -497,14 +497,14 @@ cleanup:
             End If
 
             'Loop through lines that have been pasted in and remove buy-ins
-            For bif = JobGrid.Rows.Count - 1 To StartRow Step -1
+            For R = JobGrid.Rows.Count - 1 To StartRow Step -1
                 'Can only remove if there is a pid
-                If ValidID(JobGrid.CellValues(bif, "_PartID")) Then
+                If ValidID(JobGrid.CellValues(R, "_PartID")) Then
                     ' Rows without a valid PartID, including headers, are kept even when all their
                     ' items are removed.
-                    If (Not FromJobID = GetInteger(JobID.Text)) And (JobGrid.CellValues(bif, "Type") = "Buy-In") Then
+                    If (Not FromJobID = GetInteger(JobID.Text)) And (JobGrid.CellValues(R, "Type") = "Buy-In") Then
                         'Remove The Buy_In
-                        JobGrid.Rows.RemoveAt(bif)
+                        JobGrid.Rows.RemoveAt(R)
 
                         'NB doesn't remove header - this is a gray area
                         'need to ensure we dont orphan...
@@ -515,11 +515,11 @@ cleanup:
 
     End Sub
     Private Sub RefreshParts()
-        Dim rif As Integer
+        Dim R As Integer
 
-        For rif = 0 To JobGrid.Rows.Count - 1
-            If ValidID(GetInteger(JobGrid.CellValues(rif, "_PartID"))) Then
-                CheckPartStatus(rif)
+        For R = 0 To JobGrid.Rows.Count - 1
+            If ValidID(GetInteger(JobGrid.CellValues(R, "_PartID"))) Then
+                CheckPartStatus(R)
             End If
         Next
 
@@ -663,7 +663,7 @@ cleanup:
         Dim SID As Integer
         Dim PID As Integer
         Dim Was As Boolean
-        Dim SifPif As Integer
+        Dim ServiceRow As Integer
         Dim sl As Integer
 
         'Handle
@@ -678,10 +678,10 @@ cleanup:
 
         If ValidID(PID) Then
             'Get fp status on service header
-            SifPif = FindSidPid(SID, 0)
+            ServiceRow = FindSidPid(SID, 0)
 
             'Check to see if already FP
-            If JobGrid.CellValues(SifPif, "_FPInc") Then
+            If JobGrid.CellValues(ServiceRow, "_FPInc") Then
                 'Set FP
                 JobChange(R, "^FP", Not Was)
 
