@@ -607,7 +607,7 @@ Partial Public Class JobCardForm
 
         For i = 0 To NIDs.Count - 1
 
-            Dim B4TRS As MyRSClass
+            Dim PartRS As MyRSClass
 
             ' An item whose Brand and PartNumber are both "LABOUR" sets quantity and rate on the
             ' service row rather than being treated as a stock part here. RRP is preferred over
@@ -630,9 +630,9 @@ Partial Public Class JobCardForm
                     DT = "5b"
 
                     sSQL = "Select * FROM Parts WHERE PartNumber = " & CreateMySQLQueryString(NIDs(i).PartNumber)
-                    B4TRS = New MyRSClass
-                    If B4TRS.DoQuery(sSQL, "Parts", "PartID", False, True, False) Then
-                        NIDs(i).PartID = B4TRS.DT.Rows(0).Item("PartID")
+                    PartRS = New MyRSClass
+                    If PartRS.DoQuery(sSQL, "Parts", "PartID", False, True, False) Then
+                        NIDs(i).PartID = PartRS.DT.Rows(0).Item("PartID")
                     Else
 
                         DT = "5c"
@@ -641,29 +641,29 @@ Partial Public Class JobCardForm
                         If iNavQuote Then Price = NIDs(i).QuotePrice
                         If Price = 0 Then Price = NIDs(i).RRP
 
-                        B4TRS.DoQuery("Parts", "Parts", "PartID", False, True, False)
-                        B4TRS.AddNew()
-                        B4TRS.Item("AccountID") = Acc_Parts
-                        B4TRS.Item("TaxCodeID") = 1
-                        B4TRS.Item("COGSAccountID") = Acc_COGS
-                        B4TRS.Item("PartNumber") = NIDs(i).PartNumber
-                        B4TRS.Item("Part") = NIDs(i).Part
-                        B4TRS.Item("PartType") = "Catalog"
-                        B4TRS.Item("Barcode") = NIDs(i).Barcode
-                        B4TRS.Item("Cost") = NIDs(i).CostPrice
-                        B4TRS.Item("Price1") = Price
-                        B4TRS.Item("Price4") = NIDs(i).RRP
-                        B4TRS.Item("TaxIncluded") = True
-                        B4TRS.Item("CategoryID") = NIDs(i).CategoryID
-                        B4TRS.Item("Units") = NIDs(i).Units
-                        B4TRS.Item("Comments") = NIDs(i).Comments
-                        If B4TRS.Update Then
-                            NIDs(i).PartID = B4TRS.ID
+                        PartRS.DoQuery("Parts", "Parts", "PartID", False, True, False)
+                        PartRS.AddNew()
+                        PartRS.Item("AccountID") = Acc_Parts
+                        PartRS.Item("TaxCodeID") = 1
+                        PartRS.Item("COGSAccountID") = Acc_COGS
+                        PartRS.Item("PartNumber") = NIDs(i).PartNumber
+                        PartRS.Item("Part") = NIDs(i).Part
+                        PartRS.Item("PartType") = "Catalog"
+                        PartRS.Item("Barcode") = NIDs(i).Barcode
+                        PartRS.Item("Cost") = NIDs(i).CostPrice
+                        PartRS.Item("Price1") = Price
+                        PartRS.Item("Price4") = NIDs(i).RRP
+                        PartRS.Item("TaxIncluded") = True
+                        PartRS.Item("CategoryID") = NIDs(i).CategoryID
+                        PartRS.Item("Units") = NIDs(i).Units
+                        PartRS.Item("Comments") = NIDs(i).Comments
+                        If PartRS.Update Then
+                            NIDs(i).PartID = PartRS.ID
                             PartsAdded += 1
                         End If
 
                     End If
-                    CleanupMyRS(B4TRS)
+                    CleanupMyRS(PartRS)
                 End If
             End If
 
