@@ -428,11 +428,11 @@ Proc_Err:
 
                 ErrPoint = "Rounding"
                 If trounding <> 0 Then
-                    Dim xtrad = trounding
+                    Dim SignedRounding = trounding
                     ' The rounding entry is signed like the other entries. MainTotal still
                     ' subtracts the unsigned value.
-                    If ttype = TransactionType.TT_ClientCredit Then xtrad = -xtrad
-                    RecordTransaction(False, MainID, TID3, JobStatus, ttype, jid, Acc_Round, xtrad, "", 0, jid, True, False, 0, 0, 0, False, TNote)
+                    If ttype = TransactionType.TT_ClientCredit Then SignedRounding = -SignedRounding
+                    RecordTransaction(False, MainID, TID3, JobStatus, ttype, jid, Acc_Round, SignedRounding, "", 0, jid, True, False, 0, 0, 0, False, TNote)
                     AddToBatchSQL("UPDATE Jobs SET TransID3 = @SubID WHERE JobID = " & jid, TNote, False, False)
                     MainTotal -= trounding
                 Else
