@@ -416,15 +416,15 @@ Partial Module ReportModule
             End If
 
             ' Set the bar colour
-            Dim x4 As String = GetIniVal("Print", "BarColour")
+            Dim BarColourSetting As String = GetIniVal("Print", "BarColour")
             ' If BarColour is missing or not numeric, this stays the default Color value and the
             ' bars keep their template colour.
             Dim TheBarColour As Color = Nothing
             ' The integer is read as one packed ARGB value, so alpha must be included. For
             ' example, -16776961 (&HFF0000FF) is opaque blue, while 255 gives blue with alpha 0,
             ' which is fully transparent.
-            If IsNumeric(x4) Then TheBarColour = Color.FromArgb(GetInteger(x4))
-            If IsNumeric(x4) Then SetBarColour(TheReport, TheBarColour)
+            If IsNumeric(BarColourSetting) Then TheBarColour = Color.FromArgb(GetInteger(BarColourSetting))
+            If IsNumeric(BarColourSetting) Then SetBarColour(TheReport, TheBarColour)
             ' Column hiding applies only to these two invoice templates.
             If CurrentReportFile = "62_InvoiceMain" Or CurrentReportFile = "62_InvoiceMain_U" Then ShowHideColumns(TheReport)
 
