@@ -111,8 +111,8 @@ Partial Module ReportModule
         End If
     End Function
 
-    Private Sub SetSelectedStringThing(ByVal TheList As List(Of String), ByVal blah As String)
-        If TheList.Contains(blah) = False Then TheList.Add(blah)
+    Private Sub SetSelectedStringThing(ByVal TheList As List(Of String), ByVal id As String)
+        If TheList.Contains(id) = False Then TheList.Add(id)
     End Sub
 
     ''' <summary>
