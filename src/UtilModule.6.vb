@@ -447,8 +447,8 @@ Partial Module UtilModule
         Dim P As Double = 0
         Dim Q As Double = 0
         Dim T As Double = 0
-        Dim test As String = ""
-        Dim test2 As String = ""
+        Dim TrimmedPN As String = ""
+        Dim TrimmedPD As String = ""
         Dim rr As Boolean
 
         ' These are the buffer sizes passed to GetASQPart along with the strings.
@@ -459,20 +459,20 @@ Partial Module UtilModule
         rr = GetASQPart(i, PN, pnsize, PD, pdsize, P, Q, T)
 
         ' Ignore any trailing NULs
-        test = PN
-        test = Trim(test)
-        While Right(test, 1) = Chr(0)
-            test = Left(test, Len(test) - 1)
+        TrimmedPN = PN
+        TrimmedPN = Trim(TrimmedPN)
+        While Right(TrimmedPN, 1) = Chr(0)
+            TrimmedPN = Left(TrimmedPN, Len(TrimmedPN) - 1)
         End While
-        PartNo = test
+        PartNo = TrimmedPN
 
         ' Ignore any trailing NULs
-        test2 = PD
-        test2 = Trim(test2)
-        While Right(test2, 1) = Chr(0)
-            test2 = Left(test2, Len(test2) - 1)
+        TrimmedPD = PD
+        TrimmedPD = Trim(TrimmedPD)
+        While Right(TrimmedPD, 1) = Chr(0)
+            TrimmedPD = Left(TrimmedPD, Len(TrimmedPD) - 1)
         End While
-        PartDesc = test2
+        PartDesc = TrimmedPD
 
         Price = GetCurrency(P)
         Qty = GetDouble(Q)
