@@ -481,11 +481,11 @@ Partial Module UtilModule
         Dim But As Control = FindFormControl(F, ButName)
         If But Is Nothing Then Exit Sub
         If Not TypeOf But Is Button Then Exit Sub
-        Dim Rst As Button = CType(But, Button)
+        Dim Btn As Button = CType(But, Button)
         ' The button's Tag carries the target TextBox name, which DateButClick uses to find the
         ' box the calendar should fill.
-        Rst.Tag = ControlName
-        AddHandler Rst.Click, AddressOf DateButClick
+        Btn.Tag = ControlName
+        AddHandler Btn.Click, AddressOf DateButClick
     End Sub
 
     Public Sub CalendarSelectionMade(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -536,8 +536,8 @@ Partial Module UtilModule
 
     Public Sub DateKeyDown(ByVal sender As Object, ByVal e As System.EventArgs)
         If Not TypeOf e Is KeyEventArgs Then Exit Sub
-        Dim Rst As KeyEventArgs = e
-        If Rst.KeyCode <> Keys.Enter Then Exit Sub
+        Dim KeyArgs As KeyEventArgs = e
+        If KeyArgs.KeyCode <> Keys.Enter Then Exit Sub
         If Not TypeOf sender Is Control Then Exit Sub
         Dim con As Control = sender
         Dim F As Form = con.FindForm
