@@ -841,8 +841,8 @@ Partial Public Class JobCardForm
             ID = New ImportDataType
             ID.PartNumber = Num
             ID.Description = Description
-            ID.Price = CDec(Price)
-            ID.Quantity = CDbl(Qty)
+            ID.Price = Price
+            ID.Quantity = Qty
             ID.UsedFor = ""
             ImportData.Add(ID)
         Next

@@ -93,7 +93,7 @@ Public Class OnlineRequestForm
                 If Not MySQLCheckQuery("Select True FROM JobItems WHERE JobID = " & ExpectingJobID & " AND ServiceID = " & ExpectingServiceID & " AND PartID = " & ExpectingPartID, False) Then
                     'If it's not there then it doesn't need to be removed !
                     If ValidID(ExpectingIMID) Then
-                        DeleteInternalMessage(CInt(ExpectingIMID))
+                        DeleteInternalMessage(ExpectingIMID)
                     End If
                 End If
             End If
@@ -386,7 +386,7 @@ Public Class OnlineRequestForm
                             If ValidID(JobID) Then
                                 DoDel = (JobID = GetInteger(id))
                                 If DoDel Then
-                                    DeleteInternalMessage(CInt(IMID))
+                                    DeleteInternalMessage(IMID)
                                     Exit For
                                 End If
                             End If

@@ -431,7 +431,7 @@ Partial Module UtilModule
                 ElseIf Not IsDate(d1 & "/" & CDate("1/" & m1 & "/2000").ToString("MMM") & "/" & Y1) Then
                     Return 0
                 Else
-                    Return (CInt(Y1) * 10000) + (CInt(m1) * 100) + CInt(d1)
+                    Return (Y1 * 10000) + (m1 * 100) + d1
                 End If
             End If
 

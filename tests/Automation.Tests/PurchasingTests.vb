@@ -307,7 +307,7 @@ Public Class PurchasingTests
     Public Sub SupplierInvoicesOnlineBecomeBillsAndADuplicateIsAskedAbout()
         Dim Sup = NewSupplier("Online26 Parts", Ordering)
         Dim Gln = "GLN26-" & Date.Now.Ticks
-        Dim Dir = StubFolder("invoices", CStr(Gln))
+        Dim Dir = StubFolder("invoices", Gln)
         Dim Invoice = "Type: B" & vbLf & "Date: " & Date.Today.ToString("yyyy-MM-dd") & vbLf & vbLf &
                       "RET26-1" & vbTab & "Retrieved filter" & vbTab & "2" & vbTab & "12.50" & vbTab & "30.00" & vbLf
         IO.File.WriteAllText(Dir & "/R26-100.txt", Invoice)

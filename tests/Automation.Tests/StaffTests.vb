@@ -181,7 +181,7 @@ Public Class StaffTests
                F.OKBut.PerformClick()
            End Sub)
         Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM Funds WHERE EmployeeID = @p0 AND Fund = @p1", EID, "Fundsworth Super")))
-        Assert.True(Ui(Function() Enumerable.Range(0, E.EmployerFundCombo.Items.Count).Any(Function(i) CStr(E.EmployerFundCombo.Items(i).ToString) = "Fundsworth Super")))
+        Assert.True(Ui(Function() Enumerable.Range(0, E.EmployerFundCombo.Items.Count).Any(Function(i) E.EmployerFundCombo.Items(i).ToString = "Fundsworth Super")))
         ' A leave balance changed by hand is confirmed, then shows in the leave log.
         Ui(Sub() E.EmployeeTab.SelectedTab = E.PayrollTab)
         Answer(Click("Yes"))
