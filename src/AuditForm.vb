@@ -140,8 +140,7 @@ Public Class AuditForm
     Public Sub AuditChange(R As Integer, C As Integer, newval As Object)
         Select Case C
             Case NotesCol
-                Dim str As String = newval.ToString
-                AuditGrid.CellValues(R, C) = str
+                AuditGrid.CellValues(R, C) = newval.ToString
         End Select
     End Sub
 

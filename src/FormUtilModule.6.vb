@@ -308,8 +308,7 @@ err:
 		jlst = New List(Of Integer)()
 		' Jobs already open for editing are recorded so they are not closed after the update.
 		For Each jc As JobCardForm In Application.OpenForms.OfType(Of JobCardForm)().ToList()
-			Dim v = jc.JobID.Text
-			Dim nid As Integer = GetInteger(v)
+			Dim nid As Integer = GetInteger(jc.JobID.Text)
 			If ValidID(nid) AndAlso Not jlst.Contains(nid) Then jlst.Add(nid)
 		Next
 

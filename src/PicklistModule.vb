@@ -2115,10 +2115,7 @@ DeleteEnd:
         Dim STR(DT.Columns.Count - 1) As String
 
         For c As Integer = 0 To DT.Columns.Count - 1
-            Dim o As String = DT.Columns(c).ColumnName
-            Dim n As String = o
-
-            STR(c) = n
+            STR(c) = DT.Columns(c).ColumnName
         Next
         SetupGridFromArray(G, STR)
 
