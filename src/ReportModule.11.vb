@@ -271,7 +271,7 @@ Partial Module ReportModule
         dte = GetDateFromMyDate(d)
 
         ' Get start of this financial year (inevitably 1st July)
-        dte2 = GetDateFromMyDate(20000701)
+        dte2 = GetDateFromMyDate(TaxYearDate)
         stPreDate = dte2.ToString("dd MMM")  ' e.g., "01 Jul"
         stPostDate = " " & Year(dte).ToString() ' e.g.,  " 2010"
 

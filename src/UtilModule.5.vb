@@ -60,7 +60,7 @@ Partial Module UtilModule
                 StartDate.Text = Format(CDate(Format(Now, "1/1/yyyy")), "dd/MM/yy")
                 EndDate.Text = Now.ToString("dd/MM/yy")
             Case "Financial year to date"
-                D = GetDateFromMyDate(20000701, "")
+                D = GetDateFromMyDate(TaxYearDate, "")
                 ' Only the day and month of D are used. Before that month, the financial year
                 ' began in the previous calendar year, so D2 supplies last year's number.
                 If Month(Now) < Month(D) Then
@@ -87,7 +87,7 @@ Partial Module UtilModule
                 StartDate.Text = DateAdd("yyyy", -1, CDate(Format(Now, "1/1/yyyy"))).ToString("dd/MM/yy")
                 EndDate.Text = DateAdd("d", -1, CDate(Format(Now, "1/1/yyyy"))).ToString("dd/MM/yy")
             Case "Last financial year"
-                D = GetDateFromMyDate(20000701, "")
+                D = GetDateFromMyDate(TaxYearDate, "")
                 If Month(Now) < Month(D) Then
                     D2 = DateAdd("yyyy", -1, Now)
                 Else
