@@ -290,7 +290,7 @@ Partial Public Class POForm
         End Select
         ' With addto set, a part already on the order gets one more unit. Otherwise the user is
         ' told it is already there, and nothing is added.
-        If FindPid(pid) <> -1 Then
+        If FindPid(pid) <> PidNotFound Then
             If addto Then
                 AddPartToPO(pid, 1, True, 0, 0)
             Else

@@ -338,7 +338,7 @@ Partial Public Class POForm
             If POGrid.Cells(hr, "_PartID").Value = pid Then Return hr
         Next
         ' -1 means no row carries the part.
-        Return -1
+        Return PidNotFound
 
     End Function
 
@@ -379,7 +379,7 @@ Partial Public Class POForm
             Dim R As Integer,
                 Quant As Double
             R = FindPid(pid)
-            If R <> -1 Then
+            If R <> PidNotFound Then
                 Quant = GetDouble(POGrid.Cells(R, "Quantity").Value)
                 Quant += 1
                 POChange(R, "Quantity", Quant)
