@@ -117,7 +117,7 @@ Public Class ResultsForm
 
     ''' <summary>
     ''' The column positions set here are the ones that the Col_ constants and the fixed indexes 0,
-    ''' 1, 2, 7, 8, 11 and 12 rely on.
+    ''' 1, 2, 11 and 12 rely on.
     ''' </summary>
     Public Sub SetupResultsGrid()
         Dim Titles() As String
@@ -283,7 +283,7 @@ Public Class ResultsForm
             ' A row counts as ticked only when the last column holds True.
             If ResultsGrid.CellValues(i, ResultsGrid.Cols.Count - 1) = True Then
                 Count += 1
-                If ValidMobile(ResultsGrid.CellValues(i, 7)) Then
+                If ValidMobile(ResultsGrid.CellValues(i, Col_Mobile)) Then
                     ValidCount += 1
                 End If
             End If
@@ -348,7 +348,7 @@ Public Class ResultsForm
 
         For i = 0 To ResultsGrid.Rows.Count - 1
             If ResultsGrid.CellValues(i, ResultsGrid.Cols.Count - 1) = True Then
-                If ValidMobile(ResultsGrid.CellValues(i, 7)) Then
+                If ValidMobile(ResultsGrid.CellValues(i, Col_Mobile)) Then
                     ValidCount += 1
                 End If
             End If
@@ -378,7 +378,7 @@ Public Class ResultsForm
         ' raw cell.
         For i = 0 To ResultsGrid.Rows.Count - 1
             If ResultsGrid.CellValues(i, ResultsGrid.Cols.Count - 1) = True Then
-                CleanNum = CleanupNumber(ResultsGrid.CellValues(i, 7))
+                CleanNum = CleanupNumber(ResultsGrid.CellValues(i, Col_Mobile))
                 If Not ValidMobile(CleanNum) Then
                     CleanNum = ""
                 End If
@@ -530,7 +530,7 @@ Public Class ResultsForm
                 ' Get the count of clients with valid mobile numbers
                 For i = 0 To ResultsGrid.Rows.Count - 1
                     If ResultsGrid.CellValues(i, ResultsGrid.Cols.Count - 1) = True Then
-                        SMSMobile = ResultsGrid.CellValues(i, 7)
+                        SMSMobile = ResultsGrid.CellValues(i, Col_Mobile)
                         If ValidMobile(SMSMobile) Then ValidCount += 1
                     End If
                 Next
@@ -552,7 +552,7 @@ Public Class ResultsForm
                 FailCount = 0
                 For i = 0 To ResultsGrid.Rows.Count - 1
                     If ResultsGrid.CellValues(i, ResultsGrid.Cols.Count - 1) = True Then
-                        CleanNum = CleanupNumber(ResultsGrid.CellValues(i, 7))
+                        CleanNum = CleanupNumber(ResultsGrid.CellValues(i, Col_Mobile))
                         If Not ValidMobile(CleanNum) Then
                             CleanNum = ""
                         End If
@@ -753,7 +753,7 @@ Public Class ResultsForm
         ' Get the number of valid emails we have available
         For i = 0 To ResultsGrid.Rows.Count - 1
             If ResultsGrid.CellValues(i, ResultsGrid.Cols.Count - 1) = True Then
-                CleanNum = ResultsGrid.CellValues(i, 8)
+                CleanNum = ResultsGrid.CellValues(i, Col_Email)
                 If ValidEmail(CleanNum) Then
                     ValidCount += 1
                 End If
@@ -781,7 +781,7 @@ Public Class ResultsForm
                 SSS = ResultsGrid.CellValues(i, 11)
                 SST = GetDateStringFromMyDate(GetInteger(ResultsGrid.CellValues(i, 12)))
 
-                CleanNum = ResultsGrid.CellValues(i, 8)
+                CleanNum = ResultsGrid.CellValues(i, Col_Email)
                 SME = ResultsGrid.CellValues(i, Col_ToName)
                 If ValidEmail(CleanNum) Then
                     Dim NewMessage As String
