@@ -25,7 +25,7 @@ Public Class DiaryTaskTests
 
     <Fact>
     Public Sub WithSecurityOnTheTaskViewListsTheUsersOwnTasksAndAnotherUsersChosenInFor()
-        Dim Me48 = NewUser("Diary48")
+        Dim Myself = NewUser("Diary48")
         Dim Other = NewUser("Other48")
         Execute("INSERT INTO Tasks (ItemType, TaskType, TaskTitle, ForID, StartDT) VALUES (3, 1, 'Anyone 48', 0, NOW()), (3, 1, 'Other 48', @p0, NOW())", Other)
         Try
@@ -39,7 +39,7 @@ Public Class DiaryTaskTests
                    T.DueTime.Text = "9:00AM"
                    T.OKBut.PerformClick()
                End Sub)
-            Assert.Equal(Me48, CInt(Scalar("SELECT ForID FROM Tasks WHERE TaskTitle = 'Mine 48'")))
+            Assert.Equal(Myself, CInt(Scalar("SELECT ForID FROM Tasks WHERE TaskTitle = 'Mine 48'")))
             Dim Titles = TaskTitles(D)
             Assert.Contains(Titles, Function(t) t.EndsWith("Mine 48"))
             Assert.Contains(Titles, Function(t) t.EndsWith("Anyone 48"))

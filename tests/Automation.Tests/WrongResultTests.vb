@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Wrong results a new user met (issue 41): each through the window where it showed.</summary>
+''' <summary>Wrong results a new user met, each through the window where it showed.</summary>
 <Collection("Program")>
 Public Class WrongResultTests
     Inherits LedgerTestData
@@ -32,7 +32,7 @@ Public Class WrongResultTests
         Dim Member = NewSupplier("Member41 Blue")
         Execute("UPDATE Suppliers SET SubOfID = @p0, CapNo = '608' WHERE SupplierID = @p1", Cap, Member)
         Dim Bill = Add("POs", "SupplierID", Member, "POType", "B", "PORef", "224602", "PODate", 20190619, "POTotalInc", 73.75D)
-        Dim Statement = Path.Combine(Path.GetTempPath(), "issue41-capricorn.csv")
+        Dim Statement = Path.Combine(Path.GetTempPath(), "capricorn-statement.csv")
         File.WriteAllLines(Statement, {"Afacts Payables Supplier Statement,,", ",Statement," & Date.Today.ToString("dd/MM/yyyy") & ",,,,",
                                        """608"",19/06/2019,""SUP"",""0000608"",""BLU008"",""224602"",73.75"})
         SetSiteSettings("CapSupplierID", Cap)
@@ -64,7 +64,7 @@ Public Class WrongResultTests
         Dim Id = 4100000 + CInt(Now.Ticks Mod 99999)
         Dim CID = NewClient("Webbook41", "FirstName", "Bo")
         Dim VID = NewVehicle(CID, "WB" & Id)
-        Dim Site = "issue41-" & Id
+        Dim Site = "webbook-" & Id
         Dim Booking = Path.Combine(StubFolder("remotebookings"), Id & ".txt")
         File.WriteAllText(Booking, String.Join(vbLf, {"OrgID: 0", "SiteID: " & Site, "ClientCompany: Webbook41", "FirstName: Bo", "Registration: WB" & Id}) & vbLf)
         SetSiteSettings("SiteID", Site)
