@@ -1,4 +1,4 @@
-''' <summary>Removing an ordered buy-in, the step-by-step booking's job card print, and online supplier invoices (issue 43).</summary>
+''' <summary>Removing an ordered buy-in, the step-by-step booking's job card print, and online supplier invoices.</summary>
 <Collection("Program")>
 Public Class BuyInAndBookingTests
 

@@ -1,4 +1,4 @@
-''' <summary>Issue 53: a head office's Parent box, and a job charged from its close window to another client.</summary>
+''' <summary>A head office's Parent box, and a job charged from its close window to another client.</summary>
 <Collection("Program")>
 Public Class ClientFaultTests
 

@@ -1,4 +1,4 @@
-''' <summary>Issue 53, parts 3 to 5: the employee window's fund Remove and date buttons, the part window's "Tax included", the vehicle window's 12-month option.</summary>
+''' <summary>The employee window's fund Remove and date buttons, the part window's "Tax included", the vehicle window's 12-month option.</summary>
 <Collection("Program")>
 Public Class DetailFaultTests
 

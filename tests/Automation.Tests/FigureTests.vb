@@ -1,4 +1,4 @@
-''' <summary>Figures that a window, an extract or a report showed wrong (issue 49, parts 1 to 3).</summary>
+''' <summary>Figures that a window, an extract or a report showed wrong.</summary>
 <Collection("Program")>
 Public Class FigureTests
 

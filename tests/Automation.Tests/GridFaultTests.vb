@@ -1,4 +1,4 @@
-''' <summary>Slips of the grids seen from the mouse and keyboard (issue 52, parts 3 and 4).</summary>
+''' <summary>Slips of the grids seen from the mouse and keyboard.</summary>
 <Collection("Program")>
 Public Class GridFaultTests
 

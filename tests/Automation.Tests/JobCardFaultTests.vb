@@ -1,6 +1,6 @@
 Imports Automation.Tests.JobCardTests
 
-''' <summary>Issue 52: the job card's lines under the real mouse of the virtual screen (xdotool), and a typed tax amount.</summary>
+''' <summary>The job card's lines under the real mouse of the virtual screen (xdotool), and a typed tax amount.</summary>
 <Collection("Program")>
 Public Class JobCardFaultTests
 

@@ -1,4 +1,4 @@
-''' <summary>Issue 47: the Delete buttons of the bill payments and purchasing lists, and the parts list's tax.</summary>
+''' <summary>The Delete buttons of the bill payments and purchasing lists, and the parts list's tax.</summary>
 <Collection("Program")>
 Public Class ListFaultTests
 

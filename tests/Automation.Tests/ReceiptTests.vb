@@ -1,4 +1,4 @@
-''' <summary>Receipts a new user took (issues 47 and 49): for a job being closed, of a credit, by a medium with its own account.</summary>
+''' <summary>Receipts a new user took: for a job being closed, of a credit, by a medium with its own account.</summary>
 <Collection("Program")>
 Public Class ReceiptTests
 
