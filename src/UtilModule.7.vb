@@ -430,7 +430,7 @@ Partial Module UtilModule
 
         ' ok, we've written our bill, so now we need to post it and clear the repeat info from the old one
         If MyBeginTransaction("CopyPO") Then
-            If TransactionPO(CInt(newPOID)) Then
+            If TransactionPO(newPOID) Then
                 MyCommit("CopyPO")
                 ' now we need to stop the old bill from repeating...
                 MySQLExecute("UPDATE POs SET `Repeat` = 0, `RepeatDate` = 0 WHERE POID = " & POID)
