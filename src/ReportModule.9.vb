@@ -69,7 +69,7 @@ Partial Module ReportModule
                         Dim SupplierID As Integer = CurrRow("OtherID")
                         ' TransType 4 rows are not aged here. Their link IDs only mark which
                         ' payments the payment pass should count.
-                        If CurrRow("TransType") = 4 Then
+                        If CurrRow("TransType") = TransactionType.TT_BillPayment Then
                             AddBP(BPList, CurrRow("TransLinkID"), CurrRow("TransAmount"))
                         Else
                             Dim Amt As Decimal = CurrRow("TransAmount")
