@@ -12,7 +12,7 @@ Partial Public Class JobCardForm
         '
         ' Process quote
         '
-        Dim dt As String
+        Dim Stage As String
         Dim ff() As String
         Dim ThisItem As String
         Dim ThisBit() As String
@@ -70,8 +70,8 @@ Partial Public Class JobCardForm
             iVehiclePrompt = PROVehiclePrompt
         End If
 
-        dt = "1"
-        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & dt & "]...", False)
+        Stage = "1"
+        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & Stage & "]...", False)
 
         ff = Split(data, "<<==::END::==>>")
 
@@ -321,8 +321,8 @@ Partial Public Class JobCardForm
 
         End If
 
-        dt = "2"
-        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & dt & "]...", False)
+        Stage = "2"
+        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & Stage & "]...", False)
 
         dtNIs = Nothing
 
@@ -354,8 +354,8 @@ Partial Public Class JobCardForm
             End If
         Next
 
-        dt = "3"
-        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & dt & "]...", False)
+        Stage = "3"
+        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & Stage & "]...", False)
 
         OpSpecialStatusUpdate("Beginning Stage 3")
 
@@ -568,10 +568,9 @@ Partial Public Class JobCardForm
 
         OpSpecialStatusUpdate("Stage 3 complete")
 
-        ' DT and dt are the same variable, since Visual Basic names are case-insensitive. It only
-        ' labels the stage in the status text.
-        DT = "4"
-        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & DT & "]...", False)
+        ' Stage only labels the stage in the status text.
+        Stage = "4"
+        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & Stage & "]...", False)
 
         ServiceID = 0
         If NotesSummary <> "" Then
@@ -602,8 +601,8 @@ Partial Public Class JobCardForm
             End If
         End If
 
-        DT = "5"
-        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & DT & "]...", False)
+        Stage = "5"
+        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & Stage & "]...", False)
 
         For i = 0 To NIDs.Count - 1
 
@@ -614,7 +613,7 @@ Partial Public Class JobCardForm
             ' the quote price, the reverse of the part stages, and tax is always stripped. With
             ' several labour items the last one wins.
             If NIDs(i).Brand = "LABOUR" And NIDs(i).PartNumber = "LABOUR" Then
-                DT = "5a"
+                Stage = "5a"
                 ' Labour. Use the quantity detail
                 JobChange(iServiceRow, "Quantity", NIDs(i).Quantity)
                 Dim Price As Decimal = NIDs(i).RRP
@@ -627,7 +626,7 @@ Partial Public Class JobCardForm
                 ' Items that stage 3 did not resolve are matched by PartNumber, or else created as
                 ' "Catalog" parts. Parts created in stage 3 are "Inventory".
                 If Not ValidID(NIDs(i).PartID) And NIDs(i).PartNumber <> "" Then
-                    DT = "5b"
+                    Stage = "5b"
 
                     sSQL = "Select * FROM Parts WHERE PartNumber = " & CreateMySQLQueryString(NIDs(i).PartNumber)
                     PartRS = New MyRSClass
@@ -635,7 +634,7 @@ Partial Public Class JobCardForm
                         NIDs(i).PartID = PartRS.DT.Rows(0).Item("PartID")
                     Else
 
-                        DT = "5c"
+                        Stage = "5c"
 
                         Dim Price As Decimal = 0
                         If iNavQuote Then Price = NIDs(i).QuotePrice
@@ -671,8 +670,8 @@ Partial Public Class JobCardForm
 
         Next
 
-        DT = "7"
-        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & DT & "]...", False)
+        Stage = "7"
+        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & Stage & "]...", False)
 
         For i = 0 To NIDs.Count - 1
             ' A part is added only if it is not already on the job under this service, so
@@ -686,8 +685,8 @@ Partial Public Class JobCardForm
 
         Next
 
-        DT = "8"
-        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & DT & "]...", False)
+        Stage = "8"
+        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & Stage & "]...", False)
 
         '
         ' Update the NavVehicleID if it has changed
@@ -765,8 +764,8 @@ Partial Public Class JobCardForm
         '
         JobFigures()
 
-        DT = "9"
-        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & DT & "]...", False)
+        Stage = "9"
+        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & Stage & "]...", False)
 
         ' Service notes are captured only in mode 0.
         If SIMode = 0 Then
@@ -797,7 +796,7 @@ Partial Public Class JobCardForm
             End If
         End If
 
-        DT = "9b"
+        Stage = "9b"
 
         ' Mode 1 inserts a new inspection and links it to both the job and the job in Converted.
         ' The supplier's inspection number is stored as NavInspectionID.
@@ -820,7 +819,7 @@ Partial Public Class JobCardForm
             End If
         End If
 
-        DT = "9c"
+        Stage = "9c"
 
         ' Mode 2 updates the inspection already linked through SI_InspectionID. It needs both that
         ' ID and an inspection number from the response. Each branch leaves the method, as this is
