@@ -8,7 +8,7 @@ Public Class AdjustmentForm
     End Sub
 
     Public Overrides Sub PrepMe()
-        Dim DR As DataTable = Nothing
+        Dim DT As DataTable = Nothing
 
         ' This is a new record form, so prep for the new record
 
@@ -17,10 +17,10 @@ Public Class AdjustmentForm
 
         ' Without a valid job ID no lookup is made and the total is left as it was.
         If ValidID(JobID.Text) Then
-            If MySQLQuickQuery("Select JobTotalInc from Jobs WHERE JobID = " & GetInteger(JobID.Text), DR, False) Then
-                Value.Text = FormatCurrency(DR.Rows(0)("JobTotalInc"))
+            If MySQLQuickQuery("Select JobTotalInc from Jobs WHERE JobID = " & GetInteger(JobID.Text), DT, False) Then
+                Value.Text = FormatCurrency(DT.Rows(0)("JobTotalInc"))
             End If
-            CleanupDT(DR)
+            CleanupDT(DT)
         End If
 
         ' Any type other than "Deletion", including "Rebuild re-opening", gets the re-opening
