@@ -221,7 +221,7 @@ Partial Module ReportModule
                 For Each c As StiComponent In CType(titleBand, StiContainer).Components
                     If TypeOf c Is StiText Then
                         Dim te As StiText = CType(c, StiText)
-                        If te.Text.ToString() = textToFind.ToString() Then
+                        If te.Text.ToString() = textToFind Then
                             te.Enabled = False
                             ' Only the first matching text is disabled, and the band loses 6
                             ' report units of height once.

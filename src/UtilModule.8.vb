@@ -202,7 +202,7 @@ Partial Module UtilModule
 
 	Public Sub GetVVURLTitle(input As String, ByRef VVURL As String, ByRef VVTitle As String)
 
-		Dim Parts = input.ToString().Split({"***"}, StringSplitOptions.None)
+		Dim Parts = input.Split({"***"}, StringSplitOptions.None)
 
 		' Anything other than exactly one "***" leaves both ByRef values unchanged.
 		If Parts.Length = 2 Then
