@@ -12,7 +12,7 @@ Partial Public Class JobCardForm
         '
         ' Process quote
         '
-        Dim dt As String
+        Dim Stage As String
         Dim ff() As String
         Dim ThisItem As String
         Dim ThisBit() As String
@@ -70,8 +70,8 @@ Partial Public Class JobCardForm
             iVehiclePrompt = PROVehiclePrompt
         End If
 
-        dt = "1"
-        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & dt & "]...", False)
+        Stage = "1"
+        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & Stage & "]...", False)
 
         ff = Split(data, "<<==::END::==>>")
 
@@ -321,8 +321,8 @@ Partial Public Class JobCardForm
 
         End If
 
-        dt = "2"
-        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & dt & "]...", False)
+        Stage = "2"
+        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & Stage & "]...", False)
 
         dtNIs = Nothing
 
@@ -354,8 +354,8 @@ Partial Public Class JobCardForm
             End If
         Next
 
-        dt = "3"
-        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & dt & "]...", False)
+        Stage = "3"
+        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & Stage & "]...", False)
 
         OpSpecialStatusUpdate("Beginning Stage 3")
 
@@ -568,10 +568,9 @@ Partial Public Class JobCardForm
 
         OpSpecialStatusUpdate("Stage 3 complete")
 
-        ' DT and dt are the same variable, since Visual Basic names are case-insensitive. It only
-        ' labels the stage in the status text.
-        DT = "4"
-        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & DT & "]...", False)
+        ' Stage only labels the stage in the status text.
+        Stage = "4"
+        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & Stage & "]...", False)
 
         ServiceID = 0
         If NotesSummary <> "" Then
@@ -602,19 +601,19 @@ Partial Public Class JobCardForm
             End If
         End If
 
-        DT = "5"
-        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & DT & "]...", False)
+        Stage = "5"
+        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & Stage & "]...", False)
 
         For i = 0 To NIDs.Count - 1
 
-            Dim B4TRS As MyRSClass
+            Dim PartRS As MyRSClass
 
             ' An item whose Brand and PartNumber are both "LABOUR" sets quantity and rate on the
             ' service row rather than being treated as a stock part here. RRP is preferred over
             ' the quote price, the reverse of the part stages, and tax is always stripped. With
             ' several labour items the last one wins.
             If NIDs(i).Brand = "LABOUR" And NIDs(i).PartNumber = "LABOUR" Then
-                DT = "5a"
+                Stage = "5a"
                 ' Labour. Use the quantity detail
                 JobChange(iServiceRow, "Quantity", NIDs(i).Quantity)
                 Dim Price As Decimal = NIDs(i).RRP
@@ -627,43 +626,43 @@ Partial Public Class JobCardForm
                 ' Items that stage 3 did not resolve are matched by PartNumber, or else created as
                 ' "Catalog" parts. Parts created in stage 3 are "Inventory".
                 If Not ValidID(NIDs(i).PartID) And NIDs(i).PartNumber <> "" Then
-                    DT = "5b"
+                    Stage = "5b"
 
                     sSQL = "Select * FROM Parts WHERE PartNumber = " & CreateMySQLQueryString(NIDs(i).PartNumber)
-                    B4TRS = New MyRSClass
-                    If B4TRS.DoQuery(sSQL, "Parts", "PartID", False, True, False) Then
-                        NIDs(i).PartID = B4TRS.DT.Rows(0).Item("PartID")
+                    PartRS = New MyRSClass
+                    If PartRS.DoQuery(sSQL, "Parts", "PartID", False, True, False) Then
+                        NIDs(i).PartID = PartRS.DT.Rows(0).Item("PartID")
                     Else
 
-                        DT = "5c"
+                        Stage = "5c"
 
                         Dim Price As Decimal = 0
                         If iNavQuote Then Price = NIDs(i).QuotePrice
                         If Price = 0 Then Price = NIDs(i).RRP
 
-                        B4TRS.DoQuery("Parts", "Parts", "PartID", False, True, False)
-                        B4TRS.AddNew()
-                        B4TRS.Item("AccountID") = Acc_Parts
-                        B4TRS.Item("TaxCodeID") = 1
-                        B4TRS.Item("COGSAccountID") = Acc_COGS
-                        B4TRS.Item("PartNumber") = NIDs(i).PartNumber
-                        B4TRS.Item("Part") = NIDs(i).Part
-                        B4TRS.Item("PartType") = "Catalog"
-                        B4TRS.Item("Barcode") = NIDs(i).Barcode
-                        B4TRS.Item("Cost") = NIDs(i).CostPrice
-                        B4TRS.Item("Price1") = Price
-                        B4TRS.Item("Price4") = NIDs(i).RRP
-                        B4TRS.Item("TaxIncluded") = True
-                        B4TRS.Item("CategoryID") = NIDs(i).CategoryID
-                        B4TRS.Item("Units") = NIDs(i).Units
-                        B4TRS.Item("Comments") = NIDs(i).Comments
-                        If B4TRS.Update Then
-                            NIDs(i).PartID = B4TRS.ID
+                        PartRS.DoQuery("Parts", "Parts", "PartID", False, True, False)
+                        PartRS.AddNew()
+                        PartRS.Item("AccountID") = Acc_Parts
+                        PartRS.Item("TaxCodeID") = 1
+                        PartRS.Item("COGSAccountID") = Acc_COGS
+                        PartRS.Item("PartNumber") = NIDs(i).PartNumber
+                        PartRS.Item("Part") = NIDs(i).Part
+                        PartRS.Item("PartType") = "Catalog"
+                        PartRS.Item("Barcode") = NIDs(i).Barcode
+                        PartRS.Item("Cost") = NIDs(i).CostPrice
+                        PartRS.Item("Price1") = Price
+                        PartRS.Item("Price4") = NIDs(i).RRP
+                        PartRS.Item("TaxIncluded") = True
+                        PartRS.Item("CategoryID") = NIDs(i).CategoryID
+                        PartRS.Item("Units") = NIDs(i).Units
+                        PartRS.Item("Comments") = NIDs(i).Comments
+                        If PartRS.Update Then
+                            NIDs(i).PartID = PartRS.ID
                             PartsAdded += 1
                         End If
 
                     End If
-                    CleanupMyRS(B4TRS)
+                    CleanupMyRS(PartRS)
                 End If
             End If
 
@@ -671,8 +670,8 @@ Partial Public Class JobCardForm
 
         Next
 
-        DT = "7"
-        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & DT & "]...", False)
+        Stage = "7"
+        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & Stage & "]...", False)
 
         For i = 0 To NIDs.Count - 1
             ' A part is added only if it is not already on the job under this service, so
@@ -686,8 +685,8 @@ Partial Public Class JobCardForm
 
         Next
 
-        DT = "8"
-        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & DT & "]...", False)
+        Stage = "8"
+        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & Stage & "]...", False)
 
         '
         ' Update the NavVehicleID if it has changed
@@ -765,8 +764,8 @@ Partial Public Class JobCardForm
         '
         JobFigures()
 
-        DT = "9"
-        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & DT & "]...", False)
+        Stage = "9"
+        OpStatusUpdate("Processing " & GetNavType() & " response [Stage " & Stage & "]...", False)
 
         ' Service notes are captured only in mode 0.
         If SIMode = 0 Then
@@ -797,7 +796,7 @@ Partial Public Class JobCardForm
             End If
         End If
 
-        DT = "9b"
+        Stage = "9b"
 
         ' Mode 1 inserts a new inspection and links it to both the job and the job in Converted.
         ' The supplier's inspection number is stored as NavInspectionID.
@@ -820,7 +819,7 @@ Partial Public Class JobCardForm
             End If
         End If
 
-        DT = "9c"
+        Stage = "9c"
 
         ' Mode 2 updates the inspection already linked through SI_InspectionID. It needs both that
         ' ID and an inspection number from the response. Each branch leaves the method, as this is
