@@ -1,4 +1,0 @@
-Partial Class ReportOptionsForm
-    Inherits MyBaseFormClass
-
-End Class
