@@ -107,7 +107,7 @@ Partial Public Class ControlForm
         ProfitCheckOption.SelectedIndex = GetInteger(ProfitCheckOpt.Text)
         LoadSubs(PPMedia, "MediaTypes", "MediaTypeID", "MediaType", 0, False, "Payroll = True", True, False, "", "", "")
         FindComboNumberValue(PPMedia, GetInteger(PPMediaTypeID.Text))
-        ' Only the day and month of the super payment date count (ReportModule.16).
+        ' Only the day and month of the super payment date count (ReportModule.PayAdviceAndRemittance).
         SuperDayCombo.Items.Clear()
         SuperMonthCombo.Items.Clear()
         For i As Integer = 1 To 31

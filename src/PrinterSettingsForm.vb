@@ -13,7 +13,7 @@ Public Class PrinterSettingsForm
         Next
         ReceiptPrinter.Items.AddRange(System.IO.Ports.SerialPort.GetPortNames())
         ReceiptBaud.Items.AddRange({"9600", "19200", "38400", "57600", "115200"})
-        ' Only the last two texts are acted on when a non-cash invoice is printed (ReportModule.12).
+        ' Only the last two texts are acted on when a non-cash invoice is printed (ReportModule.Invoice).
         InvoiceReceiptPrinter.Items.AddRange({"Never use receipt printer", "Always use receipt printer", "Prompt for which printer to use"})
         ' "Type 1" and any other text print the standard layouts.
         InvoiceFormat.Items.AddRange({"Type 1", "Type 1B", "Type 1C", "Type 1D", "Type 1E", "Type 2", "Type 2B"})
