@@ -185,7 +185,7 @@ Public Class JobCardTests2
         PurchasingTests.SaveNew("Create purchase order", SupID, "J24-TWOPO-2", PID)
         Dim J = NewJobCard("Charge invoice", NewClient("J24 Two Orders Co", "FirstName", "Pat"))
         PickIn(J.PartBut, PID)
-        Dim R = Ui(Function() J.JobGrid.Rows.Count - 1)
+        Dim R = Ui(Function() Enumerable.Range(0, J.JobGrid.Rows.Count).First(Function(i) GetInteger(J.JobGrid.CellValues(i, "_PartID")) = PID))
         DoubleClickCell(J.JobGrid, R, Ui(Function() J.JobGrid.Cols("Order ").Index))
         Dim L = Opened(Of SmallGridForm)()
         Assert.True(L IsNot Nothing, SeenText())
