@@ -174,11 +174,7 @@ Partial Module ReportModule
                 Next
             End If
 
-            If HaveReportCriteria("Received") Then
-                s = "Select Parts.*,Category,FullCategory,TaxCode,Rate FROM (Parts LEFT JOIN Categories ON Parts.CategoryID = Categories.CategoryID) LEFT JOIN TaxCodes ON Parts.TaxCodeID = TaxCodes.TaxCodeID WHERE Barcode <> '' AND Parts.Hidden = False ORDER BY PartNumber,Part"
-            Else
-                s = "Select Parts.*,Category,FullCategory,TaxCode,Rate FROM (Parts LEFT JOIN Categories ON Parts.CategoryID = Categories.CategoryID) LEFT JOIN TaxCodes ON Parts.TaxCodeID = TaxCodes.TaxCodeID WHERE Barcode <> '' AND Parts.Hidden = False ORDER BY PartNumber,Part"
-            End If
+            s = "Select Parts.*,Category,FullCategory,TaxCode,Rate FROM (Parts LEFT JOIN Categories ON Parts.CategoryID = Categories.CategoryID) LEFT JOIN TaxCodes ON Parts.TaxCodeID = TaxCodes.TaxCodeID WHERE Barcode <> '' AND Parts.Hidden = False ORDER BY PartNumber,Part"
             Dim whichlabel As String = ""
             If MySQLQuickQuery(s, rstBR, False) Then
                 For idx As Integer = 0 To rstBR.Rows.Count - 1
