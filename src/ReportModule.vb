@@ -417,14 +417,15 @@ Partial Module ReportModule
 
             ' Set the bar colour
             Dim BarColourSetting As String = GetIniVal("Print", "BarColour")
-            ' If BarColour is missing or not numeric, this stays the default Color value and the
-            ' bars keep their template colour.
+            ' If BarColour is missing or not numeric, the bars keep their template colour.
             Dim TheBarColour As Color = Nothing
             ' The integer is read as one packed ARGB value, so alpha must be included. For
             ' example, -16776961 (&HFF0000FF) is opaque blue, while 255 gives blue with alpha 0,
             ' which is fully transparent.
-            If IsNumeric(BarColourSetting) Then TheBarColour = Color.FromArgb(GetInteger(BarColourSetting))
-            If IsNumeric(BarColourSetting) Then SetBarColour(TheReport, TheBarColour)
+            If IsNumeric(BarColourSetting) Then
+                TheBarColour = Color.FromArgb(GetInteger(BarColourSetting))
+                SetBarColour(TheReport, TheBarColour)
+            End If
             ' Column hiding applies only to these two invoice templates.
             If CurrentReportFile = "62_InvoiceMain" Or CurrentReportFile = "62_InvoiceMain_U" Then ShowHideColumns(TheReport)
 
