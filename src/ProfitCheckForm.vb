@@ -82,7 +82,8 @@ Public Class ProfitCheckForm
 
                 ' All three price columns are scaled by the same ratio. The statements are batched
                 ' into SQLPart and run once after the loop.
-                AddToBatchSQL("UPDATE Parts SET Price1 = Price1 * " & Ratio.ToString(System.Globalization.CultureInfo.InvariantCulture) & ", Price2 = Price2 * " & Ratio.ToString(System.Globalization.CultureInfo.InvariantCulture) & ", Price3 = Price3 * " & Ratio.ToString(System.Globalization.CultureInfo.InvariantCulture) & " WHERE PartID = " & PartID, SQLPart, False, False)
+                Dim RatioText As String = Ratio.ToString(System.Globalization.CultureInfo.InvariantCulture)
+                AddToBatchSQL("UPDATE Parts SET Price1 = Price1 * " & RatioText & ", Price2 = Price2 * " & RatioText & ", Price3 = Price3 * " & RatioText & " WHERE PartID = " & PartID, SQLPart, False, False)
                 ' Parts are remembered for job repricing only when open jobs are to be updated.
                 If UpdateJobsCheck.Checked Then
                     x = New PIDListType
