@@ -341,9 +341,9 @@ Public Class BudgetForm
                     v1 = GetCurrency(BudgetGrid.CellValues(R, C))
                     Val(F) = Val(F) + v1
                 ElseIf i1 = -1 Then
-                    If TotalSlot(CStr(BudgetGrid.CellValues(R, 1))) > 0 Then F = TotalSlot(CStr(BudgetGrid.CellValues(R, 1)))
+                    F = TotalSlot(CStr(BudgetGrid.CellValues(R, 1)), F)
                 ElseIf i1 = -2 Then
-                    If TotalSlot(CStr(BudgetGrid.CellValues(R, 1))) > 0 Then F = TotalSlot(CStr(BudgetGrid.CellValues(R, 1)))
+                    F = TotalSlot(CStr(BudgetGrid.CellValues(R, 1)), F)
                     ' Example: Sales 1000, Other Income 200, Cost Of Goods Sold 300 gives Gross
                     ' profit 900. With Expenses 400 and Other Expenses 100, Net profit is 400.
                     If F = 4 Then Val(4) = (Val(1) + Val(2)) - Val(3)
@@ -356,7 +356,8 @@ Public Class BudgetForm
 
     End Sub
 
-    Private Function TotalSlot(Label As String) As Integer
+    ''' <summary>The slot that a heading or total row's label names; any other label keeps Current.</summary>
+    Private Function TotalSlot(Label As String, Current As Integer) As Integer
         Select Case Label
             Case "Sales", "Total Sales" : Return 1
             Case "Other Income", "Total Other Income" : Return 2
@@ -366,7 +367,7 @@ Public Class BudgetForm
             Case "Other Expenses", "Total Other Expenses" : Return 6
             Case "Net profit" : Return 7
         End Select
-        Return 0
+        Return Current
     End Function
 
     Private Sub BudgetGrid_Click(sender As Object, e As EventArgs) Handles BudgetGrid.Click
