@@ -215,8 +215,8 @@ Module OpModule
     End Class
 
     Public Async Function WaitAndCheckForCancel(Optional Seconds As Integer = 5) As Task
-        Dim StartTime As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
-        While StartTime.Elapsed.TotalSeconds < Seconds
+        Dim Watch As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+        While Watch.Elapsed.TotalSeconds < Seconds
             ' Cancel is noticed within about half a second, so the wait can run up to 500 ms past
             ' Seconds.
             Await Task.Delay(500)
