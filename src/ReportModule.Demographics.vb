@@ -139,13 +139,13 @@ Partial Module ReportModule
             CustomerCnt = CustomerData.Rows(0).Item("Cnt")
         End If
 
-        ' A zero count skips the whole customer section, which also keeps the 1% suburb test from
-        ' dividing by zero.
         CurrentReportStatusCnt = 0
         ' Twenty is the number of progress steps when every section runs. That is four for
         ' customers, one for the vehicle count, ten for vehicle details, one for the job count
         ' and four for jobs.
         CurrentReportStatusMax = 20
+        ' A zero count skips the whole customer section, which also keeps the 1% suburb test from
+        ' dividing by zero.
         If CustomerCnt <> 0 Then
             CurrentReportStatusCnt += 1
             StatusProgressUpdate(CurrentReportStatus,
