@@ -39,7 +39,7 @@ Public Class AuditForm
         If MySQLQuickQuery("Select * FROM TextItems WHERE Class = 'RW' ORDER BY Title", dt, False) Then
             For i = 0 To dt.Rows.Count - 1
                 Dim r As iGRow = AuditGrid.Rows.Add
-                r.Cells(0).Value = 1 + i
+                r.Cells(0).Value = GetInteger(dt.Rows(i)("Title"))
                 r.Cells(1).Value = dt.Rows(i)("Description")
                 ' Every row starts unconfirmed, so a requirement with no saved item shows as open.
                 SetCheck(AuditGrid, r.Index, 2, False)
@@ -53,10 +53,9 @@ Public Class AuditForm
                 For i = 0 To dt.Rows.Count - 1
                     Dim dr As DataRow = dt.Rows(i)
                     For j = 0 To AuditGrid.Rows.Count - 1
-                        ' Saved items are matched by position number, not by requirement text.
-                        ' Column 0 holds 1 + the row index in Title order, and SaveAuditItems
-                        ' stores i + 1. If TextItems rows are added or renamed, older notes and
-                        ' ticks land on other requirements.
+                        ' Saved items are matched by the requirement's number: column 0 holds
+                        ' its Title as a number, which SaveAuditItems stores and the audit
+                        ' report matches on too.
                         If GetInteger(AuditGrid.CellValues(j, 0)) = dr("AuditItemNo") Then
                             If GetBoolean(dr("AuditItemDone")) Then
                                 SetCheck(AuditGrid, j, 2, True)
@@ -91,7 +90,7 @@ Public Class AuditForm
                 Dim ItemVal = Microsoft.VisualBasic.Left(Trim(AuditGrid.CellValues(i, 3)), 250)
                 AddToBatchSQL("INSERT INTO AuditItems (AuditID,AuditItemNo,AuditItem,AuditItemDone)" _
                                   & " VALUES (" & aid _
-                                  & "," & i + 1 _
+                                  & "," & GetInteger(AuditGrid.CellValues(i, 0)) _
                                   & "," & CreateMySQLQueryString(ItemVal) _
                                   & "," & DoneVal _
                                   & ")",
