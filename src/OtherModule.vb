@@ -446,8 +446,8 @@ Module OtherModule
         CreatePayType(T, "Fees", -1, 1)
         CreatePayType(T, "Workplace giving", -1, 1)
         CreatePayType(T, "Child support garnishee", -1, 1)
-        MySQLExecute("UPDATE PayTypes SET PayType = 'Child support deduction' WHERE PayType = 'Chile support deduction'", True)
-        CreatePayType(T, "Child support deduction", -1, 1)
+        ' T still holds the misspelt name, so the type is made only when no row was renamed.
+        If MySQLExecute("UPDATE PayTypes SET PayType = 'Child support deduction' WHERE PayType = 'Chile support deduction'", True) < 1 Then CreatePayType(T, "Child support deduction", -1, 1)
 
         CleanupDT(T)
     End Sub
