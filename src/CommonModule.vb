@@ -203,8 +203,7 @@ Module CommonModule
         TCtl = GetFormControlRef(F, "Cost")
         Select Case ind
             Case 0
-                ' Every index reads the same Price1 box; only the profit, percent and markup boxes
-                ' change with ind.
+                ' Index 0 reads the Price1 box with the unnumbered profit, percent and markup boxes.
                 CCtl = GetFormControlRef(F, "Price1")
                 PCtl = GetFormControlRef(F, "Profit")
                 MCtl = GetFormControlRef(F, "ProfPer")
@@ -215,12 +214,12 @@ Module CommonModule
                 MCtl = GetFormControlRef(F, "ProfPer1")
                 BCtl = GetFormControlRef(F, "Markup1")
             Case 2
-                CCtl = GetFormControlRef(F, "Price1")
+                CCtl = GetFormControlRef(F, "Price2")
                 PCtl = GetFormControlRef(F, "Profit2")
                 MCtl = GetFormControlRef(F, "ProfPer2")
                 BCtl = GetFormControlRef(F, "Markup2")
             Case 3
-                CCtl = GetFormControlRef(F, "Price1")
+                CCtl = GetFormControlRef(F, "Price3")
                 PCtl = GetFormControlRef(F, "Profit3")
                 MCtl = GetFormControlRef(F, "ProfPer3")
                 BCtl = GetFormControlRef(F, "Markup3")
