@@ -1791,7 +1791,7 @@ Module MainModule
             VString = Results(2)
         Else
             If IsArray(Results) Then
-                If UBound(Results) <= 2 Then
+                If UBound(Results) >= 2 Then
                     If Results(1) = "FAILURE" Then
                         EString = Results(2)
                     End If
