@@ -207,7 +207,7 @@ Public Class MyRSClass
                     Case Else
                         ' Non-numeric values become 0, except the @MainID and @SubID placeholders,
                         ' which are kept unquoted as written.
-                        If Not (value.ToString = "@MainID" Or value.ToString = "@SubID") AndAlso Not IsNumeric(value) Then
+                        If Not (Convert.ToString(value) = "@MainID" Or Convert.ToString(value) = "@SubID") AndAlso Not IsNumeric(value) Then
                             value = 0
                         End If
                 End Select
@@ -245,7 +245,7 @@ Public Class MyRSClass
                             value = "Null"
                         End If
                     Case Else
-                        If Not (value.ToString = "@MainID" Or value.ToString = "@SubID") AndAlso Not IsNumeric(value) Then
+                        If Not (Convert.ToString(value) = "@MainID" Or Convert.ToString(value) = "@SubID") AndAlso Not IsNumeric(value) Then
                             value = 0
                         End If
                 End Select
