@@ -209,6 +209,9 @@ Public Class MyRSClass
                         ' which are kept unquoted as written.
                         If Not (Convert.ToString(value) = "@MainID" Or Convert.ToString(value) = "@SubID") AndAlso Not IsNumeric(value) Then
                             value = 0
+                        ElseIf TypeOf value Is Decimal OrElse TypeOf value Is Double OrElse TypeOf value Is Single Then
+                            ' Written with a point, whatever the machine's culture.
+                            value = Convert.ToString(value, Globalization.CultureInfo.InvariantCulture)
                         End If
                 End Select
                 If v <> "" Then v = v & ","
@@ -247,6 +250,9 @@ Public Class MyRSClass
                     Case Else
                         If Not (Convert.ToString(value) = "@MainID" Or Convert.ToString(value) = "@SubID") AndAlso Not IsNumeric(value) Then
                             value = 0
+                        ElseIf TypeOf value Is Decimal OrElse TypeOf value Is Double OrElse TypeOf value Is Single Then
+                            ' Written with a point, whatever the machine's culture.
+                            value = Convert.ToString(value, Globalization.CultureInfo.InvariantCulture)
                         End If
                 End Select
                 If f <> "" Then f = f & ","
