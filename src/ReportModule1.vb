@@ -298,6 +298,7 @@ Partial Module ReportModule
                             Dim EESuper As Decimal = 0
                             Dim Sup As Decimal = 0
                             Dim TotAlloc As Decimal = 0
+                            Dim ToolVehicleAlloc As Decimal = 0
 
                             ' Get employee td summaries for the the given financial year
                             If MySQLQuickQuery("Select Sum(Gross) AS `SGross`, Sum(Tax) AS `STax`, Sum(Super) AS `SSuper` from Payments WHERE EmployeeID = " & re("EmployeeID") & " AND PaymentDate >= " & ReportSD & " AND PaymentDate <= " & ReportED, DT) Then
@@ -326,8 +327,11 @@ Partial Module ReportModule
                                     If Not IsDBNull(row("Allow")) Then
                                         Select Case row("PayTypeID")
                                             Case 12  ' Tool allowance
-                                                rr("Allow1") = "Tool allowance"
-                                                rr("Allow1Amt") = Format(row("Allow"), "$###,##0")
+                                                ' Tool and vehicle allowances share the first
+                                                ' line; with both, it names both and shows their sum.
+                                                rr("Allow1") = If(ToolVehicleAlloc = 0, "Tool allowance", "Tool and vehicle allowance")
+                                                ToolVehicleAlloc += row("Allow")
+                                                rr("Allow1Amt") = Format(ToolVehicleAlloc, "$###,##0")
                                                 TotAlloc += row("Allow")
                                                 ' The allowance is already inside the summed gross,
                                                 ' so it is taken out again unless GrossInc12 is set.
@@ -368,8 +372,9 @@ Partial Module ReportModule
                                                     EESuper += row("Allow")
                                                 End If
                                             Case 42  ' Vehicle allowance
-                                                rr("Allow1") = "Vehicle allowance"
-                                                rr("Allow1Amt") = Format(row("Allow"), "$###,##0")
+                                                rr("Allow1") = If(ToolVehicleAlloc = 0, "Vehicle allowance", "Tool and vehicle allowance")
+                                                ToolVehicleAlloc += row("Allow")
+                                                rr("Allow1Amt") = Format(ToolVehicleAlloc, "$###,##0")
                                                 TotAlloc += row("Allow")
                                                 If Automation.Glob.GlobModule.GrossInc42 = False Then
                                                     YTDGross = YTDGross - row("Allow")
