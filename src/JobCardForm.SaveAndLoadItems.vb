@@ -427,7 +427,7 @@ cleanup:
                 Dim SsID As Integer = FindSidPid(JobGrid.CellValues(R, "_ServiceID"), 0)
 
                 'Check service if FP mark on items in service is FP and part is not discount - so set FP flag if set
-                If CBool(JobGrid.CellValues(SsID, "_FPInc")) And GetInteger(JobGrid.CellValues(R, "_PartID")) <> LoyaltyPartID Then
+                If SsID <> -1 AndAlso CBool(JobGrid.CellValues(SsID, "_FPInc")) And GetInteger(JobGrid.CellValues(R, "_PartID")) <> LoyaltyPartID Then
                     'Set FP - Note this will check for stock and will flage up on screen if not available
                     SetCheck(JobGrid, R, "^FP", JobGrid.CellValues(R, "_FPInc"))
                 Else
