@@ -681,7 +681,7 @@ cleanup:
             ServiceRow = FindSidPid(SID, 0)
 
             'Check to see if already FP
-            If JobGrid.CellValues(ServiceRow, "_FPInc") Then
+            If ServiceRow <> -1 AndAlso JobGrid.CellValues(ServiceRow, "_FPInc") Then
                 'Set FP
                 JobChange(R, "^FP", Not Was)
 
