@@ -708,13 +708,14 @@ cleanup:
         JobFigures()
     End Sub
     ''' <summary>
-    ''' Returns the first row matching both IDs, or -1. With pid 0 this finds the service header.
+    ''' Returns the first row from FromRow on that matches both IDs, or -1. With pid 0 this finds
+    ''' the service header.
     ''' </summary>
-    Public Function FindSidPid(sid As Integer, pid As Integer) As Integer
+    Public Function FindSidPid(sid As Integer, pid As Integer, Optional FromRow As Integer = 0) As Integer
         'Search for a service header in the grid
         Dim i As Integer
         Dim sid_, pid_ As Integer
-        For i = 0 To JobGrid.Rows.Count - 1
+        For i = FromRow To JobGrid.Rows.Count - 1
             sid_ = GetInteger(JobGrid.CellValues(i, "_ServiceID"))
             pid_ = GetInteger(JobGrid.CellValues(i, "_PartID"))
 
@@ -803,13 +804,15 @@ cleanup:
 
         'Get jobitemIDs from db
         Dim i As Integer
-        If MySQLQuickQuery("Select JobItemID,ServiceID,PartID FROM JobItems WHERE JobID = " & jid, jiRS, False) Then
+        Dim k As Integer = -1
+        If MySQLQuickQuery("Select JobItemID,ServiceID,PartID FROM JobItems WHERE JobID = " & jid & " ORDER BY JobItemID", jiRS, False) Then
             For i = 0 To jiRS.Rows.Count - 1
                 Dim R As DataRow = jiRS.Rows(i)
                 ' Saved items are matched back to grid rows by ServiceID and PartID, with PartID 0
-                ' meaning a header. If a pair appears twice in the grid, the first matching row
-                ' receives every such ID and the other row is not updated.
-                Dim k As Integer = FindSidPid(R("ServiceID"), R("PartID"))
+                ' meaning a header. They were inserted in grid order, so each is looked for below
+                ' the row that the one before it matched, and a pair that appears twice gets
+                ' both of its IDs.
+                k = FindSidPid(R("ServiceID"), R("PartID"), k + 1)
 
                 'Check against grid item
                 If k <> -1 Then
