@@ -179,7 +179,8 @@ Module MainModule
     Private Sub MyTextBoxContextMenu_Opening(sender As Object, e As EventArgs)
         If TypeOf MyTextBoxContextMenu.SourceControl Is RichTextBox Then
             Dim TB As RichTextBox = CType(MyTextBoxContextMenu.SourceControl, RichTextBox)
-            Dim SelFont As Font = TB.SelectionFont
+            ' A selection in several fonts has no SelectionFont; the box's own font stands in.
+            Dim SelFont As Font = If(TB.SelectionFont, TB.Font)
 
             For Each Item As ToolStripMenuItem In MyTextBoxContextMenu.Items.OfType(Of ToolStripMenuItem)
                 Select Case Item.Text
@@ -202,7 +203,7 @@ Module MainModule
     Private Sub MyTextBox_Bold(sender As Object, e As EventArgs)
         If TypeOf MyTextBoxContextMenu.SourceControl Is RichTextBox Then
             Dim TB As RichTextBox = CType(MyTextBoxContextMenu.SourceControl, RichTextBox)
-            Dim SelFont As Font = TB.SelectionFont
+            Dim SelFont As Font = If(TB.SelectionFont, TB.Font)
             Dim Style As FontStyle = FontStyle.Bold
 
             If SelFont.Bold Then Style = FontStyle.Regular
@@ -218,7 +219,7 @@ Module MainModule
     Private Sub MyTextBox_Italic(sender As Object, e As EventArgs)
         If TypeOf MyTextBoxContextMenu.SourceControl Is RichTextBox Then
             Dim TB As RichTextBox = CType(MyTextBoxContextMenu.SourceControl, RichTextBox)
-            Dim SelFont As Font = TB.SelectionFont
+            Dim SelFont As Font = If(TB.SelectionFont, TB.Font)
             Dim Style As FontStyle = FontStyle.Italic
 
             If SelFont.Italic Then Style = FontStyle.Regular
