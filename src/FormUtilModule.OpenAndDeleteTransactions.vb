@@ -27,7 +27,7 @@ Partial Module FormUtilModule
             ' Keeps asking until the file exists. The method returns False as soon as the user
             ' declines or cancels the file dialog.
             If YesNo("Unable to find " & util & " (" & what & ")" & vbCrLf & vbCrLf & "Would you like to specify it's location?", "Find program") = False Then Return False
-            Dim path As String = IO.Path.GetDirectoryName(util)
+            Dim path As String = If(util = "", "", IO.Path.GetDirectoryName(util))
             Dim file As String = IO.Path.GetFileName(util)
             util = FileDLG("Program location", file, path, 2, 3, 1, GetMainFormRef)
             If util = "" Then Return False
