@@ -44,6 +44,7 @@ Public Class MyBaseFormClass
 
     '##### New (Initialization) - Do NOT add new form details here, the form is not initialized at this point #####
     Sub New()
+        InitializeComponent()
         ' Handlers are attached here rather than with Handles, so every derived form gets them.
         ' FormID is set now so other forms can point DependencyID at it.
         AddHandler Activated, AddressOf MyBaseForm_Activated
