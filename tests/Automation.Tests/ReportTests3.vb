@@ -317,6 +317,27 @@ Public Class ReportTests3
     End Sub
 
     <Fact>
+    Public Sub PAYGPaymentSummaryPutsToolAndVehicleAllowancesTogetherOnTheFirstLine()
+        Dim EID = PayrollTests.NewEmployee("Allow34", 38, 30D)
+        Dim P = PayrollTests.NewPay(EID, "01/04/24")
+        TypeInCell(P.PayGrid, 1, 1, "Tool allowance")
+        TypeInCell(P.PayGrid, 1, 6, "15")
+        TypeInCell(P.PayGrid, 2, 1, "Vehicle allowance")
+        TypeInCell(P.PayGrid, 2, 6, "40")
+        Ui(Sub() P.OKBut.PerformClick())
+        Ui(Sub() Opened(Of PayrollListForm)().Close())
+        RunReport("PAYG payment summaries", Sub(RO)
+                                                RO.StartDate.Text = "01/04/24"
+                                                RO.EndDate.Text = "30/04/24"
+                                                PickEmployee(RO, EID)
+                                            End Sub)
+        Dim R = Staged("103_GroupCertificate").Rows(0)
+        Assert.Equal("Allow34", CStr(R("Surname")))
+        Assert.Equal("Tool and vehicle allowance", CStr(R("Allow1")))
+        Assert.Equal("$55", CStr(R("Allow1Amt")))
+    End Sub
+
+    <Fact>
     Public Sub PAYGPaymentSummaryStatementCountsThePaidEmployees()
         Payroll()
         Dim R = ReportShows("PAYG payment summary statement", "115_PAYGPSS", "29/02/12", Sub(RO)
