@@ -136,4 +136,25 @@ Public Class WrongResultTests
         Ui(Sub() MainOption("Receipts"))
         Assert.DoesNotContain(GridTexts(Opened(Of PayListForm)().PayGrid), Function(x) x.Contains("DEL41R"))
     End Sub
+
+    <Fact>
+    Public Sub APriceTypedWithADecimalCommaOnACommaDecimalMachineIsSavedAsThatAmount()
+        Dim PID = NewPart("COMMA41", Cost:=10D, Price:=20D)
+        Dim Was = {Globalization.CultureInfo.CurrentCulture, Globalization.CultureInfo.CurrentUICulture}
+        ' A German machine: the window shows 20,00 €. Each step that Ui runs on the program's UI thread
+        ' takes the culture of the thread that asks for it, so it is set here.
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Threading.Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Dim F = PartsTests.OpenPart(PID)
+            Ui(Sub()
+                   F.Price1.Text = "22,75"
+                   F.OKBut.PerformClick()
+               End Sub)
+            Assert.Equal(22.75D, CDec(Scalar("SELECT Price1 FROM Parts WHERE PartID = @p0", PID)))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Was(0)
+            Threading.Thread.CurrentThread.CurrentUICulture = Was(1)
+        End Try
+    End Sub
 End Class
