@@ -614,4 +614,122 @@ Public Class JobCardTests2
         Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM JobItems WHERE JobID = @p0", JID)))
         Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM Transactions WHERE TransLinkID = @p0", JID)))
     End Sub
+
+    ''' <summary>Types this item text for a grid row as a user does: its "..." cell, the text, OK.</summary>
+    Private Shared Sub TypeItemText(J As JobCardForm, R As Integer, Text As String)
+        ClickCell(J.JobGrid, R, Ui(Function() J.JobGrid.Cols("...").Index))
+        Dim T = Opened(Of ItemTextForm)()
+        Assert.True(T IsNot Nothing, SeenText())
+        Ui(Sub()
+               T.ItemText.Text = Text
+               T.OKBut.PerformClick()
+           End Sub)
+    End Sub
+
+    ''' <summary>The item text that a grid row's "..." cell shows; the window is closed again.</summary>
+    Private Shared Function ItemTextShown(J As JobCardForm, R As Integer) As String
+        ClickCell(J.JobGrid, R, Ui(Function() J.JobGrid.Cols("...").Index))
+        Dim T = Opened(Of ItemTextForm)()
+        Assert.True(T IsNot Nothing, SeenText())
+        Return Ui(Function()
+                      Dim Text = T.ItemText.Text.TrimEnd()
+                      T.Close()
+                      Return Text
+                  End Function)
+    End Function
+
+    ''' <summary>The grid rows whose item is this one.</summary>
+    Private Shared Function RowsOf(J As JobCardForm, Item As String) As List(Of Integer)
+        Return Ui(Function() Enumerable.Range(0, J.JobGrid.Rows.Count).Where(Function(r) CStr(J.JobGrid.CellValues(r, "Item")) = Item).ToList())
+    End Function
+
+    <Fact>
+    Public Sub SamePartTwiceUnderAServiceKeepsEachRowsItemText()
+        ' The service fits two filters; the first is out of stock and the user takes the second
+        ' as its alternative, so the second stands twice under the service.
+        Dim Alt = NewPart("J24-ALT", Qty:=5, Cost:=8, Price:=20, Part:="J24-ALT filter", Units:="")
+        Dim Out = NewPart("J24-OUT", Qty:=0, Cost:=8, Price:=20, Part:="J24-OUT filter", Units:="")
+        Execute("UPDATE Parts SET AltPartID = @p0 WHERE PartID = @p1", Alt, Out)
+        Dim SID = NewService("J24TWICE", 60)
+        Execute("INSERT INTO ServiceParts (ServiceID, PartID, Quantity) VALUES (@p0, @p1, 1), (@p0, @p2, 1)", SID, Out, Alt)
+        Dim J = NewJobCard("Charge invoice", NewClient("J24 Twice Co", "FirstName", "Pat"))
+        Answer(Function(F)
+                   Dim A = TryCast(F, SelectAltPartForm)
+                   If A Is Nothing Then Return False
+                   A.PartGrid.SetCurRow(0)
+                   A.OKBut.PerformClick()
+                   Return True
+               End Function)
+        PickIn(J.ServiceBut, SID)
+        Dim Rows = RowsOf(J, "J24-ALT")
+        Assert.Equal(2, Rows.Count)
+        TypeItemText(J, Rows(0), "First filter note")
+        TypeItemText(J, Rows(1), "Second filter note")
+        Ui(Sub() J.SaveBut.PerformClick())
+        Dim JID = Ui(Function() CInt(J.JobID.Text))
+        Done(J)
+
+        Ui(Sub() DoJobCard(JID))
+        Dim J2 = Opened(Of JobCardForm)()
+        Dim Shown = RowsOf(J2, "J24-ALT").Select(Function(r) ItemTextShown(J2, r)).ToList()
+        Done(J2)
+        Assert.Equal({"First filter note", "Second filter note"}, Shown)
+    End Sub
+
+    ''' <summary>A new rebuild of this part, saved in the part window; then the rebuild's job card, opened
+    ''' from the part's Allocations tab. With its Labour line removed, the part stands under no service line.</summary>
+    Private Shared Function RebuildJobCardOf(PartID As Integer, RebuildNumber As String) As JobCardForm
+        Dim N = NewFromList(Of PartDetailsForm)("Parts")
+        Dim F = N.Details
+        Ui(Sub()
+               F.PartType.Text = "Rebuild"
+               F.Part.Text = RebuildNumber & " rebuilt pump"
+               F.PartNumber.Text = RebuildNumber
+               N.List.Close()
+           End Sub)
+        PickIn(F.SelectAccountBut, 9)
+        PickIn(F.AddPartBut, PartID)
+        ' No labour is charged for it: the user removes its Labour line.
+        Ui(Sub()
+               F.RebuildGrid.SetCurRow(0)
+               F.RemoveBut.PerformClick()
+               F.OKBut.PerformClick()
+           End Sub)
+        Dim P = PartsTests.OpenPart(PartID)
+        Ui(Sub() P.PartTab.SelectedTab = P.AllocationsTab)
+        DoubleClickCell(P.AllocGrid, 0, 1)
+        Ui(Sub() P.Close())
+        Dim J = Opened(Of JobCardForm)()
+        Assert.True(J IsNot Nothing, SeenText())
+        Return J
+    End Function
+
+    <Fact>
+    Public Sub PartWithoutItsServiceLineCannotBeMadeFixedPrice()
+        Dim PID = NewPart("J24-FPSEAL", Qty:=3, Cost:=10, Price:=25, Part:="J24-FPSEAL seal", Units:="")
+        Dim J = RebuildJobCardOf(PID, "J24-FPRB")
+        Dim R = RowsOf(J, "J24-FPSEAL").Single()
+        ' FP on the part: with no service line above it, it stays unticked.
+        ClickCell(J.JobGrid, R, Ui(Function() J.JobGrid.Cols("^FP").Index))
+        Dim Ticked = Ui(Function() GetBoolean(J.JobGrid.CellValues(R, "^FP")))
+        Done(J)
+        Assert.False(Ticked)
+    End Sub
+
+    <Fact>
+    Public Sub PastedPartWithoutItsServiceLineIsOnTheJob()
+        Dim PID = NewPart("J24-PSEAL", Qty:=3, Cost:=10, Price:=25, Part:="J24-PSEAL seal", Units:="")
+        ' The rebuild's card is copied and pasted into a new estimate (empty, so it takes the whole copy).
+        Dim A = RebuildJobCardOf(PID, "J24-PRB")
+        Ui(Sub() A.CopyBut.PerformClick())
+        Done(A)
+        Dim CID = NewClient("J24 Pasted Co", "FirstName", "Pat")
+        Dim E = NewJobCard("Create estimate", CID, NewVehicle(CID, "J24PASTE"))
+        Ui(Sub() E.PasteBut.PerformClick())
+        Dim Lines = Items(E)
+        Dim Ticked = Ui(Function() GetBoolean(E.JobGrid.CellValues(0, "^FP")))
+        Done(E)
+        Assert.Equal("J24-PSEAL", Lines)
+        Assert.False(Ticked)
+    End Sub
 End Class
