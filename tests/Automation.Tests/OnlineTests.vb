@@ -200,6 +200,20 @@ Public Class OnlineTests
         Assert.False(Directory.Exists(Download) AndAlso Directory.GetFiles(Download).Any())
     End Sub
 
+    <Fact>
+    Public Sub AutoUpdateWhenTheCloudCannotBeReachedSaysToTryAgainLater()
+        ' The vendor's cloud cannot be reached: the check's post fails and its reply is the one line
+        ' "Error: ...".
+        Dim D = AppDomain.CreateDomain("Program31", Nothing, AppDomain.CurrentDomain.SetupInformation)
+        Dim Said As String()
+        Try
+            Said = CType(D.CreateInstanceAndUnwrap(GetType(OwnDomain).Assembly.FullName, GetType(OwnDomain).FullName), OwnDomain).RunWithTheWebDown("Auto-update")
+        Finally
+            AppDomain.Unload(D)
+        End Try
+        Assert.True(Said.Any(Function(m) m.Contains("Unable to check for update. Please try again later.")), String.Join(vbLf, Said))
+    End Sub
+
     ''' <summary>A client with a vehicle and an open job; the client has this MyAutoConnect person. Returns the job's ID.</summary>
     Private Shared Function NewJob(Name As String, Rego As String, PersonID As Integer) As Integer
         Dim CID = NewClient(Name, "FirstName", "Mia", "PersonID", PersonID)
@@ -521,5 +535,21 @@ Public Class OwnDomain
         T.Start()
         T.Join(60000)
         Return Said.ToArray()
+    End Function
+
+    ''' <summary>
+    ''' Runs the option while the web answers nothing but the database's host (its gateway): the
+    ''' computer's https proxy, which every other host goes through, is down.
+    ''' </summary>
+    Public Function RunWithTheWebDown(OptionText As String) As String()
+        Dim Was = {Environment.GetEnvironmentVariable("https_proxy"), Environment.GetEnvironmentVariable("no_proxy")}
+        Environment.SetEnvironmentVariable("https_proxy", "http://127.0.0.1:9")
+        Environment.SetEnvironmentVariable("no_proxy", "www.cloudhost.example")
+        Try
+            Return Run(OptionText)
+        Finally
+            Environment.SetEnvironmentVariable("https_proxy", Was(0))
+            Environment.SetEnvironmentVariable("no_proxy", Was(1))
+        End Try
     End Function
 End Class
