@@ -185,15 +185,7 @@ Public Class OnlineTests
         Dim Checks = Path.Combine(StubFolder("cloud"), "versionchecks.tsv")
         Dim DBName = Ui(Function() MySQLGetCurrentDatabaseName())
         Dim Before = If(File.Exists(Checks), File.ReadAllLines(Checks).Count(Function(L) L.Contains(vbTab & DBName & vbTab)), 0)
-        ' Here the test runner is the entry assembly, whose version the program would take for its
-        ' own; in a domain of its own the program has its own version, as when it runs by itself.
-        Dim D = AppDomain.CreateDomain("Program31", Nothing, AppDomain.CurrentDomain.SetupInformation)
-        Dim Said As String()
-        Try
-            Said = CType(D.CreateInstanceAndUnwrap(GetType(OwnDomain).Assembly.FullName, GetType(OwnDomain).FullName), OwnDomain).Run("Auto-update")
-        Finally
-            AppDomain.Unload(D)
-        End Try
+        Dim Said = InItsOwnDomain(Function(O) O.Run("Auto-update"))
         Dim Version = Reflection.CustomAttributeExtensions.GetCustomAttribute(Of Reflection.AssemblyInformationalVersionAttribute)(GetType(MainForm).Assembly).InformationalVersion
         Assert.True(Said.Any(Function(m) m.Contains("You already have the latest version of Automation Client (" & Version & ").")), String.Join(vbLf, Said))
         Assert.Equal(Before + 1, File.ReadAllLines(Checks).Count(Function(L) L.Contains(vbTab & DBName & vbTab)))
@@ -204,15 +196,23 @@ Public Class OnlineTests
     Public Sub AutoUpdateWhenTheCloudCannotBeReachedSaysToTryAgainLater()
         ' The vendor's cloud cannot be reached: the check's post fails and its reply is the one line
         ' "Error: ...".
+        Dim Said = InItsOwnDomain(Function(O) O.RunWithTheWebDown("Auto-update"))
+        Assert.True(Said.Any(Function(m) m.Contains("Unable to check for update. Please try again later.")), String.Join(vbLf, Said))
+    End Sub
+
+    ''' <summary>
+    ''' Runs the program in a domain of its own and returns what Act returns. Here the test runner is
+    ''' the entry assembly, whose version the program would take for its own; in a domain of its own
+    ''' the program has its own version, as when it runs by itself.
+    ''' </summary>
+    Private Shared Function InItsOwnDomain(Act As Func(Of OwnDomain, String())) As String()
         Dim D = AppDomain.CreateDomain("Program31", Nothing, AppDomain.CurrentDomain.SetupInformation)
-        Dim Said As String()
         Try
-            Said = CType(D.CreateInstanceAndUnwrap(GetType(OwnDomain).Assembly.FullName, GetType(OwnDomain).FullName), OwnDomain).RunWithTheWebDown("Auto-update")
+            Return Act(CType(D.CreateInstanceAndUnwrap(GetType(OwnDomain).Assembly.FullName, GetType(OwnDomain).FullName), OwnDomain))
         Finally
             AppDomain.Unload(D)
         End Try
-        Assert.True(Said.Any(Function(m) m.Contains("Unable to check for update. Please try again later.")), String.Join(vbLf, Said))
-    End Sub
+    End Function
 
     ''' <summary>A client with a vehicle and an open job; the client has this MyAutoConnect person. Returns the job's ID.</summary>
     Private Shared Function NewJob(Name As String, Rego As String, PersonID As Integer) As Integer
